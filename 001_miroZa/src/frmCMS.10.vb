@@ -1,0 +1,601 @@
+Imports AxVAXSIPUSERAGENTOCXLib
+Imports System.Math
+Imports System.Data.OleDb
+Imports System
+Imports System.Runtime.InteropServices.Marshal
+Imports System.Int16
+Imports Microsoft.Office.Interop
+Imports Microsoft.VisualBasic.Strings
+Imports System.Data.SqlClient
+Imports System.Timers
+Imports System.Net.Mail
+Imports Microsoft.VisualBasic.VBMath
+Imports miroZa.CaptureExtensions
+Imports System.Drawing.Imaging
+Imports miroZa.MapiMail
+Imports System.Security.Principal
+Imports System.CodeDom
+Imports System.Data.Sql
+Imports System.CodeDom.Compiler
+Partial Public Class frmCMS
+    Inherits System.Windows.Forms.Form
+
+    Private Sub vsuao_OnDisconnectCall(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent) Handles vsuao.OnDisconnectCall
+        Try
+            UpdateStatusCallStationMon2("Disconnected Call")
+            StopDialTone()
+            AddToStatusLog("Line-" & Str((e.lineNo + 1)) & ": Hung up.")
+            varStatusPhoneLine = "CUSTOMER HANGUP"
+            varStrStatusUserAccionFromDialerAuto = "CUSTOMER HANGUP"
+            varStrStatusCampaingFromDialerAuto = "CUSTOMER HANGUP"
+            vboolShowCallDurationEnabled = False
+            ' Per-line arrays are indexed by e.lineNo, which is zero-based. Log texts show lineNo
+            ' + 1.
+            m_vboolShowCallDurationEnabledArray(e.lineNo) = False
+            ' Recording is stopped with the file name stored for this line, before the call state
+            ' is reset.
+            If vBoolOnRecordingCall(e.lineNo) Then fmTAPIExStopRecord(vstrVoIpSipFileNameBeingRecorded(e.lineNo), e.lineNo)
+            If cmdHold.Text = "UnHold" Then
+                cmdHold.Text = "Hold"
+            End If
+            If BnTransferDial.Text = "Dial To" Then BnTransferDial.Text = "Transfer To"
+            If vgBoolPredictiveDialerCampaignStarted Then
+                m_vdteIncomingCallAgentEndTime(e.lineNo) = Now
+                vStrtxtCallDuration = ElapsedTimeMS(m_vdteIncomingCallAgentStartTime(e.lineNo), m_vdteIncomingCallAgentEndTime(e.lineNo))
+                UpdateDurationCallStation(vStrtxtCallDuration, m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentEndTime(cboLineSel.SelectedIndex))
+            End If
+            ' The proprietary-command flag suppresses this one display update and is cleared right
+            ' after, so it affects a single event only.
+            If m_vboolExcecutePropietaryAsteriskCommand = False Then
+                lblDisplayInfo.Text = "Disconnected Line-" & Str((e.lineNo + 1))
+            End If
+            m_vboolExcecutePropietaryAsteriskCommand = False
+            m_gvlngTotalLinesOpenNow = (m_gvlngTotalLinesOpenNow - 1)
+            ' The open-lines counter is clamped at zero so that extra disconnect events cannot
+            ' push it negative.
+            If m_gvlngTotalLinesOpenNow < 1 Then m_gvlngTotalLinesOpenNow = 0
+            fnSetOffPictLastLine(m_gvlngTotalLinesOpenNow)
+            If tlpCallDispositions.Visible = True Then
+                tlpCallDispositions.Visible = False
+            End If
+            State = 2
+            vBoolchkStatusDialer = False
+            varCallConnectedTalking = False
+            vBoolOnAutoAnsweringCall = False
+            vintTempVarWhoHangupClick = 14
+            gmboolvarDialerAnsweringCall = False
+            gmboolvarDialerDialingCall = False
+            gmboolvarDialerOnOutBoundCall = False
+            m_gvlngTotalLinesOpenNow = (m_gvlngTotalLinesOpenNow - 1)
+            If m_gvlngTotalLinesOpenNow < 1 Then m_gvlngTotalLinesOpenNow = 0
+        Catch ex As Exception
+            ' Errors are logged to Logfile.txt in the current directory and not rethrown, so the
+            ' control's event never receives an exception.
+            UpdateLog("Error 40001 " & ex.Message, CurDir().Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    Private Sub vsuao_OnFailToConnect(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnFailToConnectEvent) Handles vsuao.OnFailToConnect
+
+        Try
+            UpdateStatusCallStationMon2("Fail to Connect")
+            StopDialTone()
+            AddToStatusLog("Line-" & Str((e.lineNo + 1)) & ": Fail to connect.")
+            varStrStatusUserAccionFromDialerAuto = "Fail to connect"
+            varStrStatusCampaingFromDialerAuto = "Fail to connect"
+            ' The result depends on the outbound flag. It must be read before the flag is cleared
+            ' at the end of this handler.
+            If gmboolvarDialerOnOutBoundCall = True Then
+                m_vdteIncomingCallAgentEndTime(e.lineNo) = Now
+                m_vStrIncomingCallAgentResult(e.lineNo) = "FAILED TO CONNECT"
+            Else
+                m_vdteIncomingCallAgentEndTime(e.lineNo) = Now
+                m_vStrIncomingCallAgentResult(e.lineNo) = "ABANDONED"
+            End If
+            lblDisplayInfo.Text = "Fail to connect"
+            If vBoolOnRecordingCall(e.lineNo) Then fmTAPIExStopRecord(vstrVoIpSipFileNameBeingRecorded(e.lineNo), e.lineNo)
+            cmdHangupCall.Enabled = False
+            DialDirect.Enabled = True
+            cmdHold.Enabled = False
+            vboolOnAnotherCallRingingDoubleLine = False
+            vboolOnAnotherCallRingingDoubleLineAnswer = False
+            vboolOnAnotherCallRingingDoubleLineReject = False
+            vboolOnAnotherCallRingingDoubleLineHold = False
+            vboolOnCallRingingDoubleLineMsgDisplayed = False
+            varDialerIncomingCallCanceled = False
+            vboolRemoteAnswerOnIncomingCall = False
+            State = 0
+            If m_vboolExcecutePropietaryAsteriskCommand = False Then
+                lblDisplayInfo.Text = "Idle"
+                varStatusPhoneLine = "Idle"
+            End If
+            m_vboolExcecutePropietaryAsteriskCommand = False
+            varStatusPhoneLine = "Idle"
+            vBoolchkStatusDialer = False
+            varCallConnectedTalking = False
+            vBoolOnAutoAnsweringCall = False
+
+            If tlpCallDispositions.Visible = True Then
+                tlpCallDispositions.Visible = False
+            End If
+            ' This is set before cmdHangupCallClick so that the routine sees 15 for this path. On
+            ' disconnect the value is 14.
+            vintTempVarWhoHangupClick = 15
+            cmdHangupCallClick()
+            gmboolvarDialerAnsweringCall = False
+            gmboolvarDialerDialingCall = False
+            gmboolvarDialerOnOutBoundCall = False
+        Catch ex As Exception
+            UpdateLog("Error 40002 " & ex.Message, CurDir().Trim & "\Logfile.txt")
+        End Try
+    End Sub
+    Private Sub vsuao_OnIncomingCall(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent) Handles vsuao.OnIncomingCall
+        Dim vintVarCalllerIdType As Integer
+        Dim mvblnExtensionFound As Boolean
+        Dim varWarningThing As Integer
+        Dim varbrianTextLine As String
+        Dim rwDataGrid As DataGridViewRow
+        Dim intX As Integer
+
+
+        UpdateStatusCallStationMon2("Incoming Call")
+        PhoneNumberOnCllerIdMissed = ""
+        varClientNameIncomingCall = ""
+        ' varWarningThing is a progress marker only: it is appended to the 40005 log entry in the
+        ' Catch at the end, so a logged number points at the last step reached before the
+        ' exception. Numbers repeat and skip, so search for the value rather than assume an order.
+        varWarningThing = 0
+        intX = 0
+        varWarningThing = 1
+        lblDisplayInfo.Text = "Incoming call"
+        ' While another line is busy, the new call is answered and sent to the busy queue instead
+        ' of ringing here. mvboolRejectingCallDonotRecord is set before that hand-off. The rest of
+        ' the handler still runs and lists the call.
+        If FindAnyLineBusy() = True Then
+            StopTone()
+            varbrianTextLine = "NOPHONE"
+            ' The queue label prefers userName, then displayName, and stays "NOPHONE" when both
+            ' are blank.
+            If e.userName.Trim <> "" Then
+                varbrianTextLine = e.userName.Trim
+            Else
+                If e.displayName.Trim <> "" Then varbrianTextLine = e.displayName.Trim
+            End If
+            mvboolRejectingCallDonotRecord = True
+
+            fmTAPIExAnswerAndTransferOnBusyQueue(e.callId, varbrianTextLine, Now)
+        Else
+            StartTone()
+            ClearVariableCallingNow()
+        End If
+        m_vstrToURIDNISacdRoutingQueue = e.toURI.Trim
+        If IsNumeric(e.toURI) Then
+            varWarningThing = 100
+            m_vstrToURIDNISacdRoutingQueue = e.toURI.Trim
+        Else
+            varWarningThing = 101
+            ' InStr gives the 1-based position of "@", and Left keeps up to and including it. For
+            ' example, "1234@host" gives "1234@". With no "@", InStr returns 0 and the result is
+            ' an empty string.
+            m_vstrToURIDNISacdRoutingQueue = Strings.Left(e.toURI.Trim, InStr(1, e.toURI.Trim, "@", CompareMethod.Text))
+        End If
+
+        m_vstrToURIDNISacdRoutingQueue = ClearCallerPhoneNumber(m_vstrToURIDNISacdRoutingQueue)
+        varWarningThing = 2
+        vboolErrorOnOfferingbyloadformAnswering = False
+        varWarningThing = 6
+        varWarningThing = 7
+        RingCount2 = (RingCount2 + 1)
+        WriteLogFilesCallCenter("Skill:" & m_vstrToURIDNISCallStation.Trim)
+        Try
+
+            ' Caller-ID parsing, the grid row and the list entry are built only for call IDs that
+            ' FindCallIdFromList does not report.
+            If Not FindCallIdFromList(e.callId) Then
+                varWarningThing = 8
+                varWarningThing = 9
+
+                varWarningThing = 10
+                If vboolPDDialerRunningOnPBx = True Then
+
+                    varWarningThing = 11
+
+                    ' On the PBX, a numeric name is checked against the inbound dial plan. A
+                    ' non-numeric name counts as an extension when it is shorter than
+                    ' vExtensionLongth.
+                    If e.userName.Length <> 0 Then
+                        If IsNumeric(e.userName.Trim) Then
+                            mvblnExtensionFound = CheckDialPlanInboundExtension(e.userName.Trim)
+                        Else
+                            mvblnExtensionFound = (e.userName.Trim.Length < vExtensionLongth)
+                        End If
+
+                    Else
+                        If IsNumeric(e.displayName.Trim) Then
+                            mvblnExtensionFound = CheckDialPlanInboundExtension(e.displayName.Trim)
+                        Else
+
+                            mvblnExtensionFound = (e.displayName.Trim.Length < vExtensionLongth)
+                        End If
+
+                    End If
+                    If mvblnExtensionFound = True Then
+
+                        varWarningThing = 12
+                        vboolInternalIncomingCallPBX = True
+                        varWarningThing = 13
+                        ' Internal calls take userName first. External calls below take
+                        ' displayName first.
+                        If e.userName.Length <> 0 Then
+                            vCallerName = e.userName
+                        Else
+                            vCallerName = e.displayName
+                        End If
+
+                    Else
+                        varWarningThing = 15
+                        vboolInternalIncomingCallPBX = False
+                        varWarningThing = 16
+
+                        If e.displayName.Length <> 0 Then
+                            vCallerName = e.displayName.Trim
+                        Else
+                            vCallerName = e.userName
+                        End If
+                    End If
+                    varWarningThing = 17
+                Else
+                    varWarningThing = 18
+                    ' Type 0 prefers displayName and type 1 prefers userName. Any other value
+                    ' leaves vCallerName from the previous call unchanged.
+                    If vlngOnInboundCallerIdType = 0 Then
+                        varWarningThing = 19
+                        If e.displayName.Length <> 0 Then
+                            vCallerName = e.displayName
+                        Else
+                            vCallerName = e.userName
+                        End If
+                    Else
+                        varWarningThing = 20
+                        If vlngOnInboundCallerIdType = 1 Then
+                            varWarningThing = 21
+                            If e.userName.Length <> 0 Then
+                                vCallerName = e.userName
+                            Else
+                                vCallerName = e.displayName
+                            End If
+                        End If
+                    End If
+
+                    varWarningThing = 24
+                End If
+                varWarningThing = 25
+                ' A non-numeric caller name is not used as the number. The user part of fromURI up
+                ' to "@" is used instead.
+                If IsNumeric(vCallerName) Then
+                    varWarningThing = 25
+                    phonenumberOnCallerId = vCallerName
+                Else
+                    varWarningThing = 26
+                    phonenumberOnCallerId = Strings.Left(e.fromURI.Trim, InStr(1, e.fromURI.Trim, "@", CompareMethod.Text))
+
+                End If
+                varWarningThing = 27
+                vstrLastphonenumberOnIncomingCall = ClearCallerPhoneNumber(phonenumberOnCallerId)
+                phonenumberOnCallerId = ClearCallerPhoneNumber(phonenumberOnCallerId)
+                PhoneNumberOnCllerIdMissed = phonenumberOnCallerId.Trim
+                varWarningThing = 29
+                lblDisplayInfo.Text = "Caller " & vCallerName & " " & phonenumberOnCallerId
+
+                lblCallerInfo.Text = "Name " & vCallerName & " Phone " & phonenumberOnCallerId
+                varWarningThing = 31
+                WriteLogFilesCallerId("icaller.dat", phonenumberOnCallerId.Trim)
+                vboolPDIncomingcallWebBrowserLoadDialogBox = True
+                vstrPDIncomingcallCallerIdWebBrowserLoadDialogBox = vCallerName & " " & phonenumberOnCallerId
+                varWarningThing = 32
+                ' "NOPHONE" is the marker for an unknown caller. Rows and lists then store
+                ' "NOPHONE" with placeholder texts.
+                If phonenumberOnCallerId.Trim <> "" And phonenumberOnCallerId.Trim <> "NOPHONE" Then
+                    varWarningThing = 34
+                    ' Client fields and the lookup are filled only when no line is busy, so the
+                    ' data of a call in progress is not overwritten.
+                    If FindAnyLineBusy() = False Then
+                        txtPhoneClient.Text = phonenumberOnCallerId.Trim
+                        varClientNameIncomingCall = FindIncomingCallerName(phonenumberOnCallerId.Trim)
+                        cmbNumberToDial.Text = phonenumberOnCallerId
+                        varWarningThing = 33
+                        FindClientDataFields(cmbNumberToDial.Text.Trim)
+                        varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = phonenumberOnCallerId
+                    End If
+                    varWarningThing = 34
+                    varClientPhoneIncomingCall = txtPhoneClient.Text
+                    ' The name is read from the per-line array of the selected line even when the
+                    ' lookup above was skipped.
+                    varClientNameIncomingCall = varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex)
+                Else
+                    varWarningThing = 35
+                    phonenumberOnCallerId = "NOPHONE"
+                    varClientPhoneIncomingCall = "Can not get caller id"
+                    varClientNameIncomingCall = "Can not get Caller Name"
+
+                End If
+
+                varWarningThing = 36
+                ' The name falls back to the raw caller name so that the grid row and the list
+                ' never get an empty name.
+                If varClientNameIncomingCall = "" Then varClientNameIncomingCall = vCallerName
+                varWarningThing = 37
+                rwDataGrid = New DataGridViewRow
+                rwDataGrid.CreateCells(Me.dgrdGrdIncomingCall, phonenumberOnCallerId.Trim, varClientNameIncomingCall.Trim, e.callId.ToString.Trim)
+                nCount = Me.dgrdGrdIncomingCall.Rows.Add(rwDataGrid)
+                Me.dgrdGrdIncomingCall.Refresh()
+                varWarningThing = 39
+                ptFound = False
+                idxElement = 0
+                varWarningThing = 40
+                ' Entries are written at index gIdx - 1 after a ReDim to gIdx, so the top slot
+                ' UBound is never filled and the scan stops at UBound - 1. For example, after
+                ' three calls the array has slots 0..3, with calls in 0..2.
+                If UBound(gArrayCallIdIncomingCallList) > 0 Then
+                    varWarningThing = 41
+
+                    Try
+                        For intX = 0 To UBound(gArrayCallIdIncomingCallList) - 1
+                            varWarningThing = 42
+                            ' Call IDs are compared trimmed and case-insensitively. A repeat of a
+                            ' known ID only refreshes its ring count instead of adding an entry.
+                            If gArrayCallIdIncomingCallList(intX).Trim.ToUpper = e.callId.Trim.ToUpper Then
+                                varWarningThing = 43
+                                ptFound = True
+                                idxElement = intX
+                                Exit For
+                            End If
+                        Next
+                    Catch errorJalvelin2 As Exception
+
+                    End Try
+
+                End If
+
+                varWarningThing = 45
+                If ptFound = False Then
+                    varWarningThing = 46
+                    Try
+                        gIdxCallIdICall = gIdxCallIdICall + 1
+                        gIdxCallerIdICall = gIdxCallerIdICall + 1
+                        gIdxCallerNameICall = gIdxCallerNameICall + 1
+                        gIdxRingCountICall = gIdxRingCountICall + 1
+
+                        varWarningThing = 47
+                        'ACTUALIZANDO CONTADORES DE AGENTES
+                        m_vcntCountForTotalOfferedCallsInbound = m_vcntCountForTotalOfferedCallsInbound + 1
+                        ' Every newly listed call is counted as offered and also as abandoned up
+                        ' front. The abandoned count is taken back only when the call is
+                        ' auto-answered below, so a call nobody picks up stays counted as
+                        ' abandoned.
+                        m_vcntCountForTotalAdbandoneCallsInbound = m_vcntCountForTotalAdbandoneCallsInbound + 1
+                        ReDim Preserve gArrayCallIdIncomingCallList(gIdxCallerIdICall)
+                        varWarningThing = 48
+                        ReDim Preserve gArrayCallerIdIncomingCallList(gIdxCallerIdICall)
+
+                        varWarningThing = 49
+                        ReDim Preserve gArrayCallerNameIncomingCallList(gIdxCallerNameICall)
+                        varWarningThing = 50
+                        ReDim Preserve gArrayRingingIncomingCallList(gIdxRingCountICall)
+                        varWarningThing = 51
+                        ' All four lists are written at the same index gIdx - 1. A later read at
+                        ' gIdxCallerIdICall - 1 therefore refers to the most recently appended
+                        ' call.
+                        gArrayCallIdIncomingCallList(gIdxCallerIdICall - 1) = e.callId
+                        varWarningThing = 52
+                        gArrayCallerIdIncomingCallList(gIdxCallerIdICall - 1) = phonenumberOnCallerId
+                        varWarningThing = 53
+                        gArrayCallerNameIncomingCallList(gIdxCallerNameICall - 1) = varClientNameIncomingCall.Trim
+                        varWarningThing = 54
+                        gArrayRingingIncomingCallList(gIdxRingCountICall - 1) = varRingingIncomingCall
+
+                        gArrayRingingStartIncomingCallList(gIdxCallerIdICall - 1) = Now
+                    Catch ErrorJalvelin5 As Exception
+
+                    End Try
+
+                Else
+                    varWarningThing = 55
+                    gArrayRingingIncomingCallList(idxElement) = varRingingIncomingCall
+                End If
+
+                varWarningThing = 56
+            End If
+            varWarningThing = 57
+            If Me.dgrdGrdIncomingCall.RowCount > 0 Then Me.dgrdGrdIncomingCall.Rows(0).Selected = True
+            varWarningThing = 58
+            If vboolInternalIncomingCallPBX = True Then
+                vintVarCalllerIdType = 1
+            Else
+                vintVarCalllerIdType = 0
+            End If
+            ' In answer-machine mode the call is accepted at once, with zero rings, and no dialog
+            ' timer is started.
+            If gmboolvarAnswerMachineOn = True Then
+
+                UpdateStatusCallStationMon2("Accepting")
+                WriteLogFilesCallCenter("Auto answering after 0 ring.")
+                gIncomingCallSelectedItemIndex = nCount
+                ' The Selected arrays are grown to at least RowCount + 1 so that nCount, the index
+                ' Rows.Add returned, fits. For example, 3 rows and a UBound of 2 give a vidxCount
+                ' of 4 (slots 0..4). An array that is already larger keeps its size plus one.
+                If Me.dgrdGrdIncomingCall.RowCount >= UBound(gArrayRingingStartIncomingCallListSelected) Then
+                    vidxCount = Me.dgrdGrdIncomingCall.RowCount + 1
+                Else
+                    vidxCount = UBound(gArrayRingingStartIncomingCallListSelected) + 1
+                End If
+
+                ReDim Preserve gArrayRingingStartIncomingCallListSelected(vidxCount)
+                ReDim Preserve gArrayRingingEndIncomingCallListSelected(vidxCount)
+                ReDim Preserve gArrayResultIncomingCallListSelected(vidxCount)
+
+                Try
+
+                    ' nCount and the gIdx - 1 entry are refreshed only when this call ID was newly
+                    ' listed above. Otherwise they still hold the previous call's values.
+                    gArrayRingingStartIncomingCallListSelected(gIncomingCallSelectedItemIndex) = gArrayRingingStartIncomingCallList(gIdxCallerIdICall - 1)
+                    gArrayRingingEndIncomingCallListSelected(gIncomingCallSelectedItemIndex) = Now
+                    gArrayResultIncomingCallListSelected(gIncomingCallSelectedItemIndex) = "ACEPTED"
+                    gIncomingCallSelectedItemIndexArray = gIncomingCallSelectedItemIndex
+
+                Catch ErrorJalvelin6 As Exception
+
+                End Try
+
+                m_vcntCountForTotalHandlinCallsInbound = m_vcntCountForTotalHandlinCallsInbound + 1
+                ' This takes back the provisional abandoned count added when the call was listed,
+                ' and counts the call as handled instead.
+                m_vcntCountForTotalAdbandoneCallsInbound = m_vcntCountForTotalAdbandoneCallsInbound - 1
+                vgboolPDIncomingcallDetectedTimerRejectCall = False
+                vboolPDIncomingcallDetectedDialogBoxLoaded = False
+                RemoteAnswerOnIncomingCall()
+                ' Auto-answer leaves here, so the closing log line and vboolStartClockTalkTime =
+                ' True are not reached on this path.
+                Exit Sub
+            Else
+
+
+                varWarningThing = 62
+                ' While a predictive campaign runs, the dialer answers. The agent-alert timer
+                ' flags below are left untouched.
+                If vgBoolPredictiveDialerCampaignStarted = True Then
+                    varWarningThing = 63
+                    varWarningThing = 65
+                    fmTAPIExAnswerPredictive()
+                Else
+                    varWarningThing = 66
+                    varDialerIncomingCallDetected = True
+                    varWarningThing = 67
+                    If FindAnyLineBusy() = False Then
+                        varWarningThing = 68
+                        ' The Local flag is True only when this form is the dialer's active form,
+                        ' and the shared flag is set either way. Once the dialog box is loaded,
+                        ' the flags change only if no timer has started and the incoming call pad
+                        ' is not running.
+                        If vboolPDIncomingcallDetectedDialogBoxLoaded = False Then
+                            varWarningThing = 69
+                            If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
+                                varWarningThing = 71
+                                vgboolPDIncomingcallDetectedTimerStartedLocal = True
+                                vgboolPDIncomingcallDetectedTimerStarted = True
+                            Else
+                                varWarningThing = 74
+                                vgboolPDIncomingcallDetectedTimerStartedLocal = False
+                                vgboolPDIncomingcallDetectedTimerStarted = True
+                            End If
+                        Else
+                            varWarningThing = 75
+                            If vboolRunningIncomingCallPad = False Then
+                                varWarningThing = 76
+                                If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
+                                    If vgboolPDIncomingcallDetectedTimerStarted = False Then
+                                        vgboolPDIncomingcallDetectedTimerStartedLocal = True
+                                        vgboolPDIncomingcallDetectedTimerStarted = True
+                                    End If
+                                Else
+                                    If vgboolPDIncomingcallDetectedTimerStarted = False Then
+                                        vgboolPDIncomingcallDetectedTimerStartedLocal = False
+                                        vgboolPDIncomingcallDetectedTimerStarted = True
+                                    End If
+                                End If
+                                varWarningThing = 77
+                            End If
+                        End If
+                    Else
+                        varWarningThing = 78
+                        If vboolPDDisallowAgentsManageMultipleCallsCampaign = True Then
+                            varWarningThing = 79
+                            If vboolPDDialerRunningOnPBx = True Then
+                                ' Each of these actions only records a progress marker. No call is
+                                ' answered or rejected here.
+                                Select Case vintActionOnDisallowAgentsManageMultipleCalls
+                                    Case 0
+                                        varWarningThing = 82
+
+                                    Case 1
+                                        varWarningThing = 80
+                                    Case 2
+                                    Case Else
+                                End Select
+                            Else
+                                varWarningThing = 81
+                                varWarningThing = 82
+
+                            End If
+
+                        Else
+                            varWarningThing = 84
+                            If vboolPDIncomingcallDetectedDialogBoxLoaded = False Then
+                                varWarningThing = 85
+                                If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
+                                    vgboolPDIncomingcallDetectedTimerStartedLocal = True
+                                    vgboolPDIncomingcallDetectedTimerStarted = True
+                                Else
+                                    vgboolPDIncomingcallDetectedTimerStartedLocal = False
+                                    vgboolPDIncomingcallDetectedTimerStarted = True
+                                End If
+
+                            Else
+                                varWarningThing = 87
+                                If vboolRunningIncomingCallPad = False Then
+                                    varWarningThing = 88
+                                    If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
+                                        varWarningThing = 89
+                                        If vgboolPDIncomingcallDetectedTimerStarted = False Then
+                                            vgboolPDIncomingcallDetectedTimerStartedLocal = True
+                                            vgboolPDIncomingcallDetectedTimerStarted = True
+                                        End If
+                                    Else
+                                        varWarningThing = 90
+                                        If vgboolPDIncomingcallDetectedTimerStarted = False Then
+                                            vgboolPDIncomingcallDetectedTimerStartedLocal = False
+                                            vgboolPDIncomingcallDetectedTimerStarted = True
+                                        End If
+                                    End If
+                                End If
+                            End If
+
+                        End If
+                        varWarningThing = 94
+
+                    End If
+                End If
+                vboolStartClockTalkTime = True
+            End If
+            WriteLogFilesCallCenter("------------[OnIncomingCall. Ending. ]----------------")
+        Catch errorIncoming As Exception
+            UpdateLog("Error 40005 " & errorIncoming.Message & " " & varWarningThing, CurDir().Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    Private Sub vsuao_OnIncomingCallRingingStart(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStartEvent) Handles vsuao.OnIncomingCallRingingStart
+        Dim varWarningThing As Long
+        UpdateStatusCallStationMon2("Ringing")
+
+        ' Ring handling and counting happen only while no line is busy. Busy-line calls are queued
+        ' by OnIncomingCall instead.
+        If FindAnyLineBusy() = False Then
+            If vboolVoIpSipCheckPlayRingTone = True Then
+                StartTone()
+            End If
+            varWarningThing = 0
+            RingCount = RingCount + 1
+            ' The ring count is what OnIncomingCall stores into gArrayRingingIncomingCallList for
+            ' this call.
+            varRingingIncomingCall = RingCount
+            vBoolOnAutoAnsweringCall = False
+            lblDisplayInfo.Text = "Ringing"
+            If gmboolvarAnswerMachineOn = True And vIntAutoAnswerAfterRings = 0 Then
+                PlaySound("ring.wav", 0, SND_FILENAME + SND_NODEFAULT + SND_LOOP + SND_ASYNC)
+                PlaySound(Nothing, Nothing, 0)
+            End If
+            varRingingIncomingCall = RingCount
+        End If
+    End Sub
+
+End Class

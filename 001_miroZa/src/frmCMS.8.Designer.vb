@@ -1,0 +1,66 @@
+Partial Class frmCMS
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblCustomLabel5 As System.Windows.Forms.Label
+    Friend WithEvents txtUserdefined5 As System.Windows.Forms.TextBox
+    Friend WithEvents lblCustomLabel6 As System.Windows.Forms.Label
+    Friend WithEvents txtUserdefined6 As System.Windows.Forms.TextBox
+    Friend WithEvents tlpCallDispositions As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents lstCallDisposition As System.Windows.Forms.ListBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents btnCloseDisposition As System.Windows.Forms.Button
+    Friend WithEvents lblCallListInfo As System.Windows.Forms.Label
+    Friend WithEvents TimerQuery As System.Windows.Forms.Timer
+    Friend WithEvents lblimgspk As System.Windows.Forms.Label
+    Friend WithEvents pictImgLine1 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine4 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine3 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine2 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine5 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine6 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine8 As System.Windows.Forms.PictureBox
+    Friend WithEvents pictImgLine7 As System.Windows.Forms.PictureBox
+    Friend WithEvents TimerKeepAliveAgent As System.Windows.Forms.Timer
+    Public WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Panel25 As System.Windows.Forms.Panel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents tbpMicSound As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel27 As System.Windows.Forms.Panel
+    Friend WithEvents Panel28 As System.Windows.Forms.Panel
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents tbMicphone As System.Windows.Forms.TrackBar
+    Friend WithEvents cmdCloseMic As System.Windows.Forms.Button
+    Friend WithEvents lblMicSel As System.Windows.Forms.Label
+    Friend WithEvents tlpSetNewLabel As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel31 As System.Windows.Forms.Panel
+    Friend WithEvents btnSaveNewLabel As System.Windows.Forms.Button
+    Friend WithEvents btnCancelNewLabel As System.Windows.Forms.Button
+    Friend WithEvents txtCustomNewLabel As System.Windows.Forms.TextBox
+    Friend WithEvents txtCustomLabel As System.Windows.Forms.TextBox
+    Friend WithEvents Panel32 As System.Windows.Forms.Panel
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+
+End Class

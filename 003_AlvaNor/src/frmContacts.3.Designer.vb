@@ -1,0 +1,51 @@
+Partial Class frmContacts
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt60daysAmt As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents txt30daysAmt As System.Windows.Forms.TextBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents txtCurrentAmt As System.Windows.Forms.TextBox
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents cmbDebtLimit As System.Windows.Forms.TextBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents cmbCustomerType As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbTerritory As System.Windows.Forms.ComboBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtContractNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents txtAccountNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents txtCustomerID As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbGroupClient As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSalesRegion As System.Windows.Forms.ComboBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents txtJobTitleClient As System.Windows.Forms.TextBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents txtOcupationClient As System.Windows.Forms.TextBox
+    Friend WithEvents txtSalesPerson As System.Windows.Forms.TextBox
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents txtDepartmentClient As System.Windows.Forms.TextBox
+    Friend WithEvents txtAssistantClient As System.Windows.Forms.TextBox
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents txtPositionClient As System.Windows.Forms.TextBox
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents txtSupervisorClient As System.Windows.Forms.TextBox
+    Friend WithEvents txtCompanyClient As System.Windows.Forms.TextBox
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents txtMonthlyPayment As System.Windows.Forms.TextBox
+    Friend WithEvents txtYearPayment As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,448 @@
+Imports System.Data.Odbc
+Imports System.Windows.Forms.MessageBox
+Imports System.Threading
+Imports System.Math
+Imports System.Net.Sockets
+Partial Public Class frmSipServerSettings
+    Inherits System.Windows.Forms.Form
+
+
+#Region "DialPlan Management"
+
+    ''' <summary>
+    ''' Checks each "|"-separated dial plan in txtDialPlan against every delimiter pair in
+    ''' dtSpDSrc92002 and, when pdpboolUpdateDialPlan is True, inserts or updates it in
+    ''' dtSpDpln92001.
+    ''' </summary>
+    Public Function ProcessDialPlanb(ByVal pdpboolUpdateDialPlan As Boolean) As Boolean
+
+        Dim Fld As String
+        Dim StrSql As String = ""
+        Dim lnResult As OdbcDataReader
+        Dim lnResult2 As OdbcDataReader
+
+
+        Dim rgxDialPlan() As String
+        Dim rgxDialPlan1() As String
+        Dim rgxDialPlan2() As String
+        Dim Fld1_Results As String
+
+        Dim Fnd As Boolean
+        Dim ExstSpAcc As Boolean = False
+        Dim fnddprc As Boolean = False
+        Dim repeated As Boolean
+        Dim CapStr, AddField, ValuesStr As String
+        Dim CounterUp As Boolean = False
+        Dim RecCount As Integer
+        Dim FldRtngDscn As String
+        Dim FldSb As String
+        Dim result, FldLng As String
+        Dim JustOneRtngDscn, RoutExt As Boolean
+        Dim lngln As Long
+        Dim RecCountResults As Integer
+        Dim ModCounter As Integer = 0
+        Dim PositionOpenDialPlan, PositionCloseDialPlan As Integer
+
+        Dim jstonertgdscn As Boolean = False
+
+        Dim tmpcol As String()
+
+        ' Stays False when an exception reaches the outer catch.
+        ProcessDialPlanb = False
+
+        ' tmpcol keeps the entry text, and tmpcol2 is a second array of the same split that
+        ' receives the YES or NO mark for each entry.
+        tmpcol = Split(Me.txtDialPlan.Text, "|")
+
+        Dim tmpcol2() As String
+        tmpcol2 = Split(Me.txtDialPlan.Text, "|")
+
+        Try
+            ' Runs once before any entry is checked, including when nothing is written afterwards.
+            DeleteDialPlan(Me.txtSipAccount.Text.Trim)
+
+            ' For each entry there are three passes: reset the delimiter table, mark the pairs
+            ' found in the entry, then build and save the row.
+            For Rc As Integer = 0 To (UBound(tmpcol))
+
+                ' Every row is cleared before each entry so that result, leng and rdy from the
+                ' previous entry cannot reach this entry's insert, which reads only rows with rdy
+                ' set.
+                StrSql = "Update dtSpDSrc92002 set result='', leng=0, rdy=0 "
+                Try
+
+                Catch ex As Exception
+
+                End Try
+                Dim cmdSQLExistFieldFile As New OdbcCommand(StrSql, ModuloConexion.sqlConncnConCCDEx7)
+                cmdSQLExistFieldFile.CommandType = CommandType.Text
+                Try
+                    sqlConncnConCCDEx7.Open()
+                    cmdSQLExistFieldFile.ExecuteNonQuery()
+                    sqlConncnConCCDEx7.Close()
+                Catch CurrExcept As Exception
+                    sqlConncnConCCDEx7.Close()
+                End Try
+
+                StrSql = "select * from dtSpDSrc92002"
+                Try
+
+                Catch ex2 As Exception
+
+                End Try
+                ' The reader keeps Ex6 busy while the row updates at 175 run through Ex7.
+                Dim cmdSQLExistFieldFile2 As New OdbcCommand(StrSql, ModuloConexion.sqlConncnConCCDEx6)
+                cmdSQLExistFieldFile2.CommandType = CommandType.Text
+                Try
+                    sqlConncnConCCDEx6.Open()
+                    lnResult2 = cmdSQLExistFieldFile2.ExecuteReader
+
+                    ModCounter = 4
+                    If lnResult2.HasRows Then
+
+                        While lnResult2.Read()
+
+                            ' Each src must hold the opening and closing sign separated by "|".
+                            ' Without a second part, rgxDialPlan(1) throws, and the catch at 195
+                            ' ends the scan of the remaining rows for this entry.
+                            If Not String.IsNullOrEmpty(lnResult2.Item("src")) And lnResult2.Item("src").ToString.Trim <> "" Then
+
+                                rgxDialPlan = Split(lnResult2.Item("src").ToString.Trim, "|")
+
+                                Fld1_Results = lnResult2.Item("src").ToString.Trim
+
+
+                                fnddprc = False
+                                ' A return value of 0 is treated as sign not found.
+                                PositionOpenDialPlan = FindCharacterDialPlan(tmpcol(Rc).Trim, rgxDialPlan(0).Trim)
+
+                                If PositionOpenDialPlan <> 0 Then
+                                    ' A sign that appears more than once in the entry is a syntax
+                                    ' error.
+                                    repeated = FindRepeatedCharDialPlan(tmpcol(Rc).Trim, rgxDialPlan(0).Trim)
+                                    If repeated Then
+                                        MsgBox("Syntax error, the sign " & rgxDialPlan(0).Trim & " is reapeated")
+                                        fnddprc = False
+                                        ' Leaves both loops, so the entries after this one are
+                                        ' neither checked nor saved.
+                                        GoTo Exit0
+                                    End If
+                                End If
+
+
+                                PositionCloseDialPlan = FindCharacterDialPlan(tmpcol(Rc).Trim, rgxDialPlan(1).Trim)
+
+                                If PositionCloseDialPlan <> 0 Then
+                                    repeated = FindRepeatedCharDialPlan(tmpcol(Rc).Trim, rgxDialPlan(1).Trim)
+                                    If repeated Then
+                                        MsgBox("Syntax error, the sign " & rgxDialPlan(1).Trim & " is repeated")
+                                        fnddprc = False
+                                        GoTo Exit0
+                                    End If
+                                End If
+
+
+                                ' A pair counts only when both its opening and closing signs are
+                                ' present.
+                                If PositionOpenDialPlan <> 0 And PositionCloseDialPlan <> 0 Then
+                                    fnddprc = True
+                                Else
+                                    fnddprc = False
+                                    If PositionCloseDialPlan = 0 And PositionOpenDialPlan <> 0 Then
+                                        MsgBox("Syntax error. there is a " & rgxDialPlan(0).Trim & " without  " & rgxDialPlan(1).Trim)
+                                        ExstSpAcc = False
+                                        tmpcol2(Rc) = "NO"
+                                        GoTo Exit0
+                                    ElseIf PositionOpenDialPlan = 0 And PositionCloseDialPlan <> 0 Then
+                                        MsgBox("Syntax error. there is a " & rgxDialPlan(1).Trim & "  without " & rgxDialPlan(0).Trim)
+                                        ExstSpAcc = False
+                                        tmpcol2(Rc) = "NO"
+                                        GoTo Exit0
+                                    ElseIf PositionOpenDialPlan = 0 And PositionCloseDialPlan = 0 Then
+                                        fnddprc = False
+                                        ExstSpAcc = False
+                                        tmpcol2(Rc) = "NO"
+                                    End If
+                                End If
+
+                                If fnddprc Then
+                                    ExstSpAcc = True
+                                    ' leng is the untrimmed length while result is stored trimmed,
+                                    ' so an extracted " 55" is stored as result '55' with leng 3.
+                                    result = FindSubStringContentDialPlan(tmpcol(Rc).Trim, PositionOpenDialPlan, PositionCloseDialPlan)
+
+                                    lngln = result.Length
+
+                                    ValuesStr = ""
+                                    ValuesStr = ValuesStr & ", result = '" & result.Trim.Replace("'", "''") & "'"
+                                    ValuesStr = ValuesStr & ", leng = " & lngln
+
+                                    ' Access stores a true flag as -1 and SQL Server stores it as
+                                    ' 1. A value of 0 selects Access.
+                                    If m_gvintWorkingDatabaseType_SQLServer_Access = 0 Then
+                                        ValuesStr = ValuesStr & ", rdy = " & CType(-1, Integer)
+                                    Else    'sql server
+                                        ValuesStr = ValuesStr & ", rdy = " & CType(1, Integer)
+                                    End If
+
+                                    ' Drops the comma that the concatenation puts first: ", result
+                                    ' = 'x', leng = 1" becomes " result = 'x', leng = 1".
+                                    If Strings.Left(ValuesStr.Trim, 1) = "," Then
+                                        ValuesStr = Strings.Right(ValuesStr.Trim, ValuesStr.Length - 1)
+                                    End If
+
+                                    ' Every row whose src equals this row's src receives the same
+                                    ' values.
+                                    StrSql = "Update dtSpDSrc92002 set " & ValuesStr & " where src = '" & Fld1_Results.Trim.Replace("'", "''") & "'"
+
+                                    Dim cmdSQLExistFieldFile1 As New OdbcCommand(StrSql, ModuloConexion.sqlConncnConCCDEx7)
+                                    cmdSQLExistFieldFile1.CommandType = CommandType.Text
+                                    Try
+                                        sqlConncnConCCDEx7.Open()
+                                        cmdSQLExistFieldFile1.ExecuteNonQuery()
+                                        sqlConncnConCCDEx7.Close()
+                                    Catch CurrExcept1 As Exception
+                                        sqlConncnConCallCenterDEx.Close()
+                                    End Try
+
+                                    Thread.Sleep(10)
+                                End If
+                            End If
+                        End While
+
+                    Else
+                        ExstSpAcc = False
+                    End If
+                    sqlConncnConCCDEx6.Close()
+
+                Catch CurrExcept2 As Exception
+                    sqlConncnConCCDEx6.Close()
+                End Try
+
+                Thread.Sleep(50)
+                RecCount = 0
+                CounterUp = False
+                RoutExt = False
+                JustOneRtngDscn = False
+                jstonertgdscn = False
+
+                If vboolNewDialPlan Then
+                    vboolNewDialPlan = False
+                End If
+
+                'actualizamos las tablas accdb con las estrucuturas
+                Fnd = clctrl.FindIfExistFieldDataTableSp((New String() {"dpln", "AccNm"}), New Object() {tmpcol(Rc).Trim, Me.txtSipAccount.Text.Trim}, "SpGetSQLDialplninfdtSpDpln92001", ModuloConexion.sqlConnCCDExOdbcSrc3)
+
+                ' CapStr holds the column list and AddField the values for an insert, and
+                ' ValuesStr holds "column = value" pairs for an update. All three are extended
+                ' together so the columns and values stay in the same order.
+                CapStr = ""
+                AddField = ""
+                ValuesStr = ""
+
+                StrSql = "select * from dtSpDSrc92002"
+                Try
+
+                Catch ex3 As Exception
+
+                End Try
+                Dim cmdSQLExistFieldFile3 As New OdbcCommand(StrSql, ModuloConexion.sqlConncnConCCDEx5)
+                cmdSQLExistFieldFile3.CommandType = CommandType.Text
+
+                Dim strresultsaccess(9) As String
+                Dim paramresultsaccess(9) As Object
+                Dim cntsp2 As Integer = 0
+                Dim lngrn As String = ""
+                Dim lngrn2 As Object = Nothing
+                Try
+                    sqlConncnConCCDEx5.Open()
+                    lnResult = cmdSQLExistFieldFile3.ExecuteReader
+                    If lnResult.HasRows Then
+                        While lnResult.Read()
+                            ' -1 from Access and 1 from SQL Server both read as True here.
+                            If Not String.IsNullOrEmpty(lnResult.Item("rdy")) And lnResult.Item("rdy") = True Then
+                                RecCount = RecCount + 1
+                                ' FldSrc, FldRes and FldLng give the dtSpDpln92001 columns that
+                                ' receive this row's src, result and leng. An empty name skips
+                                ' that column.
+                                If Not String.IsNullOrEmpty(lnResult.Item("FldSrc")) Then
+                                    FldRtngDscn = lnResult.Item("FldSrc")
+                                    CapStr = CapStr & "," & FldRtngDscn
+                                    AddField = AddField & ",'" & lnResult.Item("src").ToString.Trim.Replace("'", "''") & "'"
+                                    ValuesStr = ValuesStr & ", " & FldRtngDscn & " = " & "'" & lnResult.Item("src").ToString.Trim.Replace("'", "''") & "'"
+                                    ' Rows are taken in reader order, so a strrtng row read after
+                                    ' the strtrk row sets JustOneRtngDscn again even when strtrk
+                                    ' had cleared it.
+                                    Select Case FldRtngDscn.Trim.ToLower
+                                        Case "strrtng"
+                                            JustOneRtngDscn = True
+                                        Case "strsb"
+                                            CounterUp = True
+                                        Case "strtrk"
+                                            RoutExt = True
+
+                                            jstonertgdscn = False
+                                            If lnResult.Item("result").ToString.Trim = "E" Or lnResult.Item("result").ToString.Trim = "" Then
+                                                jstonertgdscn = True
+                                                JustOneRtngDscn = False
+                                            End If
+                                    End Select
+                                End If
+
+                                If Not String.IsNullOrEmpty(lnResult.Item("FldRes")) Then
+                                    FldSb = lnResult.Item("FldRes")
+                                    CapStr = CapStr & "," & FldSb
+                                    AddField = AddField & ",'" & lnResult.Item("result").ToString.Trim.Replace("'", "''") & "'"
+                                    ValuesStr = ValuesStr & ", " & FldSb & " = " & "'" & lnResult.Item("result").ToString.Trim.Replace("'", "''") & "'"
+                                End If
+
+                                If Not String.IsNullOrEmpty(lnResult.Item("FldLng")) Then
+                                    FldLng = lnResult.Item("FldLng")
+                                    CapStr = CapStr & "," & FldLng
+                                    AddField = AddField & "," & lnResult.Item("leng")
+                                    ValuesStr = ValuesStr & ", " & FldLng & " = " & lnResult.Item("leng")
+                                End If
+                                cntsp2 = cntsp2 + 1
+                            End If
+                        End While
+                    End If
+                    sqlConncnConCCDEx5.Close()
+                Catch CurrExcept23 As Exception
+                    sqlConncnConCCDEx5.Close()
+                End Try
+
+                ' An entry is saved only when at least two pairs matched and the matches include
+                ' both a strsb row and a strtrk row. With two or more matches but one of those
+                ' missing, nothing is written and no message is shown.
+                If RecCount > 1 Then
+                    If CounterUp And RoutExt Then
+                        CapStr = CapStr & ",dpln"
+                        AddField = AddField & "," & "'" & Trim(tmpcol(Rc)).Replace("'", "''") & "'"
+                        ValuesStr = ValuesStr & ", " & "dpln = '" & Trim(tmpcol(Rc)).Replace("'", "''") & "'"
+
+                        CapStr = CapStr & ",AccNm"
+                        AddField = AddField & "," & "'" & Trim(Me.txtSipAccount.Text).Replace("'", "''") & "'"
+                        ValuesStr = ValuesStr & ", " & "AccNm = '" & Trim(Me.txtSipAccount.Text).Replace("'", "''") & "'"
+                        CapStr = CapStr & ",Enbld"
+                        If m_gvintWorkingDatabaseType_SQLServer_Access = 0 Then
+                            AddField = AddField & "," & -1
+                            ValuesStr = ValuesStr & ", " & "Enbld" & " = " & -1
+                        Else    'sql server
+                            AddField = AddField & "," & 1
+                            ValuesStr = ValuesStr & ", " & "Enbld" & " = " & 1
+                        End If
+
+                        ' When the strtrk result is "E" or empty, RtnExt is set on. Otherwise
+                        ' RtnExt is 0 and RtngDscn is 1 only if a strrtng row matched. In this
+                        ' branch RtngDscn is written as -1 for both database types.
+                        If jstonertgdscn Then
+                            CapStr = CapStr & ",RtngDscn"
+                            AddField = AddField & "," & -1
+                            ValuesStr = ValuesStr & ", " & "RtngDscn" & " = " & -1
+                            CapStr = CapStr & ",RtnExt"
+
+                            If m_gvintWorkingDatabaseType_SQLServer_Access = 0 Then
+                                AddField = AddField & "," & -1
+                                ValuesStr = ValuesStr & ", " & "RtnExt" & " = " & -1
+                            Else    'sql server
+                                AddField = AddField & "," & 1
+                                ValuesStr = ValuesStr & ", " & "RtnExt" & " = " & 1
+
+                            End If
+                        Else
+                            CapStr = CapStr & ",RtnExt"
+                            AddField = AddField & "," & 0
+                            ValuesStr = ValuesStr & ", " & "RtnExt" & " = " & 0
+                            If JustOneRtngDscn Then
+                                CapStr = CapStr & ",RtngDscn"
+                                AddField = AddField & "," & 1
+                                ValuesStr = ValuesStr & ", " & "RtngDscn" & " = " & 1
+                            Else
+                                CapStr = CapStr & ",RtngDscn"
+                                AddField = AddField & "," & 0
+                                ValuesStr = ValuesStr & ", " & "RtngDscn" & " = " & 0
+                            End If
+                        End If
+                        ' The entry counts as valid even when pdpboolUpdateDialPlan is False, so
+                        ' the function can check entries without writing them.
+                        tmpcol2(Rc) = "YES"
+                        If pdpboolUpdateDialPlan Then
+                            StrSql = ""
+                            ' Fnd comes from the lookup by dpln and AccNm, and it chooses between
+                            ' update and insert.
+                            If Fnd Then
+                                ' ValuesStr starts with ", ", which Trim leaves in place, so
+                                ' removing one character takes off only the comma.
+                                If Strings.Left(Trim(ValuesStr), 1) = "," Then
+                                    ValuesStr = Strings.Right(Trim(ValuesStr), Len(ValuesStr) - 1)
+                                End If
+                                StrSql = "Update dtSpDpln92001 set " & ValuesStr & " where dpln = '" & Trim(tmpcol(Rc)).Replace("'", "''") & "' and AccNm  = '" & Trim(Me.txtSipAccount.Text).Replace("'", "''") & "'"
+
+                            Else
+                                If Strings.Left(Trim(CapStr), 1) = "," Then
+                                    CapStr = Strings.Right(Trim(CapStr), Len(CapStr) - 1)
+                                End If
+                                If Strings.Left(Trim(AddField), 1) = "," Then
+                                    AddField = Strings.Right(Trim(AddField), Len(AddField) - 1)
+                                End If
+
+                                StrSql = "Insert into dtSpDpln92001 ( " & CapStr & " )  " & "values (" & AddField & ")"
+
+                            End If
+
+                            Try
+
+                            Catch ex4 As Exception
+
+                            End Try
+
+                            Dim cmdSQLExistFieldFile4 As New OdbcCommand(StrSql, ModuloConexion.sqlConncnConCCDEx8)
+                            cmdSQLExistFieldFile4.CommandType = CommandType.Text
+                            Try
+                                sqlConncnConCCDEx8.Open()
+
+                                cmdSQLExistFieldFile4.ExecuteNonQuery()
+                                sqlConncnConCCDEx8.Close()
+                            Catch CurrExcept1 As Exception
+                                sqlConncnConCCDEx8.Close()
+                            End Try
+                        End If
+                    Else
+                        ' With fewer than two matched pairs, the entry is rejected and checking
+                        ' moves on to the next entry.
+                        tmpcol2(Rc) = "NO"
+                        MsgBox("The Dial Plan : ( " & tmpcol(Rc).Trim & ")  has syntax error.", MsgBoxStyle.Critical)
+                    End If
+                End If
+
+            Next
+
+Exit0:
+
+            ' The result is True only when the last delimiter row checked found a pair and no
+            ' entry is marked NO.
+            If ExstSpAcc Then
+                ProcessDialPlanb = True
+                For Rc As Integer = 0 To UBound(tmpcol2)
+                    If tmpcol2(Rc) = "NO" Then
+                        ProcessDialPlanb = False
+
+                    End If
+
+                Next
+            Else
+                ProcessDialPlanb = False
+            End If
+
+        Catch ex As Exception
+            ' The log is written to Logfile.txt in the current directory, and the function returns
+            ' False.
+            UpdateLog("Error 811016 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+
+    End Function
+
+#End Region
+
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmSipSettingslte
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtRepeatmsg As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtDeletemsg As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtNextmsg As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtPlaymsg As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtPickupMessages As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtCallRecordPath As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents btnSelectPathRec As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents txtCallMessagePath As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents txtEdPlayBackFile As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents chkDisalowMultipleCallsInbound As System.Windows.Forms.CheckBox
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents optDisalowMultipleCallsActions3 As System.Windows.Forms.RadioButton
+    Friend WithEvents txtForwardOnBusyAgentsTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents optDisalowMultipleCallsActions2 As System.Windows.Forms.RadioButton
+    Friend WithEvents optDisalowMultipleCallsActions As System.Windows.Forms.RadioButton
+    Friend WithEvents chkShowIncCallsPopupIfBusy As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkCheckDisturb As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCheckMicBoost As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCheckAGC As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCheckEchoCancel As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkCheckG711U As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCheckG711A As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCheckiLBC As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCheckGSM610 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents SliderMicVol As System.Windows.Forms.TrackBar
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents SliderSpkVol As System.Windows.Forms.TrackBar
+    Friend WithEvents TabPage10 As System.Windows.Forms.TabPage
+End Class
