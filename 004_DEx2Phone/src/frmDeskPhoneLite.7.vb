@@ -14,7 +14,6 @@ Imports NAudio.Dsp
 Partial Public Class frmDeskPhoneLite
     Inherits System.Windows.Forms.Form
 
-    Const SND_PURGE = &H40
 
 
     ''' <summary>

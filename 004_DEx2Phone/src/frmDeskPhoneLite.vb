@@ -716,7 +716,6 @@ Partial Public Class frmDeskPhoneLite
 
     'variables para Query
 
-    Private vsqlStringII As String
 
     Public vboolShowAuthorizationKeyForm As Boolean
 
@@ -858,7 +857,6 @@ Partial Public Class frmDeskPhoneLite
     ' List of group associated to the filtering campaign
 
     ' Variable used to detect what customer group do you crate a phone list only to it
-    Private varClienteProceso As String : Private vFieldCompareClient As String
     ' Control of che control labels to be display simultaniously
 
     ' Table Binding control variables
