@@ -3,7 +3,7 @@ Imports System.Data.Sql
 Imports System.Windows.Forms.Button
 
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 
     ''' <summary>

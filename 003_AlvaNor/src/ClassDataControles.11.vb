@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports System.Data.SqlClient
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Function UpdateDataToTablesFromArrayDirect(ByVal bdrArrayStrFieldsToUpdate() As String, ByVal bdrArrayObjDataValueToUpdate() As Object, ByVal bdrKeyFieldWhereTable() As String, ByVal bdrKeyValueWhereTable() As Object, ByVal bdrNombreTabla As String, ByVal bdrdsDataSet As System.Data.DataSet, ByVal bdrSqlConexion As SqlConnection)
         Dim bdrBRetorno As Boolean = False

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Data.SqlClient
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     ''' <summary>
     ''' Inserts one row into idtTabla from the form's controls. Columns come from the DataSet table,

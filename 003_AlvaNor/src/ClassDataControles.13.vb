@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Imports VB = Microsoft.VisualBasic
 
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 
     ''' <summary>

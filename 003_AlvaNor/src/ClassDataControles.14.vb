@@ -1,4 +1,4 @@
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     'Funcion de Insertamiento recibe Los campos Array , Los Datos Array, el nombre de la tabla y el Dataset
     Public Function InsertarDataSetDirect(ByVal idrStrCamposInsertar() As String, ByVal idrDatosInsertar() As Object, ByVal idrNombreTabla As String, ByVal idrdsDataSet As DataSet) As Object

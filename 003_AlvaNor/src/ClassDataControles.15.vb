@@ -1,4 +1,4 @@
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
     ''' <summary>
     ''' Reads the procedure's parameter list from the database, binds each parameter from the
     ''' matching name in idtArrayFields (or a per-type default), and runs the procedure. It returns

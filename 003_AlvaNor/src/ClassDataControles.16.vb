@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Data.SqlClient
 
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Sub InsertDataTableOledbThird(ByVal idtFormulario As Form, ByVal idtTabla As String, ByVal idtdsDataSet As DataSet, ByVal idtSqlConexion As OleDbConnection)
 

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 
     ''' <summary>

@@ -1,4 +1,4 @@
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 
     'Parametros Idtpos

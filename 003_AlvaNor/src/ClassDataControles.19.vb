@@ -2,7 +2,7 @@ Imports System.Math
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 #Region " Actualiza  datos de una tabla en una Fila Especifica "
 

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports System.Threading
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 #Region "ProductosModificados actualizaciones"
     ''' <summary>
     ''' Applies each line of the file at varstrFilePath as a product change, either per branch (mode

@@ -1,6 +1,6 @@
 Option Explicit On 
 Imports System.Data.SqlClient
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     ''' <summary>
     ''' Fills rgGrids with a fresh query of rgSTRTabla, sorted by rgstrIndiceParametro. When

@@ -3,7 +3,7 @@ Imports VB = Microsoft.VisualBasic
 Imports System.Data.SqlClient
 Imports Microsoft.Win32
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     ''' <summary>
     ''' Binds the grid to one member of the data set. When rgvStrEstilo is True, it also replaces
@@ -555,7 +555,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 SipUsers.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rcvStrConexion.Close()
                 Return
             End Try
 
@@ -571,7 +571,7 @@ Partial Public Class ClassDataControles
             SipUsersAdapter.Fill(rcvDtb)
             rcvStrConexion.Close()
             rcvDv.Table = rcvDs.Tables(rvcStrTabla)
-            RellenarGridsVistasSipUsers(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, rvcStrTitulosColumnasTabla, rvcStrSizeColumnasTabla, rvcStrFormatoColumnasTabla, rvcStrIndiceTabla, rcvSetearStilo)
+            RellenarGridsVistas(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, rvcStrTitulosColumnasTabla, rvcStrSizeColumnasTabla, rvcStrFormatoColumnasTabla, rvcStrIndiceTabla, rcvSetearStilo)
         Catch ex As Exception
             rcvStrConexion.Close()
             ' The log file sits in the process's current directory, which can change while the

@@ -9,7 +9,7 @@ Imports System.xml
 Imports System.Security.Cryptography
 
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Sub RellenarVistaConsultaContactWithCompare(ByVal rvcStrTabla As String, _
 ByVal rvcStrIndiceTabla As String, ByVal rvcStrIndiceArgumentoTabla As String, _
@@ -86,7 +86,7 @@ ByVal rcvStrConexion As OdbcConnection)
                 parmPThread.Value = "id"
             Catch exx As Exception
                 rvcSqlcmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rcvStrConexion.Close()
                 Exit Sub
             End Try
         Else
@@ -101,7 +101,7 @@ ByVal rcvStrConexion As OdbcConnection)
                     parmPThread.Value = "id"
                 Catch exx As Exception
                     rvcSqlcmd.Dispose()
-                    sqlConnEvviNoOdbcCCDEx.Close()
+                    rcvStrConexion.Close()
                     Exit Sub
                 End Try
             End If
@@ -122,7 +122,7 @@ ByVal rcvStrConexion As OdbcConnection)
 
             rcvDv.Table = rcvDs.Tables(rvcStrTabla)
 
-            RellenarGridsVistasSipUsers(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
+            RellenarGridsVistas(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
                                       rvcStrTitulosColumnasTabla, rvcStrSizeColumnasTabla, _
                                       rvcStrFormatoColumnasTabla, rvcStrIndiceTabla, rcvSetearStilo)
         Catch exOdbc As Exception
@@ -197,7 +197,7 @@ ByVal rcvStrConexion As OdbcConnection)
                 parmPThread.Value = "id"
             Catch exx As Exception
                 rvcSqlcmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rcvStrConexion.Close()
                 Exit Sub
             End Try
         Else
@@ -212,7 +212,7 @@ ByVal rcvStrConexion As OdbcConnection)
                     parmPThread.Value = "id"
                 Catch exx As Exception
                     rvcSqlcmd.Dispose()
-                    sqlConnEvviNoOdbcCCDEx.Close()
+                    rcvStrConexion.Close()
                     Exit Sub
                 End Try
             End If
@@ -232,7 +232,7 @@ ByVal rcvStrConexion As OdbcConnection)
 
             rcvDv.Table = rcvDs.Tables(rvcStrTabla)
 
-            RellenarGridsVistasSipUsers(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
+            RellenarGridsVistas(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
                                       rvcStrTitulosColumnasTabla, rvcStrSizeColumnasTabla, _
                                       rvcStrFormatoColumnasTabla, rvcStrIndiceTabla, rcvSetearStilo)
         Catch exOdbc As Exception
@@ -397,7 +397,7 @@ ByVal rcvStrConexion As OdbcConnection)
 
             rcvDv.Table = rcvDs.Tables(rvcStrTabla)
 
-            FillGridViewOledb(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
+            RellenarGridsVistas(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
                                       rvcStrTitulosColumnasTabla, rvcStrSizeColumnasTabla, _
                                       rvcStrFormatoColumnasTabla, rvcStrIndiceTabla, rcvSetearStilo)
 
@@ -519,7 +519,7 @@ ByVal rcvStrConexion As OdbcConnection)
 
             rcvDv.Table = rcvDs.Tables(rvcStrTabla)
 
-            FillGridViewOledb(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
+            RellenarGridsVistas(dgrdGrid, rcvDv, rvcStrTabla, rvcStrCamposTabla, _
                                       rvcStrTitulosColumnasTabla, rvcStrSizeColumnasTabla, _
                                       rvcStrFormatoColumnasTabla, rvcStrIndiceTabla, rcvSetearStilo)
 

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports System.Data.SqlClient
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Sub RellenarVistaConsulta(ByVal rvcStrTabla As String, ByVal rvcStrIndiceTabla As String, ByVal rvcStrIndiceArgumentoTabla As String, ByVal rvcStrArgumentoBusquedaTabla As String, ByVal rvcStrComparacionBusquedaTabla As String, ByVal rvcStrCamposTabla As String, ByVal rvcStrCamposTablaSelect As String, ByVal rvcStrTitulosColumnasTabla As String, ByVal rvcStrSizeColumnasTabla As String, ByVal rvcStrFormatoColumnasTabla As String, ByVal rcvDs As System.Data.DataSet, ByVal rcvDtb As System.Data.DataTable, ByVal rcvDv As System.Data.DataView, ByVal dgrdGrid As System.Windows.Forms.DataGrid, ByVal rcvSetearStilo As Boolean, ByVal rcvBoolUsarWhereConsulta As Boolean, ByVal rcvStrConexion As SqlConnection)
 

@@ -4,7 +4,7 @@ Imports System.Data
 Imports System.Runtime.InteropServices
 Imports System.IO
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
     ''' <summary>
     ''' Propiedad que recibe la funcion Llenar. 
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports System.IO
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Function ProcesaItemLiq(ByVal varListView As System.Windows.Forms.ListView, ByVal varstrFileName As String, ByVal varstrFilePath As String, ByVal dsdtgprdmstr44101 As DataSet, ByVal dtConsultaLocalidad As DataTable, ByVal stbStatus As StatusBar, ByVal mvarTipoActualizacion As Integer, ByVal ccdSqlConexion As SqlConnection) As Integer
         Dim ErEv As New System.Diagnostics.EventLog("ERPopLog", ".", "ERPPop")
@@ -575,7 +575,7 @@ ReIntentoArchivos:
                     ' any case, and the destination table has a column of that name. DBNull
                     ' converts to an empty string and is skipped.
                     If Not String.IsNullOrEmpty(filaReg.Item(chrDataKey.ToString()).ToString().ToUpper()) And chrDataKey.ToString.Trim.ToUpper <> "ID" Then
-                        If VerificarCamposDataSet(chrDataKey.ToString(), ccddsDestino.Tables(0).TableName.Trim(), ccddsDestino) Then
+                        If BuscarCamposDataSet(ccddsDestino, ccddsDestino.Tables(0).TableName.Trim(), chrDataKey.ToString()) Then
                             strCampo(intcont) = chrDataKey.ToString.Trim
                             varDatos(intcont) = filaReg.Item(chrDataKey.ToString())
                             intcont = intcont + 1

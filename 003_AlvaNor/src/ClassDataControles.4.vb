@@ -1,6 +1,6 @@
 Imports System.Data.Odbc
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     ' *************************************************************************************************************
     ' ************************************  FILL_TREEVIEWS  *******************************************************
@@ -123,7 +123,7 @@ Partial Public Class ClassDataControles
                 ' A failure while adding parameters ends the method without any message. The tree
                 ' keeps only the root node added above.
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
 
@@ -459,7 +459,7 @@ Partial Public Class ClassDataControles
                 ' A failure while adding parameters leaves the method with no message and an empty
                 ' list.
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If
@@ -551,7 +551,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If
@@ -656,7 +656,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
 
@@ -763,7 +763,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         ElseIf (rcvCustomParam = 1) Then
@@ -801,7 +801,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
 
@@ -908,7 +908,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlCmd.Dispose()
-                sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If

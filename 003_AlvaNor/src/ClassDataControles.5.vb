@@ -3,7 +3,7 @@ Imports System.Data.Odbc
 Imports System.Data.OleDb
 
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 #Region " Carga de Datasets  "
 
@@ -83,7 +83,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlComm.Dispose()
-                sqlConnEvviNoOdbcEvviTix.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If
@@ -477,7 +477,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlComm.Dispose()
-                sqlConnEvviNoOdbcEvviTix.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If
@@ -711,7 +711,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlComm.Dispose()
-                sqlConnEvviNoOdbcEvviTix.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         ElseIf rcvCustomParam = 1 Then
@@ -749,7 +749,7 @@ Partial Public Class ClassDataControles
                 paramtabla.Value = rcvValueParam.Trim
             Catch ex As Exception
                 sqlComm.Dispose()
-                sqlConnEvviNoOdbcEvviTix.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If
@@ -852,7 +852,7 @@ Partial Public Class ClassDataControles
 
             Catch ex As Exception
                 sqlComm.Dispose()
-                sqlConnEvviNoOdbcEvviTix.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
         End If

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports System.Math
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     ''************************************************************************************************
     'Sub que llena un controlListBox directamente de una tabla SQL dada  / dbaccess
@@ -31,10 +31,10 @@ Partial Public Class ClassDataControles
         'Crear Conexión
         Try
             ' The query always runs on a new connection built from
-            ' EvviTixVariables.gStrConnectionStringDB1. Because the parameter is ByVal, the
+            ' CCDExVariables.gStrConnectionStringDB1. Because the parameter is ByVal, the
             ' caller's connection object is not replaced. If building the new one fails, the error
             ' is ignored and the passed connection is used instead.
-            rgStrConexion = New OleDbConnection(EvviTixVariables.gStrConnectionStringDB1)
+            rgStrConexion = New OleDbConnection(CCDExVariables.gStrConnectionStringDB1)
         Catch ex As Exception
 
         End Try

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports System.IO
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Function GeneraCodigoBarraTickUbicaciones(ByVal gcbItem As String _
         , ByVal gcbDescripcion As String _

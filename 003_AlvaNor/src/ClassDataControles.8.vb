@@ -1,11 +1,10 @@
-Imports AlvaNor.EvviTixVariables
 Imports AlvaNor.ModuloControl
 Imports AlvaNor.ModuloConexion
 
 Imports System.Data.Odbc
 Imports System.Data.OleDb
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
 #Region "Funciones para Tabla de Cabeceras"
 
@@ -386,9 +385,9 @@ Partial Public Class ClassDataControles
 
                 lCharString = "{call spGetStoredProcParams (?)}"
                 ' The procedure's parameter list is read on the separate connection
-                ' sqlConncnConEvviTixStatus. Each row gives the parameter name in column 0 and
+                ' sqlConncnConCCDExStatus. Each row gives the parameter name in column 0 and
                 ' its SQL type name in column 1.
-                Dim sprocSPN As New OdbcCommand(lCharString, sqlConncnConEvviTixStatus)
+                Dim sprocSPN As New OdbcCommand(lCharString, sqlConncnConCCDExStatus)
                 sprocSPN.CommandType = CommandType.StoredProcedure
 
                 Try
@@ -398,7 +397,7 @@ Partial Public Class ClassDataControles
 
                 End Try
                 Try
-                    sqlConncnConEvviTixStatus.Open()
+                    sqlConncnConCCDExStatus.Open()
                     ldtr_specProc = sprocSPN.ExecuteReader()
 
                     lintSpCount = 4
@@ -587,11 +586,11 @@ Partial Public Class ClassDataControles
                         Loop
 
                     End If
-                    sqlConncnConEvviTixStatus.Close()
+                    sqlConncnConCCDExStatus.Close()
                 Catch errExec As Exception
                     ' Errors while reading the parameter list are dropped after closing the
                     ' connection. With no parameters set, the result is False.
-                    sqlConncnConEvviTixStatus.Close()
+                    sqlConncnConCCDExStatus.Close()
                 End Try
 
 

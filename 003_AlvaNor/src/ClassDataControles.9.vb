@@ -1,4 +1,4 @@
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     ''' <summary>
     ''' Passes each non-empty cell to LLenarControles, column by column and then row by row, so a

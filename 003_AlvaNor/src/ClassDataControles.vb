@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports System.Data.Common
 
-Partial Public Class ClassDataControles
+Partial Friend Class ClassDataControles
 
     Public Sub SetFileStream(ByVal vfilename As String, ByVal vFileMode As System.IO.FileMode, ByRef fs As FileStream)
         Try
@@ -577,9 +577,9 @@ salir1:
                     ' any case or padding, and the destination table has it.
                     If Not String.IsNullOrEmpty(drx(dcx.ToString).ToString.ToUpper) And _
                        dcx.ToString.Trim.ToUpper <> "ID" AndAlso _
-                       VerificarCamposDataSet(dcx.ToString, _
+                       BuscarCamposDataSet(ccddsDestino, _
                                             ccddsDestino.Tables(0).TableName.Trim, _
-                                            ccddsDestino) Then
+                                            dcx.ToString) Then
 
 
                         ccdCamposinsert(ccdTotalItm) = dcx.ToString.Trim

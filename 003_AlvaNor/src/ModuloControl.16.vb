@@ -1,8 +1,6 @@
-Imports CodeStructures
 Imports Microsoft.VisualBasic
 Imports System.Data.SqlClient
 Imports System.Security.Cryptography
-Imports Janus.Windows.GridEX
 Imports System.Drawing.Printing
 Partial Module ModuloControl
 

@@ -1,4 +1,3 @@
-Imports AlvaNor.Funciones
 Imports System.Data.SqlClient
 
 Partial Module ModuloControl

@@ -4,7 +4,6 @@ Module ModuloControl
     ''' Upper bounds, not sizes: indices run 0 to 10 each way.
     ''' </summary>
     Public m_lArrayStoreProceduresLinkedFields(10, 10) As String
-  Public m_lvStrNombreControlErrorCtrl As String
   Public m_lvboolControlReady As Boolean	'' False = No se lanzó el ErrorCtrl
 
 End Module

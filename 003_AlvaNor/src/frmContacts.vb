@@ -1,7 +1,6 @@
 Imports System.Array
 Imports Microsoft.VisualBasic.ControlChars
 Imports System.Data.SqlClient
-Imports AlvaNor.SharedClass
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmContacts
@@ -147,21 +146,6 @@ Partial Public Class frmContacts
   ''' String fields start as Nothing, not as an empty string, until assigned.
   ''' </summary>
   Dim selectQuery As String
-  ''' <summary>
-  ''' One As clause types every name in the list, so each of these is a String array. Each stays
-  ''' Nothing until ReDim gives it a size, and indexing before then throws NullReferenceException.
-  ''' </summary>
-  Dim strIndiceTabla() As String
-  Dim strCamposTabla() As String
-  Dim strCamposTablaSelect() As String
-  ''' <summary>
-  ''' These three follow the same rule: String arrays that are Nothing until sized. Code that walks
-  ''' several of them with one index relies on them being sized alike.
-  ''' </summary>
-  Dim strTitulosColumnasTabla(), strSizeColumnasTabla(), strFormatoColumnasTabla() As String
-
-  Public varComboIndicesFieldType() As ComboBox
-  Public varComboIndicesFieldSize() As ComboBox
 
   ''' <summary>
   ''' As a public field this stays Nothing until loaded and can be reassigned from outside the form.

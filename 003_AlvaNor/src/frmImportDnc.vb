@@ -8,9 +8,9 @@ Partial Public Class frmImportDnc
 #Region "Variables Definition"
 
 
-    Public dv() As DataView
-    Public dtb() As DataTable
-    Public varComboIndicesReales() As ComboBox
+    Public dv(3) As DataView
+    Public dtb(3) As DataTable
+    Public varComboIndicesReales(3) As ComboBox
     Dim clctrl As ClassDataControles
 
 

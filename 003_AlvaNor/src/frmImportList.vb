@@ -3,6 +3,19 @@ Imports System.Data.Odbc
 Partial Public Class frmImportList
     Inherits System.Windows.Forms.Form
 
+    ' Insert statement being built for one imported row: column list and "?" list.
+    Dim vstrSqlStringInsertFields As String = ""
+    Dim vstrSqlStringInsertValues As String = ""
+    ' Customer table of the campaign being imported into.
+    Dim vstrCampaignCustomerTableNameImporting As String = ""
+    ' Imported fields: types, names, sizes and lengths, comma lists in the same order.
+    Dim vstrDataType As String = ""
+    Dim vstrAllFields As String = ""
+    Dim vstrFieldsSize As String = ""
+    Dim vstrFieldsSizeLng As String = ""
+    ' Staging table the list is uploaded to.
+    Dim varNewdblistItmClientImport As String = ""
+
     ''' <summary>
     ''' Copies staging rows into the campaign customer table. Rows whose phone is empty, non-numeric
     ''' or already in the table are skipped. The SQL Server flags choose whether rows come from a

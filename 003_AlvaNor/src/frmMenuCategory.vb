@@ -165,9 +165,9 @@ Public Class frmMenuCategory
 
         Try
             If CCDExVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And CCDExVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
-                lclc.RellenarVistaConsultaItemCategory(strTabla(0), strIndiceTabla(0), "", "", "", strCamposTabla(0), strCamposTablaSelect(0), strTitulosColumnasTabla(0), strSizeColumnasTabla(0), strFormatoColumnasTabla(0), ds(0), dtb(0), dv(0), dgrdCategoryItems, True, False, pstrSearchString, varComboIndicesReales(0).Text, ModuloConexion.sqlConncnConCCDEx3)
+                lclc.RellenarVistaConsultaContact(strTabla(0), strIndiceTabla(0), "", "", "", strCamposTabla(0), strCamposTablaSelect(0), strTitulosColumnasTabla(0), strSizeColumnasTabla(0), strFormatoColumnasTabla(0), ds(0), dtb(0), dv(0), dgrdCategoryItems, True, False, pstrSearchString, varComboIndicesReales(0).Text, "", ModuloConexion.sqlConncnConCCDEx3)
             Else
-                lclc.FillQueryViewOledb(strTabla(0), strIndiceTabla(0), varComboIndicesReales(0).Text, pstrSearchString.Trim, strCamposTabla(0), strCamposTablaSelect(0), strTitulosColumnasTabla(0), strSizeColumnasTabla(0), strFormatoColumnasTabla(0), ds(0), dtb(0), dv(0), dgrdCategoryItems, True, False, ModuloConexion.OledbConnCCDEx4Query2)
+                lclc.FillQueryViewOledbWithCompare(strTabla(0), strIndiceTabla(0), varComboIndicesReales(0).Text, pstrSearchString.Trim, strCamposTabla(0), strCamposTablaSelect(0), strTitulosColumnasTabla(0), strSizeColumnasTabla(0), strFormatoColumnasTabla(0), ds(0), dtb(0), dv(0), dgrdCategoryItems, True, False, "=", ModuloConexion.OledbConnCCDEx4Query2)
             End If
 
 

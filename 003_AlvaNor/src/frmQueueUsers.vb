@@ -1,7 +1,5 @@
-Imports CalendarExtenderLib
 Imports System.Windows
 Imports System.Data.SqlClient
-Imports IPTComponentesDeGrupoTALVEVEX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmQueueUsers
     Inherits System.Windows.Forms.Form

@@ -35,9 +35,9 @@ Partial Public Class frmSipServerSettings
 
         Dim objCtrlData As New ClassDataControles
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
-            FillTreeveiewComboSqlLocal(twSipAccount, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
+            objCtrlData.FillTreeveiewSql(twSipAccount, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
         Else
-            FillTreeveiewComboOledbLocal(twSipAccount, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
+            objCtrlData.FillTreeveiewOledb(twSipAccount, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
         End If
 
         ' StartQueryParams must run first, because StartQuerySipUserDetails reads
@@ -162,9 +162,9 @@ Partial Public Class frmSipServerSettings
         dtb(intND) = New DataTable
         Try
             If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
-                objCtrlData.RellenarVistaConsultaSipUsers(strTabla(intND), strIndiceTabla(intND), "", "", "", strCamposTabla(intND), strCamposTablaSelect(intND), strTitulosColumnasTabla(intND), strSizeColumnasTabla(intND), strFormatoColumnasTabla(intND), ds(intND), dtb(intND), dv(intND), dgrdSipUsers, True, False, pstrSearchString, varComboIndicesReales(0).Text, sqlConncnConCCDEx3)
+                objCtrlData.RellenarVistaConsultaContact(strTabla(intND), strIndiceTabla(intND), "", "", "", strCamposTabla(intND), strCamposTablaSelect(intND), strTitulosColumnasTabla(intND), strSizeColumnasTabla(intND), strFormatoColumnasTabla(intND), ds(intND), dtb(intND), dv(intND), dgrdSipUsers, True, False, pstrSearchString, varComboIndicesReales(0).Text, "", sqlConncnConCCDEx3)
             Else
-                objCtrlData.FillQueryViewOledb(strTabla(intND), strIndiceTabla(intND), varComboIndicesReales(0).Text, pstrSearchString.Trim, strCamposTabla(intND), strCamposTablaSelect(intND), strTitulosColumnasTabla(intND), strSizeColumnasTabla(intND), strFormatoColumnasTabla(intND), ds(intND), dtb(intND), dv(intND), dgrdSipUsers, True, False, OledbConnCCDEx4Query2)
+                objCtrlData.FillQueryViewOledbWithCompare(strTabla(intND), strIndiceTabla(intND), varComboIndicesReales(0).Text, pstrSearchString.Trim, strCamposTabla(intND), strCamposTablaSelect(intND), strTitulosColumnasTabla(intND), strSizeColumnasTabla(intND), strFormatoColumnasTabla(intND), ds(intND), dtb(intND), dv(intND), dgrdSipUsers, True, False, "=", OledbConnCCDEx4Query2)
             End If
         Catch ex As Exception
             UpdateLog("Error 3901001 " & ex.Message, CurDir.Trim & "\Logfile.txt")

@@ -41,6 +41,11 @@ Partial Public Class frmSipSettingslte
     Friend WithEvents txtDomainName As System.Windows.Forms.TextBox
     Friend WithEvents Label37 As System.Windows.Forms.Label
 
+    Public dsSpSrvr92101 As DataSet
+    Dim clctrl As ClassDataControles
+    Dim vboolCancelingAction As Boolean = False
+    Dim vstrTempSelectedSipAccountServer As String = ""
+
     Private Sub frmSipServerSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         varRutaDatos = vLoadRuta()
@@ -58,9 +63,9 @@ Partial Public Class frmSipSettingslte
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
             ' The same tree is filled either from a stored procedure or from a plain table query,
             ' depending on the same two flags.
-            FillTreeveiewComboSqlLocal(twSipAccount, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
+            clsDataControlesSpSrvr92101.FillTreeveiewSql(twSipAccount, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
         Else
-            FillTreeveiewComboOledbLocal(twSipAccount, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
+            clsDataControlesSpSrvr92101.FillTreeveiewOledb(twSipAccount, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
         End If
         vstrTempSelectedSipAccountServer = ""
         ' A Nothing Tag throws on ToString and is caught here, so the selection stays empty and
