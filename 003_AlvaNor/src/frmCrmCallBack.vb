@@ -3,6 +3,10 @@ Imports System.Data.OleDb
 Partial Public Class frmCrmCallBack
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     ''' <summary>
     ''' These three fields are filled by FindGroupInformations and stay as they are until it finds a
     ''' row again.

@@ -4,6 +4,10 @@ Imports System.Data.SqlClient
 Partial Public Class frmImportDnc
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
 
 #Region "Variables Definition"
 

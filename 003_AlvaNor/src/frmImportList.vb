@@ -3,6 +3,10 @@ Imports System.Data.Odbc
 Partial Public Class frmImportList
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     ' Insert statement being built for one imported row: column list and "?" list.
     Dim vstrSqlStringInsertFields As String = ""
     Dim vstrSqlStringInsertValues As String = ""

@@ -5,6 +5,10 @@ Imports System.Data.OleDb
 Partial Public Class frmMenuOptRest
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
 	''' <summary>
 	''' Set by FindGroupInformations and read after it returns. That method leaves them unchanged
 	''' when it finds no row for the group.

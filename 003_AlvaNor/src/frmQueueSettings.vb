@@ -1,6 +1,10 @@
 Partial Public Class frmQueueSettings
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
 
     ''' <summary>
     ''' These three fields are written only by FindGroupInformations and are not cleared first, so

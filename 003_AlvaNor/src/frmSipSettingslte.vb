@@ -3,6 +3,10 @@ Imports System.Data.SqlClient
 Partial Public Class frmSipSettingslte
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents txtEditLoginPwd As System.Windows.Forms.TextBox
     Friend WithEvents Label29 As System.Windows.Forms.Label
     Friend WithEvents txtEditLoginId As System.Windows.Forms.TextBox
