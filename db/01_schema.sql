@@ -274,8 +274,8 @@ create table dtLmCRQu70112 (
   id int auto_increment primary key,
   ph varchar(30) not null default '', Nm varchar(80) not null default '', CllTp varchar(60) not null default '',
   Grp varchar(80) not null default '', sttus varchar(60) not null default '', Cmpng varchar(80) not null default '',
-  usrAcc varchar(80) not null default '', dt varchar(8) not null default '', tm varchar(8) not null default '',
-  InctmIni varchar(8) not null default '', InctmFin varchar(8) not null default '', InctmusrFin varchar(8) not null default '',
+  usrAcc varchar(80) not null default '', dt datetime null, tm datetime null,
+  InctmIni datetime null, InctmFin varchar(8) not null default '', InctmusrFin varchar(8) not null default '',
   Incsttus varchar(60) not null default '', cllid varchar(160) not null default '', ani varchar(30) not null default '',
   QueueEnbld int not null default 0, Intcll int not null default 0, svcslvl bigint not null default 0,
   svcslvlcfg bigint not null default 0, ExtTrnsfrd varchar(30) not null default '', slsmId varchar(6) not null default ''
