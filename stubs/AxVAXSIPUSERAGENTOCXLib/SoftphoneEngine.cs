@@ -84,6 +84,26 @@ namespace AxVAXSIPUSERAGENTOCXLib
             return lineNo >= 0 && lineNo < lines.Length ? lines[lineNo] : null;
         }
 
+        /// <summary>Runs act on the open line lineNo under the lock; false, with the error set,
+        /// when there is no such line.</summary>
+        private bool WithLine(int lineNo, Func<Line, bool> act)
+        {
+            lock (sync)
+            {
+                Line line = OpenLineAt(lineNo);
+                return line != null && act(line);
+            }
+        }
+
+        private bool LineIs(int lineNo, Func<Line, bool> test)
+        {
+            lock (sync)
+            {
+                Line line = LineAt(lineNo);
+                return line != null && test(line);
+            }
+        }
+
         // ---- IConnectionPointContainer
 
         public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum)
@@ -124,14 +144,20 @@ namespace AxVAXSIPUSERAGENTOCXLib
                 if (!IPAddress.TryParse(listenIP, out address))
                     return Fail(ErrPort);
                 Close();
+                // Address reuse is off, so that a port already in use fails (error 11) and the
+                // program tries the next one; Mono turns it on by default.
+                UdpClient udp = new UdpClient(AddressFamily.InterNetwork);
                 try
                 {
-                    socket = new UdpClient(new IPEndPoint(address, listenPort));
+                    udp.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, false);
+                    udp.Client.Bind(new IPEndPoint(address, listenPort));
                 }
                 catch (SocketException)
                 {
+                    udp.Close();
                     return Fail(ErrPort);
                 }
+                socket = udp;
                 this.listenIP = listenIP;
                 this.proxy = proxy ?? "";
                 lines = new Line[totalLines];
@@ -293,14 +319,12 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool MuteLineSPK(int lineNo, bool mute)
         {
-            lock (sync)
-                return OpenLineAt(lineNo) != null;
+            return WithLine(lineNo, line => true);
         }
 
         public bool MuteLineMIC(int lineNo, bool mute)
         {
-            lock (sync)
-                return OpenLineAt(lineNo) != null;
+            return WithLine(lineNo, line => true);
         }
 
         public bool EnableEchoNoiseCancellation()
@@ -337,14 +361,12 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool EnableForceInbandDTMF(int lineNo)
         {
-            lock (sync)
-                return OpenLineAt(lineNo) != null;
+            return WithLine(lineNo, line => true);
         }
 
         public bool DisableForceInbandDTMF(int lineNo)
         {
-            lock (sync)
-                return OpenLineAt(lineNo) != null;
+            return WithLine(lineNo, line => true);
         }
 
         // Codec numbers 0..4 as the programs use them.
@@ -362,11 +384,8 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool Connect(int lineNo, string toURI, int inputDeviceId, int outputDeviceId)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (line.Busy)
                     return Fail(ErrLineBusy);
                 if (toURI == null || toURI.Trim() == "")
@@ -377,7 +396,7 @@ namespace AxVAXSIPUSERAGENTOCXLib
                 Fire(s => s.OnConnecting(lineNo));
                 Fire(s => s.OnSuccessToConnect(lineNo, line.RemoteIP));
                 return true;
-            }
+            });
         }
 
         public bool DialCall(int lineNo, string dialNo, int inputDeviceId, int outputDeviceId)
@@ -389,11 +408,8 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool AcceptCall(int lineNo, string callId, int inputDeviceId, int outputDeviceId)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (line.Busy)
                     return Fail(ErrLineBusy);
                 string remoteIP;
@@ -405,7 +421,7 @@ namespace AxVAXSIPUSERAGENTOCXLib
                 line.RemoteIP = remoteIP;
                 Fire(s => s.OnSuccessToConnect(lineNo, remoteIP));
                 return true;
-            }
+            });
         }
 
         public bool RejectCall(string callId)
@@ -420,16 +436,13 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool Disconnect(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (!line.Busy)
                     return Fail(ErrNoSession);
                 EndCall(line);
                 return true;
-            }
+            });
         }
 
         /// <summary>The line is free again; what it recorded stays until reset or saved.</summary>
@@ -445,77 +458,56 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool HoldLine(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (!line.Busy)
                     return Fail(ErrNoSession);
                 Fire(s => s.OnTryingToHold(lineNo));
                 line.Hold = true;
                 Fire(s => s.OnSuccessToHold(lineNo));
                 return true;
-            }
+            });
         }
 
         public bool UnHoldLine(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (!line.Busy)
                     return Fail(ErrNoSession);
                 Fire(s => s.OnTryingToUnHold(lineNo));
                 line.Hold = false;
                 Fire(s => s.OnSuccessToUnHold(lineNo));
                 return true;
-            }
+            });
         }
 
         public bool IsLineBusy(int lineNo)
         {
-            lock (sync)
-            {
-                Line line = LineAt(lineNo);
-                return line != null && line.Busy;
-            }
+            return LineIs(lineNo, line => line.Busy);
         }
 
         public bool IsLineHold(int lineNo)
         {
-            lock (sync)
-            {
-                Line line = LineAt(lineNo);
-                return line != null && line.Hold;
-            }
+            return LineIs(lineNo, line => line.Hold);
         }
 
         public bool IsLineOpen(int lineNo)
         {
-            lock (sync)
-            {
-                Line line = LineAt(lineNo);
-                return line != null && line.Open;
-            }
+            return LineIs(lineNo, line => line.Open);
         }
 
         public bool TransferCall(int lineNo, string toURI)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (!line.Busy)
                     return Fail(ErrNoSession);
                 if (toURI == null || toURI.Trim() == "")
                     return Fail(ErrUri);
                 Fire(s => s.OnCallTransferAccepted(lineNo));
                 return true;
-            }
+            });
         }
 
         public bool TransferCallEx(int lineNo, string toUserName)
@@ -545,30 +537,24 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool StartRecording(int lineNo, int recordMode, bool option)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (!line.Recording)
                 {
                     line.Recording = true;
                     line.RecordStart = DateTime.Now;
                 }
                 return true;
-            }
+            });
         }
 
         public bool StopRecording(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 StopRecording(line);
                 return true;
-            }
+            });
         }
 
         private static void StopRecording(Line line)
@@ -582,33 +568,23 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool ResetRecording(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 line.RecordedSeconds = 0;
                 line.RecordStart = DateTime.Now;
                 return true;
-            }
+            });
         }
 
         public bool IsRecording(int lineNo)
         {
-            lock (sync)
-            {
-                Line line = LineAt(lineNo);
-                return line != null && line.Recording;
-            }
+            return LineIs(lineNo, line => line.Recording);
         }
 
         public bool SaveRecordingToWaveFile(int lineNo, string fileName)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 double seconds = line.RecordedSeconds + (line.Recording ? (DateTime.Now - line.RecordStart).TotalSeconds : 0);
                 int dataBytes = (int)(seconds * 8000) * 2;
                 try
@@ -637,7 +613,7 @@ namespace AxVAXSIPUSERAGENTOCXLib
                     throw;
                 }
                 return true;
-            }
+            });
         }
 
         // ---- Wave playback on a line: the length is read from the file; OnPlayWaveDone comes
@@ -645,11 +621,8 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool PlayWaveOpen(int lineNo, string fileName)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 double seconds;
                 try
                 {
@@ -667,7 +640,7 @@ namespace AxVAXSIPUSERAGENTOCXLib
                 line.WaveFile = fileName;
                 line.WaveSeconds = seconds;
                 return true;
-            }
+            });
         }
 
         /// <summary>The length of a RIFF wave file in seconds, or -1 when it is no wave file.</summary>
@@ -702,11 +675,8 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool PlayWaveStart(int lineNo, bool listen)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (line.WaveFile == null)
                     return Fail(ErrWaveRead);
                 if (!line.Playing)
@@ -715,7 +685,7 @@ namespace AxVAXSIPUSERAGENTOCXLib
                     StartPlayTimer(lineNo, line);
                 }
                 return true;
-            }
+            });
         }
 
         private void StartPlayTimer(int lineNo, Line line)
@@ -759,43 +729,34 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool PlayWavePause(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 StopPlaying(line);
                 return true;
-            }
+            });
         }
 
         public bool PlayWaveStop(int lineNo)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 StopPlaying(line);
                 line.WavePosition = 0;
                 return true;
-            }
+            });
         }
 
         public bool PlayWaveSkipTo(int lineNo, int seconds)
         {
-            lock (sync)
+            return WithLine(lineNo, line =>
             {
-                Line line = OpenLineAt(lineNo);
-                if (line == null)
-                    return false;
                 if (line.WaveFile == null)
                     return Fail(ErrWaveRead);
                 line.WavePosition = Math.Max(0, Math.Min(line.WaveSeconds, seconds));
                 if (line.Playing)
                     StartPlayTimer(lineNo, line);
                 return true;
-            }
+            });
         }
 
         public int PlayWavePosition(int lineNo)
@@ -809,11 +770,7 @@ namespace AxVAXSIPUSERAGENTOCXLib
 
         public bool IsWaveFilePlaying(int lineNo)
         {
-            lock (sync)
-            {
-                Line line = LineAt(lineNo);
-                return line != null && line.Playing;
-            }
+            return LineIs(lineNo, line => line.Playing);
         }
 
         // ---- Calls from outside: SIP requests as datagrams on the listen port.
