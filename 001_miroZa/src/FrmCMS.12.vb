@@ -7,7 +7,6 @@ Partial Public Class frmCMS
 
     'Variables para inportar la información del cliente que estamos llamando
 
-    Const SND_PURGE = &H40
 
     ''' <summary>
     ''' Ends the call on the line selected in cboLineSel, then may start the agent's wrap-up time.

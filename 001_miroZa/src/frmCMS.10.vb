@@ -10,9 +10,7 @@ Imports System.Data.SqlClient
 Imports System.Timers
 Imports System.Net.Mail
 Imports Microsoft.VisualBasic.VBMath
-Imports miroZa.CaptureExtensions
 Imports System.Drawing.Imaging
-Imports miroZa.MapiMail
 Imports System.Security.Principal
 Imports System.CodeDom
 Imports System.Data.Sql

@@ -42,7 +42,7 @@ Partial Public Class frmCMS
 
             ' Saved as a missed call whose end time is now, so its duration runs from the call
             ' id's start time until ringing stopped.
-            SaveRecordedCallDurationRejectedMissedCall(vphoneclient.Trim, e.callId, vdateIncomingCallAgentStartTimeInboundHangUpBy, Now, EvviTixVariables.varSalesmanId.Trim, EvviTixVariables.varSalesmanName.Trim, lblStationInf.Text.Trim, EvviTixVariables.gvarDialerCampaignSelected.Trim, "MISSED CALL")
+            SaveRecordedCallDurationRejectedMissedCall(vphoneclient.Trim, e.callId, vdateIncomingCallAgentStartTimeInboundHangUpBy, Now, CCDExVariables.varSalesmanId.Trim, CCDExVariables.varSalesmanName.Trim, lblStationInf.Text.Trim, CCDExVariables.gvarDialerCampaignSelected.Trim, "MISSED CALL")
             vboolExitIncomingcallPopupRingingStop = True
 
             ' The ring counters are reset so the next incoming call counts from zero.
@@ -112,8 +112,8 @@ Partial Public Class frmCMS
                 ' The call type, group and status for this line are set before recording starts,
                 ' so the recording on this line is tagged with them.
                 varCallTypeRecordingCallNow(e.lineNo) = "InBound"
-                varPDGroupClientCallingNow(e.lineNo) = EvviTixVariables.varGroupClientCallingNow
-                varPDStatusClientCallingNow(e.lineNo) = EvviTixVariables.varStatusClientCallingNow
+                varPDGroupClientCallingNow(e.lineNo) = CCDExVariables.varGroupClientCallingNow
+                varPDStatusClientCallingNow(e.lineNo) = CCDExVariables.varStatusClientCallingNow
 
 
                 fmTAPIExRecord(vstrMsgFileName, e.lineNo)
@@ -414,8 +414,8 @@ Partial Public Class frmCMS
             gmboolvarDialerAnsweringCall = False
 
             varCallTypeRecordingCallNow(e.lineNo) = "InBound"
-            varPDGroupClientCallingNow(e.lineNo) = EvviTixVariables.varGroupClientCallingNow.Trim
-            varPDStatusClientCallingNow(e.lineNo) = EvviTixVariables.varStatusClientCallingNow.Trim
+            varPDGroupClientCallingNow(e.lineNo) = CCDExVariables.varGroupClientCallingNow.Trim
+            varPDStatusClientCallingNow(e.lineNo) = CCDExVariables.varStatusClientCallingNow.Trim
 
             m_vdteOutboundCallAgentStartTime(e.lineNo) = Now
 
@@ -504,7 +504,7 @@ Partial Public Class frmCMS
 
                 ' With the answering machine on, an auto-answered call plays the greeting instead
                 ' of recording here. Recording starts in OnPlayWaveDone once the greeting ends.
-                If EvviTixVariables.gmboolvarAnswerMachineOn And vBoolOnAutoAnsweringCall Then
+                If CCDExVariables.gmboolvarAnswerMachineOn And vBoolOnAutoAnsweringCall Then
 
                     intAuxVarCodeGoTo = 23
 
@@ -515,7 +515,7 @@ Partial Public Class frmCMS
 
                     vcntMonDialerTotalCallConnected += 1
 
-                    EvviTixVariables.gmboolvarDialerAnsweringCall = False
+                    CCDExVariables.gmboolvarDialerAnsweringCall = False
 
                     varCallTypeRecordingCallNow(e.lineNo) = "InBound"
 
@@ -547,7 +547,7 @@ Partial Public Class frmCMS
 
                     vlngCustomerNoTORBEBEX = FindIncomingCallerCustNo(txtPhoneClient.Text.Trim)
 
-                    CheckIfCustomerExistTORBEBEX(vlngCustomerNoTORBEBEX, sqlConnEvviTixTORBEBEX2)
+                    CheckIfCustomerExistTDE(vlngCustomerNoTORBEBEX, sqlConnEvviTixTDE2)
 
                 End If
 

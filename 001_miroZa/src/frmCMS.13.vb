@@ -1,6 +1,5 @@
 Imports miroZa.ModuloConexion 
 
-Imports miroZa.EvviTixVariables
 
 Partial Public Class frmCMS
     Inherits System.Windows.Forms.Form

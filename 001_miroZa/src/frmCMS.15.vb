@@ -12,8 +12,6 @@ Imports System.Threading
 Partial Public Class frmCMS
     Inherits System.Windows.Forms.Form
 
-    Private Const NCBASTAT = &H33 ' 51
-    Private Const NCBRESET = &H32 ' 50
 
 #Region "transfering calls through ACD   FROM CALLSTATION PROGRAM"
     ''' <summary>

@@ -7,7 +7,6 @@ Imports System.IO.Ports.SerialPort
 Imports System.ComponentModel
 Imports System.Threading
 Imports System.Web.HttpUtility
-Imports ADODB
 Imports NAudio.Wave
 Partial Public Class frmCMS
     Inherits System.Windows.Forms.Form

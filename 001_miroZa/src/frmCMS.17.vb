@@ -24,7 +24,6 @@ Imports Microsoft.Win32.Registry
 Imports System.ServiceProcess.ServiceController
 Imports System.Xml '2013
 
-Imports dc2003.Functions
 Imports System.Runtime.InteropServices.Marshal
 
 

@@ -20,7 +20,7 @@ Partial Public Class frmCMS
         Try
             If Number = "" Then Exit Function
 
-            If EvviTixVariables.vgBoolPredictiveDialerCampaignStarted Then Exit Function ' inicialment no l' utilitzarem
+            If CCDExVariables.vgBoolPredictiveDialerCampaignStarted Then Exit Function ' inicialment no l' utilitzarem
 
             ' DialPhone refuses to dial while any line is busy. DialDirect_Click has no such check
             ' and only skips the client lookup.
@@ -30,7 +30,7 @@ Partial Public Class frmCMS
 
             System.Threading.Thread.Sleep(20)
 
-            EvviTixVariables.varTimeCountForLogoffTimer = 0
+            CCDExVariables.varTimeCountForLogoffTimer = 0
 
             vintRingCountOutBoundCall = 0
 
@@ -83,18 +83,18 @@ Partial Public Class frmCMS
 
                     SaveLastNumberDialed(lblStationInf.Text.Trim(), cmbSearchParams.Text.Trim(),
                                            "",
-                                           EvviTixVariables.varSalesmanId.Trim(), "", EvviTixVariables.gvarDialerCampaignSelected.Trim(),
-                                           EvviTixVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
-                                           vstrtxtPendingNumbers.Trim(), EvviTixVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+                                           CCDExVariables.varSalesmanId.Trim(), "", CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                           CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                           vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
 
                 Case "disposition"
 
                     SaveLastNumberDialed(lblStationInf.Text.Trim(),
                                            "",
                                            cmbSearchParams.Text.Trim(),
-                                           EvviTixVariables.varSalesmanId.Trim(), "", EvviTixVariables.gvarDialerCampaignSelected.Trim(),
-                                           EvviTixVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
-                                           vstrtxtPendingNumbers.Trim(), EvviTixVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+                                           CCDExVariables.varSalesmanId.Trim(), "", CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                           CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                           vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
 
 
                 Case "state"
@@ -102,18 +102,18 @@ Partial Public Class frmCMS
                     SaveLastNumberDialed(lblStationInf.Text.Trim(),
                                         "",
                                         "",
-                                        EvviTixVariables.varSalesmanId.Trim(), cmbSearchParams.Text.Trim(), EvviTixVariables.gvarDialerCampaignSelected.Trim(),
-                                        EvviTixVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
-                                        vstrtxtPendingNumbers.Trim(), EvviTixVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+                                        CCDExVariables.varSalesmanId.Trim(), cmbSearchParams.Text.Trim(), CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                        CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                        vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
 
 
                 Case Else
                     SaveLastNumberDialed(lblStationInf.Text.Trim(),
                                            "",
                                            "",
-                                           EvviTixVariables.varSalesmanId.Trim(), "", EvviTixVariables.gvarDialerCampaignSelected.Trim(),
-                                           EvviTixVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
-                                           vstrtxtPendingNumbers.Trim(), EvviTixVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+                                           CCDExVariables.varSalesmanId.Trim(), "", CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                           CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                           vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
             End Select
 
             State = 1
@@ -121,14 +121,14 @@ Partial Public Class frmCMS
 
             ' Both branches set the same dialing flags. Only vboolPDDialerDialingManual depends on
             ' whether a preview campaign is running.
-            If EvviTixVariables.vgBoolPreviewDialerCampaignStarted Then
+            If CCDExVariables.vgBoolPreviewDialerCampaignStarted Then
                 vboolPDDialerDialingManual = True
-                EvviTixVariables.gmboolvarDialerDialingCall = True
-                EvviTixVariables.gmboolvarDialerOnOutBoundCall = True
+                CCDExVariables.gmboolvarDialerDialingCall = True
+                CCDExVariables.gmboolvarDialerOnOutBoundCall = True
             Else
                 vboolPDDialerDialingManual = False
-                EvviTixVariables.gmboolvarDialerDialingCall = True
-                EvviTixVariables.gmboolvarDialerOnOutBoundCall = True
+                CCDExVariables.gmboolvarDialerDialingCall = True
+                CCDExVariables.gmboolvarDialerOnOutBoundCall = True
             End If
 
             vboolErrResponse3Activated = False
@@ -189,10 +189,10 @@ Partial Public Class frmCMS
 #Region "Controls"
 
     Public Sub DialFromWebBrowser()
-        Me.cmbNumberToDial.Text = EvviTixVariables.vstrPDDialcallNumberToDialFromWebBrowserLoadDialogBox.Trim()
+        Me.cmbNumberToDial.Text = CCDExVariables.vstrPDDialcallNumberToDialFromWebBrowserLoadDialogBox.Trim()
         ' The shared value is cleared before dialing. A second call dials an empty box, and that
         ' is rejected with "Enter a phone number".
-        EvviTixVariables.vstrPDDialcallNumberToDialFromWebBrowserLoadDialogBox = ""
+        CCDExVariables.vstrPDDialcallNumberToDialFromWebBrowserLoadDialogBox = ""
         ' e is passed as Nothing. DialDirect_Click never reads it.
         DialDirect_Click(Me, Nothing)
     End Sub
@@ -204,7 +204,7 @@ Partial Public Class frmCMS
             ' directly.
             If DialDirect.Enabled = False Then Exit Sub
 
-            EvviTixVariables.varTimeCountForLogoffTimer = 0
+            CCDExVariables.varTimeCountForLogoffTimer = 0
 
             If cmbNumberToDial.Text.Trim() = "" Then
                 lblDisplayInfo.Text = "Enter a phone number"
@@ -212,7 +212,7 @@ Partial Public Class frmCMS
             End If
 
             'en principi no cal ja que fem el dial amb el predictive dialer
-            If EvviTixVariables.vgBoolPredictiveDialerCampaignStarted Then ' inicialment no l' utilitzarem
+            If CCDExVariables.vgBoolPredictiveDialerCampaignStarted Then ' inicialment no l' utilitzarem
                 lblDisplayInfo.Text = "Predictive campaign running"
                 Exit Sub
             End If
@@ -240,9 +240,9 @@ Partial Public Class frmCMS
 
 
             vboolPDDialerDialingManual = True
-            EvviTixVariables.gmboolvarDialerDialingCall = True
-            EvviTixVariables.CallingPhoneDialedDirect = True
-            EvviTixVariables.gmboolvarDialerOnOutBoundCall = True
+            CCDExVariables.gmboolvarDialerDialingCall = True
+            CCDExVariables.CallingPhoneDialedDirect = True
+            CCDExVariables.gmboolvarDialerOnOutBoundCall = True
 
 
             Try
@@ -264,7 +264,7 @@ Partial Public Class frmCMS
             ' The MESSAGES status is set only when the pickup string is exactly three characters
             ' long.
             If Len(cmbNumberToDial.Text.Trim()) = 3 And cmbNumberToDial.Text.Trim() = vstrMessagesPickupString.Trim() Then
-                EvviTixVariables.varStrStatusUserAccionFromDialerAuto = "MESSAGES"
+                CCDExVariables.varStrStatusUserAccionFromDialerAuto = "MESSAGES"
             End If
 
 
@@ -401,7 +401,7 @@ Partial Public Class frmCMS
 
                 varIdLineUserForwardedCall = lblExtension.Text.Trim()
 
-                varIdGroupLineUserForwardedCall = EvviTixVariables.gvstrGralUserLoggedInEnployeeGroupMonitoring.Trim()
+                varIdGroupLineUserForwardedCall = CCDExVariables.gvstrGralUserLoggedInEnployeeGroupMonitoring.Trim()
 
 
                 ' A forward is inserted only when the phone from cell 0, the agent extension and
@@ -640,7 +640,7 @@ Partial Public Class frmCMS
             'Dial ext or Real number is in cmbNumberToDial Control
             cmbNumberToDial.Text = prtNumber.Trim()
             vboolEnabledDialTo = True
-            EvviTixVariables.m_gboolDialerDialToActivated = True
+            CCDExVariables.m_gboolDialerDialToActivated = True
             cmbNumberToDial.Focus()
             'Display lblScrDisplay
             If prtType = 1 Then

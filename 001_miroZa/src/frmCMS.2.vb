@@ -174,11 +174,6 @@ Partial Public Class frmCMS
     Dim strPositionColumnasTabla(3) As String
 
     Dim vboolNewDialPlan As Boolean = False
-    ''' <summary>
-    ''' There is no As clause. With Option Infer On this field is a Boolean; with Option Infer Off
-    ''' it is an Object holding a boxed False.
-    ''' </summary>
-    Dim vboolCancelingAction = False
 
     ''' <summary>
     ''' The arrays exist from construction, but each element is Nothing until a DataSet, DataView,

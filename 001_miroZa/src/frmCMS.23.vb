@@ -9,7 +9,6 @@ Partial Public Class frmCMS
     '
 
     '
-    Private Const NCBRESET As Integer = &H32
 
     'datosrecording
 

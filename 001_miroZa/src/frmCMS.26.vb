@@ -3,9 +3,6 @@ Option Explicit On
 
 Imports System.Data.OleDb
 Imports System.Data.Odbc
-Imports miroZa.ManageVicidialText
-Imports miroZa.clsReadConfiguration
-Imports miroZa.frmCampaignOutboundRecycle
 Imports Microsoft.Office.Interop
 
 Partial Public Class frmCMS

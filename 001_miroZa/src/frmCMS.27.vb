@@ -17,7 +17,6 @@ Partial Public Class frmCMS
 
 #Region "Varibales for recording"
 
-    Const NCBRESET = &H32 ' Reset command.
 
 #End Region
 
@@ -53,7 +52,7 @@ Partial Public Class frmCMS
 
         'UPDATE STATUS TO DIALER TABLE IF DONE.
         If varPDStatusClientCallingNow(srcdLineNo) = "" Then
-            varPDStatusClientCallingNow(srcdLineNo) = EvviTixVariables.varStrStatusUserAccionFromDialerAuto.Trim()
+            varPDStatusClientCallingNow(srcdLineNo) = CCDExVariables.varStrStatusUserAccionFromDialerAuto.Trim()
         End If
 
         'If Note typed, then program will autofill name related to phone number.
@@ -105,11 +104,11 @@ Partial Public Class frmCMS
 
         ' This fallback runs after the status copy near the top of the method. The status field
         ' therefore keeps the value from before "NONE" or the incoming result was filled in.
-        If EvviTixVariables.varStrStatusUserAccionFromDialerAuto.Trim() = "" Then
+        If CCDExVariables.varStrStatusUserAccionFromDialerAuto.Trim() = "" Then
             If m_vStrIncomingCallAgentResult(srcdLineNo).Trim() <> "" Then
-                EvviTixVariables.varStrStatusUserAccionFromDialerAuto = m_vStrIncomingCallAgentResult(srcdLineNo).Trim()
+                CCDExVariables.varStrStatusUserAccionFromDialerAuto = m_vStrIncomingCallAgentResult(srcdLineNo).Trim()
             Else
-                EvviTixVariables.varStrStatusUserAccionFromDialerAuto = "NONE"
+                CCDExVariables.varStrStatusUserAccionFromDialerAuto = "NONE"
             End If
         End If
 
@@ -207,7 +206,7 @@ Partial Public Class frmCMS
                         vodRvcParameter.Value = gvarDialerCampaignSelected.Trim()
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@usracc", OdbcType.NVarChar, 80)
-                        vodRvcParameter.Value = EvviTixVariables.varStrStatusUserAccionFromDialerAuto.Trim()
+                        vodRvcParameter.Value = CCDExVariables.varStrStatusUserAccionFromDialerAuto.Trim()
 
                         ' "yyyyMMdd" is always eight characters, matching the size of @dt.
                         varNowDateConnect = varRecordingCallStartTime(srcdLineNo).ToString("yyyyMMdd")
@@ -341,12 +340,12 @@ Partial Public Class frmCMS
                 intPositionReturned = 15
                 InsertStatement = InsertStatement & ",Cmpng"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(EvviTixVariables.gvarDialerCampaignSelected.Trim())
+                insertParameters.Add(CCDExVariables.gvarDialerCampaignSelected.Trim())
 
                 intPositionReturned = 16
                 InsertStatement = InsertStatement & ",usrAcc"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(EvviTixVariables.varStrStatusUserAccionFromDialerAuto.Trim())
+                insertParameters.Add(CCDExVariables.varStrStatusUserAccionFromDialerAuto.Trim())
 
 
                 intPositionReturned = 18
@@ -513,12 +512,12 @@ Partial Public Class frmCMS
 
             ' The status text differs in letter case between the automatic and the direct-dial
             ' route.
-            If EvviTixVariables.CallingPhoneDialedDirect = False Then
-                EvviTixVariables.varStrStatusUserAccionFromDialerAuto = "Busy Detected"
+            If CCDExVariables.CallingPhoneDialedDirect = False Then
+                CCDExVariables.varStrStatusUserAccionFromDialerAuto = "Busy Detected"
                 Call fmTAPIExHangup()
                 DropCallDirect(7)
             Else
-                EvviTixVariables.varStrStatusUserAccionFromDialerAuto = "BUSY DETECTED"
+                CCDExVariables.varStrStatusUserAccionFromDialerAuto = "BUSY DETECTED"
                 ' Set before cmdHangupCallClick so that the value is in place when it runs.
                 vintTempVarWhoHangupClick = 18 'Who hangup the phone.
                 cmdHangupCallClick()

@@ -5,8 +5,6 @@ Imports NAudio.CoreAudioApi
 Imports System.Runtime.InteropServices
 Imports System.Net.Mail
 Imports Microsoft.Office.Interop
-Imports miroZa.ServerCybCMS
-Imports miroZa.ClassCTI_CisS2100
 
 Partial Public Class frmCMS
     Inherits System.Windows.Forms.Form

@@ -54,8 +54,8 @@ Partial Public Class frmCMS
         intPart = 20
         ' The stored procedure is used only when both settings equal 1. Any other combination goes
         ' to the Access query in the outer Else.
-        If (EvviTixVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And EvviTixVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 1) Then
-            If EvviTixVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 Then
+        If (CCDExVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And CCDExVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 1) Then
+            If CCDExVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 Then
                 ' This is the ODBC call escape with ten positional placeholders. ODBC binds by
                 ' position, not by name, so the ten parameters below must be added in exactly this
                 ' order: dt1, dt2, sttus1 to sttus4, Grp, tmIni, tmFin, UseTm.

@@ -155,9 +155,9 @@ Partial Public Class frmCMS
                 vstrCmd2 = "select count(*) from dtLmCRQu70112 " & vstrWhere
                 vlngCNT6 = 0
 
-                ' This query uses its own connection, sqlConnCCDExOdbcUpdate4, separate from the
+                ' This query uses its own connection, sqlConnEvviTixOdbcUpdate4, separate from the
                 ' one the stored procedure uses.
-                Dim OdbcCmd1 As New Odbc.OdbcCommand(vstrCmd2, ModuloConexion.sqlConnCCDExOdbcUpdate4)
+                Dim OdbcCmd1 As New Odbc.OdbcCommand(vstrCmd2, ModuloConexion.sqlConnEvviTixOdbcUpdate4)
                 OdbcCmd1.CommandType = CommandType.Text
                 Try
                     If pstatus1.Trim <> "" Then
@@ -169,11 +169,11 @@ Partial Public Class frmCMS
                 Catch ex As Exception
                     stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
                     OdbcCmd1.Dispose()
-                    ModuloConexion.sqlConnCCDExOdbcUpdate4.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate4.Close()
                     Exit Function
                 End Try
                 Try
-                    ModuloConexion.sqlConnCCDExOdbcUpdate4.Open()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate4.Open()
                     OdbcreaderStatisticValue = OdbcCmd1.ExecuteReader
                     If OdbcreaderStatisticValue.HasRows Then
                         While OdbcreaderStatisticValue.Read
@@ -186,12 +186,12 @@ Partial Public Class frmCMS
                     End If
                     intStatus = 40
                     OdbcreaderStatisticValue.Close()
-                    ModuloConexion.sqlConnCCDExOdbcUpdate4.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate4.Close()
                 Catch ex As Exception
                     ' intStatus is appended to show how far the read got: 4 while reading, 40 once
                     ' the reader finished.
                     stbStatus.Text = "Error 19002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & intStatus
-                    ModuloConexion.sqlConnCCDExOdbcUpdate4.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate4.Close()
                 End Try
             End If
         Else
@@ -431,9 +431,9 @@ Partial Public Class frmCMS
                 vstrCmd21 = "select * from dtLmCRQu70112 " & vstrWhere
                 vlngCNT6 = 0
 
-                ' This read uses sqlConnCCDExOdbcUpdate5, a different connection from the count
+                ' This read uses sqlConnEvviTixOdbcUpdate5, a different connection from the count
                 ' query.
-                Dim OdbcCmd1 As New Odbc.OdbcCommand(vstrCmd21, ModuloConexion.sqlConnCCDExOdbcUpdate5)
+                Dim OdbcCmd1 As New Odbc.OdbcCommand(vstrCmd21, ModuloConexion.sqlConnEvviTixOdbcUpdate5)
                 OdbcCmd1.CommandType = CommandType.Text
                 Try
                     If Not pQueueSelected.Trim = "" Then
@@ -442,11 +442,11 @@ Partial Public Class frmCMS
                 Catch ex As Exception
                     stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
                     OdbcCmd1.Dispose()
-                    ModuloConexion.sqlConnCCDExOdbcUpdate5.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate5.Close()
                     Exit Function
                 End Try
                 Try
-                    ModuloConexion.sqlConnCCDExOdbcUpdate5.Open()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate5.Open()
                     OdbcreaderStatisticValue = OdbcCmd1.ExecuteReader
                     If OdbcreaderStatisticValue.HasRows Then
                         While OdbcreaderStatisticValue.Read
@@ -471,10 +471,10 @@ Partial Public Class frmCMS
                     End If
                     intStatus = 40
                     OdbcreaderStatisticValue.Close()
-                    ModuloConexion.sqlConnCCDExOdbcUpdate5.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate5.Close()
                 Catch ex As Exception
                     stbStatus.Text = "Error 21002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & intStatus
-                    ModuloConexion.sqlConnCCDExOdbcUpdate5.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate5.Close()
                 End Try
             End If
         Else

@@ -4,7 +4,6 @@ Imports System.Net.Mail
 Imports System.Data.Odbc
 Imports System.Data.OleDb
 Imports System.Runtime.Serialization.Formatters.Binary
-Imports miroZa.ModuloSplash
 Imports System.Drawing.Drawing2D
 Imports Excel = Microsoft.Office.Interop.Excel
 
@@ -287,7 +286,7 @@ Partial Public Class frmCMS
             Try
                 ' A new connection is built from gStrConnectionStringDB1 on every call. A failure
                 ' is only logged, and execution continues.
-                OledbConnEvviTix1 = New OleDb.OleDbConnection(EvviTixVariables.gStrConnectionStringDB1)
+                OledbConnEvviTix1 = New OleDb.OleDbConnection(CCDExVariables.gStrConnectionStringDB1)
             Catch ex As Exception
                 WriteLogFilesACD("logAcd.log", "Error 1001002, Setting activation key. Please Contact your system manager." & Err.Description)
             End Try

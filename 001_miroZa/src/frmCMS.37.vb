@@ -62,9 +62,9 @@ Partial Public Class frmCMS
 
             ' The ODBC paths run only when both flags are 1. Any other combination reads from
             ' Access through OleDb.
-            If EvviTixVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And EvviTixVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            If CCDExVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And CCDExVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
 
-                If EvviTixVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 Then
+                If CCDExVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 Then
 
                     strSelect = "{call spGetSQLCallRecordeddtLmCRcd70110QStatisticsPromDur (?,?,?,?,?,?,?)}"
                     dblElapsedMs = 0

@@ -122,7 +122,7 @@ Partial Public Class frmCMS
                 ' parameter collection.
                 vstrsql = "{call spGetSQLAgentsttsSttn70101ForAcdr2 (?)}"
 
-                Dim storedProcedureCommand As New System.Data.Odbc.OdbcCommand(vstrsql, sqlConnCCDExOdbcUpdate9)
+                Dim storedProcedureCommand As New System.Data.Odbc.OdbcCommand(vstrsql, sqlConnEvviTixOdbcUpdate9)
                 storedProcedureCommand.CommandType = CommandType.StoredProcedure
                 Try
                     Dim Param As OdbcParameter = storedProcedureCommand.Parameters.Add("@GrpNm", Odbc.OdbcType.NVarChar, 80)
@@ -134,7 +134,7 @@ Partial Public Class frmCMS
 
                 '-- Open connection to read
                 Try
-                    sqlConnCCDExOdbcUpdate9.Open()
+                    sqlConnEvviTixOdbcUpdate9.Open()
                     Dim sqlReader As Odbc.OdbcDataReader = storedProcedureCommand.ExecuteReader()
                     vintPosiition = 4
                     If sqlReader.HasRows = True Then
@@ -166,9 +166,9 @@ Partial Public Class frmCMS
                         End While
                     End If
 
-                    sqlConnCCDExOdbcUpdate9.Close()
+                    sqlConnEvviTixOdbcUpdate9.Close()
                 Catch myerror As Exception
-                    sqlConnCCDExOdbcUpdate9.Close()
+                    sqlConnEvviTixOdbcUpdate9.Close()
                 End Try
 
 

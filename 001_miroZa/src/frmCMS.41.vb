@@ -247,7 +247,7 @@ Partial Public Class frmCMS
 
             Catch ex As Exception
                 sqlComm.Dispose()
-                miroZa.ModuloConexion.sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
 
@@ -480,7 +480,7 @@ Partial Public Class frmCMS
 
             Catch ex As Exception
                 sqlComm.Dispose()
-                miroZa.ModuloConexion.sqlConnEvviNoOdbcCCDEx.Close()
+                rgStrConexion.Close()
                 Exit Sub
             End Try
 

@@ -260,7 +260,7 @@ Partial Public Class frmCMS
             BnThreeWay.Enabled = False
             cmbNumberToDial.Enabled = False
             vboolExtensionHostOnLine = False
-            EvviTixVariables.vgboolDialerRegisterOnline = False
+            CCDExVariables.vgboolDialerRegisterOnline = False
             cmdOnOffLine.Text = "Go On"
         Catch ex As Exception
 

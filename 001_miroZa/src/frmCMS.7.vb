@@ -6,7 +6,6 @@ Imports NAudio.CoreAudioApi
 Imports miroZa.CCDExVariables
 
 Imports System.ComponentModel
-Imports miroZa.ModuloFunciones
 Imports miroZa.ModuloConexion
 Imports System.Net
 Imports System.Text
@@ -328,6 +327,7 @@ Partial Public Class frmCMS
             Modgrl.WriteLogFailedRunCallCenter("Set connection string done.")
 
             ModuloConexion.StartConCCDExOdbc(m_gvSTRWorkingDatabase_SQLServer_DSNname, m_gvSTRWorkingDatabase_SQLServer_DSNuid, m_gvSTRWorkingDatabase_SQLServer_DSNpwd)
+            ModuloConexion.StartConEvviTixOdbc(m_gvSTRWorkingDatabase_SQLServer_DSNname, m_gvSTRWorkingDatabase_SQLServer_DSNuid, m_gvSTRWorkingDatabase_SQLServer_DSNpwd)
 
             ' Windows file names ignore case, so this check and the reads below refer to the same
             ' file. The TDE connection opens only when the file exists.
@@ -336,7 +336,7 @@ Partial Public Class frmCMS
                 mstrDatabaseUIDTDE = objgClassDatControles.GetSeccionINICCDX("CCDEXDBUID", CurDir().ToString & "\ccdextde.ini")
                 mstrDatabasePWDTDE = objgClassDatControles.GetSeccionINICCDX("CCDEXDBPWD", CurDir().ToString & "\ccdextde.ini")
 
-                ModuloConexion.StartConCCDExTDE()
+                ModuloConexion.StartConEvviTixTDE()
 
                 mvboolTDEEnabled = True
 

@@ -193,7 +193,7 @@ Partial Public Class frmCMS
                 lngIntOperative = 4
                 strSql = "select a.dt,a.sttus,a.cllid,a.tm,b.cllid,b.InctmIni,b.InctmFin,a.grp from dtLmCRQu70112 a inner join dtLmCRcd70110 b on a.cllid = b.cllid   " & strWhere
                 plngIntCall = 0
-                Dim m_cmdGetOdbcStoreConf As New OdbcCommand(strSql, sqlConnCCDExOdbcUpdate7)
+                Dim m_cmdGetOdbcStoreConf As New OdbcCommand(strSql, sqlConnEvviTixOdbcUpdate7)
                 m_cmdGetOdbcStoreConf.CommandType = CommandType.Text
 
                 Try
@@ -209,12 +209,12 @@ Partial Public Class frmCMS
                     Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
                     ' Exiting here leaves the return value unassigned, so the caller gets 0.
                     m_cmdGetOdbcStoreConf.Dispose()
-                    sqlConnCCDExOdbcUpdate7.Close()
+                    sqlConnEvviTixOdbcUpdate7.Close()
                     Exit Function
                 End Try
 
                 Try
-                    sqlConnCCDExOdbcUpdate7.Open()
+                    sqlConnEvviTixOdbcUpdate7.Open()
                     dtrQueue = m_cmdGetOdbcStoreConf.ExecuteReader()
 
                     If dtrQueue.HasRows Then
@@ -240,10 +240,10 @@ Partial Public Class frmCMS
                     End If
                     lngIntOperative = 40
                     dtrQueue.Close()
-                    sqlConnCCDExOdbcUpdate7.Close()
+                    sqlConnEvviTixOdbcUpdate7.Close()
                 Catch ex As Exception
                     Me.stbStatus.Text = "Error 23002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & lngIntOperative
-                    sqlConnCCDExOdbcUpdate7.Close()
+                    sqlConnEvviTixOdbcUpdate7.Close()
                 End Try
             End If
 
