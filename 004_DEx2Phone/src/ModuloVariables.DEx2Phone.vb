@@ -1,0 +1,17 @@
+''' <summary>
+''' The rest of ModuloVariables (003) that the desk phone uses: open-line count, line selection,
+''' registration state and the remote line selections.
+''' </summary>
+Partial Module ModuloVariables
+    Public m_gvlngTotalLinesOpenNow As Long
+    Public m_gvboolHostAgentRegisteredOnline As Boolean
+    Public m_gvintLineOpenDefaulValueSel As Integer
+    Public m_gvintPictLineOpenRemoteSel1 As Integer
+    Public m_gvintPictLineOpenRemoteSel2 As Integer
+    Public m_gvintPictLineOpenRemoteSel3 As Integer
+    Public m_gvintPictLineOpenRemoteSel4 As Integer
+    Public m_gvintPictLineOpenRemoteSel5 As Integer
+    Public m_gvintPictLineOpenRemoteSel6 As Integer
+    Public m_gvintPictLineOpenRemoteSel7 As Integer
+    Public m_gvintPictLineOpenRemoteSel8 As Integer
+End Module

@@ -1,0 +1,268 @@
+Imports System.Data.Odbc
+Imports System.IO
+
+Partial Public Class frmDeskPhoneLite
+
+    ''' <summary>
+    ''' Start-up, as the agent desktop does it: CCDEx.ini, data folder, connection string and ODBC
+    ''' connections, then the variables; TimerLogin does the rest once the form shows.
+    ''' </summary>
+    Private Sub frmDeskPhoneLite_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Modgrl.WriteLogFailedRunCallCenter("Load started.")
+
+        Dim objIniFile As IniFile
+
+        objIniFile = New IniFile(System.IO.Directory.GetCurrentDirectory() & "\CCDEx.ini")
+
+        Try
+            m_gvintWorkingDatabaseType_SQLServer_Access = CInt(objIniFile.GetString("CCDExInit", "databaseconnectiontype", "0"))
+        Catch ex As Exception
+            MsgBox(Err.Description)
+        End Try
+
+        Try
+            varRutaDatos = ConnModule.vLoadRuta()
+
+            If varRutaDatos = "" Then
+                End
+            End If
+
+            'Init Database Connection
+            ConnModule.SetConnectionString()
+
+            ModuloConexion.StartConCCDExOdbc(m_gvSTRWorkingDatabase_SQLServer_DSNname, m_gvSTRWorkingDatabase_SQLServer_DSNuid, m_gvSTRWorkingDatabase_SQLServer_DSNpwd)
+
+            If System.IO.File.Exists(System.IO.Directory.GetCurrentDirectory() & "\CCDExtde.ini") Then
+                ModuloConexion.sqlConnCCDExTDE2 = New OdbcConnection(gStrConnectionStringDB1)
+                mvboolTDEEnabled = True
+            Else
+                mvboolTDEEnabled = False
+            End If
+
+            ListViewLineStatus.Columns.Add("Line No.", 76)
+            ListViewLineStatus.Columns.Add("Status", 140)
+
+            Try
+                m_gvintWorkingStoreProc_SQLServer_Enabled = CInt(objIniFile.GetString("SQLParameters", "StoredProcedures", "0"))
+            Catch ex As Exception
+                MsgBox(Err.Description)
+            End Try
+
+        Catch ex As Exception
+            Modgrl.UpdateLog("Error " & "120001" & " " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+
+        InitVariables()
+        vboolPDIncomingcallWebBrowserLoadDialogBox = False
+        vstrPDIncomingcallCallerIdWebBrowserLoadDialogBox = ""
+        vboolPDIncomingcallDetectedDialogBoxLoaded = False
+        vboolExitAuxPhoneRemoteFromDialogBox = False
+        varTimeCountForLogoffTimer = 0
+
+        ' The call buttons stay disabled until the phone is on line.
+        DialDirect.Enabled = False
+        cmdHangupCall.Enabled = False
+        cmdHold.Enabled = False
+        BnTransferDial.Enabled = False
+        BnThreeWay.Enabled = False
+        cmbNumberToDial.Enabled = False
+
+        fnSetOffPictLastLine(0)
+
+        m_vintCallCenterDExProgramInitialized = True
+
+        TimerLogin.Enabled = True
+
+    End Sub
+
+    ''' <summary>
+    ''' The desk phone has no log-in form: the agent is the one the SIP account of this host names
+    ''' (dtLgnVopHstNm). Runs once, then StartLoadSection puts the phone on line.
+    ''' </summary>
+    Private Sub TimerLogin_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerLogin.Tick
+        TimerLogin.Enabled = False
+        CCDExVariables.vstrActiveFormOnDialer = Me.Name
+        CCDExVariables.vstrGeneralActiveForm = Me.Name
+
+        If CCDExVariables.m_vintCallCenterDExProgramInitialized = True Then
+            If CCDExVariables.boolLoginUser = False Then
+                FindStationHostName()
+                FindSipUserAccountHostname()
+                CCDExVariables.boolLoginUser = varSalesmanId.Trim <> ""
+            End If
+
+            If CCDExVariables.boolLoginUser = True Then
+                Modgrl.WriteLogFilesCallCenter("Login successfull ")
+                If vboolStartLoadSectionDone = False Then
+                    StartLoadSection()
+                    vboolStartLoadSectionDone = True
+                End If
+            Else
+                AddToStatusLog("No SIP account for this station.")
+            End If
+            CCDExVariables.m_vintCallCenterDExProgramInitialized = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' After log-in: the SIP server account, the per-line arrays, the agent and station labels,
+    ''' the station's status row, then on line (fnInitialize) and the timers.
+    ''' </summary>
+    Public Sub StartLoadSection()
+        Modgrl.WriteLogFilesCallCenter("Finding Default Sip proxy server.")
+        fnFindDefaultSipServerAccount()
+        Modgrl.WriteLogFilesCallCenter("Setting Sip user account")
+        FindStationHostName()
+        If vboolUseGeneralVoIpSipLoginParameters = False Or vstrVoIpSipLoginUserId.Trim() = "" Then
+            FindSipUserAccountHostname()
+        End If
+        gIdxCallIdICall = 0
+        gIdxCallerIdICall = 0
+        gIdxCallerNameICall = 0
+        gIdxRingCountICall = 0
+        m_gvlngTotalLinesOpenNow = 0
+        Modgrl.WriteLogFilesCallCenter("Setting Global Arrays")
+        ReDim gArrayCallIdIncomingCallList(gIdxCallerIdICall)
+        ReDim gArrayCallerIdIncomingCallList(gIdxCallerIdICall)
+        ReDim gArrayCallerNameIncomingCallList(gIdxCallerNameICall)
+        ReDim gArrayRingingIncomingCallList(gIdxRingCountICall)
+        ReDim gArrayRingingStartIncomingCallList(gIdxCallerIdICall)
+        ReDim gArrayRingingStartIncomingCallListSelected(gIdxCallerIdICall)
+        ReDim gArrayRingingEndIncomingCallListSelected(gIdxCallerIdICall)
+        ReDim gArrayResultIncomingCallListSelected(gIdxCallerIdICall)
+
+        ReDim m_vdteIncomingCallAgentStartTime(vintVoIpSipTotalLine)
+        ReDim m_vdteIncomingCallAgentEndTime(vintVoIpSipTotalLine)
+        ReDim m_vStrIncomingCallAgentResult(vintVoIpSipTotalLine)
+        ReDim m_vdteOutboundCallAgentStartTime(vintVoIpSipTotalLine)
+        ReDim m_vdteOutboundCallAgentEndTime(vintVoIpSipTotalLine)
+        ReDim m_vboolShowCallDurationEnabledArray(vintVoIpSipTotalLine)
+        ReDim m_vstrRecordingPreIncomingCallDuration(vintVoIpSipTotalLine)
+        ReDim m_vStrIncomingCallAgentCallId(vintVoIpSipTotalLine)
+
+        ReDim vStrEdFileNameRecordwaveOnInBoundCall(vintVoIpSipTotalLine)
+        ReDim vStrEdFileNameRecordwaveOnOutBoundCall(vintVoIpSipTotalLine)
+        ReDim varPDPhoneClientCallingInboundNow(vintVoIpSipTotalLine)
+        ReDim varPDNameClientCallingInboundNow(vintVoIpSipTotalLine)
+        ReDim vStrEdFileNameRecordwaveOnOutBoundCallPredictive(vintVoIpSipTotalLine)
+
+        ReDim varPDPhoneClientCallingNow(vintVoIpSipTotalLine)
+        ReDim varPDNameClientCallingNow(vintVoIpSipTotalLine)
+        ReDim varCallTypeRecordingCallNow(vintVoIpSipTotalLine)
+        ReDim vstrVoIpSipFileNameBeingRecorded(vintVoIpSipTotalLine)
+        ReDim varRecordingCallStartTime(vintVoIpSipTotalLine)
+        ReDim varRecordingCallEndTime(vintVoIpSipTotalLine)
+        ReDim varRecordingCallDuration(vintVoIpSipTotalLine)
+        ReDim vBoolOnRecordingCall(vintVoIpSipTotalLine)
+        ReDim varPathFileNameRecordingCallNow(vintVoIpSipTotalLine)
+        ReDim vArrayboolCustomerDisconnectedCall(vintVoIpSipTotalLine)
+        ReDim m_vintAgentWrapupTimeCallTypeInbound(vintVoIpSipTotalLine)
+        ReDim vArrayStartDialAttempt(vintVoIpSipTotalLine)
+        ReDim vArrayEndDialAttempt(vintVoIpSipTotalLine)
+
+        If vgstrClientTableNameCampaign.Trim() = "" Then
+            vgstrClientTableNameCampaign = "dtCtMstr10101"
+        End If
+
+        lblStation.Text = "     " & varStationOnSales.Trim().ToLower
+        lblUserid.Text = "     " & varSalesmanName.ToLower.Trim
+        lblProxy.Text = "     " + vstrVoIpSIPProxyServer.Trim()
+        lblExtension.Text = vstrVoIpSipLoginUserId.Trim()
+
+        Modgrl.WriteLogFilesCallCenter("Getting Queue informations")
+        UpdateMonitoringSipExtInfo()
+
+        Modgrl.WriteLogFilesCallCenter("Setting Agent status")
+        SetOffOnLineCallStationMon(True, "Off line", varSalesmanName, varStationOnSales)
+        SetOffOnLineCallStationMonStatistic(True, "Off line", varSalesmanName, varStationOnSales)
+
+        fnInitialize()
+
+        vExtensionLongth = FindDialPlanInboundExtensionLen()
+
+        cmbNumberToDial.Focus()
+        TimerRefresh.Enabled = True
+        TimerTickTransfer.Interval = 1000
+        TimerTickTransfer.Enabled = True
+        TimerNotify.Interval = 1000
+        TimerNotify.Enabled = True
+        TimerIncomingCall.Interval = 1000
+        TimerIncomingCall.Enabled = True
+        TimerRemember.Interval = 1000
+        TimerRemember.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Reads the SIP server account (dtSpSrvr92101, AccNm = the account): proxy, domain, outbound
+    ''' proxy, SIP and RTP ports, line count and whether to register.
+    ''' </summary>
+    Public Sub SetConfigurationSipServerSettings(ByVal scsAccount As String)
+        Dim cmd As New OdbcCommand("select * from dtSpSrvr92101 where AccNm = ?", sqlConncnConCCDExStatus)
+        cmd.Parameters.AddWithValue("@AccNm", scsAccount.Trim)
+        Try
+            sqlConncnConCCDExStatus.Open()
+            Dim leer As OdbcDataReader = cmd.ExecuteReader()
+            If leer.Read() Then
+                vstrVoIpSIPProxyServer = leer("vopSpPxy").ToString.Trim
+                vstrVoIpSIPDomainServer = leer("Locdom").ToString.Trim
+                vstrVoIpSipOutBoundProxyServer = leer("vopSpOPxy").ToString.Trim
+                vintAppSIPPortVoIP = Val(leer("SpPrt").ToString)
+                vintAppSIPRptPortVoipSelected = Val(leer("rptPrt").ToString)
+                vintVoIpSipTotalLine = Val(leer("TtGrlLn").ToString)
+                vboolVoIpSipRegisterToSipProxy = Val(leer("OnRgstrSipPxy").ToString) <> 0
+                vstrMessagesPickupString = leer("MsgPckup").ToString.Trim
+            End If
+            leer.Close()
+            sqlConncnConCCDExStatus.Close()
+        Catch ex As Exception
+            sqlConncnConCCDExStatus.Close()
+            UpdateLog("Error 92117 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads this host's SIP user account (dtLgnVopHstNm, hstnm = the station host name): log-in,
+    ''' password, authorised id, display name, and the agent and station it belongs to. Blank
+    ''' domain or proxy keep the server account's.
+    ''' </summary>
+    Public Sub FindSipUserAccountHostname()
+        Dim cmd As New OdbcCommand("select * from dtLgnVopHstNm where hstnm = ?", sqlConncnConCCDExStatus)
+        cmd.Parameters.AddWithValue("@hstnm", varStrStationHostNameMonitoring.Trim)
+        Try
+            sqlConncnConCCDExStatus.Open()
+            Dim leer As OdbcDataReader = cmd.ExecuteReader()
+            If leer.Read() Then
+                vstrVoIpSipLoginUserId = leer("lgusr").ToString.Trim
+                vstrVoIpSipPassword = leer("pwd").ToString.Trim
+                vstrVoIpSipAuthorizedUserId = leer("lgauth").ToString.Trim
+                vstrVoIpSipDisplayName = leer("dplynm").ToString.Trim
+                If leer("vopdom").ToString.Trim <> "" Then vstrVoIpSIPDomainServer = leer("vopdom").ToString.Trim
+                If leer("vopsppxy").ToString.Trim <> "" Then vstrVoIpSIPProxyServer = leer("vopsppxy").ToString.Trim
+                vstrSipServerAccountSelectedGroup = leer("accnm").ToString.Trim
+                varSalesmanId = leer("slsmid").ToString.Trim
+                varSalesmanName = leer("slsmn").ToString.Trim
+                varStationOnSales = leer("cab").ToString.Trim
+                varUserNameLoginDialer = varSalesmanName
+            End If
+            leer.Close()
+            sqlConncnConCCDExStatus.Close()
+        Catch ex As Exception
+            sqlConncnConCCDExStatus.Close()
+            UpdateLog("Error 92118 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Goes on line (registers the lines of the SIP account) or off line.
+    ''' </summary>
+    Private Sub cmdOnOffLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOnOffLine.Click
+        If cmdOnOffLine.Text = "Go On" Then
+            fnInitialize()
+        Else
+            fLogginQueueOff()
+            fnUnInitilize()
+        End If
+    End Sub
+
+End Class
