@@ -120,7 +120,7 @@ create table dtDcMstr45101 (
   UsrdfndFld4 varchar(60) not null default '', UsrdfndFld5 varchar(60) not null default '', UsrdfndFld6 varchar(60) not null default ''
 );
 
-create table dtDcCfgn90001 (id int auto_increment primary key, tblnm varchar(30) not null default '', dic text not null);
+create table dtDcCfgn90001 (id int auto_increment primary key, tblnm varchar(30) not null default '', dic text not null default '');
 
 -- Menus / profiles
 create table dtMnOpgr95001 (
@@ -200,7 +200,7 @@ create table dtCtFrwd10901 (
 
 create table dtCrAtty60100 (
   id int auto_increment primary key,
-  iddc varchar(30) not null default '', Sbjct varchar(160) not null default '', Nte text, tpRlted varchar(60) not null default '',
+  iddc varchar(30) not null default '', Sbjct varchar(160) not null default '', Nte text not null default '', tpRlted varchar(60) not null default '',
   RltedNm varchar(80) not null default '', ph varchar(30) not null default '', nm varchar(80) not null default '',
   sttus varchar(60) not null default '', NtfTp varchar(60) not null default '', slsmn varchar(80) not null default ''
 );

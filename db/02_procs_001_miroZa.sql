@@ -177,8 +177,7 @@ drop procedure if exists spUpdateSQLTable70112CllQueueAgentAcc //
 create procedure spUpdateSQLTable70112CllQueueAgentAcc(in p_ph varchar(30), in p_ExtTrnsfrd varchar(30),
   in p_slsmId varchar(6), in p_usrAcc varchar(80), in p_sttus varchar(60), in p_InctmusrFin varchar(8),
   in p_svcslvl bigint, in p_cllid varchar(160), in p_compareTp int)
-  update dtLmCRQu70112 set usrAcc = p_usrAcc, sttus = p_sttus, InctmusrFin = p_InctmusrFin, svcslvl = p_svcslvl,
-    ExtTrnsfrd = p_ExtTrnsfrd, slsmId = p_slsmId
+  update dtLmCRQu70112 set usrAcc = p_usrAcc, sttus = p_sttus, InctmusrFin = p_InctmusrFin, svcslvl = p_svcslvl
   where (p_compareTp = 0 and ph = p_ph and ExtTrnsfrd = p_ExtTrnsfrd and slsmId = p_slsmId)
      or (p_compareTp <> 0 and cllid = p_cllid) //
 
