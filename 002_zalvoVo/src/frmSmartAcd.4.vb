@@ -194,7 +194,7 @@ Partial Public Class frmSmartAcd
             If (m_gvintWorkingDatabaseType_SQLServer_Access = 1) Then
                 vIntTriggerError = 2
                 varLookSkillMenuCommandText = "{call spGetSQLACDMnu55101 (?)}"
-                Dim varLookSkillMenuOdbcCommand As OdbcCommand = New OdbcCommand(varLookSkillMenuCommandText, sqlConncnConEvviTix)
+                Dim varLookSkillMenuOdbcCommand As OdbcCommand = New OdbcCommand(varLookSkillMenuCommandText, sqlConncnConEvviTix2)
                 varLookSkillMenuOdbcCommand.CommandType = CommandType.StoredProcedure
 
                 Dim varParameterMenuOdbc As Odbc.OdbcParameter
@@ -211,7 +211,7 @@ Partial Public Class frmSmartAcd
                 End Try
 
                 Try
-                    sqlConncnConEvviTix.Open()
+                    sqlConncnConEvviTix2.Open()
                     varLookSkillMenuOdbcDataReader = varLookSkillMenuOdbcCommand.ExecuteReader
                     vIntTriggerError = 4
                     If varLookSkillMenuOdbcDataReader.HasRows Then
@@ -336,10 +336,10 @@ Partial Public Class frmSmartAcd
                     End If
                     ' Leaving here means the Access query below never runs when SQL Server is
                     ' selected.
-                    sqlConncnConEvviTix.Close()
+                    sqlConncnConEvviTix2.Close()
                     Exit Sub
                 Catch ex As Exception
-                    sqlConncnConEvviTix.Close()
+                    sqlConncnConEvviTix2.Close()
                     Exit Sub
                 End Try
             End If
