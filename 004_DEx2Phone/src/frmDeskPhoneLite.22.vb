@@ -210,7 +210,7 @@ Partial Public Class frmDeskPhoneLite
                 vintAppSIPPortVoIP = Val(leer("SpPrt").ToString)
                 vintAppSIPRptPortVoipSelected = Val(leer("rptPrt").ToString)
                 vintVoIpSipTotalLine = Val(leer("TtGrlLn").ToString)
-                vboolVoIpSipRegisterToSipProxy = Val(leer("OnRgstrSipPxy").ToString) <> 0
+                vboolVoIpSipRegisterToSipProxy = CBool(leer("OnRgstrSipPxy"))
                 vstrMessagesPickupString = leer("MsgPckup").ToString.Trim
             End If
             leer.Close()
