@@ -135,7 +135,7 @@ Partial Friend Class ClassDataControles
                                 lValue = Nothing
                                 ' Trimmed names are compared case-sensitively, and the first match
                                 ' wins.
-                                For lintIdx = 0 To UBound(idtArrayFields, 1) - 1
+                                For lintIdx = 0 To UBound(idtArrayFields, 1)
                                     If idtArrayFields(lintIdx).Trim() = lstrFieldName.Trim() Then
                                         lValue = idtArrayValue(lintIdx)
                                         Exit For

@@ -82,6 +82,7 @@ Partial Friend Class ClassDataControles
         Else
             ' Sql Stored Procedure
             sqlCmd.CommandType = CommandType.StoredProcedure
+            sqlCmd.CommandText = "{call " & pSqlQuery.Trim & "}"
         End If
 
         ' When the type is not 1 and pSqlQuery is blank, the built-in procedure replaces the given
@@ -98,7 +99,7 @@ Partial Friend Class ClassDataControles
                 strSqlQuery = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlCmd = New System.Data.Odbc.OdbcCommand(strSqlQuery, rgStrConexion)
             Else
-                sqlCmd = New System.Data.Odbc.OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlCmd = New System.Data.Odbc.OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
             sqlCmd.CommandType = CommandType.StoredProcedure
         End If
@@ -244,6 +245,7 @@ Partial Friend Class ClassDataControles
         Else
             ' Sql Stored Procedure
             sqlCmd.CommandType = CommandType.StoredProcedure
+            sqlCmd.CommandText = "{call " & pSqlQuery.Trim & "}"
         End If
 
         Try
@@ -440,7 +442,7 @@ Partial Friend Class ClassDataControles
                 strSqlQuery = "{call spGetSQLTablesDetails (?,?)}"
                 sqlCmd = New System.Data.Odbc.OdbcCommand(strSqlQuery, rgStrConexion)
             Else
-                sqlCmd = New System.Data.Odbc.OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlCmd = New System.Data.Odbc.OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
 
             sqlCmd.CommandType = CommandType.StoredProcedure
@@ -534,7 +536,7 @@ Partial Friend Class ClassDataControles
                 strSqlQuery = "{call spGetSQLTablesDetails (?,?)}"
                 sqlCmd = New System.Data.Odbc.OdbcCommand(strSqlQuery, rgStrConexion)
             Else
-                sqlCmd = New System.Data.Odbc.OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlCmd = New System.Data.Odbc.OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
 
             sqlCmd.CommandType = CommandType.StoredProcedure
@@ -637,7 +639,7 @@ Partial Friend Class ClassDataControles
                 strSqlQuery = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlCmd = New System.Data.Odbc.OdbcCommand(strSqlQuery, rgStrConexion)
             Else
-                sqlCmd = New System.Data.Odbc.OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlCmd = New System.Data.Odbc.OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
 
             sqlCmd.CommandType = CommandType.StoredProcedure
@@ -741,7 +743,7 @@ Partial Friend Class ClassDataControles
                 strSqlQuery = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlCmd = New System.Data.Odbc.OdbcCommand(strSqlQuery, rgStrConexion)
             Else
-                sqlCmd = New System.Data.Odbc.OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlCmd = New System.Data.Odbc.OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
 
             sqlCmd.CommandType = CommandType.StoredProcedure
@@ -891,7 +893,7 @@ Partial Friend Class ClassDataControles
                 strSqlQuery = "{call spGetSQLTablesDetails (?,?)}"
                 sqlCmd = New System.Data.Odbc.OdbcCommand(strSqlQuery, rgStrConexion)
             Else
-                sqlCmd = New System.Data.Odbc.OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlCmd = New System.Data.Odbc.OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
 
             sqlCmd.CommandType = CommandType.StoredProcedure

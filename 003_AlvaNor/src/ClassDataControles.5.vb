@@ -56,7 +56,7 @@ Partial Friend Class ClassDataControles
                 rcCommand = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlComm = New OdbcCommand(rcCommand, rgStrConexion)
             Else
-                sqlComm = New OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlComm = New OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
             ' With a non-blank pSqlQuery and psqlType other than 1, the procedure is called with
             ' no parameters.
@@ -451,7 +451,7 @@ Partial Friend Class ClassDataControles
                 rcCommand = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlComm = New OdbcCommand(rcCommand, rgStrConexion)
             Else
-                sqlComm = New OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlComm = New OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
             ' A non-blank pSqlQuery with psqlType other than 1 is called with no parameters.
             sqlComm.CommandType = CommandType.StoredProcedure
@@ -544,6 +544,7 @@ Partial Friend Class ClassDataControles
             sqlComm.CommandType = CommandType.Text
         Else
             sqlComm.CommandType = CommandType.StoredProcedure
+            sqlComm.CommandText = "{call " & pSqlQuery.Trim & "}"
         End If
 
         ' The connection must be passed in closed. It is closed again on both paths.
@@ -684,7 +685,7 @@ Partial Friend Class ClassDataControles
                 rcCommand = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlComm = New OdbcCommand(rcCommand, rgStrConexion)
             Else
-                sqlComm = New OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlComm = New OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
             sqlComm.CommandType = CommandType.StoredProcedure
         End If
@@ -827,7 +828,7 @@ Partial Friend Class ClassDataControles
                 rcCommand = "{call spGetSQLTablesDetailParam (?,?,?,?)}"
                 sqlComm = New OdbcCommand(rcCommand, rgStrConexion)
             Else
-                sqlComm = New OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlComm = New OdbcCommand("{call " & pSqlQuery.Trim & "}", rgStrConexion)
             End If
             sqlComm.CommandType = CommandType.StoredProcedure
         End If

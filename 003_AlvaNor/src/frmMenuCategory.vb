@@ -487,6 +487,7 @@ Public Class frmMenuCategory
             lcmdSps.CommandType = CommandType.Text
         Else
             lcmdSps.CommandType = CommandType.StoredProcedure
+            lcmdSps.CommandText = "{call " & pSqlQuery.Trim & "}"
 
         End If
         Try

@@ -755,7 +755,7 @@ Saltaxegar:
 
     End Sub
 
-    Private Sub lstDisplayMenuOptions_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstDisplayMenuOptions.KeyDown
+    Private Sub lstDisplayMenuOptions_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstDisplayMenuOptions.KeyDown, lstDisplayProgramOptions.KeyDown
         ' Up, Down and Enter all move focus forward to the next focusable tab stop. Up does not go
         ' back.
         If Me.Controls.Count <> 0 AndAlso (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Return) Then

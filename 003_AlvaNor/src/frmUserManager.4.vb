@@ -366,7 +366,7 @@ Partial Public Class frmUserManager
                 If lblnNewVoiceMail = True Then
                     ' The ODBC {call ...} syntax is positional too, so the eight parameters below
                     ' must be added in the procedure's parameter order.
-                    lStrQuerySelect = "{call spUpdate70101CllIDFromCllQueue (?,?,?,?,?,?,?,?)}"
+                    lStrQuerySelect = "{call spUpdateSQLAgntQueuedtAgQuLs25101 (?,?,?,?,?,?,?,?)}"
                 Else
                     lStrQuerySelect = "{call spInsertSQLAgntQueuedtAgQuLs25101 (?,?,?,?,?,?,?,?)}"
 
@@ -493,6 +493,58 @@ Partial Public Class frmUserManager
         Catch ex As Exception
             UpdateLog("Error 623004 " & ex.Message, CurDir.Trim + "\Logfile.txt")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Removes the agent's queue group selected in the grid (group name and agent id cells) and
+    ''' shows the agent's queues again.
+    ''' </summary>
+    Private Sub btnDelQueue1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelQueue1.Click
+        Try
+            Dim lstrGroup As String = grdDisplayAgentGroups.CurrentRow.Cells(0).Value.ToString.Trim
+            Dim lstrAgentId As String = grdDisplayAgentGroups.CurrentRow.Cells(3).Value.ToString.Trim
+            If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+                Dim sqlDeleteUserQueueProc As New Odbc.OdbcCommand("{call spDeleteSQLAgntQueuedtAgQuLs25101 (?,?)}", sqlConncnConCCDEx7)
+                sqlDeleteUserQueueProc.CommandType = CommandType.StoredProcedure
+                sqlDeleteUserQueueProc.Parameters.Add("@SlsmId", Odbc.OdbcType.NVarChar, 6).Value = lstrAgentId
+                sqlDeleteUserQueueProc.Parameters.Add("@GrpNm", Odbc.OdbcType.NVarChar, 80).Value = lstrGroup
+                Try
+                    sqlConncnConCCDEx7.Open()
+                    sqlDeleteUserQueueProc.ExecuteNonQuery()
+                Finally
+                    sqlConncnConCCDEx7.Close()
+                End Try
+            Else
+                OledbConnCCDEx8 = New OleDbConnection(gStrConnectionStringDB1)
+                Dim lcmdDeleteQueue As New OleDbCommand("Delete from dtAgQuLs25101 where SlsmId = ? and GrpNm = ?", OledbConnCCDEx8)
+                lcmdDeleteQueue.Parameters.AddWithValue("@SlsmId", lstrAgentId)
+                lcmdDeleteQueue.Parameters.AddWithValue("@GrpNm", lstrGroup)
+                Try
+                    OledbConnCCDEx8.Open()
+                    lcmdDeleteQueue.ExecuteNonQuery()
+                Finally
+                    OledbConnCCDEx8.Close()
+                End Try
+            End If
+            DisplayUserQueue(txtIdEmployee.Text.Trim)
+        Catch ex As Exception
+            UpdateLog("Error 623005 " & ex.Message, CurDir.Trim + "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The grouping type picks what the user group list offers: user groups (dtAcAGrp55106) or
+    ''' skill-set queue groups (dtAcaMnu55101).
+    ''' </summary>
+    Private Sub OptGroupingType_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptGroupingType1.CheckedChanged, OptGroupingType2.CheckedChanged
+        If Not CType(sender, RadioButton).Checked Or Not Me.Created Then Exit Sub
+        clctrl = New ClassDataControles
+        Dim lstrTable As String = IIf(sender Is OptGroupingType1, "dtAcAGrp55106", "dtAcaMnu55101")
+        If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            Call clctrl.FillComboSqlSp(Me.cmbUserGroup, "GrpNm", "", 2, lstrTable, sqlConncnConCCDEx, 0)
+        Else
+            Call clctrl.FillComboSqlOledb(Me.cmbUserGroup, "GrpNm", "select * from " & lstrTable, 1, OledbConnCCDEx3, 0)
+        End If
     End Sub
 
 End Class

@@ -43,7 +43,7 @@ Partial Public Class frmUserManager
     ''' The text is trimmed before comparing, so " 1 " counts as on. Any other text, blank, "0" or
     ''' "true" included, counts as off.
     ''' </summary>
-    Private Sub txtEnbldQId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEnbldQId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEnbldQId.TextChanged
         If txtEnbldQId.Text.Trim() = "1" Then
             chkUseQueueAgentId.Checked = True
         Else
@@ -55,7 +55,7 @@ Partial Public Class frmUserManager
     ''' Reverse of chkUseQueueUserPin_CheckedChanged, with the same trimming rule: only "1" checks
     ''' the box.
     ''' </summary>
-    Private Sub txtEnbldQpin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEnbldQpin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEnbldQpin.TextChanged
         If txtEnbldQpin.Text.Trim() = "1" Then
             chkUseQueueUserPin.Checked = True
         Else
@@ -68,7 +68,7 @@ Partial Public Class frmUserManager
     ''' <summary>
     ''' Same "1"/"0" pairing, here between chkEnabledDisposition and txtDispPym.
     ''' </summary>
-    Private Sub chkEnabledDisposition_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkEnabledDisposition_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEnabledDisposition.CheckedChanged
         If chkEnabledDisposition.Checked = True Then
             txtDispPym.Text = "1"
         Else
@@ -80,7 +80,7 @@ Partial Public Class frmUserManager
     ''' <summary>
     ''' Reverse of chkEnabledDisposition_CheckedChanged; only a trimmed "1" checks the box.
     ''' </summary>
-    Private Sub txtDispPym_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDispPym_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDispPym.TextChanged
         If txtDispPym.Text.Trim() = "1" Then
             chkEnabledDisposition.Checked = True
         Else
@@ -155,7 +155,7 @@ Partial Public Class frmUserManager
     ''' optAmountPayment follows the box in both directions. Unchecking the box clears
     ''' optAmountPayment without selecting any other option.
     ''' </summary>
-    Private Sub chkTppymAm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkTppymAm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTppymAm.CheckedChanged
         optAmountPayment.Checked = chkTppymAm.Checked
     End Sub
 
@@ -665,7 +665,7 @@ Partial Public Class frmUserManager
     ''' <summary>
     ''' Enter, Up or Down moves focus to the next tab stop, as in txtCommisionByAmount_KeyDown.
     ''' </summary>
-    Private Sub txtEmail_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtEmail_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEmail.KeyDown
         If Me.Controls.Count <> 0 Then
             Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
@@ -685,14 +685,14 @@ Partial Public Class frmUserManager
         End If
     End Sub
 
-    Private Sub txtEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEmail.TextChanged
 
     End Sub
 
     ''' <summary>
     ''' Enter, Up or Down moves focus to the next tab stop, as in txtCommisionByAmount_KeyDown.
     ''' </summary>
-    Private Sub txtIdentification_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtIdentification_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIdentification.KeyDown
         If Me.Controls.Count <> 0 Then
             Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
@@ -712,7 +712,7 @@ Partial Public Class frmUserManager
         End If
     End Sub
 
-    Private Sub txtIdentification_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtIdentification_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIdentification.TextChanged
 
     End Sub
 
@@ -949,7 +949,7 @@ Partial Public Class frmUserManager
     ''' <summary>
     ''' Enter, Up or Down moves focus to the next tab stop, as in txtCommisionByAmount_KeyDown.
     ''' </summary>
-    Private Sub txtNivel_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtNivel_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNivel.KeyDown
         If Me.Controls.Count <> 0 Then
             Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
@@ -972,7 +972,7 @@ Partial Public Class frmUserManager
     ''' <summary>
     ''' Same character filter as txtPhone_KeyPress: digits, "." and control characters only.
     ''' </summary>
-    Private Sub txtNivel_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtNivel_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNivel.KeyPress
         Dim Letra As Boolean = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
 
 
@@ -984,7 +984,7 @@ Partial Public Class frmUserManager
     ''' <summary>
     ''' Enter, Up or Down moves focus to the next tab stop, as in txtCommisionByAmount_KeyDown.
     ''' </summary>
-    Private Sub txtDescripcion_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDescripcion_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDescripcion.KeyDown
         If Me.Controls.Count <> 0 Then
             Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then

@@ -16,7 +16,7 @@ Partial Public Class frmUserManager
    ''' price box, so the user can move through the form from the keyboard. Other keys pass through
    ''' unchanged.
    ''' </summary>
-   Private Sub txtRegulaPrice_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtRegulaPrice_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRegulaPrice.KeyDown
        ' A form with no child controls has nothing to move focus to, so the key is ignored.
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
@@ -53,7 +53,7 @@ Partial Public Class frmUserManager
    ''' Filters keystrokes in the regular price box: digits, the decimal point and control
    ''' characters are kept, and everything else is dropped.
    ''' </summary>
-   Private Sub txtRegulaPrice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtRegulaPrice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRegulaPrice.KeyPress
        Dim RadixFug As Boolean = True
 
        RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
@@ -64,14 +64,14 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub txtRegulaPrice_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtRegulaPrice_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRegulaPrice.TextChanged
 
    End Sub
 
    ''' <summary>
    ''' Does the same focus move as the regular price box, for the overtime price box.
    ''' </summary>
-   Private Sub txtOvertimeprice_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtOvertimeprice_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOvertimeprice.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -101,7 +101,7 @@ Partial Public Class frmUserManager
    ''' <summary>
    ''' Uses the same digit, point and control-key filter as the regular price box.
    ''' </summary>
-   Private Sub txtOvertimeprice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtOvertimeprice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOvertimeprice.KeyPress
        Dim RadixFug As Boolean = True
 
        RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
@@ -110,7 +110,7 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub txtOvertimeprice_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtOvertimeprice_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOvertimeprice.TextChanged
 
    End Sub
 
@@ -118,7 +118,7 @@ Partial Public Class frmUserManager
    ''' Only Enter moves focus here. Up and Down are left to the combo box, so they still change the
    ''' selected item.
    ''' </summary>
-   Private Sub cmbPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub cmbPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbPayment.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -145,14 +145,14 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub cmbPayment_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub cmbPayment_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPayment.SelectedIndexChanged
 
    End Sub
 
    ''' <summary>
    ''' Only Enter moves focus, so Up and Down keep changing the commission type in the list.
    ''' </summary>
-   Private Sub cmbTypeComissions_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub cmbTypeComissions_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTypeComissions.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -179,11 +179,11 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub cmbTypeComissions_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub cmbTypeComissions_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTypeComissions.SelectedIndexChanged
 
    End Sub
 
-   Private Sub optAmountPayment_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub optAmountPayment_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optAmountPayment.CheckedChanged
 
    End Sub
 
@@ -191,7 +191,7 @@ Partial Public Class frmUserManager
    ''' Option buttons handle Up, Down and Enter here, so these keys move through the form's tab
    ''' order rather than only within the option group.
    ''' </summary>
-   Private Sub optAmountPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub optAmountPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles optAmountPayment.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -218,11 +218,11 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub optPercentPayment_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub optPercentPayment_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optPercentPayment.CheckedChanged
 
    End Sub
 
-   Private Sub optPercentPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub optPercentPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles optPercentPayment.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -252,7 +252,7 @@ Partial Public Class frmUserManager
    ''' <summary>
    ''' Does the same focus move as the price boxes, for the commission-by-amount box.
    ''' </summary>
-   Private Sub txtCommisionByAmount_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCommisionByAmount_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCommisionByAmount.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -283,7 +283,7 @@ Partial Public Class frmUserManager
    ''' Uses the same filter as the price boxes, so a commission amount such as 12.50 can be typed
    ''' but letters and signs are rejected.
    ''' </summary>
-   Private Sub txtCommisionByAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtCommisionByAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCommisionByAmount.KeyPress
        Dim RadixFug As Boolean = True
 
        RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
@@ -292,14 +292,14 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub txtCommisionByAmount_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtCommisionByAmount_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCommisionByAmount.TextChanged
 
    End Sub
 
    ''' <summary>
    ''' Does the same focus move as the price boxes, for the commission-by-percent box.
    ''' </summary>
-   Private Sub txtCommissionbyPercent_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCommissionbyPercent_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCommissionbyPercent.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -330,7 +330,7 @@ Partial Public Class frmUserManager
    ''' Uses the same digit, point and control-key filter as the other numeric boxes. It does not
    ''' check the range, so a value such as 150 is accepted as typed.
    ''' </summary>
-   Private Sub txtCommissionbyPercent_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtCommissionbyPercent_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCommissionbyPercent.KeyPress
        Dim RadixFug As Boolean = True
 
        RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
@@ -339,7 +339,7 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub txtCommissionbyPercent_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtCommissionbyPercent_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCommissionbyPercent.TextChanged
 
    End Sub
 
@@ -350,7 +350,7 @@ Partial Public Class frmUserManager
    ''' <summary>
    ''' Lets Up, Down and Enter move focus away from the check box, the same way as the text fields.
    ''' </summary>
-   Private Sub chkEnabledDisposition_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub chkEnabledDisposition_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chkEnabledDisposition.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -381,7 +381,7 @@ Partial Public Class frmUserManager
    ''' Unlike the other combo boxes, this one gives Up and Down to focus movement too. Arrow keys
    ''' therefore leave the call status list instead of changing its item.
    ''' </summary>
-   Private Sub cmbCallStatus_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub cmbCallStatus_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbCallStatus.KeyDown
        If Me.Controls.Count <> 0 Then
            If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
                Dim vActiveControl As Control = Me.ActiveControl
@@ -408,7 +408,7 @@ Partial Public Class frmUserManager
        End If
    End Sub
 
-   Private Sub cmbCallStatus_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub cmbCallStatus_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCallStatus.SelectedIndexChanged
 
    End Sub
 
@@ -422,11 +422,11 @@ Partial Public Class frmUserManager
    End Sub
 
 
-   Private Sub txtDescripcion_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtDescripcion_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDescripcion.TextChanged
 
    End Sub
 
-   Private Sub txtNivel_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtNivel_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNivel.TextChanged
 
    End Sub
 
