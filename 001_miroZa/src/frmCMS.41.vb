@@ -226,7 +226,7 @@ Partial Public Class frmCMS
                 StrSql = "{call spGetSQLTablesDetails (?,?)}"
                 sqlComm = New OdbcCommand(StrSql, rgStrConexion)
             Else
-                sqlComm = New OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlComm = New OdbcCommand("{call " & pSqlQuery.Trim() & "}", rgStrConexion)
             End If
             sqlComm.CommandType = CommandType.StoredProcedure
         End If
@@ -461,7 +461,7 @@ Partial Public Class frmCMS
                 StrSql = "{call spGetSQLTablesDetails (?,?)}"
                 sqlComm = New OdbcCommand(StrSql, rgStrConexion)
             Else
-                sqlComm = New OdbcCommand(pSqlQuery, rgStrConexion)
+                sqlComm = New OdbcCommand("{call " & pSqlQuery.Trim() & "}", rgStrConexion)
             End If
             sqlComm.CommandType = CommandType.StoredProcedure
         End If

@@ -39,8 +39,8 @@ Partial Public Class frmCMS
         Dim lConnection As Object
         Dim lCommand As Object
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
-            lConnection = sqlConnCCDExOdbcUpdate
-            lCommand = New OdbcCommand(pSql, sqlConnCCDExOdbcUpdate)
+            lConnection = New OdbcConnection(sqlConnCCDExOdbc.ConnectionString)
+            lCommand = New OdbcCommand(pSql, lConnection)
         Else
             lConnection = New OleDbConnection(gStrConnectionStringDB1)
             lCommand = New OleDbCommand(pSql, lConnection)
@@ -574,12 +574,12 @@ Partial Public Class frmCMS
             Dim lTable As DataTable = fnQueryTable("select ttlg, ttlgDur from dtLmSttc70103 where hstnm = ? and dt = ?", lHost, Now.ToString("yyyyMMdd"))
             If lTable.Rows.Count = 0 Then
                 fnExecuteSql("insert into dtLmSttc70103 (hstnm, tmLgSt, tmLgEn, tmLgDur, ttlg, ttlgDur, prmlgDur, dt) values (?,?,?,?,?,?,?,?)",
-                             lHost, pStart, pEnd, pDuration, 1, lSeconds, pDuration, Now.ToString("yyyyMMdd"))
+                             lHost, pStart.ToString("HH:mm:ss"), pEnd.ToString("HH:mm:ss"), pDuration, 1, lSeconds, pDuration, Now.ToString("yyyyMMdd"))
             Else
                 Dim lLogins As Long = Val(lTable.Rows(0)("ttlg").ToString) + 1
                 Dim lTotal As Long = Val(lTable.Rows(0)("ttlgDur").ToString) + lSeconds
                 fnExecuteSql("update dtLmSttc70103 set tmLgSt = ?, tmLgEn = ?, tmLgDur = ?, ttlg = ?, ttlgDur = ?, prmlgDur = ? where hstnm = ? and dt = ?",
-                             pStart, pEnd, pDuration, lLogins, lTotal, Date.MinValue.AddSeconds(lTotal \ lLogins).ToString("HH:mm:ss"), lHost, Now.ToString("yyyyMMdd"))
+                             pStart.ToString("HH:mm:ss"), pEnd.ToString("HH:mm:ss"), pDuration, lLogins, lTotal, Date.MinValue.AddSeconds(lTotal \ lLogins).ToString("HH:mm:ss"), lHost, Now.ToString("yyyyMMdd"))
             End If
         Catch ex As Exception
             UpdateLog("Error 92154 " & ex.Message, CurDir.Trim & "\Logfile.txt")
@@ -670,13 +670,14 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' Call-backs due today (next call date, dtCtMstr10101) in the reminder list.
+    ''' The customers waiting for a call back (status CALL BACK in the campaign's customer table),
+    ''' written to the call-center log.
     ''' </summary>
     Private Sub ShowTodayCallBackPending()
         Try
-            Dim lTable As DataTable = fnQueryTable("select ph, Nm from " & vgstrClientTableNameCampaign.Trim & " where nxtdtcll = ?", Now.ToString("yyyyMMdd"))
+            Dim lTable As DataTable = fnQueryTable("select ph, nm from " & vgstrClientTableNameCampaign.Trim & " where sttus = ?", "CALL BACK")
             For Each lRow As DataRow In lTable.Rows
-                WriteLogFilesCallCenter("Call back today: " & lRow("ph").ToString.Trim & " " & lRow("Nm").ToString.Trim)
+                WriteLogFilesCallCenter("Call back pending: " & lRow("ph").ToString.Trim & " " & lRow("nm").ToString.Trim)
             Next
         Catch ex As Exception
             UpdateLog("Error 92148 " & ex.Message, CurDir.Trim & "\Logfile.txt")
