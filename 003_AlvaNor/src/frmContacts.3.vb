@@ -8,7 +8,9 @@ Partial Public Class frmContacts
     ''' Amount field filter. Only digits, "." and control characters get through. Any other key is
     ''' marked handled, so the text box never receives it.
     ''' </summary>
-    Private Sub txtUserDefined9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUserDefined9.KeyPress
+    Private Sub txtUserDefined9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUserDefined9.KeyPress, cmbDebtLimit.KeyPress, txt120daysamt.KeyPress, txt30daysAmt.KeyPress, txt60daysAmt.KeyPress, txt90daysAmt.KeyPress, _
+            txtplus120daysamt.KeyPress, txtCurrentAmt.KeyPress, txtTotalAmt.KeyPress, txtBeeperPs.KeyPress, txtCelularPs.KeyPress, txtOfficePhPs.KeyPress, _
+            txtResidencialPhPs.KeyPress, txtOtherPhone1.KeyPress, txtExtGrp.KeyPress, txtExtRep.KeyPress, txtUserDefined7.KeyPress, txtUserDefined8.KeyPress
         If (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar) Then
         End If
         ' Control characters must pass so Backspace and Enter keep working. Char.IsDigit accepts
@@ -19,7 +21,14 @@ Partial Public Class frmContacts
         End If
     End Sub
 
-    Private Sub txtUserDefined9_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUserDefined9.TextChanged
+    Private Sub txtUserDefined9_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUserDefined9.TextChanged, cmbDebtLimit.TextChanged, txt120daysamt.TextChanged, txt30daysAmt.TextChanged, txt60daysAmt.TextChanged, txt90daysAmt.TextChanged, _
+            txtplus120daysamt.TextChanged, txtCurrentAmt.TextChanged, txtTotalAmt.TextChanged, txtBeeperPs.TextChanged, txtCelularPs.TextChanged, txtOfficePhPs.TextChanged, _
+            txtResidencialPhPs.TextChanged, txtOtherPhone1.TextChanged, txtExtGrp.TextChanged, txtExtRep.TextChanged, txtUserDefined7.TextChanged, txtUserDefined8.TextChanged, _
+            txtAccountNo.TextChanged, txtAssistantClient.TextChanged, txtCompanyClient.TextChanged, txtContractNo.TextChanged, txtCustomerID.TextChanged, txtDepartmentClient.TextChanged, _
+            txtJobTitleClient.TextChanged, txtNotaVoz.TextChanged, txtOcupationClient.TextChanged, txtPositionClient.TextChanged, txtProfessionClient.TextChanged, txtSalesPerson.TextChanged, _
+            txtSupervisorClient.TextChanged, txtUserDefined1.TextChanged, txtUserDefined2.TextChanged, txtUserDefined3.TextChanged, chkActivateContactFirst.CheckedChanged, chkActivateContactSecond.CheckedChanged, _
+            chkActivateContactThird.CheckedChanged, chkEnabledClientPreferedCallTime.CheckedChanged, cmbAcdAgent.SelectedIndexChanged, cmbAcdGroup.SelectedIndexChanged, cmbCategory.SelectedIndexChanged, cmbContactFirst.SelectedIndexChanged, _
+            cmbContactSecond.SelectedIndexChanged, cmbContactThird.SelectedIndexChanged, cmbCustomerType.SelectedIndexChanged, cmbGroupClient.SelectedIndexChanged, cmbSalesRegion.SelectedIndexChanged, cmbTerritory.SelectedIndexChanged
 
     End Sub
 
@@ -27,7 +36,15 @@ Partial Public Class frmContacts
     ''' Moves focus to the next focusable field in tab order when Up, Down or Enter is pressed, so
     ''' amounts can be keyed in without the mouse.
     ''' </summary>
-    Private Sub txtUserDefined4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUserDefined4.KeyDown
+    Private Sub txtUserDefined4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUserDefined4.KeyDown, chkActivateContactFirst.KeyDown, chkActivateContactSecond.KeyDown, chkActivateContactThird.KeyDown, chkEnabledClientPreferedCallTime.KeyDown, cmbAcdAgent.KeyDown, _
+            cmbAcdGroup.KeyDown, cmbCategory.KeyDown, cmbContactFirst.KeyDown, cmbContactSecond.KeyDown, cmbContactThird.KeyDown, cmbCustomerType.KeyDown, _
+            cmbGroupClient.KeyDown, cmbSalesRegion.KeyDown, cmbTerritory.KeyDown, cmbDebtLimit.KeyDown, dtpContactTimeFinPs.KeyDown, dtpContactTimeIniPs.KeyDown, _
+            txt120daysamt.KeyDown, txt30daysAmt.KeyDown, txt60daysAmt.KeyDown, txt90daysAmt.KeyDown, txtplus120daysamt.KeyDown, txtCurrentAmt.KeyDown, _
+            txtTotalAmt.KeyDown, txtBeeperPs.KeyDown, txtCelularPs.KeyDown, txtOfficePhPs.KeyDown, txtResidencialPhPs.KeyDown, txtOtherPhone1.KeyDown, _
+            txtExtGrp.KeyDown, txtExtRep.KeyDown, txtUserDefined7.KeyDown, txtUserDefined8.KeyDown, txtAccountNo.KeyDown, txtAssistantClient.KeyDown, _
+            txtCompanyClient.KeyDown, txtContractNo.KeyDown, txtCustomerID.KeyDown, txtDepartmentClient.KeyDown, txtJobTitleClient.KeyDown, txtNotaVoz.KeyDown, _
+            txtOcupationClient.KeyDown, txtPositionClient.KeyDown, txtProfessionClient.KeyDown, txtSalesPerson.KeyDown, txtSupervisorClient.KeyDown, txtUserDefined1.KeyDown, _
+            txtUserDefined2.KeyDown, txtUserDefined3.KeyDown, txtUserDefined9.KeyDown
          ' With no child controls, GetNextControl can never return a target, so the search loop
          ' below would not end.
          If Controls.Count = 0 Then Exit Sub
@@ -240,7 +257,7 @@ Partial Public Class frmContacts
     ''' starts, so a result left over from an earlier search cannot trigger a load on the first
     ''' tick.
     ''' </summary>
-    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
         vboolExecutingQueryReturn = False
         m_gvintfindingcustomernameselectedFrom = 1
         m_gvstrcustomernameselected = ""
@@ -253,7 +270,7 @@ Partial Public Class frmContacts
     ''' <summary>
     ''' Does nothing until vboolExecutingQueryReturn is True, then handles that one result.
     ''' </summary>
-    Private Sub TimerQuery_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerQuery_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerQuery.Tick
         If vboolExecutingQueryReturn = True Then
             ' The timer is stopped and the flag cleared before loading, so later ticks cannot load
             ' the same customer again.
@@ -511,7 +528,7 @@ Partial Public Class frmContacts
     ''' <summary>
     ''' Each call opens a new, modeless import list window.
     ''' </summary>
-    Private Sub tstbImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tstbImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstbImport.Click
         Try
             Dim ff As New frmImportList
             ff.Show()
@@ -524,7 +541,7 @@ Partial Public Class frmContacts
     ''' The menu item and the toolbar button share one handler, so both open the import list the
     ''' same way.
     ''' </summary>
-    Private Sub ImportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportToolStripMenuItem.Click
         tstbImport_Click(sender, e)
     End Sub
 End Class
