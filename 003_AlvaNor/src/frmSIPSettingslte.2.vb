@@ -149,7 +149,11 @@ Partial Public Class frmSipSettingslte
             txtCallRecordPath.Text = FolderBrowserDialog1.SelectedPath & "\"
         End If
     End Sub
-    Private Sub txtEditSIPProxy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEditSIPProxy.KeyDown
+    Private Sub txtEditSIPProxy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEditSIPProxy.KeyDown, _
+        chkCheckAGC.KeyDown, chkCheckEchoCancel.KeyDown, chkCheckG711A.KeyDown, chkCheckG711U.KeyDown, chkCheckGSM610.KeyDown, _
+        chkCheckMicBoost.KeyDown, chkCheckiLBC.KeyDown, chkDisalowMultipleCallsInbound.KeyDown, optDisalowMultipleCallsActions.KeyDown, _
+        optDisalowMultipleCallsActions2.KeyDown, optDisalowMultipleCallsActions3.KeyDown, txtCallMessagePath.KeyDown, txtDialPlan.KeyDown, _
+        txtEdPlayBackFile.KeyDown, txtForwardOnBusyAgentsTo.KeyDown
         If Not (Me.Controls.Count = 0) Then
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 ' Up, Down and Enter all move focus forward, because Up is set to forward as well,

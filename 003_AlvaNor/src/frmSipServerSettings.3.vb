@@ -174,7 +174,7 @@ Partial Public Class frmSipServerSettings
 
 #Region "New, Edit, txchange"
 
-    Private Sub tstbNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbNew.Click
+    Private Sub tstbNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbNew.Click, NewToolStripMenuItem.Click
         SetearToolBarPrincipal(Me.tstGeneral, "SAVE;CANCEL;EXIT", 1)
         SetearMenuStripItems(Me.MenuStrip1, "SIP DOMAIN", "SAVE;CANCEL;EXIT")
         ModuloControl.fnSetEnabledDisableControlsTableRecursive(Me, True, "dtSpSrvr92101")
@@ -192,7 +192,7 @@ Partial Public Class frmSipServerSettings
     ''' <summary>
     ''' Edit keeps the loaded values and only unlocks them. Unlike New, it also offers DELETE.
     ''' </summary>
-    Private Sub tstbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstbEdit.Click
+    Private Sub tstbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstbEdit.Click, EditToolStripMenuItem.Click
         SetearToolBarPrincipal(Me.tstGeneral, "SAVE;CANCEL;EXIT;DELETE", 1)
         SetearMenuStripItems(Me.MenuStrip1, "SIP DOMAIN", "SAVE;CANCEL;EXIT;DELETE")
         ModuloControl.fnSetEnabledDisableControlsTableRecursive(Me, True, "dtSpSrvr92101")

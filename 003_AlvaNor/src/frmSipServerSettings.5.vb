@@ -115,7 +115,7 @@ Final1:
 
     End Function
 
-    Private Sub btnSelectPathRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSelectPathRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectPathRec.Click
         If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
             ' A backslash is appended so the stored path ends with a separator and file names can
             ' be joined straight onto it.
@@ -172,9 +172,14 @@ Final1:
     ''' GetNextControl reaches the end it returns Nothing, and passing Nothing gives the first
     ''' control, so the search wraps around. The loop only ends when it finds a control that can
     ''' take focus and is a tab stop. The Controls.Count guard keeps it from running on an empty
-    ''' form. Every other KeyDown handler here repeats this block unchanged.
+    ''' form. It serves the boxes listed in Handles; the other KeyDown handlers here repeat it.
     ''' </summary>
-    Private Sub txtEditSIPProxy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEditSIPProxy.KeyDown
+    Private Sub txtEditSIPProxy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEditSIPProxy.KeyDown, _
+        chkAnswerModeOn.KeyDown, chkCheckAGC.KeyDown, chkCheckDisturb.KeyDown, chkCheckEchoCancel.KeyDown, chkCheckG711A.KeyDown, _
+        chkCheckG711U.KeyDown, chkCheckGSM610.KeyDown, chkCheckMicBoost.KeyDown, chkCheckiLBC.KeyDown, chkDisalowMultipleCallsInbound.KeyDown, _
+        optDisalowMultipleCallsActions.KeyDown, optDisalowMultipleCallsActions2.KeyDown, optDisalowMultipleCallsActions3.KeyDown, _
+        txtCallMessagePath.KeyDown, txtDeletemsg.KeyDown, txtEdPlayBackFile.KeyDown, txtEditLoginIdAcd.KeyDown, txtEditLoginPwdAcd.KeyDown, _
+        txtForwardOnBusyAgentsTo.KeyDown, txtNextmsg.KeyDown, txtPickupMessages.KeyDown, txtPlaymsg.KeyDown, txtRepeatmsg.KeyDown, txtTotalLinesAcd.KeyDown
         If Me.Controls.Count = 0 Then Exit Sub
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
             Dim next_control As Control = Me.ActiveControl

@@ -49,8 +49,9 @@ Partial Public Class frmSipSettingslte
     Dim clctrl As ClassDataControles
     Dim vboolCancelingAction As Boolean = False
     Dim vstrTempSelectedSipAccountServer As String = ""
+    Dim vboolNewDialPlan As Boolean = False
 
-    Private Sub frmSipServerSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmSipServerSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         varRutaDatos = vLoadRuta()
         ' An empty data path stops the whole application with End, not just this form.
@@ -132,7 +133,7 @@ Partial Public Class frmSipSettingslte
     ''' New enables and blanks the fields and locks the tree, and it offers no DELETE because there
     ''' is no saved record yet.
     ''' </summary>
-    Private Sub tstbNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbNew.Click
+    Private Sub tstbNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbNew.Click, NewToolStripMenuItem.Click
 
         Call SetearToolBarPrincipal(tstGeneral, "SAVE;CANCEL;EXIT", 1)
         Call SetearMenuStripItems(MenuStrip1, "SIP DOMAIN", "SAVE;CANCEL;EXIT")
@@ -146,7 +147,7 @@ Partial Public Class frmSipSettingslte
     ''' <summary>
     ''' Edit keeps the displayed values as they are, unlike New, which clears them.
     ''' </summary>
-    Private Sub tstbEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbEdit.Click
+    Private Sub tstbEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbEdit.Click, EditToolStripMenuItem.Click
 
         Call SetearToolBarPrincipal(tstGeneral, "SAVE;CANCEL;EXIT;DELETE", 1)
         Call SetearMenuStripItems(MenuStrip1, "SIP DOMAIN", "SAVE;CANCEL;EXIT;DELETE")
@@ -159,7 +160,7 @@ Partial Public Class frmSipSettingslte
     ''' Cancel only disables the fields and unlocks the tree; it neither clears nor reloads the
     ''' edited values.
     ''' </summary>
-    Private Sub tstbCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbCancel.Click
+    Private Sub tstbCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbCancel.Click, CancelToolStripMenuItem.Click
 
         vboolCancelingAction = True
         Call SetearToolBarPrincipal(tstGeneral, "NEW;EDIT;DELETE;EXIT", 1)

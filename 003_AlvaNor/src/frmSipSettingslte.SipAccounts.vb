@@ -3,8 +3,11 @@ Imports System.Windows.Forms.MessageBox
 Imports System.Threading
 Imports System.Math
 Imports System.Net.Sockets
-Partial Public Class frmSipServerSettings
-    Inherits System.Windows.Forms.Form
+''' <summary>
+''' The SIP accounts (dtSpSrvr92101) and their dial plans, kept by both SIP settings forms
+''' (frmSipServerSettings and frmSipSettingslte): each passes itself or its own boxes.
+''' </summary>
+Module SipAccounts
 
 
 #Region "DialPlan Management"
@@ -14,8 +17,9 @@ Partial Public Class frmSipServerSettings
     ''' dtSpDSrc92002 and, when pdpboolUpdateDialPlan is True, inserts or updates it in
     ''' dtSpDpln92001.
     ''' </summary>
-    Public Function ProcessDialPlanb(ByVal pdpboolUpdateDialPlan As Boolean) As Boolean
+    Public Function ProcessDialPlanb(ByVal pdpboolUpdateDialPlan As Boolean, ByVal txtDialPlan As TextBox, ByVal txtSipAccount As TextBox, ByRef vboolNewDialPlan As Boolean) As Boolean
 
+        Dim clctrl As New ClassDataControles
         Dim Fld As String
         Dim StrSql As String = ""
         Dim lnResult As OdbcDataReader
@@ -52,14 +56,14 @@ Partial Public Class frmSipServerSettings
 
         ' tmpcol keeps the entry text, and tmpcol2 is a second array of the same split that
         ' receives the YES or NO mark for each entry.
-        tmpcol = Split(Me.txtDialPlan.Text, "|")
+        tmpcol = Split(txtDialPlan.Text, "|")
 
         Dim tmpcol2() As String
-        tmpcol2 = Split(Me.txtDialPlan.Text, "|")
+        tmpcol2 = Split(txtDialPlan.Text, "|")
 
         Try
             ' Runs once before any entry is checked, including when nothing is written afterwards.
-            DeleteDialPlan(Me.txtSipAccount.Text.Trim)
+            DeleteDialPlan(txtSipAccount.Text.Trim)
 
             ' For each entry there are three passes: reset the delimiter table, mark the pairs
             ' found in the entry, then build and save the row.
@@ -231,7 +235,7 @@ Partial Public Class frmSipServerSettings
                 End If
 
                 'actualizamos las tablas accdb con las estrucuturas
-                Fnd = clctrl.FindIfExistFieldDataTableSp((New String() {"dpln", "AccNm"}), New Object() {tmpcol(Rc).Trim, Me.txtSipAccount.Text.Trim}, "SpGetSQLDialplninfdtSpDpln92001", ModuloConexion.sqlConnCCDExOdbcSrc3)
+                Fnd = clctrl.FindIfExistFieldDataTableSp((New String() {"dpln", "AccNm"}), New Object() {tmpcol(Rc).Trim, txtSipAccount.Text.Trim}, "SpGetSQLDialplninfdtSpDpln92001", ModuloConexion.sqlConnCCDExOdbcSrc3)
 
                 ' CapStr holds the column list and AddField the values for an insert, and
                 ' ValuesStr holds "column = value" pairs for an update. All three are extended
@@ -321,8 +325,8 @@ Partial Public Class frmSipServerSettings
                         ValuesStr = ValuesStr & ", " & "dpln = '" & Trim(tmpcol(Rc)).Replace("'", "''") & "'"
 
                         CapStr = CapStr & ",AccNm"
-                        AddField = AddField & "," & "'" & Trim(Me.txtSipAccount.Text).Replace("'", "''") & "'"
-                        ValuesStr = ValuesStr & ", " & "AccNm = '" & Trim(Me.txtSipAccount.Text).Replace("'", "''") & "'"
+                        AddField = AddField & "," & "'" & Trim(txtSipAccount.Text).Replace("'", "''") & "'"
+                        ValuesStr = ValuesStr & ", " & "AccNm = '" & Trim(txtSipAccount.Text).Replace("'", "''") & "'"
                         CapStr = CapStr & ",Enbld"
                         If m_gvintWorkingDatabaseType_SQLServer_Access = 0 Then
                             AddField = AddField & "," & -1
@@ -376,7 +380,7 @@ Partial Public Class frmSipServerSettings
                                 If Strings.Left(Trim(ValuesStr), 1) = "," Then
                                     ValuesStr = Strings.Right(Trim(ValuesStr), Len(ValuesStr) - 1)
                                 End If
-                                StrSql = "Update dtSpDpln92001 set " & ValuesStr & " where dpln = '" & Trim(tmpcol(Rc)).Replace("'", "''") & "' and AccNm  = '" & Trim(Me.txtSipAccount.Text).Replace("'", "''") & "'"
+                                StrSql = "Update dtSpDpln92001 set " & ValuesStr & " where dpln = '" & Trim(tmpcol(Rc)).Replace("'", "''") & "' and AccNm  = '" & Trim(txtSipAccount.Text).Replace("'", "''") & "'"
 
                             Else
                                 If Strings.Left(Trim(CapStr), 1) = "," Then
@@ -445,4 +449,93 @@ Exit0:
 #End Region
 
 
-End Class
+    ''' <summary>
+    ''' Deletes the dial-plan rows (dtSpDpln92001) of the SIP account pAccount.
+    ''' </summary>
+    Public Sub DeleteDialPlan(ByVal pAccount As String)
+        Dim cmdDelete As New OdbcCommand("DELETE FROM dtSpDpln92001 WHERE AccNm = ?", ModuloConexion.sqlConncnConCCDEx7)
+        cmdDelete.Parameters.AddWithValue("@AccNm", pAccount.Trim)
+        Try
+            sqlConncnConCCDEx7.Open()
+            cmdDelete.ExecuteNonQuery()
+        Catch ex As Exception
+            UpdateLog("Error 3901010 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        Finally
+            sqlConncnConCCDEx7.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Position (from 1) of pSign in pText, 0 when absent.
+    ''' </summary>
+    Public Function FindCharacterDialPlan(ByVal pText As String, ByVal pSign As String) As Integer
+        Return InStr(1, pText, pSign, CompareMethod.Text)
+    End Function
+
+    ''' <summary>
+    ''' True when pSign occurs more than once in pText.
+    ''' </summary>
+    Public Function FindRepeatedCharDialPlan(ByVal pText As String, ByVal pSign As String) As Boolean
+        Dim lFirst As Integer = InStr(1, pText, pSign, CompareMethod.Text)
+        Return lFirst > 0 AndAlso InStr(lFirst + pSign.Length, pText, pSign, CompareMethod.Text) > 0
+    End Function
+
+    ''' <summary>
+    ''' The text between the opening sign at pOpen and the closing sign at pClose.
+    ''' </summary>
+    Public Function FindSubStringContentDialPlan(ByVal pText As String, ByVal pOpen As Integer, ByVal pClose As Integer) As String
+        If pClose <= pOpen Then Return ""
+        Return Mid(pText, pOpen + 1, pClose - pOpen - 1)
+    End Function
+
+    ''' <summary>
+    ''' Shows the account pAccount in the dtSpSrvr92101 controls of pForm.
+    ''' </summary>
+    Public Sub DisplaySipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pAccount As String)
+        Dim clctrl As New ClassDataControles
+        If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            clctrl.DisplayDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "spGetSQLTablesdtSpSrvr92101", sqlConncnConCCDEx)
+        Else
+            clctrl.DisplayDataTableOledb(pForm, "dtSpSrvr92101", "*", "accnm", pAccount.Trim, OledbConnCCDEx3)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves the dtSpSrvr92101 controls of pForm: an update when the account pAccount exists, else
+    ''' an insert, after which the account tree is filled again.
+    ''' </summary>
+    Public Sub SaveSipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pTree As TreeView, ByVal pAccount As String)
+        Dim clctrl As New ClassDataControles
+        If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            If clctrl.GetIfUpdateOrInsertDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "spGetSQLTablesdtSpSrvr92101", sqlConncnConCCDEx2) Then
+                clctrl.UpdateInsertDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "SpUpdateSQLSpAccNmSrvr92101", sqlConncnConCCDEx3)
+            Else
+                clctrl.UpdateInsertDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "SpInsertSQLSpAccNmSrvr92101", sqlConncnConCCDEx3)
+                clctrl.FillTreeveiewSql(pTree, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
+            End If
+        Else
+            If clctrl.GetIfUpdateOrInsertDataTableOledb("dtSpSrvr92101", "*", "accnm", pAccount.Trim, OledbConnCCDEx1) Then
+                clctrl.UpdateDataTableOledb(pForm, "dtSpSrvr92101", "P", pDataSet, OledbConnCCDEx2)
+            Else
+                clctrl.InsertDataTableOledb(pForm, "dtSpSrvr92101", pDataSet, OledbConnCCDEx2)
+                clctrl.FillTreeveiewOledb(pTree, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the account pAccount shown on pForm and its dial plans, and fills the tree again.
+    ''' </summary>
+    Public Sub DeleteSipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pTree As TreeView, ByVal pAccount As String)
+        Dim clctrl As New ClassDataControles
+        If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            clctrl.DeleteCtrlDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "SpDeleteSQLSpAccNmSrvr92101", sqlConncnConCCDEx2)
+            clctrl.FillTreeveiewSql(pTree, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
+        Else
+            clctrl.DeleteCtrlDataTableOledb("dtSpSrvr92101", "accnm", pAccount.Trim, OledbConnCCDEx3)
+            clctrl.FillTreeveiewOledb(pTree, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
+        End If
+        DeleteDialPlan(pAccount)
+    End Sub
+
+End Module
