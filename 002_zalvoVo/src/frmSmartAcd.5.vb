@@ -26,7 +26,6 @@ Partial Public Class frmSmartAcd
         ModuloConexion.StartConEvviTixOdbc(m_gvSTRWorkingDatabase_SQLServer_DSNname, m_gvSTRWorkingDatabase_SQLServer_DSNuid, m_gvSTRWorkingDatabase_SQLServer_DSNpwd)
 
         ArchIni = New IniFile(varRutaDatos & "ccdex.ini")
-        m_gvboolEnabledShowTrnasferCallScreenLog = ArchIni.GetString("Queue", "EnabledShowTransferCallLog", "False")
         m_vlongTimeInSecondsForStatusShow = ArchIni.GetString("Queue", "TimerCounterToShowAgentStatus", "1")
 
         GenerateStatusList()
@@ -104,12 +103,10 @@ Partial Public Class frmSmartAcd
     End Sub
 
     Private Sub vsuao_OnSuccessToRegister(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vsuao.OnSuccessToRegister
-        m_vboolVoipStationRegisteredSuscessfull = True
         tstLabelProgress.Text = "Registered successfully."
     End Sub
 
     Private Sub vsuao_OnFailToRegisterEx(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent) Handles vsuao.OnFailToRegisterEx
-        m_vboolVoipStationRegisteredSuscessfull = False
         tstLabelProgress.Text = "Fail to register: " & e.reasonPhrase
     End Sub
 
