@@ -1,15 +1,9 @@
 Partial Public Class frmSipServerSettings
 
     Private Sub tstbSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbSave.Click, SaveToolStripMenuItem.Click
-        ' A non-Nothing result means at least one required control is not filled.
-        Dim ctrlResult As Object = fnCheckIfCtrlReadyRecursive(Me)
-        If Not ctrlResult Is Nothing Then
-            MsgBox("Please completed the required fields.")
-            fnResetColorCtrlReadyRecursive(Me)
+        If Not SaveSipAccount(Me, dsSpSrvr92101, twSipAccount, txtSipAccount, txtDialPlan, vboolNewDialPlan) Then
             Exit Sub
         End If
-        SaveSipAccount(Me, dsSpSrvr92101, twSipAccount, txtSipAccount.Text)
-        ProcessDialPlanb(True, txtDialPlan, txtSipAccount, vboolNewDialPlan)
         vboolTempvExecutingChangeInSIPAccount = True
 
         fnClearControlsTableRecursive(Me, "dtSpSrvr92101")
@@ -57,9 +51,7 @@ Partial Public Class frmSipServerSettings
     Private Sub twSipAccount_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles twSipAccount.AfterSelect
         Try
             If e.Node.Text <> "" And e.Node.Text.Trim <> "SIP Domain" Then
-                fnClearControlsTableRecursive(Me, "dtSpSrvr92101")
-                txtSipAccount.Text = e.Node.Text.Trim
-                DisplaySipAccount(Me, dsSpSrvr92101, txtSipAccount.Text)
+                DisplaySipAccount(Me, dsSpSrvr92101, txtSipAccount, e.Node.Text)
                 Me.txtDialPlan.Text = EditDialPlan(Me.txtSipAccount.Text)
                 SetearToolBarPrincipal(Me.tstGeneral, "NEW;EDIT;DELETE;EXIT", 1)
                 SetearMenuStripItems(Me.MenuStrip1, "SIP DOMAIN", "NEW;EDIT;DELETE;EXIT")
@@ -73,8 +65,7 @@ Partial Public Class frmSipServerSettings
     ''' Stores the shown account as the default one (dtCfCfgn35001.SpAccntDef), which Load opens.
     ''' </summary>
     Private Sub btnSetSipDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetSipDefault.Click
-        ChangeIdFieldValueVariantAnyTableCfg("SpAccntDef", txtSipAccount.Text.Trim, "dtCfCfgn35001")
-        vstrSipServerAccountSelectedDefault = txtSipAccount.Text.Trim
+        SetSipAccountDefault(txtSipAccount.Text)
     End Sub
 
     ''' <summary>
@@ -82,11 +73,7 @@ Partial Public Class frmSipServerSettings
     ''' </summary>
     Private Sub btnNewDialPlan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewDialPlan.Click
         vboolNewDialPlan = True
-        If txtDialPlan.Text.Trim <> "" Then
-            txtDialPlan.Text = txtDialPlan.Text.Trim & "|"
-        End If
-        txtDialPlan.Focus()
-        txtDialPlan.SelectionStart = txtDialPlan.Text.Length
+        AddDialPlan(txtDialPlan)
     End Sub
 
     Private Sub btnEditDialPlan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditDialPlan.Click

@@ -1,15 +1,9 @@
 Partial Public Class frmSipSettingslte
 
     Private Sub tstbSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstbSave.Click, SaveToolStripMenuItem.Click
-        ' A non-Nothing result means at least one required control is not filled.
-        Dim ctrlResult As Object = fnCheckIfCtrlReadyRecursive(Me)
-        If Not ctrlResult Is Nothing Then
-            MsgBox("Please completed the required fields.")
-            fnResetColorCtrlReadyRecursive(Me)
+        If Not SaveSipAccount(Me, dsSpSrvr92101, twSipAccount, txtSipAccount, txtDialPlan, vboolNewDialPlan) Then
             Exit Sub
         End If
-        SaveSipAccount(Me, dsSpSrvr92101, twSipAccount, txtSipAccount.Text)
-        ProcessDialPlanb(True, txtDialPlan, txtSipAccount, vboolNewDialPlan)
         vboolExecutingChangeInSIPAccount = True
 
         Call fnClearControlsTableRecursive(Me, "dtSpSrvr92101")
@@ -41,9 +35,7 @@ Partial Public Class frmSipSettingslte
     Private Sub twSipAccount_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles twSipAccount.AfterSelect
         Try
             If e.Node.Text <> "" And e.Node.Text.Trim <> "SIP Domain" Then
-                fnClearControlsTableRecursive(Me, "dtSpSrvr92101")
-                txtSipAccount.Text = e.Node.Text.Trim
-                DisplaySipAccount(Me, dsSpSrvr92101, txtSipAccount.Text)
+                DisplaySipAccount(Me, dsSpSrvr92101, txtSipAccount, e.Node.Text)
                 txtDialPlan.Text = EditDialPlan(txtSipAccount.Text)
                 Call SetearToolBarPrincipal(tstGeneral, "NEW;EDIT;DELETE;EXIT", 1)
                 Call SetearMenuStripItems(MenuStrip1, "SIP DOMAIN", "NEW;EDIT;DELETE;EXIT")
@@ -57,8 +49,7 @@ Partial Public Class frmSipSettingslte
     ''' Stores the shown account as the default one (dtCfCfgn35001.SpAccntDef), which Load opens.
     ''' </summary>
     Private Sub btnSetSipDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetSipDefault.Click
-        ChangeIdFieldValueVariantAnyTableCfg("SpAccntDef", txtSipAccount.Text.Trim, "dtCfCfgn35001")
-        vstrSipServerAccountSelectedDefault = txtSipAccount.Text.Trim
+        SetSipAccountDefault(txtSipAccount.Text)
     End Sub
 
     ''' <summary>
@@ -66,9 +57,7 @@ Partial Public Class frmSipSettingslte
     ''' </summary>
     Private Sub btnNewDialPlan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewDialPlan.Click
         vboolNewDialPlan = True
-        If txtDialPlan.Text.Trim <> "" Then txtDialPlan.Text = txtDialPlan.Text.Trim & "|"
-        txtDialPlan.Focus()
-        txtDialPlan.SelectionStart = txtDialPlan.Text.Length
+        AddDialPlan(txtDialPlan)
     End Sub
 
     Private Sub btnEditDialPlan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditDialPlan.Click

@@ -489,9 +489,12 @@ Exit0:
     End Function
 
     ''' <summary>
-    ''' Shows the account pAccount in the dtSpSrvr92101 controls of pForm.
+    ''' Shows the account pAccount in the dtSpSrvr92101 controls of pForm, cleared first so that
+    ''' nothing of the account shown before stays.
     ''' </summary>
-    Public Sub DisplaySipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pAccount As String)
+    Public Sub DisplaySipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal txtSipAccount As TextBox, ByVal pAccount As String)
+        fnClearControlsTableRecursive(pForm, "dtSpSrvr92101")
+        txtSipAccount.Text = pAccount.Trim
         Dim clctrl As New ClassDataControles
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
             clctrl.DisplayDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "spGetSQLTablesdtSpSrvr92101", sqlConncnConCCDEx)
@@ -501,10 +504,37 @@ Exit0:
     End Sub
 
     ''' <summary>
-    ''' Saves the dtSpSrvr92101 controls of pForm: an update when the account pAccount exists, else
-    ''' an insert, after which the account tree is filled again.
+    ''' Stores pAccount as the default account (dtCfCfgn35001.SpAccntDef), the one the SIP settings
+    ''' forms open with.
     ''' </summary>
-    Public Sub SaveSipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pTree As TreeView, ByVal pAccount As String)
+    Public Sub SetSipAccountDefault(ByVal pAccount As String)
+        ChangeIdFieldValueVariantAnyTableCfg("SpAccntDef", pAccount.Trim, "dtCfCfgn35001")
+        vstrSipServerAccountSelectedDefault = pAccount.Trim
+    End Sub
+
+    ''' <summary>
+    ''' Readies txtDialPlan for one more dial plan, typed after the ones shown and separated by "|".
+    ''' </summary>
+    Public Sub AddDialPlan(ByVal txtDialPlan As TextBox)
+        If txtDialPlan.Text.Trim <> "" Then
+            txtDialPlan.Text = txtDialPlan.Text.Trim & "|"
+        End If
+        txtDialPlan.Focus()
+        txtDialPlan.SelectionStart = txtDialPlan.Text.Length
+    End Sub
+
+    ''' <summary>
+    ''' Saves the dtSpSrvr92101 controls of pForm (an update when the account exists, else an insert,
+    ''' after which the account tree is filled again) and then its dial plans. False, with nothing
+    ''' saved, while a required control is empty.
+    ''' </summary>
+    Public Function SaveSipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pTree As TreeView, ByVal txtSipAccount As TextBox, ByVal txtDialPlan As TextBox, ByRef vboolNewDialPlan As Boolean) As Boolean
+        ' A non-Nothing result means at least one required control is not filled.
+        If Not fnCheckIfCtrlReadyRecursive(pForm) Is Nothing Then
+            MsgBox("Please completed the required fields.")
+            fnResetColorCtrlReadyRecursive(pForm)
+            Return False
+        End If
         Dim clctrl As New ClassDataControles
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
             If clctrl.GetIfUpdateOrInsertDataTableSp(pForm, "dtSpSrvr92101", "P", pDataSet, "spGetSQLTablesdtSpSrvr92101", sqlConncnConCCDEx2) Then
@@ -514,14 +544,16 @@ Exit0:
                 clctrl.FillTreeveiewSql(pTree, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "SIP Domain", sqlConncnConCCDEx, 0)
             End If
         Else
-            If clctrl.GetIfUpdateOrInsertDataTableOledb("dtSpSrvr92101", "*", "accnm", pAccount.Trim, OledbConnCCDEx1) Then
+            If clctrl.GetIfUpdateOrInsertDataTableOledb("dtSpSrvr92101", "*", "accnm", txtSipAccount.Text.Trim, OledbConnCCDEx1) Then
                 clctrl.UpdateDataTableOledb(pForm, "dtSpSrvr92101", "P", pDataSet, OledbConnCCDEx2)
             Else
                 clctrl.InsertDataTableOledb(pForm, "dtSpSrvr92101", pDataSet, OledbConnCCDEx2)
                 clctrl.FillTreeveiewOledb(pTree, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
             End If
         End If
-    End Sub
+        ProcessDialPlanb(True, txtDialPlan, txtSipAccount, vboolNewDialPlan)
+        Return True
+    End Function
 
     ''' <summary>
     ''' Deletes the account pAccount shown on pForm and its dial plans, and fills the tree again.
