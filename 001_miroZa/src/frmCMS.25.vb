@@ -390,6 +390,7 @@ Partial Public Class frmCMS
                     If vintHerramienta = ascSelectedIndex Then
                         'flag that contact Found and Selected
                         Me.dgrdGrdIncomingCall.Rows(ascSelectedIndex).Selected = True
+                        Me.dgrdGrdIncomingCall.CurrentCell = Me.dgrdGrdIncomingCall.Rows(ascSelectedIndex).Cells(0)
                         vboolRowSelected = True
                         Exit For
                     End If
@@ -399,6 +400,7 @@ Partial Public Class frmCMS
                 If Not vboolRowSelected Then
                     'flag that contact Found and Selected
                     Me.dgrdGrdIncomingCall.Rows(0).Selected = True
+                    Me.dgrdGrdIncomingCall.CurrentCell = Me.dgrdGrdIncomingCall.Rows(0).Cells(0)
                     vboolRowSelected = True
                 End If
             End If

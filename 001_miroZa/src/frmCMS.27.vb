@@ -105,7 +105,7 @@ Partial Public Class frmCMS
         ' This fallback runs after the status copy near the top of the method. The status field
         ' therefore keeps the value from before "NONE" or the incoming result was filled in.
         If CCDExVariables.varStrStatusUserAccionFromDialerAuto.Trim() = "" Then
-            If m_vStrIncomingCallAgentResult(srcdLineNo).Trim() <> "" Then
+            If Trim(m_vStrIncomingCallAgentResult(srcdLineNo)) <> "" Then
                 CCDExVariables.varStrStatusUserAccionFromDialerAuto = m_vStrIncomingCallAgentResult(srcdLineNo).Trim()
             Else
                 CCDExVariables.varStrStatusUserAccionFromDialerAuto = "NONE"
@@ -263,10 +263,10 @@ Partial Public Class frmCMS
                         vodRvcParameter.Value = m_vstrRecordingPreIncomingCallDuration(srcdLineNo)
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@incsttus", OdbcType.NVarChar, 60)
-                        vodRvcParameter.Value = m_vStrIncomingCallAgentResult(srcdLineNo).Trim()
+                        vodRvcParameter.Value = Trim(m_vStrIncomingCallAgentResult(srcdLineNo))
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@cllid", OdbcType.NVarChar, 160)
-                        vodRvcParameter.Value = m_vStrIncomingCallAgentCallId(srcdLineNo).Trim()
+                        vodRvcParameter.Value = Trim(m_vStrIncomingCallAgentCallId(srcdLineNo))
 
                     Catch ex As Exception
                         cmdAgenAssig.Dispose()

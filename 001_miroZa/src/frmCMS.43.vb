@@ -62,8 +62,8 @@ Partial Public Class frmCMS
 
     ''' <summary>
     ''' Loads the SIP server account (dtSpSrvr92101, AccNm) into the SIP settings that
-    ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, the general
-    ''' login when the account gives one, and the fail-over account.
+    ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, SIP and RTP
+    ''' ports, the general login when the account gives one, and the fail-over account.
     ''' </summary>
     Public Sub SetConfigurationSipServerSettings(ByVal pSipServerAccount As String)
         Try
@@ -78,6 +78,8 @@ Partial Public Class frmCMS
             vstrVoIpSipOutBoundProxyServer = lRow("vopSpOPxy").ToString.Trim
             vboolVoIpSipRegisterToSipProxy = CBool(lRow("OnRgstrSipPxy"))
             vintVoIpSipTotalLine = CInt(Val(lRow("TtGrlLn").ToString))
+            vintAppSIPPortVoIP = CInt(lRow("SpPrt"))
+            vintAppSIPRptPortVoipSelected = CInt(lRow("rptPrt"))
             vboolUseGeneralVoIpSipLoginParameters = CBool(lRow("OnGrlUsrSip"))
             vboolUseGeneralVoIpSipDisplayName = CBool(lRow("OnDplyNmGrl"))
             If vboolUseGeneralVoIpSipLoginParameters Then
