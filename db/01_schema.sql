@@ -330,9 +330,10 @@ create table dtLgnVopHstNm (
 create table dtSpDpln92001 (
   id int auto_increment primary key,
   dpln varchar(60) not null default '', AccNm varchar(60) not null default '', Enbld bit not null default 0,
-  RtngDscn varchar(60) not null default '', RtnExt varchar(20) not null default '', sblng varchar(20) not null default '',
-  pre varchar(20) not null default '', trk varchar(20) not null default '', lngrtng int not null default 0,
-  rtng varchar(60) not null default ''
+  RtngDscn int not null default 0, RtnExt int not null default 0, strrtng varchar(10) not null default '',
+  rtng varchar(60) not null default '', lngrtng int not null default 0, strsb varchar(10) not null default '',
+  sblng int not null default 0, strtrk varchar(10) not null default '', trk varchar(20) not null default '',
+  strpre varchar(10) not null default '', pre varchar(20) not null default ''
 );
 
 create table dtSpDSrc92002 (

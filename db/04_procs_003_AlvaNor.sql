@@ -269,4 +269,240 @@ drop procedure if exists spDeleteUrldtAgUrls25108 //
 create procedure spDeleteUrldtAgUrls25108(in p_url varchar(250))
   delete from dtAgUrls25108 where url = p_url //
 
+-- Agent queues: update and delete of one agent's row of one group (positional).
+drop procedure if exists spUpdateSQLAgntQueuedtAgQuLs25101 //
+create procedure spUpdateSQLAgntQueuedtAgQuLs25101(in p_SlsmId varchar(6), in p_Slsmn varchar(80), in p_GrpNm varchar(80),
+  in p_GrpExt varchar(20), in p_lqueuDs varchar(80), in p_lqueuOn varchar(20), in p_lqueuOff varchar(20), in p_grpTp int)
+  update dtAgQuLs25101 set Slsmn = p_Slsmn, GrpExt = p_GrpExt, lqueuDs = p_lqueuDs, lqueuOn = p_lqueuOn,
+    lqueuOff = p_lqueuOff, grpTp = p_grpTp
+  where SlsmId = p_SlsmId and GrpNm = p_GrpNm //
+
+drop procedure if exists spDeleteSQLAgntQueuedtAgQuLs25101 //
+create procedure spDeleteSQLAgntQueuedtAgQuLs25101(in p_SlsmId varchar(6), in p_GrpNm varchar(80))
+  delete from dtAgQuLs25101 where SlsmId = p_SlsmId and GrpNm = p_GrpNm //
+
+-- CRM call-backs (frmCrmCallBack, dtCrAtty60100, key iddc).
+drop procedure if exists spGetSQLCrAttydtCrAtty60100lst //
+create procedure spGetSQLCrAttydtCrAtty60100lst()
+  select * from dtCrAtty60100 order by iddc //
+
+drop procedure if exists spGetSQLTablesdtCrAtty60100 //
+create procedure spGetSQLTablesdtCrAtty60100(in iddc varchar(30))
+  select * from dtCrAtty60100 t where t.iddc = iddc //
+
+drop procedure if exists spInsertSQLCrAttydtCrAtty60100 //
+create procedure spInsertSQLCrAttydtCrAtty60100(
+  in iddc varchar(30), in Sbjct varchar(160), in Nte text, in tpRlted varchar(60),
+  in RltedNm varchar(80), in ph varchar(30), in nm varchar(80), in sttus varchar(60),
+  in NtfTp varchar(60), in slsmn varchar(80))
+  insert into dtCrAtty60100 (iddc, Sbjct, Nte, tpRlted, RltedNm, ph, nm, sttus,
+    NtfTp, slsmn)
+  values (iddc, Sbjct, Nte, tpRlted, RltedNm, ph, nm, sttus,
+    NtfTp, slsmn) //
+
+drop procedure if exists spUpdateSQLCrAttydtCrAtty60100 //
+create procedure spUpdateSQLCrAttydtCrAtty60100(
+  in iddc varchar(30), in Sbjct varchar(160), in Nte text, in tpRlted varchar(60),
+  in RltedNm varchar(80), in ph varchar(30), in nm varchar(80), in sttus varchar(60),
+  in NtfTp varchar(60), in slsmn varchar(80))
+  update dtCrAtty60100 t set t.Sbjct = Sbjct, t.Nte = Nte, t.tpRlted = tpRlted, t.RltedNm = RltedNm, t.ph = ph,
+    t.nm = nm, t.sttus = sttus, t.NtfTp = NtfTp, t.slsmn = slsmn
+  where t.iddc = iddc //
+
+drop procedure if exists spDeleteSQLCrAttydtCrAtty60100 //
+create procedure spDeleteSQLCrAttydtCrAtty60100(in iddc varchar(30))
+  delete t from dtCrAtty60100 t where t.iddc = iddc //
+
+-- SIP accounts: save of frmSipServerSettings / frmSipSettingslte (dtSpSrvr92101, key AccNm).
+drop procedure if exists SpInsertSQLSpAccNmSrvr92101 //
+create procedure SpInsertSQLSpAccNmSrvr92101(
+  in AccNm varchar(60), in SpAccntDef varchar(60), in Locdom varchar(120), in DomPrt varchar(10),
+  in SpPrt int(11), in rptPrt int(11), in LgUsr varchar(60), in Pwd varchar(60),
+  in DplyNm varchar(80), in vopSpPxy varchar(120), in vopSpOPxy varchar(120), in CallRecPath varchar(254),
+  in MsgRecPath varchar(254), in FileWavPB varchar(254), in MsgPckup varchar(20), in msgPly varchar(20),
+  in msgNxt varchar(20), in msgDlt varchar(20), in msgRpt varchar(20), in TtGrlLn varchar(10),
+  in TtRngsToHngpOutss varchar(10), in LgUsrAcd varchar(60), in PwdAcd varchar(60), in TtGrlLnAcd varchar(10),
+  in LgUsrBro varchar(60), in PwdBro varchar(60), in TtGrlLnBro varchar(10), in LgUsrpre varchar(60),
+  in Pwdpre varchar(60), in TtGrlLnpre varchar(10), in ExtOnMltplCllsInb varchar(20), in SingDetMonTp varchar(20),
+  in ActnOnMltplCllsInb bit, in OnMltplCllsInb bit, in AnsMshOn bit, in AnsOn bit,
+  in DlrPBx bit, in OnDplyNmGrl bit, in OnGrlUsrSip bit, in OnGrlvopSpPxy bit,
+  in OnHgupDiscnnt bit, in OnHngpOutss bit, in OnRgstrSipPxy bit, in cdcG711A bit,
+  in cdcG711U bit, in cdcGSM610 bit, in cdcILBC bit, in vopAGC bit,
+  in vopEchoCncl bit, in vopMicBoost bit, in vopNDisturb bit, in done bit)
+  insert into dtSpSrvr92101 (AccNm, SpAccntDef, Locdom, DomPrt, SpPrt, rptPrt, LgUsr, Pwd,
+    DplyNm, vopSpPxy, vopSpOPxy, CallRecPath, MsgRecPath, FileWavPB, MsgPckup, msgPly,
+    msgNxt, msgDlt, msgRpt, TtGrlLn, TtRngsToHngpOutss, LgUsrAcd, PwdAcd, TtGrlLnAcd,
+    LgUsrBro, PwdBro, TtGrlLnBro, LgUsrpre, Pwdpre, TtGrlLnpre, ExtOnMltplCllsInb, SingDetMonTp,
+    ActnOnMltplCllsInb, OnMltplCllsInb, AnsMshOn, AnsOn, DlrPBx, OnDplyNmGrl, OnGrlUsrSip, OnGrlvopSpPxy,
+    OnHgupDiscnnt, OnHngpOutss, OnRgstrSipPxy, cdcG711A, cdcG711U, cdcGSM610, cdcILBC, vopAGC,
+    vopEchoCncl, vopMicBoost, vopNDisturb, done)
+  values (AccNm, SpAccntDef, Locdom, DomPrt, SpPrt, rptPrt, LgUsr, Pwd,
+    DplyNm, vopSpPxy, vopSpOPxy, CallRecPath, MsgRecPath, FileWavPB, MsgPckup, msgPly,
+    msgNxt, msgDlt, msgRpt, TtGrlLn, TtRngsToHngpOutss, LgUsrAcd, PwdAcd, TtGrlLnAcd,
+    LgUsrBro, PwdBro, TtGrlLnBro, LgUsrpre, Pwdpre, TtGrlLnpre, ExtOnMltplCllsInb, SingDetMonTp,
+    ActnOnMltplCllsInb, OnMltplCllsInb, AnsMshOn, AnsOn, DlrPBx, OnDplyNmGrl, OnGrlUsrSip, OnGrlvopSpPxy,
+    OnHgupDiscnnt, OnHngpOutss, OnRgstrSipPxy, cdcG711A, cdcG711U, cdcGSM610, cdcILBC, vopAGC,
+    vopEchoCncl, vopMicBoost, vopNDisturb, done) //
+
+drop procedure if exists SpUpdateSQLSpAccNmSrvr92101 //
+create procedure SpUpdateSQLSpAccNmSrvr92101(
+  in AccNm varchar(60), in SpAccntDef varchar(60), in Locdom varchar(120), in DomPrt varchar(10),
+  in SpPrt int(11), in rptPrt int(11), in LgUsr varchar(60), in Pwd varchar(60),
+  in DplyNm varchar(80), in vopSpPxy varchar(120), in vopSpOPxy varchar(120), in CallRecPath varchar(254),
+  in MsgRecPath varchar(254), in FileWavPB varchar(254), in MsgPckup varchar(20), in msgPly varchar(20),
+  in msgNxt varchar(20), in msgDlt varchar(20), in msgRpt varchar(20), in TtGrlLn varchar(10),
+  in TtRngsToHngpOutss varchar(10), in LgUsrAcd varchar(60), in PwdAcd varchar(60), in TtGrlLnAcd varchar(10),
+  in LgUsrBro varchar(60), in PwdBro varchar(60), in TtGrlLnBro varchar(10), in LgUsrpre varchar(60),
+  in Pwdpre varchar(60), in TtGrlLnpre varchar(10), in ExtOnMltplCllsInb varchar(20), in SingDetMonTp varchar(20),
+  in ActnOnMltplCllsInb bit, in OnMltplCllsInb bit, in AnsMshOn bit, in AnsOn bit,
+  in DlrPBx bit, in OnDplyNmGrl bit, in OnGrlUsrSip bit, in OnGrlvopSpPxy bit,
+  in OnHgupDiscnnt bit, in OnHngpOutss bit, in OnRgstrSipPxy bit, in cdcG711A bit,
+  in cdcG711U bit, in cdcGSM610 bit, in cdcILBC bit, in vopAGC bit,
+  in vopEchoCncl bit, in vopMicBoost bit, in vopNDisturb bit, in done bit)
+  update dtSpSrvr92101 t set t.SpAccntDef = SpAccntDef, t.Locdom = Locdom, t.DomPrt = DomPrt, t.SpPrt = SpPrt, t.rptPrt = rptPrt,
+    t.LgUsr = LgUsr, t.Pwd = Pwd, t.DplyNm = DplyNm, t.vopSpPxy = vopSpPxy, t.vopSpOPxy = vopSpOPxy,
+    t.CallRecPath = CallRecPath, t.MsgRecPath = MsgRecPath, t.FileWavPB = FileWavPB, t.MsgPckup = MsgPckup, t.msgPly = msgPly,
+    t.msgNxt = msgNxt, t.msgDlt = msgDlt, t.msgRpt = msgRpt, t.TtGrlLn = TtGrlLn, t.TtRngsToHngpOutss = TtRngsToHngpOutss,
+    t.LgUsrAcd = LgUsrAcd, t.PwdAcd = PwdAcd, t.TtGrlLnAcd = TtGrlLnAcd, t.LgUsrBro = LgUsrBro, t.PwdBro = PwdBro,
+    t.TtGrlLnBro = TtGrlLnBro, t.LgUsrpre = LgUsrpre, t.Pwdpre = Pwdpre, t.TtGrlLnpre = TtGrlLnpre, t.ExtOnMltplCllsInb = ExtOnMltplCllsInb,
+    t.SingDetMonTp = SingDetMonTp, t.ActnOnMltplCllsInb = ActnOnMltplCllsInb, t.OnMltplCllsInb = OnMltplCllsInb, t.AnsMshOn = AnsMshOn, t.AnsOn = AnsOn,
+    t.DlrPBx = DlrPBx, t.OnDplyNmGrl = OnDplyNmGrl, t.OnGrlUsrSip = OnGrlUsrSip, t.OnGrlvopSpPxy = OnGrlvopSpPxy, t.OnHgupDiscnnt = OnHgupDiscnnt,
+    t.OnHngpOutss = OnHngpOutss, t.OnRgstrSipPxy = OnRgstrSipPxy, t.cdcG711A = cdcG711A, t.cdcG711U = cdcG711U, t.cdcGSM610 = cdcGSM610,
+    t.cdcILBC = cdcILBC, t.vopAGC = vopAGC, t.vopEchoCncl = vopEchoCncl, t.vopMicBoost = vopMicBoost, t.vopNDisturb = vopNDisturb,
+    t.done = done
+  where t.AccNm = AccNm //
+
+-- Station SIP logins (frmSipUserDetails, dtLgnVopHstNm, key hstnm); the form binds text boxes only.
+drop procedure if exists spGetSQLTablesdtLgnVopHstNm //
+create procedure spGetSQLTablesdtLgnVopHstNm(in hstnm varchar(80))
+  select * from dtLgnVopHstNm t where t.hstnm = hstnm //
+
+drop procedure if exists spInsertSQLdtLgnVopHstNm //
+create procedure spInsertSQLdtLgnVopHstNm(
+  in hstnm varchar(80), in lgusr varchar(60), in pwd varchar(60), in lgauth varchar(60),
+  in vopdom varchar(120), in vopsppxy varchar(120), in vopspopxy varchar(120), in accnm varchar(60),
+  in dplynm varchar(80), in spprt varchar(10), in rptprt varchar(10))
+  insert into dtLgnVopHstNm (hstnm, lgusr, pwd, lgauth, vopdom, vopsppxy, vopspopxy, accnm,
+    dplynm, spprt, rptprt)
+  values (hstnm, lgusr, pwd, lgauth, vopdom, vopsppxy, vopspopxy, accnm,
+    dplynm, spprt, rptprt) //
+
+drop procedure if exists spUpdateSQLdtLgnVopHstNm //
+create procedure spUpdateSQLdtLgnVopHstNm(
+  in hstnm varchar(80), in lgusr varchar(60), in pwd varchar(60), in lgauth varchar(60),
+  in vopdom varchar(120), in vopsppxy varchar(120), in vopspopxy varchar(120), in accnm varchar(60),
+  in dplynm varchar(80), in spprt varchar(10), in rptprt varchar(10))
+  update dtLgnVopHstNm t set t.lgusr = lgusr, t.pwd = pwd, t.lgauth = lgauth, t.vopdom = vopdom, t.vopsppxy = vopsppxy,
+    t.vopspopxy = vopspopxy, t.accnm = accnm, t.dplynm = dplynm, t.spprt = spprt, t.rptprt = rptprt
+  where t.hstnm = hstnm //
+
+
+-- Contacts (frmContacts, table dtctMstr10101, key ph): one parameter per column the form binds.
+drop procedure if exists spGetSQLTablesdtctMstr10101 //
+create procedure spGetSQLTablesdtctMstr10101(in ph varchar(30))
+  select * from dtCtMstr10101 t where t.ph = ph //
+
+drop procedure if exists spInsertSQLCtMstrdtctMstr10101 //
+create procedure spInsertSQLCtMstrdtctMstr10101(
+  in ph varchar(30), in accntNo varchar(30), in AcdGrpExt varchar(20), in AcdGrpNm varchar(80),
+  in addr varchar(160), in anvsry varchar(10), in Bce double, in BcePdte double,
+  in bperPh varchar(30), in CdIntCt varchar(30), in celPh varchar(30), in Chldrn bit,
+  in Cmpny varchar(80), in CmpnyAsstnt varchar(80), in CmpnyBss varchar(80), in CmpnyDpto varchar(80),
+  in CmpnyPstn varchar(80), in Cntct1 varchar(80), in Cntct2 varchar(80), in Cntct3 varchar(80),
+  in CntctFinTm varchar(8), in CntctIniTm varchar(8), in Cntrto varchar(30), in Cntry varchar(60),
+  in ctgry varchar(60), in cty varchar(60), in DctoPdte double, in DctoVcdo double,
+  in Dob varchar(10), in eml varchar(120), in eml2 varchar(120), in ExtNo varchar(20),
+  in FmneNm varchar(80), in Fthr varchar(80), in fxno varchar(30), in fxno2 varchar(30),
+  in grp varchar(80), in Heigth varchar(10), in LmtCr double, in MlneNm varchar(80),
+  in MntlyPmnt double, in Mrrd bit, in Mthr varchar(80), in mto030 double,
+  in mto3160 double, in mto6190 double, in mto91120 double, in mtoM120 double,
+  in MtoPgdo double, in mtott double, in MtoVcdo double, in nm varchar(80),
+  in Ocptn varchar(80), in OffcePh varchar(30), in OnCntct1 bit, in OnCntct2 bit,
+  in OnCntct3 bit, in OnCntctTm bit, in OthrPh1 varchar(30), in OthrPh2 varchar(30),
+  in Phto varchar(254), in Prfssn varchar(80), in PrsnlId varchar(30), in Qfmne varchar(10),
+  in Qmlne varchar(10), in Rgn varchar(60), in RltdPrsn varchar(80), in Rprsttv varchar(80),
+  in Rsdtlph varchar(30), in ScrtyId varchar(30), in Sex varchar(10), in Slsprsn varchar(80),
+  in SlsRgn varchar(60), in slttn varchar(30), in st varchar(60), in tpct varchar(60),
+  in Ttle varchar(30), in UsrdfndFld1 varchar(120), in UsrdfndFld2 varchar(120), in UsrdfndFld3 varchar(120),
+  in UsrdfndFld4 varchar(120), in UsrdfndFld5 varchar(120), in UsrdfndFld6 varchar(120), in UsrdfndFldMto1 double,
+  in UsrdfndFldMto2 double, in UsrdfndFldMto3 double, in UsrdfndFldMto4 double, in UsrdfndFldMto5 double,
+  in UsrdfndFldMto6 double, in Weigth varchar(10), in wfeHbndNm varchar(80), in YrPmnt double,
+  in zne varchar(60), in zpcd varchar(10))
+  insert into dtCtMstr10101 (ph, accntNo, AcdGrpExt, AcdGrpNm, addr, anvsry, Bce, BcePdte,
+    bperPh, CdIntCt, celPh, Chldrn, Cmpny, CmpnyAsstnt, CmpnyBss, CmpnyDpto,
+    CmpnyPstn, Cntct1, Cntct2, Cntct3, CntctFinTm, CntctIniTm, Cntrto, Cntry,
+    ctgry, cty, DctoPdte, DctoVcdo, Dob, eml, eml2, ExtNo,
+    FmneNm, Fthr, fxno, fxno2, grp, Heigth, LmtCr, MlneNm,
+    MntlyPmnt, Mrrd, Mthr, mto030, mto3160, mto6190, mto91120, mtoM120,
+    MtoPgdo, mtott, MtoVcdo, nm, Ocptn, OffcePh, OnCntct1, OnCntct2,
+    OnCntct3, OnCntctTm, OthrPh1, OthrPh2, Phto, Prfssn, PrsnlId, Qfmne,
+    Qmlne, Rgn, RltdPrsn, Rprsttv, Rsdtlph, ScrtyId, Sex, Slsprsn,
+    SlsRgn, slttn, st, tpct, Ttle, UsrdfndFld1, UsrdfndFld2, UsrdfndFld3,
+    UsrdfndFld4, UsrdfndFld5, UsrdfndFld6, UsrdfndFldMto1, UsrdfndFldMto2, UsrdfndFldMto3, UsrdfndFldMto4, UsrdfndFldMto5,
+    UsrdfndFldMto6, Weigth, wfeHbndNm, YrPmnt, zne, zpcd)
+  values (ph, accntNo, AcdGrpExt, AcdGrpNm, addr, anvsry, Bce, BcePdte,
+    bperPh, CdIntCt, celPh, Chldrn, Cmpny, CmpnyAsstnt, CmpnyBss, CmpnyDpto,
+    CmpnyPstn, Cntct1, Cntct2, Cntct3, CntctFinTm, CntctIniTm, Cntrto, Cntry,
+    ctgry, cty, DctoPdte, DctoVcdo, Dob, eml, eml2, ExtNo,
+    FmneNm, Fthr, fxno, fxno2, grp, Heigth, LmtCr, MlneNm,
+    MntlyPmnt, Mrrd, Mthr, mto030, mto3160, mto6190, mto91120, mtoM120,
+    MtoPgdo, mtott, MtoVcdo, nm, Ocptn, OffcePh, OnCntct1, OnCntct2,
+    OnCntct3, OnCntctTm, OthrPh1, OthrPh2, Phto, Prfssn, PrsnlId, Qfmne,
+    Qmlne, Rgn, RltdPrsn, Rprsttv, Rsdtlph, ScrtyId, Sex, Slsprsn,
+    SlsRgn, slttn, st, tpct, Ttle, UsrdfndFld1, UsrdfndFld2, UsrdfndFld3,
+    UsrdfndFld4, UsrdfndFld5, UsrdfndFld6, UsrdfndFldMto1, UsrdfndFldMto2, UsrdfndFldMto3, UsrdfndFldMto4, UsrdfndFldMto5,
+    UsrdfndFldMto6, Weigth, wfeHbndNm, YrPmnt, zne, zpcd) //
+
+drop procedure if exists spUpdateSQLCtMstrdtctMstr10101 //
+create procedure spUpdateSQLCtMstrdtctMstr10101(
+  in ph varchar(30), in accntNo varchar(30), in AcdGrpExt varchar(20), in AcdGrpNm varchar(80),
+  in addr varchar(160), in anvsry varchar(10), in Bce double, in BcePdte double,
+  in bperPh varchar(30), in CdIntCt varchar(30), in celPh varchar(30), in Chldrn bit,
+  in Cmpny varchar(80), in CmpnyAsstnt varchar(80), in CmpnyBss varchar(80), in CmpnyDpto varchar(80),
+  in CmpnyPstn varchar(80), in Cntct1 varchar(80), in Cntct2 varchar(80), in Cntct3 varchar(80),
+  in CntctFinTm varchar(8), in CntctIniTm varchar(8), in Cntrto varchar(30), in Cntry varchar(60),
+  in ctgry varchar(60), in cty varchar(60), in DctoPdte double, in DctoVcdo double,
+  in Dob varchar(10), in eml varchar(120), in eml2 varchar(120), in ExtNo varchar(20),
+  in FmneNm varchar(80), in Fthr varchar(80), in fxno varchar(30), in fxno2 varchar(30),
+  in grp varchar(80), in Heigth varchar(10), in LmtCr double, in MlneNm varchar(80),
+  in MntlyPmnt double, in Mrrd bit, in Mthr varchar(80), in mto030 double,
+  in mto3160 double, in mto6190 double, in mto91120 double, in mtoM120 double,
+  in MtoPgdo double, in mtott double, in MtoVcdo double, in nm varchar(80),
+  in Ocptn varchar(80), in OffcePh varchar(30), in OnCntct1 bit, in OnCntct2 bit,
+  in OnCntct3 bit, in OnCntctTm bit, in OthrPh1 varchar(30), in OthrPh2 varchar(30),
+  in Phto varchar(254), in Prfssn varchar(80), in PrsnlId varchar(30), in Qfmne varchar(10),
+  in Qmlne varchar(10), in Rgn varchar(60), in RltdPrsn varchar(80), in Rprsttv varchar(80),
+  in Rsdtlph varchar(30), in ScrtyId varchar(30), in Sex varchar(10), in Slsprsn varchar(80),
+  in SlsRgn varchar(60), in slttn varchar(30), in st varchar(60), in tpct varchar(60),
+  in Ttle varchar(30), in UsrdfndFld1 varchar(120), in UsrdfndFld2 varchar(120), in UsrdfndFld3 varchar(120),
+  in UsrdfndFld4 varchar(120), in UsrdfndFld5 varchar(120), in UsrdfndFld6 varchar(120), in UsrdfndFldMto1 double,
+  in UsrdfndFldMto2 double, in UsrdfndFldMto3 double, in UsrdfndFldMto4 double, in UsrdfndFldMto5 double,
+  in UsrdfndFldMto6 double, in Weigth varchar(10), in wfeHbndNm varchar(80), in YrPmnt double,
+  in zne varchar(60), in zpcd varchar(10))
+  update dtCtMstr10101 t set t.accntNo = accntNo, t.AcdGrpExt = AcdGrpExt, t.AcdGrpNm = AcdGrpNm, t.addr = addr, t.anvsry = anvsry,
+    t.Bce = Bce, t.BcePdte = BcePdte, t.bperPh = bperPh, t.CdIntCt = CdIntCt, t.celPh = celPh,
+    t.Chldrn = Chldrn, t.Cmpny = Cmpny, t.CmpnyAsstnt = CmpnyAsstnt, t.CmpnyBss = CmpnyBss, t.CmpnyDpto = CmpnyDpto,
+    t.CmpnyPstn = CmpnyPstn, t.Cntct1 = Cntct1, t.Cntct2 = Cntct2, t.Cntct3 = Cntct3, t.CntctFinTm = CntctFinTm,
+    t.CntctIniTm = CntctIniTm, t.Cntrto = Cntrto, t.Cntry = Cntry, t.ctgry = ctgry, t.cty = cty,
+    t.DctoPdte = DctoPdte, t.DctoVcdo = DctoVcdo, t.Dob = Dob, t.eml = eml, t.eml2 = eml2,
+    t.ExtNo = ExtNo, t.FmneNm = FmneNm, t.Fthr = Fthr, t.fxno = fxno, t.fxno2 = fxno2,
+    t.grp = grp, t.Heigth = Heigth, t.LmtCr = LmtCr, t.MlneNm = MlneNm, t.MntlyPmnt = MntlyPmnt,
+    t.Mrrd = Mrrd, t.Mthr = Mthr, t.mto030 = mto030, t.mto3160 = mto3160, t.mto6190 = mto6190,
+    t.mto91120 = mto91120, t.mtoM120 = mtoM120, t.MtoPgdo = MtoPgdo, t.mtott = mtott, t.MtoVcdo = MtoVcdo,
+    t.nm = nm, t.Ocptn = Ocptn, t.OffcePh = OffcePh, t.OnCntct1 = OnCntct1, t.OnCntct2 = OnCntct2,
+    t.OnCntct3 = OnCntct3, t.OnCntctTm = OnCntctTm, t.OthrPh1 = OthrPh1, t.OthrPh2 = OthrPh2, t.Phto = Phto,
+    t.Prfssn = Prfssn, t.PrsnlId = PrsnlId, t.Qfmne = Qfmne, t.Qmlne = Qmlne, t.Rgn = Rgn,
+    t.RltdPrsn = RltdPrsn, t.Rprsttv = Rprsttv, t.Rsdtlph = Rsdtlph, t.ScrtyId = ScrtyId, t.Sex = Sex,
+    t.Slsprsn = Slsprsn, t.SlsRgn = SlsRgn, t.slttn = slttn, t.st = st, t.tpct = tpct,
+    t.Ttle = Ttle, t.UsrdfndFld1 = UsrdfndFld1, t.UsrdfndFld2 = UsrdfndFld2, t.UsrdfndFld3 = UsrdfndFld3, t.UsrdfndFld4 = UsrdfndFld4,
+    t.UsrdfndFld5 = UsrdfndFld5, t.UsrdfndFld6 = UsrdfndFld6, t.UsrdfndFldMto1 = UsrdfndFldMto1, t.UsrdfndFldMto2 = UsrdfndFldMto2, t.UsrdfndFldMto3 = UsrdfndFldMto3,
+    t.UsrdfndFldMto4 = UsrdfndFldMto4, t.UsrdfndFldMto5 = UsrdfndFldMto5, t.UsrdfndFldMto6 = UsrdfndFldMto6, t.Weigth = Weigth, t.wfeHbndNm = wfeHbndNm,
+    t.YrPmnt = YrPmnt, t.zne = zne, t.zpcd = zpcd
+  where t.ph = ph //
+
+drop procedure if exists spDeleteSQLCtMstrdtctMstr10101 //
+create procedure spDeleteSQLCtMstrdtctMstr10101(in ph varchar(30))
+  delete t from dtCtMstr10101 t where t.ph = ph //
+
+
 delimiter ;

@@ -3,9 +3,9 @@
 -- dtLgnVopHstNm). No licence key row (dtSgstky98010 stays empty).
 
 -- One agent (log in as ADMIN / ADMIN), group SALES, station ST01
-insert into dtAgScty25100 (SlsmId, usr, pass, Levl, slsmn, nm, emal, cab, tp, sttus, GrpNm, GrpTp, GrpExt,
+insert into dtAgScty25100 (SlsmId, IdEmp, usr, pass, Levl, slsmn, nm, emal, cab, tp, sttus, GrpNm, GrpTp, GrpExt,
   GrpOwnr, GrpOwnrNm, Adm, ESP, hprc, heprc)
-values ('001', 'ADMIN', 'ADMIN', '20', 'Admin Agent', 'Admin Agent', 'admin@localhost', 'ST01', 'Agent', 'Active',
+values ('001', '001', 'ADMIN', 'ADMIN', '20', 'Admin Agent', 'Admin Agent', 'admin@localhost', 'ST01', 'Agent', 'Active',
   'SALES', 0, '600', 1, 'Admin Agent', 1, 0, 10, 15);
 insert into dtAgQuLs25101 (SlsmId, Slsmn, GrpNm, GrpExt, lqueuDs, lqueuOn, lqueuOff, grpTp)
 values ('001', 'Admin Agent', 'SALES', '600', 'SALES', '*45', '*46', 0);
@@ -20,7 +20,7 @@ values ('SALES', 'Sales group', '600', '001', 'Admin Agent', 'LOCAL', 'SALES', '
 insert into dtAcRatv55102 (MnuNm, IdKyPd, IdRtnKyPd, rtnOptId, rtnOptExt, rtnOptDs)
 values ('MENU1', '1', 'K1', '1', '101', 'Press 1 for sales'),
        ('MENU1', '2', 'K1', '2', '600', 'Press 2 for the queue');
-insert into dtAcDnis55115 (PH, RtnId) values ('5550100', 'K1');
+insert into dtAcDnis55115 (PH, RtnId) values ('5550100', 'K1'), ('5550100', 'MENU1'), ('5550101', 'MENU1');
 insert into dtAcStLs55108 (st) values ('NY'), ('FL');
 
 -- Configuration rows the start-ups read
@@ -46,7 +46,7 @@ values ('01', 'UsrdfndFld1', 'Field 1'), ('01', 'UsrdfndFld2', 'Field 2'), ('01'
 insert into dtMnOpgr95001 (grp, dsc, KeyOpt, idopt, idord, IdTp, ImgIdx, tagPrfle)
 values ('ADMIN', 'Administration', 'A', 1, 1, 0, 0, 'P1');
 insert into dtMnOpls95002 (grp, dsc, KeyOpt, ImgIdx, tagPrfle)
-values ('ADMIN', 'Users', 'A1', 0, 'P1'), ('ADMIN', 'Queues', 'A2', 0, 'P1');
+values ('A', 'Users', 'A1', 0, 'P1'), ('A', 'Queues', 'A2', 0, 'P1');
 insert into dtPfSolP35250 (tagprfle, enbld) values ('P1', 1);
 
 -- SIP account pointing at this machine
@@ -54,8 +54,22 @@ insert into dtSpSrvr92101 (AccNm, SpAccntDef, Locdom, DomPrt, SpPrt, rptPrt, LgU
   TtGrlLn, TtRngsToHngpOutss, LgUsrAcd, PwdAcd, TtGrlLnAcd, OnRgstrSipPxy, cdcG711U, vopEchoCncl, done)
 values ('LOCAL', 'LOCAL', '127.0.0.1', '5060', 5060, 7000, '101', '101', 'Agent 101', '127.0.0.1', '',
   '4', '6', '600', '600', '4', 1, 1, 1, 1);
-insert into dtSpDpln92001 (dpln, AccNm, Enbld, RtngDscn, RtnExt, sblng, pre, trk, lngrtng, rtng)
-values ('LOCAL', 'LOCAL', 1, 'Extensions', '', '1', '', '', 3, '1XX');
+-- Dial-plan signs (src "open|close") and the dial-plan columns they fill; one plan as the form's example
+-- "<1>(xxxxxxxxxx){9}" is stored.
+insert into dtSpDSrc92002 (src, FldSrc, FldRes, FldLng)
+values ('<|>', 'strrtng', 'rtng', 'lngrtng'), ('(|)', 'strsb', '', 'sblng'), ('{|}', 'strtrk', 'trk', ''),
+       ('[|]', 'strpre', 'pre', '');
+insert into dtSpDpln92001 (dpln, AccNm, Enbld, RtngDscn, RtnExt, strrtng, rtng, lngrtng, strsb, sblng, strtrk, trk)
+values ('<1>(xxxxxxxxxx){9}', 'LOCAL', 1, 1, 0, '<|>', '1', 1, '(|)', 10, '{|}', '9');
 
--- One customer
+-- One customer, one CRM call-back
 insert into dtCtMstr10101 (ph, nm, addr, cty, sttus) values ('5550123', 'Test Customer', '1 Main St', 'Springfield', '');
+insert into dtCrAtty60100 (iddc, Sbjct, Nte, tpRlted, RltedNm, ph, nm, sttus, NtfTp, slsmn)
+values ('CB1', 'Call back', 'Call the customer back', 'Customer', 'Test Customer', '5550123', 'Test Customer', 'CALL BACK',
+  'Call', 'Admin Agent');
+
+-- Menu (003 menu categories, items and option groups)
+insert into dtRtOpGr75103 (KeyOpt, GRP, dsc, ImgIdx, MnuGrVsbld) values ('M1', 'FOOD', 'Food', 0, 1);
+insert into dtRtMSze75104 (Dsc, grp, KeyOpt, Idsze) values ('Pizza', 'FOOD', 'M1', 'S1');
+insert into dtRtCitm75109 (itmcd, sze, Itmds, Prc, qty, Grp, KeyOpt, szeId)
+values ('I1', 'Regular', 'Pizza regular', '10', '1', 'FOOD', 'M1', 'S1');
