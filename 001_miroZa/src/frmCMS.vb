@@ -485,7 +485,7 @@ Partial Public Class frmCMS
     ''' playing unless SND_NOSTOP is set. Passing Nothing as lpszName stops the current sound.
     ''' hModule is only read with SND_RESOURCE and is 0 otherwise.
     ''' </summary>
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
 
     ''' <summary>
     ''' Returns milliseconds since Windows started as an unsigned 32-bit counter. It wraps to 0
