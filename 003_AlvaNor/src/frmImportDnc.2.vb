@@ -1,6 +1,21 @@
 Partial Public Class frmImportDnc
 
     ''' <summary>
+    ''' The search criteria (as frmMenuCategory's
+    ''' StartQueryParams: shown names in cmbSearchBy, their columns by the same index in
+    ''' varComboIndicesReales(0)) and the whole list in the grid.
+    ''' </summary>
+    Private Sub frmImportDnc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        cmbSearchBy.Items.AddRange(New Object() {"Phone", "Name", "State"})
+        varComboIndicesReales(0) = New ComboBox
+        varComboIndicesReales(0).Items.AddRange(New Object() {"ph", "nm", "st"})
+        cmbSearchBy.SelectedIndex = 0
+        varComboIndicesReales(0).SelectedIndex = 0
+        chkAutoSearch.CheckState = CheckState.Checked
+        StartQueryContact("")
+    End Sub
+
+    ''' <summary>
     ''' Fills the contact grid from the contact table, filtered by the chosen search field when
     ''' pstrSearchString is not blank.
     ''' </summary>

@@ -30,14 +30,14 @@ Partial Public Class frmImportDnc
     Friend WithEvents lstSelectedClientFieldsRealName As System.Windows.Forms.ListBox
 
 
-    Private Sub lstSelectedClientFieldsDisplayName_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstSelectedClientFieldsDisplayName_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstSelectedClientFieldsDisplayName.SelectedIndexChanged
         ' The three lists are kept in step by index, so they must always hold the same number of
         ' items in the same order.
         Me.lstSelectedClientFieldsRealName.SelectedIndex = Me.lstSelectedClientFieldsDisplayName.SelectedIndex
         Me.lstSelectedClientFieldsLenght.SelectedIndex = Me.lstSelectedClientFieldsDisplayName.SelectedIndex
     End Sub
 
-    Private Sub cmbSearchBy_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbSearchBy_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSearchBy.SelectedIndexChanged
 
         Dim cltrl As New ClassDataControles
 
@@ -61,7 +61,7 @@ Partial Public Class frmImportDnc
 
 
 
-    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
 
 
         If Me.cmbSearchBy.Text = "" Then
@@ -122,7 +122,7 @@ Partial Public Class frmImportDnc
     End Sub 'btnFind_Click()
 
 
-    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Me.StartQueryContact("")
     End Sub 'btnRefresh_Click()
 

@@ -279,7 +279,6 @@ Public Class frmMenuCategory
             vboolTempvExecutingChangeInSIPAccount = True
         Else 'OLEDB
 
-            If lbollSipDatabaseConn = True Then
                 CCDExVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 0
                 SetConnectionString()
 
@@ -291,7 +290,6 @@ Public Class frmMenuCategory
                     clctrl.InsertDataTableOledb(Me, "dtRtCitm75109", dsRtCitm75109, ModuloConexion.OledbConnCCDEx2)
                     StartQueryItemCategory("")
                 End If
-            End If
             vboolTempvExecutingChangeInSIPAccount = True
         End If
 
@@ -344,7 +342,7 @@ Public Class frmMenuCategory
         clctrl = New ClassDataControles
 
         If CCDExVariables.m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And CCDExVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
-            clctrl.DeleteCtrlDataTableSp(Me, "dtRtCitm75109", "P", dsRtCitm75109, "SpDeleteSQLSpAccNmSrvr92101", ModuloConexion.sqlConncnConCCDEx2)
+            clctrl.DeleteCtrlDataTableSp(Me, "dtRtCitm75109", "P", dsRtCitm75109, "SpDeleteItmRstarntdtRtCitm75109", ModuloConexion.sqlConncnConCCDEx2)
         Else
             clctrl.DeleteCtrlDataTableOledb("dtRtCitm75109", "itmcd", vCtrlTextboxtxtItemCode.Text.Trim, ModuloConexion.OledbConnCCDEx3)
         End If
