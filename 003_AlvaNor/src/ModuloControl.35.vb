@@ -110,7 +110,7 @@ Partial Module ModuloControl
 
                         ' Separators and other items with empty text always stay enabled here,
                         ' since an empty search string is always found.
-                        If InStr(stbpBotones, gpxpPanelToolBar.Items(I).Text.ToUpper, vbTextCompare) <> 0 Then
+                        If InStr(stbpBotones, UCase(gpxpPanelToolBar.Items(I).Text), vbTextCompare) <> 0 Then
                             gpxpPanelToolBar.Items(I).Enabled = True
                         Else
                             gpxpPanelToolBar.Items(I).Enabled = False
