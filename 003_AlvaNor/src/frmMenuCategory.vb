@@ -129,8 +129,8 @@ Public Class frmMenuCategory
     Sub StartQueryParams()
         'Query de parametros de operacion del programa
         Try
-            cmbSearchBy.Items.Add("Description")
             cmbSearchBy.Items.Add("Category")
+            cmbSearchBy.Items.Add("Description")
             cmbSearchBy.SelectedIndex = 0
             'Seteo combo obtener indice relacion SP y Tablas
             varComboIndicesReales(0) = New ComboBox
