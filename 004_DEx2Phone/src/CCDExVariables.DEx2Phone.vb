@@ -1,9 +1,11 @@
 ''' <summary>
 ''' The rest of CCDExVariables (003) that the desk phone uses: the remote-command flags that
-''' TimerRefreshAux polls and the incoming-call flags of the web dialog.
+''' TimerRefreshAux polls, the incoming-call flags of the web dialog and the SIP fail-over account.
 ''' </summary>
 Partial Module CCDExVariables
     Public m_gvboolEnabledShowTrnasferCallScreenLog As Boolean
+    Public m_gvintEnabledRegisterFailOver As Integer
+    Public m_gvstrSipServerAccountSelectedBackupFailOver As String = ""
 
     'Remote commands (TimerRefreshAux)
     Public vboolPDIncomingcallWebBrowserLoadDialogBox As Boolean

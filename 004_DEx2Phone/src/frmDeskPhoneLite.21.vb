@@ -704,23 +704,23 @@ Partial Public Class frmDeskPhoneLite
     End Function
 
     Private Sub pictImgLine4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine4.Click
-        PickLinePicture(pictImgLine4)
+        fnSelectPictLine(pictImgLine4)
     End Sub
 
     Private Sub pictImgLine5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine5.Click
-        PickLinePicture(pictImgLine5)
+        fnSelectPictLine(pictImgLine5)
     End Sub
 
     Private Sub pictImgLine6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine6.Click
-        PickLinePicture(pictImgLine6)
+        fnSelectPictLine(pictImgLine6)
     End Sub
 
     Private Sub pictImgLine7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine7.Click
-        PickLinePicture(pictImgLine7)
+        fnSelectPictLine(pictImgLine7)
     End Sub
 
     Private Sub pictImgLine8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine8.Click
-        PickLinePicture(pictImgLine8)
+        fnSelectPictLine(pictImgLine8)
     End Sub
 
     ''' <summary>
@@ -2947,5 +2947,174 @@ ExitSubroutine:
         Catch ex As Exception
         End Try
     End Sub
+
+    Private Function DialPhone(ByVal Number As String)
+        Try
+            If Number = "" Then Exit Function
+
+            If CCDExVariables.vgBoolPredictiveDialerCampaignStarted Then Exit Function ' inicialment no l' utilitzarem
+
+            ' DialPhone refuses to dial while any line is busy. DialDirect_Click has no such check
+            ' and only skips the client lookup.
+            If FindAnyLineBusy() = True Then
+                Exit Function
+            End If
+
+            System.Threading.Thread.Sleep(20)
+
+            CCDExVariables.varTimeCountForLogoffTimer = 0
+
+            vintRingCountOutBoundCall = 0
+
+            vintRingCountOutBoundCallStart = 0
+
+            vintRingCountOutBoundCallRinging = 0
+
+            vboolDialerDialingOutboundCallConecting = False
+
+            UpdateStatusCallStationMon("Dialing")
+
+            ' Numbers starting with "*" and the messages pickup string skip number cleaning and
+            ' the dial plan, so feature codes are sent exactly as typed.
+            If Not VB.Left(Number.Trim(), 1) = "*" And Not Number.Trim() = vstrMessagesPickupString.Trim() Then
+                Number = ClearCallerPhoneNumber(Number.Trim())
+            End If
+
+            Dim newphonenumbertodial As String
+            Dim vstrPhoneNumber As String
+
+            Try
+
+
+                If Not VB.Left(Number.Trim(), 1) = "*" And Not Number.Trim() = vstrMessagesPickupString.Trim() Then
+                    Call SetDialPlanParameters(Number.Trim()) 'daplan
+                    vstrPhoneNumber = Number.Trim()
+                    ' The dial string is trunk, then prefix, then number: trunk "9", prefix "1"
+                    ' and number "5551234" give "915551234". Both fields are read only after
+                    ' SetDialPlanParameters has run.
+                    newphonenumbertodial = vstrDialPlanTrunkToDial.Trim() & strDialPlanPrefixToDial.Trim() & vstrPhoneNumber.Trim()
+
+                    newphonenumbertodial = newphonenumbertodial
+                Else
+                    newphonenumbertodial = Number.Trim()
+                End If
+
+            Catch ex As Exception
+                ' If building the dial-plan string throws, the call still goes out with the bare
+                ' trimmed number.
+                newphonenumbertodial = Number.Trim()
+            End Try
+
+            System.Threading.Thread.Sleep(20)
+
+            ' The search mode decides which argument slot gets cmbSearchParams: "group" the
+            ' second, "disposition" the third, "state" the fifth. Any other mode saves none of
+            ' them.
+            Select Case cmbSearchBy.Text.Trim().ToLower()
+                Case "group"
+
+                    SaveLastNumberDialed(lblStation.Text.Trim(), cmbSearchParams.Text.Trim(),
+                                           "",
+                                           CCDExVariables.varSalesmanId.Trim(), "", CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                           CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                           vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+
+                Case "disposition"
+
+                    SaveLastNumberDialed(lblStation.Text.Trim(),
+                                           "",
+                                           cmbSearchParams.Text.Trim(),
+                                           CCDExVariables.varSalesmanId.Trim(), "", CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                           CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                           vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+
+
+                Case "state"
+
+                    SaveLastNumberDialed(lblStation.Text.Trim(),
+                                        "",
+                                        "",
+                                        CCDExVariables.varSalesmanId.Trim(), cmbSearchParams.Text.Trim(), CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                        CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                        vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+
+
+                Case Else
+                    SaveLastNumberDialed(lblStation.Text.Trim(),
+                                           "",
+                                           "",
+                                           CCDExVariables.varSalesmanId.Trim(), "", CCDExVariables.gvarDialerCampaignSelected.Trim(),
+                                           CCDExVariables.varDialedNumbers, vstrtxtNumbersToDial.Trim(), vstrtxtNumbersDialed.Trim(),
+                                           vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
+            End Select
+
+            State = 1
+            AnswerType = 0
+
+            ' Both branches set the same dialing flags. Only vboolPDDialerDialingManual depends on
+            ' whether a preview campaign is running.
+            If CCDExVariables.vgBoolPreviewDialerCampaignStarted Then
+                vboolPDDialerDialingManual = True
+                CCDExVariables.gmboolvarDialerDialingCall = True
+                CCDExVariables.gmboolvarDialerOnOutBoundCall = True
+            Else
+                vboolPDDialerDialingManual = False
+                CCDExVariables.gmboolvarDialerDialingCall = True
+                CCDExVariables.gmboolvarDialerOnOutBoundCall = True
+            End If
+
+            vboolErrResponse3Activated = False
+
+            vboolCantOpenWaveFileError = False
+
+            ' The SIP URI is the dial string plus the proxy host, e.g. "915551234" with proxy
+            ' "pbx" gives "sip:915551234@pbx".
+            Dim strNumberToDial As String = "sip:" & newphonenumbertodial & "@" & vstrVoIpSIPProxyServer
+
+            'Then ask the line to place the call
+            Dim res
+            'Find a free line
+            LineNo = FindLine()
+            ' FindLine returns -1 when every line is taken. Nothing has been connected at this
+            ' point, but the dialing flags set above stay as they are.
+            If LineNo = -1 Then
+                MsgBox("No line is free")
+                Exit Function
+            End If
+
+            SetRecordingParamsOnOutBound(LineNo)
+
+
+            'Compute time for being here in this Agent
+            m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex) = Now
+            vboolCheckStartConference = False
+            lblDisplayLine.Text = "Line " & LineNo + 1
+            ModuloVariables.m_gvintLineOpenDefaulValueSel = LineNo + 1
+            lblDisplayInfo.Text = "Opening line: #" & LineNo
+
+            lblDisplayInfo.Text = "Preparing to dial: " & Number
+
+            System.Threading.Thread.Sleep(100)
+
+            ' The audio device arguments are the list positions minus one, so the first entry of
+            ' each list maps to -1 and no selection (SelectedIndex -1) maps to -2; keep the list
+            ' order in step with that offset.
+            res = vsuao.Connect(LineNo, strNumberToDial, ListAudioIn.SelectedIndex - 1, ListAudioOut.SelectedIndex - 1)
+            If res = False Then
+                Exit Function
+            End If
+
+            Call FindClientDataFields(txtPhoneClient.Text.Trim())
+
+            lblCallerInfo.Text = "Caller " & txtPhoneClient.Text.Trim() & " " & txtClientName.Text.Trim()
+
+
+            varCallStartTime = Now
+
+        Catch ex As Exception
+            'Grabamos en nuestro log del sistema.
+            WriteLogFilesACD("logCall.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+        End Try
+    End Function
 
 End Class

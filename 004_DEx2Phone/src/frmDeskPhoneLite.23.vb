@@ -1,27 +1,213 @@
 Imports System.Data.Odbc
+Imports System.Data.OleDb
 Imports System.IO
 
 ''' <summary>
-''' Members the form's handlers call that the first commit holds nowhere, written from their
-''' callers.
+''' Members the form's handlers call that the first commit holds nowhere: as the agent desktop
+''' (frmCMS) has them written, and SetCampaingFields, which only the phone calls.
 ''' </summary>
 Partial Public Class frmDeskPhoneLite
 
     ''' <summary>
-    ''' Hangs up: the selected line's call when it is busy, else the selected incoming call in the
-    ''' grid is rejected. vintTempVarWhoHangupClick tells who asked (15-18 from the SIP events).
+    ''' Runs pSql with its ? values in order, on the ODBC connection when stored procedures are
+    ''' in use (databaseconnectiontype=1, StoredProcedures=1), else through OLE DB.
     ''' </summary>
-    Public Sub cmdHangupCallClick()
+    Private Function fnQueryTable(ByVal pSql As String, ByVal ParamArray pValues() As Object) As DataTable
+        Dim lTable As New DataTable
+        Dim lAdapter As Object
+        If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            lAdapter = New OdbcDataAdapter(pSql, sqlConncnConCCDEx)
+        Else
+            lAdapter = New OleDbDataAdapter(pSql, New OleDbConnection(gStrConnectionStringDB1))
+        End If
+        For Each lValue As Object In pValues
+            lAdapter.SelectCommand.Parameters.AddWithValue("@p" & lAdapter.SelectCommand.Parameters.Count, lValue)
+        Next
+        lAdapter.Fill(lTable)
+        Return lTable
+    End Function
+
+    Private Function fnExecuteSql(ByVal pSql As String, ByVal ParamArray pValues() As Object) As Integer
+        Dim lConnection As Object
+        Dim lCommand As Object
+        If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+            lConnection = sqlConncnConCallCenterDEx
+            lCommand = New OdbcCommand(pSql, sqlConncnConCallCenterDEx)
+        Else
+            lConnection = New OleDbConnection(gStrConnectionStringDB1)
+            lCommand = New OleDbCommand(pSql, lConnection)
+        End If
+        For Each lValue As Object In pValues
+            lCommand.Parameters.AddWithValue("@p" & lCommand.Parameters.Count, lValue)
+        Next
         Try
-            If cboLineSel.SelectedIndex >= 0 AndAlso vsuao.IsLineBusy(cboLineSel.SelectedIndex) Then
-                fmTAPIExHangup()
-            ElseIf dgrdGrdIncomingCall.Rows.Count > 0 Then
-                fmTAPIExHangupRejecting()
-            End If
-            cmdHold.Text = "Hold"
-        Catch ex As Exception
-            Modgrl.WriteLogFilesACD("logacderr.log", "Message: " & Err.Description & ". Please notify your system manager. [hangupclick]")
+            lConnection.Open()
+            fnExecuteSql = lCommand.ExecuteNonQuery()
+        Finally
+            lConnection.Close()
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Loads the SIP server account (dtSpSrvr92101, AccNm) into the SIP settings that
+    ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, the general
+    ''' login when the account gives one, and the fail-over account.
+    ''' </summary>
+    Public Sub SetConfigurationSipServerSettings(ByVal pSipServerAccount As String)
+        Try
+            Dim lTable As DataTable = fnQueryTable("select * from dtSpSrvr92101 where AccNm = ?", pSipServerAccount.Trim)
+            If lTable.Rows.Count = 0 Then
+                WriteLogFilesCallCenter("Sip server account not found: " & pSipServerAccount)
+                Exit Sub
+            End If
+            Dim lRow As DataRow = lTable.Rows(0)
+            vstrVoIpSIPProxyServer = lRow("vopSpPxy").ToString.Trim
+            vstrVoIpSIPDomainServer = lRow("Locdom").ToString.Trim
+            vstrVoIpSipOutBoundProxyServer = lRow("vopSpOPxy").ToString.Trim
+            vboolVoIpSipRegisterToSipProxy = CBool(lRow("OnRgstrSipPxy"))
+            vintVoIpSipTotalLine = CInt(Val(lRow("TtGrlLn").ToString))
+            vboolUseGeneralVoIpSipLoginParameters = CBool(lRow("OnGrlUsrSip"))
+            vboolUseGeneralVoIpSipDisplayName = CBool(lRow("OnDplyNmGrl"))
+            If vboolUseGeneralVoIpSipLoginParameters Then
+                vstrVoIpSipLoginUserId = lRow("LgUsr").ToString.Trim
+                vstrVoIpSipPassword = lRow("Pwd").ToString.Trim
+                vstrVoIpSipAuthorizedUserId = lRow("SingDetMonTp").ToString.Trim
+            End If
+            If vboolUseGeneralVoIpSipDisplayName Then
+                vstrVoIpSipDisplayName = lRow("DplyNm").ToString.Trim
+            End If
+            CCDExVariables.m_gvintEnabledRegisterFailOver = CInt(CBool(lRow("done")))
+            CCDExVariables.m_gvstrSipServerAccountSelectedBackupFailOver = lRow("DomPrt").ToString.Trim
+        Catch ex As Exception
+            UpdateLog("Error 92130 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads this station's SIP user (login, password, authorized user, display name) from its
+    ''' SIP login row (dtLgnVopHstNm, hstnm = this host name), and the agent and station it names.
+    ''' </summary>
+    Public Sub FindSipUserAccountHostname()
+        Try
+            Dim lTable As DataTable = fnQueryTable("select * from dtLgnVopHstNm where hstnm = ?", CCDExVariables.varStrStationHostNameMonitoring.Trim)
+            If lTable.Rows.Count = 0 Then
+                WriteLogFilesCallCenter("Sip user account not found for " & CCDExVariables.varStrStationHostNameMonitoring)
+                Exit Sub
+            End If
+            Dim lRow As DataRow = lTable.Rows(0)
+            vstrVoIpSipLoginUserId = lRow("lgusr").ToString.Trim
+            vstrVoIpSipPassword = lRow("pwd").ToString.Trim
+            vstrVoIpSipAuthorizedUserId = lRow("lgauth").ToString.Trim
+            vstrVoIpSipExtHostName = CCDExVariables.varStrStationHostNameMonitoring.Trim
+            If vboolUseGeneralVoIpSipDisplayName = False Then
+                vstrVoIpSipDisplayName = lRow("dplynm").ToString.Trim
+            End If
+            ' The desk phone has no log-in form: the row's agent and station are who is logged in.
+            varSalesmanId = lRow("slsmid").ToString.Trim
+            varSalesmanName = lRow("slsmn").ToString.Trim
+            varStationOnSales = lRow("cab").ToString.Trim
+        Catch ex As Exception
+            UpdateLog("Error 92131 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' pictImgLine1..8 show the open lines in order; each one's Tag is the line index it stands
+    ''' for ("" when it stands for none).
+    ''' </summary>
+    Private Function fnPictLines() As PictureBox()
+        Return New PictureBox() {pictImgLine1, pictImgLine2, pictImgLine3, pictImgLine4, pictImgLine5, pictImgLine6, pictImgLine7, pictImgLine8}
+    End Function
+
+    ''' <summary>
+    ''' The pTotalLinesOpen-th picture stands for line pLineNo.
+    ''' </summary>
+    Public Sub fnSetOnPictLastLine(ByVal pTotalLinesOpen As Long, ByVal pLineNo As Integer)
+        If pTotalLinesOpen < 1 Or pTotalLinesOpen > 8 Then Exit Sub
+        Dim lPict As PictureBox = fnPictLines()(pTotalLinesOpen - 1)
+        lPict.Tag = pLineNo.ToString
+        lPict.Image = My.Resources.ImgLine24
+        lPict.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Only the first pTotalLinesOpen pictures stay shown.
+    ''' </summary>
+    Public Sub fnSetOffPictLastLine(ByVal pTotalLinesOpen As Long)
+        Dim lPicts() As PictureBox = fnPictLines()
+        For lIndex As Integer = CInt(System.Math.Max(pTotalLinesOpen, 0)) To lPicts.Length - 1
+            lPicts(lIndex).Tag = ""
+            lPicts(lIndex).Visible = False
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The picture of line pLineNo shows whether that line is on hold.
+    ''' </summary>
+    Public Sub fnCheckPickLineHold(ByVal pLineNo As Integer)
+        For Each lPict As PictureBox In fnPictLines()
+            If lPict.Tag IsNot Nothing AndAlso lPict.Tag.ToString = pLineNo.ToString Then
+                If vsuao.IsLineHold(pLineNo) Then
+                    lPict.Image = My.Resources.ImgLine21
+                Else
+                    lPict.Image = My.Resources.ImgLine24
+                End If
+            End If
+        Next
+    End Sub
+
+    Private Sub pictImgLine1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine1.Click
+        fnSelectPictLine(pictImgLine1)
+    End Sub
+
+    Private Sub pictImgLine2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine2.Click
+        fnSelectPictLine(pictImgLine2)
+    End Sub
+
+    Private Sub pictImgLine3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine3.Click
+        fnSelectPictLine(pictImgLine3)
+    End Sub
+
+    ''' <summary>
+    ''' As pictImgLine4_Click: the line of the picture becomes the selected one and is taken off
+    ''' hold; every other busy line is put on hold.
+    ''' </summary>
+    Private Sub fnSelectPictLine(ByVal pPict As PictureBox)
+        If pPict.Tag.ToString.Trim = "" Then Exit Sub
+        Try
+            cboLineSel.SelectedIndex = CInt(pPict.Tag.ToString.Trim)
+            If vsuao.IsLineBusy(cboLineSel.SelectedIndex) And vsuao.IsLineHold(cboLineSel.SelectedIndex) Then
+                vsuao.UnHoldLine(cboLineSel.SelectedIndex)
+                cmdHold.Text = "Hold"
+                fnCheckPickLineHold(cboLineSel.SelectedIndex)
+                If varCallTypeRecordingCallNow(cboLineSel.SelectedIndex) = "OutBound" Then
+                    Me.cmbNumberToDial.Text = varPDPhoneClientCallingNow(cboLineSel.SelectedIndex)
+                Else
+                    Me.cmbNumberToDial.Text = varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex)
+                End If
+                For lLine As Integer = 0 To Int(vintVoIpSipTotalLine) - 1
+                    If lLine <> cboLineSel.SelectedIndex AndAlso vsuao.IsLineBusy(lLine) AndAlso Not vsuao.IsLineHold(lLine) Then
+                        vsuao.HoldLine(lLine)
+                        fnCheckPickLineHold(lLine)
+                    End If
+                Next
+            End If
+            lblDisplayLine.Text = "Line " & (cboLineSel.SelectedIndex + 1)
+            m_gvintLineOpenDefaulValueSel = cboLineSel.SelectedIndex + 1
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub cmdOnOffLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOnOffLine.Click
+        If cmdOnOffLine.Text = "Go On" Then
+            fnInitialize()
+        Else
+            If CCDExVariables.m_gvboolAsteriskQueueEnabled = True Then
+                Call fLogginQueueOff()
+            End If
+            fnUnInitilize()
+            UpdateStatusCallStationMon2("Off line")
+        End If
     End Sub
 
     Private Sub cmdHangupCall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHangupCall.Click
@@ -29,283 +215,327 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Holds the selected line's call, or takes it off hold ("Hold" / "UnHold").
+    ''' Hangs up the selected line (vintTempVarWhoHangupClick tells who asked) and resets the
+    ''' phone panel.
     ''' </summary>
+    Public Sub cmdHangupCallClick()
+        Try
+            WriteLogFilesCallCenter("Hangup requested " & vintTempVarWhoHangupClick)
+            fmTAPIExHangup()
+            cmdHold.Text = "Hold"
+            BnTransferDial.Text = "Transfer To"
+            vboolEnabledDialTo = False
+            lblScrDisplay.Text = "Dial to"
+            vintTempVarWhoHangupClick = 0
+            UpdateStatusCallStationMon2("Hangup")
+        Catch ex As Exception
+            UpdateLog("Error 92132 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
     Private Sub cmdHold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHold.Click
-        If cboLineSel.SelectedIndex < 0 Then Exit Sub
-        If cmdHold.Text = "Hold" Then
-            If vsuao.HoldLine(cboLineSel.SelectedIndex) = False Then
-                ErrorMessages()
+        Dim lLine As Integer = cboLineSel.SelectedIndex
+        Try
+            If vsuao.IsLineHold(lLine) Then
+                fBtnUnHold()
+                cmdHold.Text = "Hold"
             Else
+                If vsuao.HoldLine(lLine) = False Then
+                    Call ErrorMessages()
+                End If
                 cmdHold.Text = "UnHold"
             End If
-        Else
-            If vsuao.UnHoldLine(cboLineSel.SelectedIndex) = False Then
-                ErrorMessages()
-            Else
-                cmdHold.Text = "Hold"
-            End If
-        End If
-        fnCheckPickLineHold(cboLineSel.SelectedIndex)
+            fnCheckPickLineHold(lLine)
+        Catch ex As Exception
+            UpdateLog("Error 92133 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
     End Sub
 
     ''' <summary>
-    ''' Ends the agent's break: the break timer stops and the station shows "Restarting".
+    ''' "Go break " starts the break now; "Restart" ends it and goes back on line.
     ''' </summary>
     Private Sub btnRestarBreakTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestarBreakTime.Click
-        TimerBreakTime.Enabled = False
-        UpdateStatusCallStationMon2("Restarting")
-    End Sub
-
-    Private Sub pictImgLine1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine1.Click
-        PickLinePicture(pictImgLine1)
-    End Sub
-
-    Private Sub pictImgLine2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine2.Click
-        PickLinePicture(pictImgLine2)
-    End Sub
-
-    Private Sub pictImgLine3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImgLine3.Click
-        PickLinePicture(pictImgLine3)
-    End Sub
-
-    ''' <summary>
-    ''' The line pictures' click (the agent desktop's pictImgLine4_Click): selects the picture's line (its Tag) and,
-    ''' when that call is on hold, takes it off hold and holds the other busy lines.
-    ''' </summary>
-    Private Sub PickLinePicture(ByVal pict As PictureBox)
-        If pict.Tag Is Nothing OrElse pict.Tag.ToString.Trim = "" Then Exit Sub
         Try
-            cboLineSel.SelectedIndex = CInt(pict.Tag.ToString.Trim)
-            If vsuao.IsLineBusy(cboLineSel.SelectedIndex) AndAlso vsuao.IsLineHold(cboLineSel.SelectedIndex) Then
-                vsuao.UnHoldLine(cboLineSel.SelectedIndex)
-                cmdHold.Text = "Hold"
-                fnCheckPickLineHold(cboLineSel.SelectedIndex)
-                For nLine As Integer = 0 To Int(vintVoIpSipTotalLine) - 1
-                    If nLine <> cboLineSel.SelectedIndex AndAlso vsuao.IsLineBusy(nLine) AndAlso Not vsuao.IsLineHold(nLine) Then
-                        vsuao.HoldLine(nLine)
-                        fnCheckPickLineHold(nLine)
-                    End If
-                Next
+            If btnRestarBreakTime.Text = "Go break " Then
+                If m_vdteDialerUserRunBrakTimePayable = False Then
+                    CalculateLoginTimeDuration()
+                    varLoginDialerStartTime = Now
+                End If
+                m_vdteDialerUserRunBrakTimeEnabled = False
+                m_vboolUnInitilizingForBreakTime = True
+                m_vboolDialerUserBrakTimeAlreadyRunning = True
+                If CCDExVariables.m_gvboolAsteriskQueueEnabled = True Then
+                    Call fLogginQueueOff()
+                End If
+                fnUnInitilize()
+                m_vboolAgentBreakTimeQueueTimeOn = True
+                UpdateStatusCallStationMon2("Break")
+            ElseIf btnRestarBreakTime.Text = "Restart" Then
+                m_vboolAgentBreakTimeQueueTimeOn = False
+                m_vboolUnInitilizingForBreakTime = False
+                tlpBreakTime.Visible = False
+                fnInitialize()
+                UpdateStatusCallStationMon2("Restarting")
             End If
-            lblDisplayLine.Text = "Line " & (cboLineSel.SelectedIndex + 1)
-            m_gvintLineOpenDefaulValueSel = (cboLineSel.SelectedIndex + 1) + 1
         Catch ex As Exception
+            UpdateLog("Error 92134 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try
     End Sub
 
     ''' <summary>
-    ''' The eight line pictures, in order; picture n stands for the n-th open line.
+    ''' Keys pDigits into the number box, and as DTMF on the selected line when it is busy.
     ''' </summary>
-    Private Function LinePictures() As PictureBox()
-        Return New PictureBox() {pictImgLine1, pictImgLine2, pictImgLine3, pictImgLine4, pictImgLine5, pictImgLine6, pictImgLine7, pictImgLine8}
-    End Function
-
-    ''' <summary>
-    ''' Shows the picture of the lngCount-th open line, tagged with its line number.
-    ''' </summary>
-    Public Sub fnSetOnPictLastLine(ByVal lngCount As Long, ByVal lineNo As Integer)
-        If lngCount < 1 Or lngCount > 8 Then Exit Sub
-        LinePictures()(lngCount - 1).Tag = lineNo.ToString
-        LinePictures()(lngCount - 1).Visible = True
-        fnCheckPickLineHold(lineNo)
-    End Sub
-
-    ''' <summary>
-    ''' Hides the pictures past the lngCount open lines.
-    ''' </summary>
-    Public Sub fnSetOffPictLastLine(ByVal lngCount As Long)
-        For i As Integer = CInt(Math.Max(lngCount, 0)) To 7
-            LinePictures()(i).Tag = ""
-            LinePictures()(i).Visible = False
+    Public Sub SetBtnDialPad(ByVal pDigits As String)
+        For Each lDigit As Char In pDigits
+            cmbNumberToDial.Text = cmbNumberToDial.Text & lDigit
+            CCDExVariables.varTimeCountForLogoffTimer = 0
         Next
     End Sub
 
+    Private Function FindCallIdFromList(ByVal pCallId As String) As Boolean
+        Return ListIncomingCallIds.FindStringExact(pCallId) <> -1
+    End Function
+
     ''' <summary>
-    ''' Marks the picture of a line as on hold (sunken border) or active.
+    ''' Clears the call id from the ringing-call arrays.
     ''' </summary>
-    Public Sub fnCheckPickLineHold(ByVal lineNo As Integer)
-        For Each pict As PictureBox In LinePictures()
-            If pict.Tag IsNot Nothing AndAlso pict.Tag.ToString = lineNo.ToString Then
-                pict.BorderStyle = If(vsuao.IsLineHold(lineNo), BorderStyle.Fixed3D, BorderStyle.None)
+    Private Sub RemoveCallIdFromListFailed(ByVal pCallId As String)
+        For lIndex As Integer = 0 To UBound(gArrayCallIdIncomingCallList)
+            If CStr(gArrayCallIdIncomingCallList(lIndex)) = pCallId Then
+                gArrayCallIdIncomingCallList(lIndex) = ""
             End If
         Next
     End Sub
 
     ''' <summary>
-    ''' True when the call id is in the incoming-call list.
+    ''' When the call began ringing, from the ringing-call arrays; Now when it is not there.
     ''' </summary>
-    Public Function FindCallIdFromList(ByVal fciCallId As String) As Boolean
-        Return Array.FindIndex(gArrayCallIdIncomingCallList, Function(s) s IsNot Nothing AndAlso s.Trim.ToUpper = fciCallId.Trim.ToUpper) >= 0
-    End Function
-
-    ''' <summary>
-    ''' When the call id in the incoming-call list started ringing (Now when it is not there).
-    ''' </summary>
-    Public Function FindCallIdTimeStarted(ByVal fctCallId As String) As Date
-        Dim i As Integer = Array.FindIndex(gArrayCallIdIncomingCallList, Function(s) s IsNot Nothing AndAlso s.Trim.ToUpper = fctCallId.Trim.ToUpper)
-        If i < 0 OrElse i > UBound(gArrayRingingStartIncomingCallList) Then Return Now
-        Return gArrayRingingStartIncomingCallList(i)
-    End Function
-
-    ''' <summary>
-    ''' When the queued call (queue table dtLmCRQu70112, by call id) started.
-    ''' </summary>
-    Public Function FindQueueCallIdTimeStarted(ByVal fqcCallId As String, ByVal fqcGroup As String) As Date
-        Dim vdteStarted As Date = Now
-        Dim cmd As New OdbcCommand("select InctmIni from dtLmCRQu70112 where cllid = ? and Grp = ?", sqlConncnConCCDExStatus)
-        cmd.Parameters.AddWithValue("@cllid", fqcCallId)
-        cmd.Parameters.AddWithValue("@Grp", fqcGroup)
-        Try
-            sqlConncnConCCDExStatus.Open()
-            Dim vobj As Object = cmd.ExecuteScalar()
-            If vobj IsNot Nothing AndAlso Not IsDBNull(vobj) Then vdteStarted = CDate(vobj)
-            sqlConncnConCCDExStatus.Close()
-        Catch ex As Exception
-            sqlConncnConCCDExStatus.Close()
-        End Try
-        Return vdteStarted
-    End Function
-
-    ''' <summary>
-    ''' Blanks the call id in the incoming-call list, so a later event for it is new again.
-    ''' </summary>
-    Public Sub RemoveCallIdFromListFailed(ByVal rcfCallId As String)
-        For i As Integer = 0 To UBound(gArrayCallIdIncomingCallList)
-            If gArrayCallIdIncomingCallList(i) IsNot Nothing AndAlso gArrayCallIdIncomingCallList(i).Trim.ToUpper = rcfCallId.Trim.ToUpper Then
-                gArrayCallIdIncomingCallList(i) = ""
+    Public Function FindCallIdTimeStarted(ByVal pCallId As String) As Date
+        For lIndex As Integer = 0 To UBound(gArrayCallIdIncomingCallList)
+            If CStr(gArrayCallIdIncomingCallList(lIndex)) = pCallId And lIndex <= UBound(gArrayRingingStartIncomingCallList) Then
+                If IsDate(gArrayRingingStartIncomingCallList(lIndex)) Then Return CDate(gArrayRingingStartIncomingCallList(lIndex))
             End If
         Next
-    End Sub
-
-    ''' <summary>
-    ''' Ends the queued call's row (dtLmCRQu70112, by call id): status, result and end time.
-    ''' </summary>
-    Public Sub UpdateRecordedCallQueue(ByVal urqPhone As String, ByVal urqCallId As String, ByVal urqStarted As Date, ByVal urqStatus As String,
-                                       ByVal urqResult As String, ByVal urqCampaignId As String, ByVal urqCampaignName As String, ByVal urqRouting As String,
-                                       ByVal urqN1 As Integer, ByVal urqS As String, ByVal urqN2 As Integer)
-        Dim cmd As New OdbcCommand("update dtLmCRQu70112 set sttus = ?, Incsttus = ?, InctmFin = ? where cllid = ?", sqlConncnConCallCenterDEx)
-        cmd.Parameters.AddWithValue("@sttus", urqStatus)
-        cmd.Parameters.AddWithValue("@Incsttus", urqResult)
-        cmd.Parameters.AddWithValue("@InctmFin", Now.ToString("HH:mm:ss"))
-        cmd.Parameters.AddWithValue("@cllid", urqCallId)
-        Try
-            sqlConncnConCallCenterDEx.Open()
-            cmd.ExecuteNonQuery()
-            sqlConncnConCallCenterDEx.Close()
-        Catch ex As Exception
-            sqlConncnConCallCenterDEx.Close()
-            UpdateLog("Error 90031 " & ex.Message, CurDir.Trim & "\Logfile.txt")
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Where a routed call went: written to the ACD log.
-    ''' </summary>
-    Public Sub InsertCallRoutingHistory(ByVal ichCallerId As String, ByVal ichName As String, ByVal ichResult As String, ByVal ichSourceQueue As String,
-                                        ByVal ichDestination As String, ByVal ichQueue As String, ByVal ichStatus As String, ByVal ichStart As Date, ByVal ichEnd As Date)
-        WriteLogFilesACD("logacd.log", "ROUTING " & ichCallerId.Trim & " " & ichName.Trim & " " & ichResult & " " & ichSourceQueue.Trim & " -> " & ichDestination.Trim & " " & ichStatus & " " & ichStart.ToString("HH:mm:ss") & "-" & ichEnd.ToString("HH:mm:ss"))
-    End Sub
-
-    ''' <summary>
-    ''' Counts an offered call and its outcome (rejected, abandoned) for this station: the counters
-    ''' go up and the station's status row shows the outcome.
-    ''' </summary>
-    Public Sub UpdateAnswerDurationCallStationMon(ByVal uadDuration As String, ByVal uadStart As Date, ByVal uadEnd As Date, ByVal uadField1 As String,
-                                                  ByRef uadCount1 As Long, ByVal uadField2 As String, ByRef uadCount2 As Long, ByVal uadKind As Integer)
-        uadCount1 = uadCount1 + 1
-        uadCount2 = uadCount2 + 1
-        WriteLogFilesCallCenter(uadField1 & "=" & uadCount1 & " " & uadField2 & "=" & uadCount2 & " " & uadDuration)
-    End Sub
-
-    ''' <summary>
-    ''' Shows the station on or off line in the station monitor (dtLmSttn70101).
-    ''' </summary>
-    Public Sub SetOffOnLineCallStationMon(ByVal sooOnOff As Boolean, ByVal sooStatus As String, ByVal sooAgent As String, ByVal sooStation As String)
-        UpdateStatusCallStationMon2(sooStatus)
-    End Sub
-
-    ''' <summary>
-    ''' Starts or ends the station's log-in time: on, the log-in start is now; off line after being
-    ''' on, the session is added to today's statistics (dtLmSttc70103).
-    ''' </summary>
-    Public Sub SetOffOnLineCallStationMonStatistic(ByVal sosOnOff As Boolean, ByVal sosStatus As String, ByVal sosAgent As String, ByVal sosStation As String)
-        If sosOnOff Then
-            varLoginDialerStartTime = Now
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Appends the number to a caller-id file in the current directory (icaller.dat in, ocaller.dat
-    ''' out).
-    ''' </summary>
-    Public Sub WriteLogFilesCallerId(ByVal wlcFile As String, ByVal wlcPhone As String)
-        Try
-            File.AppendAllText(CurDir() & "\" & wlcFile, wlcPhone.Trim & vbCrLf)
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Fills the customer card from the customer table by phone.
-    ''' </summary>
-    Public Sub FindClientDataFields(ByVal fcdPhone As String)
-        Dim cmd As New OdbcCommand("select * from " & vgstrClientTableNameCampaign & " where ph = ?", sqlConncnConCCDEx)
-        cmd.Parameters.AddWithValue("@ph", fcdPhone.Trim)
-        Try
-            sqlConncnConCCDEx.Open()
-            Dim leer As OdbcDataReader = cmd.ExecuteReader()
-            If leer.Read() Then
-                txtPhoneClient.Text = leer("ph").ToString.Trim
-                txtClientName.Text = leer("nm").ToString.Trim
-                txtAddressClient.Text = leer("addr").ToString.Trim
-                txtClientCity.Text = leer("cty").ToString.Trim
-            Else
-                txtPhoneClient.Text = fcdPhone.Trim
-                txtClientName.Text = ""
-                txtAddressClient.Text = ""
-                txtClientCity.Text = ""
-            End If
-            leer.Close()
-            sqlConncnConCCDEx.Close()
-        Catch ex As Exception
-            sqlConncnConCCDEx.Close()
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' The number as it is dialled: the dial plan's trunk and prefix before it.
-    ''' </summary>
-    Public Function vfullDialString(ByVal fdsNumber As String) As String
-        SetDialPlanParameters(fdsNumber.Trim)
-        Return vstrDialPlanTrunkToDial.Trim & strDialPlanPrefixToDial.Trim & fdsNumber.Trim
+        Return Now
     End Function
 
     ''' <summary>
-    ''' Presses the dial-pad keys of the digits: they go into the number to dial.
+    ''' When the call entered the queue of pGroup (dtLmCRQu70112); Now when it is not there.
     ''' </summary>
-    Public Sub SetBtnDialPad(ByVal sbdDigits As String)
-        cmbNumberToDial.Text = cmbNumberToDial.Text & sbdDigits.Trim
+    Public Function FindQueueCallIdTimeStarted(ByVal pCallId As String, ByVal pGroup As String) As Date
+        Try
+            Dim lTable As DataTable = fnQueryTable("select InctmIni from dtLmCRQu70112 where cllid = ? and Grp = ?", pCallId, pGroup)
+            If lTable.Rows.Count > 0 AndAlso IsDate(lTable.Rows(0)("InctmIni")) Then Return CDate(lTable.Rows(0)("InctmIni"))
+        Catch ex As Exception
+            UpdateLog("Error 92135 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+        Return Now
+    End Function
+
+    ''' <summary>
+    ''' Closes the queue row of a call (dtLmCRQu70112): its status, the agent's action, the end
+    ''' time and who it went to.
+    ''' </summary>
+    Public Sub UpdateRecordedCallQueue(ByVal pCallType As String, ByVal pCallId As String, ByVal pStart As Date,
+                                       ByVal pStatus As String, ByVal pUserAction As String, ByVal pPhone As String,
+                                       ByVal pName As String, ByVal pExtension As String, ByVal pIntCall As Integer,
+                                       ByVal pSlsmId As String, ByVal pSvcLevel As Integer)
+        Try
+            fnExecuteSql("update dtLmCRQu70112 set sttus = ?, usrAcc = ?, InctmFin = ?, ExtTrnsfrd = ?, Intcll = ?, svcslvl = ? where cllid = ?",
+                         pStatus, pUserAction, Now, pExtension, pIntCall, pSvcLevel, pCallId)
+        Catch ex As Exception
+            UpdateLog("Error 92136 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
     End Sub
 
     ''' <summary>
-    ''' Drops the dialer's call (1 server failure, 5 busy on a manual call, 7 busy tone): the
-    ''' dialer stops dialing and the reason shows.
+    ''' One row of the call's route (dtLmCRQu70112): who called, where it went and how it ended.
     ''' </summary>
-    Public Sub DropCallDirect(ByVal dcdReason As Integer)
+    Public Sub InsertCallRoutingHistory(ByVal pCallerId As String, ByVal pCallerName As String, ByVal pComments As String,
+                                        ByVal pExtension As String, ByVal pDnis As String, ByVal pExtensionTo As String,
+                                        ByVal pStatus As String, ByVal pStart As Date, ByVal pEnd As Date)
+        Try
+            fnExecuteSql("insert into dtLmCRQu70112 (ph, Nm, CllTp, Grp, sttus, usrAcc, dt, tm, InctmIni, InctmFin, ani, ExtTrnsfrd) values (?,?,?,?,?,?,?,?,?,?,?,?)",
+                         pCallerId, pCallerName, "ROUTING", pDnis, pStatus, pComments, pStart.ToString("yyyyMMdd"), pStart, pStart, pEnd, pCallerId, pExtensionTo)
+        Catch ex As Exception
+            UpdateLog("Error 92137 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The number as the dial plan sends it (SetDialPlanParameters), trunk and prefix included.
+    ''' </summary>
+    Public Function vfullDialString(ByVal pNumber As String) As String
+        SetDialPlanParameters(pNumber)
+        Return vstrDialPlanTrunkToDial.Trim & strDialPlanPrefixToDial.Trim & pNumber.Trim
+    End Function
+
+    Public Sub WriteLogFilesCallerId(ByVal pFileName As String, ByVal pNumber As String)
+        Try
+            File.AppendAllText(Directory.GetCurrentDirectory() & "\" & pFileName, pNumber & vbCrLf)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The dialer after a dropped call (pCode tells where): the call is over, the next number may
+    ''' be dialed.
+    ''' </summary>
+    Private Sub DropCallDirect(ByVal pCode As Integer)
+        WriteLogFilesCallCenter("Call dropped (" & pCode & ")")
+        CCDExVariables.gmboolvarDialerOnOutBoundCall = False
         CCDExVariables.gmboolvarDialerDialingCall = False
-        vboolPDDialerDialingManual = False
-        AddToStatusLog("Call dropped (" & dcdReason & ").")
+        vBoolchkStatusDialer = True
     End Sub
 
     ''' <summary>
-    ''' Starts the list dialer again: Timer2 dials the next number.
+    ''' Dials the next number of the call list.
     ''' </summary>
-    Public Sub cmdStartDialer()
-        vIntchkRunCaller = 1
-        Timer2.Enabled = True
+    Private Sub cmdStartDialer()
+        Try
+            If dtb(0) Is Nothing OrElse CCDExVariables.varDialedNumbers >= dtb(0).Rows.Count Then Exit Sub
+            SetClientDataFields(CCDExVariables.varDialedNumbers)
+            Dim lNumber As String = dgrdCallList.Item(CInt(CCDExVariables.varDialedNumbers), vIntPositionPhoneClientList).ToString.Trim
+            CCDExVariables.varDialedNumbers = CCDExVariables.varDialedNumbers + 1
+            DialPhone(lNumber)
+        Catch ex As Exception
+            UpdateLog("Error 92139 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones.
+    ''' </summary>
+    Public Sub FindClientDataFields(ByVal pPhone As String)
+        Try
+            Dim lTable As DataTable = fnQueryTable("select * from " & vgstrClientTableNameCampaign.Trim &
+                                                   " where ph = ? or Rsdtlph = ? or OffcePh = ? or Celph = ? or bperPh = ?",
+                                                   pPhone, pPhone, pPhone, pPhone, pPhone)
+            If lTable.Rows.Count = 0 Then Exit Sub
+            Dim lRow As DataRow = lTable.Rows(0)
+            txtClientName.Text = lRow("Nm").ToString.Trim
+            txtResidentialPhone.Text = lRow("Rsdtlph").ToString.Trim
+            txtOfficePhone.Text = lRow("OffcePh").ToString.Trim
+            txtMobilePhone.Text = lRow("Celph").ToString.Trim
+            txtWorkPhone.Text = lRow("bperPh").ToString.Trim
+            Dim lUserDefined() As TextBox = {txtUserdefined1, txtUserdefined2, txtUserdefined3, txtUserdefined4, txtUserdefined5, txtUserdefined6}
+            For lIndex As Integer = 0 To 5
+                If lTable.Columns.Contains("UsrdfndFld" & (lIndex + 1)) Then
+                    lUserDefined(lIndex).Text = lRow("UsrdfndFld" & (lIndex + 1)).ToString.Trim
+                End If
+            Next
+        Catch ex As Exception
+            UpdateLog("Error 92140 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The station's live row (dtLmSttn70101): on line or off, its status and who uses it.
+    ''' </summary>
+    Public Sub SetOffOnLineCallStationMon(ByVal pOnline As Boolean, ByVal pStatus As String, ByVal pAgent As String, ByVal pStation As String)
+        Try
+            fnExecuteSql("update dtLmSttn70101 set oln = ?, Sttus = ?, slsmn = ?, cab = ? where hstnm = ?",
+                         If(pOnline, 1, 0), pStatus, pAgent, pStation, CCDExVariables.varStrStationHostNameMonitoring.Trim)
+        Catch ex As Exception
+            UpdateLog("Error 92141 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Today's statistics row of the station (dtDlSHst94020): on line or off and its status.
+    ''' </summary>
+    Public Sub SetOffOnLineCallStationMonStatistic(ByVal pOnline As Boolean, ByVal pStatus As String, ByVal pAgent As String, ByVal pStation As String)
+        Try
+            If fnExecuteSql("update dtDlSHst94020 set Onln = ?, status = ? where HostName = ? and dt = ?",
+                            If(pOnline, 1, 0), pStatus, CCDExVariables.varStrStationHostNameMonitoring.Trim, Now.Date) = 0 Then
+                fnExecuteSql("insert into dtDlSHst94020 (Station, HostName, LoginUser, SlsmId, slsmn, dt, Onln, status, ttCll, ttDur) values (?,?,?,?,?,?,?,?,0,0)",
+                             pStation, CCDExVariables.varStrStationHostNameMonitoring.Trim, pAgent, CCDExVariables.varSalesmanId, pAgent, Now.Date, If(pOnline, 1, 0), pStatus)
+            End If
+        Catch ex As Exception
+            UpdateLog("Error 92142 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds an answered call to today's station row (dtDlSHst94020): the counters given and the
+    ''' time it rang.
+    ''' </summary>
+    Public Sub UpdateAnswerDurationCallStationMon(ByVal pDuration As String, ByVal pStart As Date, ByVal pEnd As Date,
+                                                  ByVal pFldOffered As String, ByVal pOffered As Long,
+                                                  ByVal pFldHandled As String, ByVal pHandled As Long, ByVal pRejected As Long)
+        Try
+            fnExecuteSql("update dtDlSHst94020 set ttCll = ttCll + 1, TmCllSt = ?, TmCllEn = ?, CllDur = ? where HostName = ? and dt = ?",
+                         pStart, pEnd, pDuration, CCDExVariables.varStrStationHostNameMonitoring.Trim, Now.Date)
+        Catch ex As Exception
+            UpdateLog("Error 92143 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes the waiting-calls grid from the queue (dtLmCRQu70112, status QUEUE).
+    ''' </summary>
+    Private Sub FillListQueueTimeStatus()
+        Try
+            dgrdListQueueTime.DataSource = fnQueryTable("select ph, Nm, Grp, tm, cllid from dtLmCRQu70112 where sttus = ? and Grp = ?", "QUEUE", varDialerAcdGroupSelected.Trim)
+        Catch ex As Exception
+            UpdateLog("Error 92150 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Plays the credit-card prompt of step pStep on the line (IVR wave files in the data
+    ''' folder, "Visa<step>.wav").
+    ''' </summary>
+    Private Sub fnPlayFileCreditCard(ByVal pLineNo As Integer, ByVal pStep As Integer)
+        Try
+            vgboolPlayingWaveVisaIvr = True
+            vsuao.PlayWaveOpen(pLineNo, varRutaDatos & "Visa" & pStep & ".wav")
+            vsuao.PlayWaveStart(pLineNo, False)
+        Catch ex As Exception
+            UpdateLog("Error 92152 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Luhn check of a card number.
+    ''' </summary>
+    Private Function IsValid(ByVal pCardNumber As String) As Boolean
+        Dim lSum As Integer = 0
+        For lIndex As Integer = 0 To pCardNumber.Length - 1
+            Dim lDigit As Integer = Val(pCardNumber.Chars(pCardNumber.Length - 1 - lIndex))
+            If lIndex Mod 2 = 1 Then lDigit = If(lDigit * 2 > 9, lDigit * 2 - 9, lDigit * 2)
+            lSum = lSum + lDigit
+        Next
+        Return pCardNumber.Length > 0 And lSum Mod 10 = 0
+    End Function
+
+    ''' <summary>
+    ''' The answering machine's greeting on the line (vStrVoiceMessagesRingStart).
+    ''' </summary>
+    Private Sub fnSetStartPlayFile(ByVal pLineNo As Integer)
+        Try
+            vsuao.PlayWaveOpen(pLineNo, vStrVoiceMessagesRingStart)
+            vsuao.PlayWaveStart(pLineNo, False)
+        Catch ex As Exception
+            UpdateLog("Error 92153 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    Private Sub fBtnUnHold()
+        'Button Un-Hold will be enable only if call is in Hold state.
+        Dim nStatus As Boolean
+        Dim nLine As Integer
+        nLine = 0
+
+        ' SelectedIndex is -1 when nothing is selected. The engine then rejects the line and
+        ' ErrorMessages reports it.
+        nLine = cboLineSel.SelectedIndex
+        nStatus = vsuao.UnHoldLine(nLine)
+        If nStatus = False Then
+            Call ErrorMessages()
+        End If
+
+    End Sub
     ''' <summary>
     ''' The campaign's client tables (and label) once it is set.
     ''' </summary>
@@ -313,56 +543,5 @@ Partial Public Class frmDeskPhoneLite
         Modgrl.SetClientCampaignTable(scfCampaign)
         lblCampaign.Text = "Campaign: " & scfCampaign.Trim.ToLower
     End Sub
-
-    ''' <summary>
-    ''' Fills the Queue Status grid with the calls waiting in this agent's group's queue.
-    ''' </summary>
-    Public Sub FillListQueueTimeStatus()
-        Dim cmd As New OdbcCommand("select ph, Nm, InctmIni, cllid from dtLmCRQu70112 where Grp = ? and sttus = 'QUEUE'", sqlConncnConCCDExStatusTick1)
-        cmd.Parameters.AddWithValue("@Grp", gvstrGralUserLoggedInEnployeeGroup)
-        Try
-            Dim dt As New DataTable
-            Dim da As New OdbcDataAdapter(cmd)
-            da.Fill(dt)
-            dgrdListQueueTime.DataSource = dt
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Answering machine: plays the greeting (vStrEdPlayBackWaveFileName) to the line;
-    ''' OnPlayWaveDone then holds the line and records the message.
-    ''' </summary>
-    Public Sub fnSetStartPlayFile(ByVal sspLineNo As Integer)
-        If vsuao.PlayWaveOpen(sspLineNo, vStrEdPlayBackWaveFileName) = False OrElse vsuao.PlayWaveStart(sspLineNo, False) = False Then
-            ErrorMessages()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Plays prompt n of the card IVR (5 bad card, 6 bad expiry, 7 bad CVV, 9 good-bye), the
-    ''' file n.wav in the data folder's VisaIvr folder.
-    ''' </summary>
-    Public Sub fnPlayFileCreditCard(ByVal pfcLineNo As Integer, ByVal pfcPrompt As Integer)
-        CCDExVariables.vgboolPlayingWaveVisaIvr = True
-        If vsuao.PlayWaveOpen(pfcLineNo, varRutaDatos & "VisaIvr\" & pfcPrompt & ".wav") = False OrElse vsuao.PlayWaveStart(pfcLineNo, False) = False Then
-            CCDExVariables.vgboolPlayingWaveVisaIvr = False
-            ErrorMessages()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' A card number passes the Luhn check.
-    ''' </summary>
-    Public Function IsValid(ByVal ivCardNo As String) As Boolean
-        If ivCardNo.Length < 12 Or Not IsNumeric(ivCardNo) Then Return False
-        Dim vintSum As Integer = 0
-        For i As Integer = 0 To ivCardNo.Length - 1
-            Dim d As Integer = Val(ivCardNo.Chars(ivCardNo.Length - 1 - i))
-            If i Mod 2 = 1 Then d = If(d * 2 > 9, d * 2 - 9, d * 2)
-            vintSum = vintSum + d
-        Next
-        Return vintSum Mod 10 = 0
-    End Function
 
 End Class
