@@ -38,6 +38,14 @@ Public Class SipSettingsTests
         pTree.SelectedNode = pTree.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = pName)
     End Sub
 
+    ''' <summary>The server settings screen as Form1 opens it, its edit cancelled and pAccount selected.</summary>
+    Private Shared Function OpenServerSettingsOn(ByVal pAccount As String) As AlvaNor.frmSipServerSettings
+        Dim screen = OpenScreen(Of AlvaNor.frmSipServerSettings)("btnSipServerSettings")
+        screen.tstbCancel.PerformClick()
+        Pick(screen.twSipAccount, pAccount)
+        Return screen
+    End Function
+
     ''' <summary>Presses pButton on the next message box the screen shows.</summary>
     Private Shared Sub PressOnMessageBox(ByVal pButton As String)
         Dim t As New Timer With {.Interval = 100}
@@ -52,9 +60,7 @@ Public Class SipSettingsTests
 
     <Fact>
     Public Sub SelectingAnAccountShowsItsFields()
-        Dim screen = OpenScreen(Of AlvaNor.frmSipServerSettings)("btnSipServerSettings")
-        screen.tstbCancel.PerformClick()
-        Pick(screen.twSipAccount, "LOCAL")
+        Dim screen = OpenServerSettingsOn("LOCAL")
         Assert.Equal("101", screen.txtEditLoginId.Text)
         Assert.Equal("127.0.0.1", screen.txtEditSIPProxy.Text)
         Assert.True(screen.tstbEdit.Enabled)
@@ -82,9 +88,7 @@ Public Class SipSettingsTests
     <Fact>
     Public Sub EditedAccountIsSavedAndCancelledEditIsNot()
         MakeAccount("T13EDIT")
-        Dim screen = OpenScreen(Of AlvaNor.frmSipServerSettings)("btnSipServerSettings")
-        screen.tstbCancel.PerformClick()
-        Pick(screen.twSipAccount, "T13EDIT")
+        Dim screen = OpenServerSettingsOn("T13EDIT")
         screen.tstbEdit.PerformClick()
         screen.txtEditDisplayName.Text = "Edited"
         screen.tstbSave.PerformClick()
@@ -102,9 +106,7 @@ Public Class SipSettingsTests
     <Fact>
     Public Sub DeletedAccountLeavesTheTableAndTheTree()
         MakeAccount("T13DEL")
-        Dim screen = OpenScreen(Of AlvaNor.frmSipServerSettings)("btnSipServerSettings")
-        screen.tstbCancel.PerformClick()
-        Pick(screen.twSipAccount, "T13DEL")
+        Dim screen = OpenServerSettingsOn("T13DEL")
         PressOnMessageBox("Yes")
         screen.tstbDelete.PerformClick()
         Assert.Equal(0L, Convert.ToInt64(Db("select count(*) from dtSpSrvr92101 where AccNm = 'T13DEL'")))
@@ -115,9 +117,7 @@ Public Class SipSettingsTests
     <Fact>
     Public Sub SetDefaultStoresTheAccountTheScreenOpensWith()
         MakeAccount("T13DEF")
-        Dim screen = OpenScreen(Of AlvaNor.frmSipServerSettings)("btnSipServerSettings")
-        screen.tstbCancel.PerformClick()
-        Pick(screen.twSipAccount, "T13DEF")
+        Dim screen = OpenServerSettingsOn("T13DEF")
         screen.tstbEdit.PerformClick()
         screen.btnSetSipDefault.PerformClick()
         screen.Close()
