@@ -662,7 +662,7 @@ Partial Public Class frmImportList
         End Try
     End Sub
 
-    Private Sub btnSelectFileName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSelectFileName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFileName.Click, tstbEdit.Click, EditToolStripMenuItem.Click
         ' A campaign must be chosen first, because the import targets that campaign's customer
         ' table.
         If txtCampaignSelected.Text = "" Then
@@ -677,7 +677,7 @@ Partial Public Class frmImportList
     ''' Adds the selected customer field to the import lists. Display names, real names and lengths
     ''' are appended in the same step, so the three selected lists stay index-aligned.
     ''' </summary>
-    Private Sub cmdAddFieldClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAddFieldClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFieldClient.Click
         Try
 
             If lstClientFieldsDisplayName.Items.Count <= 0 Or lstClientFieldsDisplayName.Items.Count = -1 Then Exit Sub
