@@ -81,8 +81,9 @@ Partial Public Class frmSipServerSettings
     End Sub
 
     ''' <summary>
-    ''' A blank box passes; an address fnEvaluateIpAddr rejects keeps the focus in the box. No
-    ''' check is made while the pointer is on Exit or Cancel, so they can still close the form.
+    ''' A blank box passes; an address fnEvaluateIpAddr rejects keeps the focus in the box. No check
+    ''' is made once the pointer has been on Exit or Cancel (or Domain Name was clicked), so these
+    ''' can still close the form; nothing sets that flag back.
     ''' </summary>
     Private Sub txtEditSIPProxy_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtEditSIPProxy.Validating, txtEditOutBoundProxy.Validating
         If vboolDoNotCauseValidationEditSIPProxy Then
