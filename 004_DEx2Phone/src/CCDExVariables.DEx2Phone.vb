@@ -6,11 +6,16 @@ Partial Module CCDExVariables
     Public m_gvboolEnabledShowTrnasferCallScreenLog As Boolean
     Public m_gvintEnabledRegisterFailOver As Integer
     Public m_gvstrSipServerAccountSelectedBackupFailOver As String = ""
+    Public m_gvboolEnabledUpdatedAgentStatusLiveMonitoring As Boolean
+    ''' <summary>Assigned CStr(False) and compared with "Yes", so it is a String.</summary>
+    Public m_gvboolEnabledUpdatedAgentIdleStatusLiveMonitoring As String = ""
+    Public gvstrGralUserLoggedInEnployeeGroupMonitoring As String = ""
 
     'Remote commands (TimerRefreshAux)
     Public vboolPDIncomingcallWebBrowserLoadDialogBox As Boolean
     Public vboolPDIncomingcallAcceptedWebBrowserLoadDialogBox As Boolean
     Public vstrPDIncomingcallCallerIdWebBrowserLoadDialogBox As String = ""
+    Public vintPDStatuscallActivatedWebBrowserLoadDialogBox As Integer
     Public vboolPDAgentPausedQueueWebBrowserLoadDialogBox As Boolean
     Public vboolExitAuxPhoneRemoteFromDialogBox As Boolean
     Public vboolPDDialcallNumberFromWebBrowserLoadDialogBox As Boolean

@@ -1,11 +1,13 @@
 ''' <summary>
 ''' The rest of ModuloVariables (003) that the desk phone uses: open-line count, line selection,
-''' registration state and the remote line selections.
+''' registration state, auto re-register settings and the remote line selections.
 ''' </summary>
 Partial Module ModuloVariables
     Public m_gvlngTotalLinesOpenNow As Long
     Public m_gvboolHostAgentRegisteredOnline As Boolean
     Public m_gvintLineOpenDefaulValueSel As Integer
+    Public m_gvintEnabledAutoRegister As Integer
+    Public m_gvintTimeToAutoRegister As Integer
     Public m_gvintPictLineOpenRemoteSel1 As Integer
     Public m_gvintPictLineOpenRemoteSel2 As Integer
     Public m_gvintPictLineOpenRemoteSel3 As Integer

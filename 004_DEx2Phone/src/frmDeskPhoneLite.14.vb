@@ -474,7 +474,7 @@ Partial Public Class frmDeskPhoneLite
     ''' answers, rejects, or records the call on the selected line as abandoned or rejected.
     ''' </summary>
     Private Sub TimerIncomingCall_Tick(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles TimerIncomingCall.Tick
         Dim I As Integer
         Dim dlgIncomingCall As dlgIncomingCall
         Dim vlngPositionX As Long

@@ -353,7 +353,7 @@ Partial Public Class frmDeskPhoneLite
         End Try
         Return vboolRecordFound
     End Function
-    Private Sub TimerWrapup_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerWrapup_Tick(sender As Object, e As EventArgs) Handles TimerWrapup.Tick
         Try
             ' When the campaign has wrap-up disabled, the tick returns before the timer is
             ' switched off, so it keeps firing and does nothing.
@@ -408,7 +408,7 @@ Partial Public Class frmDeskPhoneLite
             UpdateLog("Error " & CStr(210005) & " " & ex.Message, CurDir.Trim + "\Logfile.txt")
         End Try
     End Sub
-    Private Sub btnRestartWrap_Click(sender As Object, e As EventArgs)
+    Private Sub btnRestartWrap_Click(sender As Object, e As EventArgs) Handles btnRestartWrap.Click
         Try
             ' The button acts only when its trimmed text is exactly "restart". The steps match the
             ' expiry branch of TimerWrapup_Tick.

@@ -286,14 +286,14 @@ Partial Public Class frmDeskPhoneLite
 
     End Function
 
-    Private Sub txtPhoneClient_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPhoneClient_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPhoneClient.GotFocus
 
         ' Selecting all text on focus lets a new value typed in replace the old one.
         txtPhoneClient.SelectAll()
 
     End Sub
 
-    Private Sub txtPhoneClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPhoneClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPhoneClient.KeyDown
 
         If e.KeyCode = Keys.Enter Then
 
@@ -328,7 +328,7 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
 
-    Private Sub txtPhoneClient_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtPhoneClient_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtPhoneClient.Validating
 
         ' A blank or whitespace-only phone number skips the client lookup, and validation is never
         ' cancelled here.
@@ -341,7 +341,7 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
 
-    Private Sub btnCloseMap_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCloseMap_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCloseMap.Click
 
         ' Hiding the panel here makes the next showmapaddress call raise and reposition it again.
         tlpBrowser.Visible = False
@@ -378,13 +378,13 @@ Partial Public Class frmDeskPhoneLite
         End If
     End Sub
 
-    Private Sub txtAddressClient_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAddressClient_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAddressClient.GotFocus
 
         txtAddressClient.SelectAll()
 
     End Sub
 
-    Private Sub txtAddressClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtAddressClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtAddressClient.KeyDown
 
         If Me.Controls.Count <> 0 Then
 
@@ -408,16 +408,16 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub txtAddressClient_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAddressClient_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAddressClient.TextChanged
     End Sub
 
-    Private Sub txtClientZipCode_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtClientZipCode_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientZipCode.GotFocus
 
         txtClientZipCode.SelectAll()
 
     End Sub
 
-    Private Sub txtClientZipCode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtClientZipCode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtClientZipCode.KeyDown
 
         If Me.Controls.Count <> 0 Then
 
@@ -440,17 +440,17 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub txtClientZipCode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtClientZipCode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientZipCode.TextChanged
 
     End Sub
 
-    Private Sub txtClientCity_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtClientCity_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientCity.GotFocus
 
         txtClientCity.SelectAll()
 
     End Sub
 
-    Private Sub txtClientCity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtClientCity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtClientCity.KeyDown
 
         If Me.Controls.Count <> 0 Then
 
@@ -473,17 +473,17 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub txtClientCity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtClientCity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientCity.TextChanged
 
     End Sub
 
-    Private Sub txtClientState_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtClientState_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientState.GotFocus
 
         txtClientState.SelectAll()
 
     End Sub
 
-    Private Sub txtClientState_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtClientState_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtClientState.KeyDown
 
         If Me.Controls.Count <> 0 Then
 
@@ -506,11 +506,11 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub txtClientState_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtClientState_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientState.TextChanged
 
     End Sub
 
-    Private Sub dtpBirthday_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub dtpBirthday_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtpBirthday.KeyDown
 
         If Me.Controls.Count <> 0 Then
 
@@ -532,11 +532,11 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub dtpBirthday_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpBirthday_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpBirthday.ValueChanged
 
     End Sub
 
-    Private Sub dtpNextDateCall_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub dtpNextDateCall_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtpNextDateCall.KeyDown
 
         If Me.Controls.Count <> 0 Then
 
@@ -589,7 +589,7 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub lblShowMapAddress_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblShowMapAddress_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblShowMapAddress.Click
 
         ' The map is requested only when the street address is filled in. City, state or postal
         ' code alone do not trigger it.
@@ -601,7 +601,7 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub txtEmailClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtEmailClient_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEmailClient.KeyDown
 
         If Me.Controls.Count <> 0 Then
 

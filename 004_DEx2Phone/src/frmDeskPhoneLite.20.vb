@@ -12,7 +12,7 @@ Partial Public Class frmDeskPhoneLite
     ''' fixed order below. Each flag is cleared before its handler runs, so a command is not
     ''' repeated if the handler fails or the tick is entered again.
     ''' </summary>
-    Private Sub TimerRefreshAux_Tick(sender As Object, e As System.EventArgs)
+    Private Sub TimerRefreshAux_Tick(sender As Object, e As System.EventArgs) Handles TimerRefreshAux.Tick
 
         ' The timer is stopped while commands run, so a handler that shows a dialog or pumps
         ' messages cannot let the next tick start the same commands again. It is restarted at the
@@ -335,19 +335,19 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
 
-    Private Sub lblQueueWaiting_Click(sender As Object, e As System.EventArgs)
+    Private Sub lblQueueWaiting_Click(sender As Object, e As System.EventArgs) Handles lblQueueWaiting.Click
 
     End Sub
 
-    Private Sub lblQueueWaiting_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs)
+    Private Sub lblQueueWaiting_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles lblQueueWaiting.DragDrop
 
     End Sub
 
-    Private Sub lblQueueWaiting_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs)
+    Private Sub lblQueueWaiting_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles lblQueueWaiting.DragEnter
 
     End Sub
 
-    Private Sub lblQueueWaiting_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub lblQueueWaiting_MouseMove(sender As Object, e As MouseEventArgs) Handles lblQueueWaiting.MouseMove
 
 
         If (e.Button And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left Then

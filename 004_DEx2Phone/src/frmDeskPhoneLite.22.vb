@@ -183,6 +183,7 @@ Partial Public Class frmDeskPhoneLite
 
         cmbNumberToDial.Focus()
         TimerRefresh.Enabled = True
+        TimerRefreshAux.Enabled = True
         TimerTickTransfer.Interval = 1000
         TimerTickTransfer.Enabled = True
         TimerNotify.Interval = 1000

@@ -544,4 +544,43 @@ Partial Public Class frmDeskPhoneLite
         lblCampaign.Text = "Campaign: " & scfCampaign.Trim.ToLower
     End Sub
 
+    ''' <summary>
+    ''' The dialer's state of the selected line in the status bar.
+    ''' </summary>
+    Public Sub StatusDialerOutBoundVoIP()
+        Try
+            Dim lLine As Integer = cboLineSel.SelectedIndex
+            If vsuao.IsLineBusy(lLine) Then
+                lblScrDisplay.Text = "Line " & (lLine + 1) & " busy"
+            Else
+                lblScrDisplay.Text = "Dial to"
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The customers waiting for a call back (status CALL BACK in the campaign's customer table),
+    ''' written to the call-center log.
+    ''' </summary>
+    Private Sub ShowTodayCallBackPending()
+        Try
+            Dim lTable As DataTable = fnQueryTable("select ph, nm from " & vgstrClientTableNameCampaign.Trim & " where sttus = ?", "CALL BACK")
+            For Each lRow As DataRow In lTable.Rows
+                WriteLogFilesCallCenter("Call back pending: " & lRow("ph").ToString.Trim & " " & lRow("nm").ToString.Trim)
+            Next
+        Catch ex As Exception
+            UpdateLog("Error 92148 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts the SIP engine again with the settings loaded now (auto re-register).
+    ''' </summary>
+    Private Sub mnuResetLine()
+        fnUnInitilize()
+        fnInitialize()
+        m_gboolAutoRegisterIsTrying = False
+    End Sub
+
 End Class
