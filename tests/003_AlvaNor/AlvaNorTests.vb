@@ -1,0 +1,75 @@
+Imports Xunit
+
+''' <summary>
+''' The admin program (003) as it runs: from the config folder, Form1 starts up (data folder,
+''' connection settings, ODBC connections) and each of its buttons opens an admin screen.
+''' </summary>
+Public Class AlvaNorTests
+    Implements IDisposable
+
+    ''' <summary>Shows Form1 as the program does, clicks the button, returns the screen it opened.</summary>
+    Private Shared Function OpenThroughForm1(ByVal pButton As String) As Form
+        IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
+        Dim main As New AlvaNor.Form1()
+        main.Show()
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+        CType(main.Controls(pButton), Button).PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form)().First(Function(f) Not before.Contains(f))
+    End Function
+
+    ''' <summary>Each test ends with no window of the program left open.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub UserManagerListsTheUsers()
+        Dim screen As AlvaNor.frmUserManager = OpenThroughForm1("btnUserManager")
+        Assert.Contains("ADMIN", screen.twUsers.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+    End Sub
+
+    <Fact>
+    Public Sub SipServerSettingsListsTheAccountsAndStationLogins()
+        Dim screen As AlvaNor.frmSipServerSettings = OpenThroughForm1("btnSipServerSettings")
+        Assert.Equal("LOCAL", screen.twSipAccount.Nodes(0).Nodes(0).Text)
+        Assert.Equal("101", screen.dgrdSipUsers(0, 1).ToString())
+    End Sub
+
+    ''' <summary>The other screens open from Form1 with their controls made.</summary>
+    <Theory>
+    <InlineData("btnContacts", "frmContacts")>
+    <InlineData("btnCrmCallBack", "frmCrmCallBack")>
+    <InlineData("btnSipSettingslte", "frmSipSettingslte")>
+    <InlineData("btnMenuCategory", "frmMenuCategory")>
+    <InlineData("btnMenuOptRest", "frmMenuOptRest")>
+    <InlineData("btnQueueSettings", "frmQueueSettings")>
+    <InlineData("btnQueueUsers", "frmQueueUsers")>
+    <InlineData("btnImportList", "frmImportList")>
+    <InlineData("btnImportDnc", "frmImportDnc")>
+    Public Sub AdminScreenOpens(ByVal pButton As String, ByVal pForm As String)
+        Dim screen As Form = OpenThroughForm1(pButton)
+        Assert.Equal(pForm, screen.GetType().Name)
+        Assert.True(screen.Visible)
+        Assert.NotNull(screen.Controls("tstGeneral"))
+    End Sub
+
+    ''' <summary>
+    ''' The activation dialog as 001 opens it for this machine's MAC address (no licence row in the
+    ''' database): a made-up key does not verify, so it is refused and nothing is activated.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivationRefusesAKeyThatDoesNotVerify()
+        OpenThroughForm1("btnContacts")
+        AlvaNor.ModuloVariables.m_vgstrActivationKeyMacAddressSelected = AlvaNor.Modgrl.GetMacAddress()
+        Dim dialog As New AlvaNor.FrmActivationKey()
+        dialog.Show()
+        dialog.txtRegistrationKey.Text = "1A2B3C-4D5E6F"
+        dialog.cmdnext.PerformClick()
+        Assert.Equal("Invalid Activation Key.", dialog.txtStatus.Text)
+        Assert.False(AlvaNor.ModuloVariables.m_gvBoolAutorizationKeyAllreadyActivated)
+    End Sub
+
+End Class
