@@ -8,7 +8,7 @@ Public Class AlvaNorTests
     Implements IDisposable
 
     ''' <summary>Shows Form1 as the program does, clicks the button, returns the screen it opened.</summary>
-    Private Shared Function OpenThroughForm1(ByVal pButton As String) As Form
+    Friend Shared Function OpenThroughForm1(ByVal pButton As String) As Form
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
         Dim main As New AlvaNor.Form1()
         main.Show()
