@@ -154,7 +154,7 @@ Partial Public Class frmUserManager
         End Try
     End Sub
     ''' <summary>
-    ''' Looks up a group by name and stores its queue description, extension and logon queue in the
+    ''' Looks up a group by name and stores its queue description, extension, logon and logoff queues in the
     ''' public fields for the button handler to use.
     ''' </summary>
     Public Sub FindGroupInformations(ByVal fifGroup As String)
@@ -211,6 +211,7 @@ Partial Public Class frmUserManager
                             Else
                                 vstrLogonQueue = ""
                             End If
+                            vstrLogoffQueue = dtrGropupID("lqueuOff").ToString.Trim
 
                         Loop
                     End If
@@ -254,6 +255,7 @@ Partial Public Class frmUserManager
                         Else
                             vstrLogonQueue = ""
                         End If
+                        vstrLogoffQueue = dtrGropupIDOledb("lqueuOff").ToString.Trim
                     Loop
                 End If
                 OledbConnCCDEx4.Close()

@@ -36,10 +36,10 @@ Partial Public Class frmUserManager
     Dim vboolNewDialPlan As Boolean = False
     Dim vboolCancelingAction As Boolean = False
     Dim varstrCampaingDefault As String
-    Public vstrAgentQueueDs As String
-    Public vstrGroupExtension As String
-    Public vstrLogonQueue As String
-    Public vstrLogoffQueue As String
+    Public vstrAgentQueueDs As String = ""
+    Public vstrGroupExtension As String = ""
+    Public vstrLogonQueue As String = ""
+    Public vstrLogoffQueue As String = ""
 
     Dim vstrTagProfileSelected As String
     Public vstrTagProfileString As String

@@ -1,0 +1,268 @@
+Imports System.Data.Odbc
+Imports Xunit
+
+''' <summary>
+''' Contacts, CRM call-backs, queue users and the user manager, each opened through Form1 as the
+''' admin program opens them, driven through their toolbar buttons and controls; the tables are
+''' read back through the program's DSN.
+''' </summary>
+Public Class ContactsUsersTests
+
+    Private Shared Function Open(ByVal pButton As String) As Form
+        IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
+        Dim main As New AlvaNor.Form1()
+        main.Show()
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+        CType(main.Controls(pButton), Button).PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form)().First(Function(f) Not before.Contains(f))
+    End Function
+
+    Private Shared Function Scalar(ByVal pSql As String, ParamArray pValues() As String) As Object
+        Using conn As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            conn.Open()
+            Dim cmd As New OdbcCommand(pSql, conn)
+            For Each v As String In pValues
+                cmd.Parameters.AddWithValue("@p", v)
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Clicks pAnswer on the next message box; returns a function telling whether one came.</summary>
+    Private Shared Function Answer(ByVal pAnswer As String) As Func(Of Boolean)
+        Dim shown As Boolean = False
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        shown = True
+                        t.Stop()
+                        Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
+                        If b IsNot Nothing Then b.PerformClick() Else f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Return Function() shown
+    End Function
+
+    Private Shared Sub Pump(ByVal pDone As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(10)
+        While Not pDone() And Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Clicks the root, then the node named pText (a click on the node already selected loads nothing).</summary>
+    Private Shared Sub SelectNode(ByVal pTree As TreeView, ByVal pText As String)
+        pTree.SelectedNode = pTree.Nodes(0)
+        pTree.SelectedNode = pTree.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = pText)
+    End Sub
+
+    <Fact>
+    Public Sub UserManagerSavesEditsAndDeletesAUserWithItsMenuOption()
+        Scalar("delete from dtAgScty25100 where usr = ?", "T14USR")
+        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        um.tstbNew.PerformClick()
+        um.txtUserId.Text = "T14USR"
+        um.txtPassword.Text = "PW14"
+        um.txtFullName.Text = "Test Fourteen"
+        um.lstDisplayMenuOptions.SelectedIndex = 0
+        um.cmdAddMenuOptions.PerformClick()
+        um.tstbSave.PerformClick()
+        Assert.Equal("Administration", Scalar("select mnuOptDEnbld from dtAgScty25100 where usr = ?", "T14USR"))
+
+        SelectNode(um.twUsers, "T14USR")
+        Assert.Equal("Test Fourteen", um.txtFullName.Text)
+        Assert.Contains("Administration", um.lstSelectedDisplayMenuOptions.Items.Cast(Of String)())
+        um.tstbEdit.PerformClick()
+        um.txtFullName.Text = "Test Changed"
+        um.tstbSave.PerformClick()
+        Assert.Equal(1L, CLng(Scalar("select count(*) from dtAgScty25100 where usr = ?", "T14USR")))
+        Assert.Equal("Test Changed", Scalar("select slsmn from dtAgScty25100 where usr = ?", "T14USR"))
+
+        SelectNode(um.twUsers, "T14USR")
+        Answer("Yes")
+        um.tstbDelete.PerformClick()
+        Assert.Equal(0L, CLng(Scalar("select count(*) from dtAgScty25100 where usr = ?", "T14USR")))
+        um.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UserManagerRefusesAnEmptyUserId()
+        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        Dim users As Long = CLng(Scalar("select count(*) from dtAgScty25100"))
+        um.tstbNew.PerformClick()
+        um.txtFullName.Text = "No Login"
+        Dim refused As Func(Of Boolean) = Answer("OK")
+        um.tstbSave.PerformClick()
+        Assert.True(refused())
+        Assert.Equal(users, CLng(Scalar("select count(*) from dtAgScty25100")))
+        um.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UserManagerGroupingOptionsChooseTheGroupList()
+        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        Assert.Contains("MENU1", um.cmbUserGroup.Items.Cast(Of String)())
+        SelectNode(um.twUsers, "ADMIN")
+        um.tstbEdit.PerformClick()
+        um.OptGroupingType2.Checked = True
+        Assert.Contains("SALES", um.cmbUserGroup.Items.Cast(Of String)())
+        Assert.DoesNotContain("MENU1", um.cmbUserGroup.Items.Cast(Of String)())
+        um.OptGroupingType1.Checked = True
+        Assert.Contains("SALES", um.cmbUserGroup.Items.Cast(Of String)())
+        um.tstbCancel.PerformClick()
+        um.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UserManagerDeletesTheSelectedQueue()
+        Scalar("delete from dtAgQuLs25101 where SlsmId = ?", "T14Q")
+        Scalar("insert into dtAgQuLs25101 (SlsmId, Slsmn, GrpNm, GrpExt, lqueuDs, lqueuOn, lqueuOff, grpTp) values (?, 'Q', 'SALES', '600', 'SALES', '*45', '*46', 0)", "T14Q")
+        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        um.tstbNew.PerformClick()
+        um.txtIdEmployee.Text = "T14Q"
+        um.btnNewQueue1.PerformClick()
+        Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 0).Value)
+        um.grdDisplayAgentGroups.CurrentCell = um.grdDisplayAgentGroups(0, 0)
+        um.btnDelQueue1.PerformClick()
+        Assert.Equal(0, um.grdDisplayAgentGroups.Rows.Count)
+        Assert.Equal(0L, CLng(Scalar("select count(*) from dtAgQuLs25101 where SlsmId = ?", "T14Q")))
+        um.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ContactsSavesFindsEditsAndDeletesAContact()
+        Scalar("delete from dtCtMstr10101 where ph = ?", "5550914")
+        Dim ct As AlvaNor.frmContacts = Open("btnContacts")
+        ct.tstbNew.PerformClick()
+        ct.txtCustomerPhone.Text = "5550914"
+        ct.txtCustomerName.Text = "Fourteen Contact"
+        ct.txtCelularPs.Text = "5551234"
+        ct.tstbSave.PerformClick()
+        Assert.Equal("5551234", Scalar("select celPh from dtCtMstr10101 where ph = ?", "5550914"))
+
+        FindContact(ct, "Fourteen Contact")
+        Assert.Equal("5551234", ct.txtCelularPs.Text)
+        ct.tstbEdit.PerformClick()
+        ct.txtCelularPs.Text = "5554321"
+        ct.tstbSave.PerformClick()
+        Assert.Equal("5554321", Scalar("select celPh from dtCtMstr10101 where ph = ?", "5550914"))
+
+        FindContact(ct, "Fourteen Contact")
+        Answer("Yes")
+        ct.tstbDelete.PerformClick()
+        Assert.Equal(0L, CLng(Scalar("select count(*) from dtCtMstr10101 where ph = ?", "5550914")))
+        ct.Close()
+    End Sub
+
+    ''' <summary>Find button, then the name picked in the search dialog; waits for the form's timer to show it.</summary>
+    Private Shared Sub FindContact(ByVal ct As AlvaNor.frmContacts, ByVal pName As String)
+        ct.btnFind.PerformClick()
+        Dim dlg As AlvaNor.dlgFindStations = Application.OpenForms.OfType(Of AlvaNor.dlgFindStations)().Last()
+        Application.DoEvents()
+        dlg.cmbContacts.SelectedItem = pName
+        dlg.btnOK.PerformClick()
+        Pump(Function() ct.txtCustomerName.Text = pName)
+        Assert.Equal(pName, ct.txtCustomerName.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ContactsPhonesAndAmountsTakeDigitsOnly()
+        Dim ct As AlvaNor.frmContacts = Open("btnContacts")
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each box As TextBox In {ct.txtCelularPs, ct.txtTotalAmt}
+            Dim letter As New KeyPressEventArgs("a"c)
+            Dim digit As New KeyPressEventArgs("7"c)
+            onKeyPress.Invoke(box, {letter})
+            onKeyPress.Invoke(box, {digit})
+            Assert.True(letter.Handled)
+            Assert.False(digit.Handled)
+        Next
+        ct.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ContactsAddsAPictureAndOpensTheListImport()
+        Dim ct As AlvaNor.frmContacts = Open("btnContacts")
+        Dim picture As String = IO.Path.Combine(IO.Path.GetTempPath(), "contact14.png")
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(picture, Imaging.ImageFormat.Png)
+        End Using
+        ct.tstbNew.PerformClick()
+        ' Types the file name in the open-file dialog and presses Open, as a user would.
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick,
+            Sub()
+                Dim all As New List(Of Control)
+                Dim walk As Action(Of Control) = Sub(c)
+                                                     all.Add(c)
+                                                     For Each k As Control In c.Controls : walk(k) : Next
+                                                 End Sub
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList() : walk(f) : Next
+                Dim fileName As ComboBox = all.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text = "OpenFileDialog1")
+                If fileName Is Nothing Then Exit Sub
+                t.Stop()
+                all.Clear()
+                walk(fileName.FindForm())
+                fileName.Text = picture
+                all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+            End Sub
+        t.Start()
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ct.lblAddPicture, {EventArgs.Empty})
+        Assert.Equal(picture, ct.txtCustomerPhoto.Text)
+        Assert.NotNull(ct.pictContactImg.Image)
+        ct.tstbCancel.PerformClick()
+
+        ct.tstbImport.PerformClick()
+        Dim import As Form = Application.OpenForms.OfType(Of AlvaNor.frmImportList)().Last()
+        Assert.True(import.Visible)
+        import.Close()
+        ct.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CrmCallBackNewSaveEditCancelDeleteExit()
+        Scalar("delete from dtCrAtty60100 where iddc = ?", "CB14")
+        Dim cb As AlvaNor.frmCrmCallBack = Open("btnCrmCallBack")
+        cb.tstbNew.PerformClick()
+        cb.txtIdDC.Text = "CB14"
+        cb.txtSubject.Text = "Call Jane"
+        cb.txtContactPhone.Text = "3055550100"
+        cb.tstbSave.PerformClick()
+        Assert.Equal("Call Jane", Scalar("select Sbjct from dtCrAtty60100 where iddc = ?", "CB14"))
+
+        SelectNode(cb.TreeViewCallBack, "CB14")
+        Assert.Equal("3055550100", cb.txtContactPhone.Text)
+        cb.tstbEdit.PerformClick()
+        cb.txtSubject.Text = "Not kept"
+        cb.tstbCancel.PerformClick()
+        Assert.False(cb.txtSubject.Enabled)
+        cb.tstbEdit.PerformClick()
+        cb.txtSubject.Text = "Call Jane again"
+        cb.tstbSave.PerformClick()
+        Assert.Equal("Call Jane again", Scalar("select Sbjct from dtCrAtty60100 where iddc = ?", "CB14"))
+
+        SelectNode(cb.TreeViewCallBack, "CB14")
+        Answer("Yes")
+        cb.tstbDelete.PerformClick()
+        Assert.Equal(0L, CLng(Scalar("select count(*) from dtCrAtty60100 where iddc = ?", "CB14")))
+        Assert.DoesNotContain("CB14", cb.TreeViewCallBack.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        cb.tstbExit.PerformClick()
+        Assert.True(cb.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub QueueUsersShowsTheGroupsAndTheirUsers()
+        Dim qu As AlvaNor.frmQueueUsers = Open("btnQueueUsers")
+        Assert.Contains("SALES", qu.TreeViewQueue.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        Assert.Equal("Admin Agent", qu.grdDisplayAgentGroups(0, 0).Value)
+        Assert.Equal("SALES", qu.grdSelectedDisplayAgentGroups(1, 0).Value)
+        qu.Close()
+    End Sub
+
+End Class
