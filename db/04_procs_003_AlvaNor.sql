@@ -144,6 +144,10 @@ drop procedure if exists spGetagntgrpspdtAcAGrp55106 //
 create procedure spGetagntgrpspdtAcAGrp55106(in p_GrpNm varchar(80))
   select * from dtAcAGrp55106 where GrpNm = p_GrpNm //
 
+drop procedure if exists spGetSQLTablesdtAcaMnu55101 //
+create procedure spGetSQLTablesdtAcaMnu55101(in MnuNm varchar(60))
+  select * from dtAcaMnu55101 t where t.MnuNm = MnuNm //
+
 drop procedure if exists spGetagntgrpspdtAcaMnu55101 //
 create procedure spGetagntgrpspdtAcaMnu55101(in p_GrpNm varchar(80))
   select * from dtAcaMnu55101 where grpNm = p_GrpNm //
@@ -216,6 +220,14 @@ create procedure SpInsertItmRstarntdtRtCitm75109(in itmcd varchar(30), in sze va
   insert into dtRtCitm75109 (itmcd, sze, Itmds, Prc, qty, Grp, KeyOpt, szeId, free, tppng)
   values (itmcd, sze, Itmds, Prc, qty, Grp, KeyOpt, szeId, free, tppng) //
 
+drop procedure if exists SpDeleteItmRstarntdtRtCitm75109 //
+create procedure SpDeleteItmRstarntdtRtCitm75109(in itmcd varchar(30))
+  delete t from dtRtCitm75109 t where t.itmcd = itmcd //
+
+drop procedure if exists spGetSQLTablesdtRtOpGr75103 //
+create procedure spGetSQLTablesdtRtOpGr75103(in KeyOpt varchar(20))
+  select * from dtRtOpGr75103 t where t.KeyOpt = KeyOpt //
+
 drop procedure if exists SpUpdateItmRstarntdtRtCitm75109 //
 create procedure SpUpdateItmRstarntdtRtCitm75109(in itmcd varchar(30), in sze varchar(30), in Itmds varchar(120),
   in Prc varchar(20), in qty varchar(20), in Grp varchar(60), in KeyOpt varchar(20), in szeId varchar(20),
@@ -257,9 +269,10 @@ drop procedure if exists spGetCntCstmerImprtTmpdtCtMsTm10101 //
 create procedure spGetCntCstmerImprtTmpdtCtMsTm10101()
   select count(*) from dtCtMsTm10101 //
 
+-- The import's "phone already there" check, as its text twin: the customer table.
 drop procedure if exists spGetCstmrInfPHdtCtGrCt10107 //
 create procedure spGetCstmrInfPHdtCtGrCt10107(in p_ph varchar(30))
-  select * from dtCtGrCt10107 where ph = p_ph //
+  select ph from dtCtMstr10101 where ph = p_ph //
 
 drop procedure if exists SpUpdateCtMstrStatusinf //
 create procedure SpUpdateCtMstrStatusinf(in p_Ph varchar(30), in p_sttus varchar(60))

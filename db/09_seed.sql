@@ -40,7 +40,11 @@ values ('', 'SALE', '65280'), ('', 'NO ANSWER', '255'), ('', 'CALL BACK', '16776
 -- Labels for language 01
 insert into dtDcMstr45101 (IdLngge, fldnm, dsc)
 values ('01', 'UsrdfndFld1', 'Field 1'), ('01', 'UsrdfndFld2', 'Field 2'), ('01', 'UsrdfndFld3', 'Field 3'),
-       ('01', 'UsrdfndFld4', 'Field 4'), ('01', 'UsrdfndFld5', 'Field 5'), ('01', 'UsrdfndFld6', 'Field 6');
+       ('01', 'UsrdfndFld4', 'Field 4'), ('01', 'UsrdfndFld5', 'Field 5'), ('01', 'UsrdfndFld6', 'Field 6'),
+       ('01', 'ph', 'Phone'), ('01', 'nm', 'Name'), ('01', 'addr', 'Address'), ('01', 'cty', 'City'),
+       ('01', 'st', 'State'), ('01', 'LmtCr', 'Credit limit'), ('01', 'eml', 'E-mail');
+-- The data dictionary of the customer table (list import)
+insert into dtDcCfgn90001 (tblnm, dic) values ('dtCtMstr10101', 'dtDcMstr45101');
 
 -- Admin menu options and profile
 insert into dtMnOpgr95001 (grp, dsc, KeyOpt, idopt, idord, IdTp, ImgIdx, tagPrfle)
