@@ -41,6 +41,9 @@ Partial Public Class frmContacts
         Else
             clctrl.DisplayDataTableOledb(Me, "dtctMstr10101", "*", "ph", txtCustomerPhone.Text.Trim, OledbConnCCDEx3)
         End If
+        ' The contact's picture is the file its photo field (Phto) names.
+        Me.pictContactImg.Image = Nothing
+        If Me.txtCustomerPhoto.Text.Trim <> "" Then Me.pictContactImg.ImageLocation = Me.txtCustomerPhoto.Text.Trim
         Call SetearToolBarPrincipal(Me.tstGeneral, "NEW;EDIT;DELETE;IMPORT;EXIT", 1)
         Call SetearMenuStripItems(MenuStrip1, "CONTACT", "NEW;EDIT;DELETE;IMPORT;EXIT")
     End Sub
@@ -50,6 +53,7 @@ Partial Public Class frmContacts
         Call SetearMenuStripItems(MenuStrip1, "CONTACT", "SAVE;CANCEL;EXIT")
         Call fnSetEnabledDisableControlsTableRecursive(Me, True, "dtctMstr10101")
         Call fnClearControlsTableRecursive(Me, "dtctMstr10101")
+        Me.pictContactImg.Image = Nothing
         Me.txtCustomerPhone.Focus()
     End Sub
 

@@ -64,7 +64,7 @@ Partial Public Class frmCrmCallBack
         Call SetearMenuStripItems(MenuStrip1, "CALL BACK", "SAVE;CANCEL;EXIT")
         Call fnSetEnabledDisableControlsTableRecursive(Me, True, "dtCrAtty60100")
         Call fnClearControlsTableRecursive(Me, "dtCrAtty60100")
-        Me.txtIdDC.Focus()
+        Me.txtSubject.Focus()
         ' Selecting a node while entering data would clear and reload the fields.
         Me.TreeViewCallBack.Enabled = False
     End Sub
@@ -88,9 +88,9 @@ Partial Public Class frmCrmCallBack
         Dim ctrlResult As Object
         Dim ctrlResult2 As Boolean
 
+        ' The id field is hidden: a new call-back gets the next id number, as a new user does.
         If Me.txtIdDC.Text.Trim = "" Then
-            MsgBox("The call back id can not be empty.", MsgBoxStyle.Information)
-            Exit Sub
+            Me.txtIdDC.Text = FindNextIdNumber("iddc", 6)
         End If
         ' A non-Nothing result means at least one required control is not filled.
         ctrlResult = fnCheckIfCtrlReadyRecursive(Me)
