@@ -21,8 +21,10 @@ Partial Public Class frmCrmCallBack
         Call FillCallBackTree()
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
             Call clctrl.FillComboSqlSp(Me.txtOwnerTask, "slsmn", "", 2, "dtAgScty25100", sqlConncnConCCDEx, 0)
+            Call clctrl.FillComboSqlSp(Me.cmbStatus, "sttus", "", 2, "dtCfstts35108", sqlConncnConCCDEx, 0)
         Else
             Call clctrl.FillComboSqlOledb(Me.txtOwnerTask, "slsmn", "select * from dtAgScty25100", 1, OledbConnCCDEx3, 0)
+            Call clctrl.FillComboSqlOledb(Me.cmbStatus, "sttus", "select prfle,sttus from dtCfstts35108", 1, OledbConnCCDEx3, 0)
         End If
         ' Load ends in browse state: record fields are disabled and only the tree is usable.
         Call SetearToolBarPrincipal(tstGeneral, "NEW;EXIT", 1)

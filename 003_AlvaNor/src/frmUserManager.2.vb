@@ -150,9 +150,9 @@ Partial Public Class frmUserManager
         Me.OptGroupingType2.Enabled = True
         Me.cmbUserGroup.Enabled = True
         Me.grbMenuOpt.Enabled = True
-        ' The queue buttons are enabled only for a new user, not while editing.
-        Me.btnDelQueue1.Enabled = False
-        Me.btnNewQueue1.Enabled = False
+        Me.grdDisplayAgentGroups.Enabled = True
+        Me.btnDelQueue1.Enabled = True
+        Me.btnNewQueue1.Enabled = True
         Me.grbSubMenuOpt.Enabled = True
         Me.twUsers.Enabled = False
     End Sub

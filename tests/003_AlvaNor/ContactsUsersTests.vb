@@ -120,19 +120,30 @@ Public Class ContactsUsersTests
     End Sub
 
     <Fact>
-    Public Sub UserManagerDeletesTheSelectedQueue()
+    Public Sub UserManagerDeletesAQueueAndAddsOne()
+        Scalar("delete from dtAgScty25100 where SlsmId = ?", "T14Q")
         Scalar("delete from dtAgQuLs25101 where SlsmId = ?", "T14Q")
-        Scalar("insert into dtAgQuLs25101 (SlsmId, Slsmn, GrpNm, GrpExt, lqueuDs, lqueuOn, lqueuOff, grpTp) values (?, 'Q', 'SALES', '600', 'SALES', '*45', '*46', 0)", "T14Q")
+        Scalar("insert into dtAgScty25100 (SlsmId, usr, IdEmp, slsmn) values (?, 'T14QUSR', 'T14Q', 'Queue Tester')", "T14Q")
+        Scalar("insert into dtAgQuLs25101 (SlsmId, Slsmn, GrpNm) values (?, 'Queue Tester', 'OLDGRP')", "T14Q")
         Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
-        um.tstbNew.PerformClick()
-        um.txtIdEmployee.Text = "T14Q"
-        um.btnNewQueue1.PerformClick()
-        Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 0).Value)
+        SelectNode(um.twUsers, "T14QUSR")
+        um.tstbEdit.PerformClick()
+        Assert.Equal("OLDGRP", um.grdDisplayAgentGroups(0, 0).Value)
         um.grdDisplayAgentGroups.CurrentCell = um.grdDisplayAgentGroups(0, 0)
         um.btnDelQueue1.PerformClick()
         Assert.Equal(0, um.grdDisplayAgentGroups.Rows.Count)
         Assert.Equal(0L, CLng(Scalar("select count(*) from dtAgQuLs25101 where SlsmId = ?", "T14Q")))
+
+        um.OptGroupingType2.Checked = True
+        um.OptGroupingType1.Checked = True
+        um.cmbUserGroup.SelectedItem = "SALES"
+        um.btnNewQueue1.PerformClick()
+        Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 0).Value)
+        Assert.Equal("*46", Scalar("select lqueuOff from dtAgQuLs25101 where SlsmId = ? and GrpNm = 'SALES'", "T14Q"))
+        um.tstbCancel.PerformClick()
         um.Close()
+        Scalar("delete from dtAgScty25100 where SlsmId = ?", "T14Q")
+        Scalar("delete from dtAgQuLs25101 where SlsmId = ?", "T14Q")
     End Sub
 
     <Fact>
@@ -227,31 +238,33 @@ Public Class ContactsUsersTests
 
     <Fact>
     Public Sub CrmCallBackNewSaveEditCancelDeleteExit()
-        Scalar("delete from dtCrAtty60100 where iddc = ?", "CB14")
+        Scalar("delete from dtCrAtty60100 where ph = ?", "3055550114")
         Dim cb As AlvaNor.frmCrmCallBack = Open("btnCrmCallBack")
         cb.tstbNew.PerformClick()
-        cb.txtIdDC.Text = "CB14"
         cb.txtSubject.Text = "Call Jane"
-        cb.txtContactPhone.Text = "3055550100"
+        cb.txtContactPhone.Text = "3055550114"
         cb.tstbSave.PerformClick()
-        Assert.Equal("Call Jane", Scalar("select Sbjct from dtCrAtty60100 where iddc = ?", "CB14"))
+        ' The new call-back got the next id number.
+        Dim id As String = CStr(Scalar("select iddc from dtCrAtty60100 where ph = ?", "3055550114"))
+        Assert.Matches("^[0-9]{6}$", id)
 
-        SelectNode(cb.TreeViewCallBack, "CB14")
-        Assert.Equal("3055550100", cb.txtContactPhone.Text)
+        SelectNode(cb.TreeViewCallBack, id)
+        Assert.Equal("Call Jane", cb.txtSubject.Text)
         cb.tstbEdit.PerformClick()
         cb.txtSubject.Text = "Not kept"
         cb.tstbCancel.PerformClick()
         Assert.False(cb.txtSubject.Enabled)
+        Assert.Equal("Call Jane", Scalar("select Sbjct from dtCrAtty60100 where iddc = ?", id))
         cb.tstbEdit.PerformClick()
         cb.txtSubject.Text = "Call Jane again"
         cb.tstbSave.PerformClick()
-        Assert.Equal("Call Jane again", Scalar("select Sbjct from dtCrAtty60100 where iddc = ?", "CB14"))
+        Assert.Equal("Call Jane again", Scalar("select Sbjct from dtCrAtty60100 where iddc = ?", id))
 
-        SelectNode(cb.TreeViewCallBack, "CB14")
+        SelectNode(cb.TreeViewCallBack, id)
         Answer("Yes")
         cb.tstbDelete.PerformClick()
-        Assert.Equal(0L, CLng(Scalar("select count(*) from dtCrAtty60100 where iddc = ?", "CB14")))
-        Assert.DoesNotContain("CB14", cb.TreeViewCallBack.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        Assert.Equal(0L, CLng(Scalar("select count(*) from dtCrAtty60100 where iddc = ?", id)))
+        Assert.DoesNotContain(id, cb.TreeViewCallBack.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         cb.tstbExit.PerformClick()
         Assert.True(cb.IsDisposed)
     End Sub
