@@ -1,0 +1,68 @@
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' The agent desktop's desk, data and supervisor jobs, each through frmCMS as the program builds
+''' it, logged in by miroZaTests' log-in.
+''' </summary>
+Public Class DeskJobsTests
+
+    ''' <summary>
+    ''' The other tests' own helper of that name (the desk's log-in and wait, the database value).
+    ''' </summary>
+    Private Shared Function Helper(ByVal owner As Type, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return owner.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
+    End Function
+
+    Private Shared Function LogIn() As miroZa.frmCMS
+        Return Helper(GetType(miroZaTests), "LogIn", 0, New String() {"ADMIN"})
+    End Function
+
+    Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Helper(GetType(miroZaTests), "WaitFor", condition, 10)
+    End Sub
+
+    ''' <summary>
+    ''' Raises a control's event the way a user's action does (OnDoubleClick, OnMouseHover ...).
+    ''' </summary>
+    Private Shared Sub Raise(ByVal control As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(control, New Object() {e})
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As String
+        Return Helper(GetType(DEx2PhoneTests), "DbValue", sql, values)
+    End Function
+
+    Private Shared Sub Dial(ByVal desk As miroZa.frmCMS, ByVal number As String)
+        desk.cmbNumberToDial.Text = number
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+    End Sub
+
+    <Fact>
+    Public Sub ACallOpensTheCustomersPanelsAndTheChosenDispositionIsSaved()
+        Scalar("delete from dtCtDobG10111 where ph = '5550123'")
+        Scalar("insert into dtCtDobG10111 (ph, mm, dd, dne, yy) values ('5550123', ?, ?, 0, 0)", Now.Month, Now.Day)
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim before As Integer = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
+        Dial(desk, "5550123")
+
+        Assert.True(desk.tpMoreFields.Visible And desk.tlpContactPhone.Visible And desk.tlpBirdday.Visible)
+        desk.btnMoreFields.PerformClick()
+        desk.btnCloseContactPhone.PerformClick()
+        desk.btnCloseBird.PerformClick()
+        Assert.False(desk.tpMoreFields.Visible Or desk.tlpContactPhone.Visible Or desk.tlpBirdday.Visible)
+
+        desk.lstCallDisposition.SelectedIndex = desk.lstCallDisposition.FindStringExact("CALL BACK")
+        Raise(desk.lstCallDisposition, "OnDoubleClick", EventArgs.Empty)
+        Assert.False(desk.tlpCallDispositions.Visible)
+        Assert.Equal("CALL BACK", Scalar("select sttus from dtCtMstr10101 where ph = '5550123'"))
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ?", before) > 0)
+        Assert.Equal("CALL BACK", Scalar("select sttus from dtLmCRcd70110 where id > ? order by id desc", before))
+        Scalar("delete from dtCtDobG10111 where ph = '5550123'")
+        Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
+        desk.Close()
+    End Sub
+
+End Class
