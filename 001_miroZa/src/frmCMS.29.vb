@@ -751,13 +751,13 @@ Partial Public Class frmCMS
 
     End Sub
 
-    Private Sub btnCancelNewLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelNewLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelNewLabel.Click
 
         tlpSetNewLabel.Visible = False
 
     End Sub
 
-    Private Sub btnSaveNewLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSaveNewLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNewLabel.Click
 
         Dim objClassDataControles As ClassDataControles
 
@@ -806,19 +806,19 @@ Partial Public Class frmCMS
 
     End Sub
 
-    Private Sub txtCustomLabel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomLabel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomLabel.GotFocus
 
         Me.txtCustomLabel.SelectAll()
 
     End Sub
 
-    Private Sub txtCustomNewLabel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomNewLabel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomNewLabel.GotFocus
 
         Me.txtCustomNewLabel.SelectAll()
 
     End Sub
 
-    Private Sub txtCustomLabel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCustomLabel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCustomLabel.KeyDown
 
         Dim ctl As Control
         Dim goForward As Boolean = True
@@ -855,15 +855,15 @@ Partial Public Class frmCMS
 
     End Sub
 
-    Private Sub txtCustomLabel_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCustomLabel_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCustomLabel.KeyUp
 
     End Sub
 
-    Private Sub txtCustomLabel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomLabel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomLabel.TextChanged
 
     End Sub
 
-    Private Sub txtCustomNewLabel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCustomNewLabel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCustomNewLabel.KeyDown
 
         Dim ctl As Control
         Dim goForward As Boolean = True
@@ -898,7 +898,7 @@ Partial Public Class frmCMS
 
     End Sub
 
-    Private Sub txtCustomNewLabel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomNewLabel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCustomNewLabel.TextChanged
 
     End Sub
 

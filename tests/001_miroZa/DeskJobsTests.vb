@@ -65,4 +65,19 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub RenamesACustomFieldCaption()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Raise(desk.lblCustomLabel2, "OnClick", EventArgs.Empty)
+        Assert.True(desk.tlpSetNewLabel.Visible)
+
+        desk.txtCustomNewLabel.Text = "Allergies"
+        desk.btnSaveNewLabel.PerformClick()
+        Assert.False(desk.tlpSetNewLabel.Visible)
+        Assert.Equal("Allergies", desk.lblCustomLabel2.Text)
+        Assert.Equal("Allergies", Scalar("select dsc from dtDcMstr45101 where fldnm = 'UsrdfndFld2' and IdLngge = '01'"))
+        Scalar("update dtDcMstr45101 set dsc = 'Field 2' where fldnm = 'UsrdfndFld2'")
+        desk.Close()
+    End Sub
+
 End Class
