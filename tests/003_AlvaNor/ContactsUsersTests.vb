@@ -8,16 +8,6 @@ Imports Xunit
 ''' </summary>
 Public Class ContactsUsersTests
 
-    Private Shared Function Open(ByVal pButton As String) As Form
-        IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
-        Dim main As New AlvaNor.Form1()
-        main.Show()
-        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        CType(main.Controls(pButton), Button).PerformClick()
-        Application.DoEvents()
-        Return Application.OpenForms.Cast(Of Form)().First(Function(f) Not before.Contains(f))
-    End Function
-
     Private Shared Function Scalar(ByVal pSql As String, ParamArray pValues() As String) As Object
         Using conn As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
             conn.Open()
@@ -65,7 +55,7 @@ Public Class ContactsUsersTests
     <Fact>
     Public Sub UserManagerSavesEditsAndDeletesAUserWithItsMenuOption()
         Scalar("delete from dtAgScty25100 where usr = ?", "T14USR")
-        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
         um.tstbNew.PerformClick()
         um.txtUserId.Text = "T14USR"
         um.txtPassword.Text = "PW14"
@@ -93,7 +83,7 @@ Public Class ContactsUsersTests
 
     <Fact>
     Public Sub UserManagerRefusesAnEmptyUserId()
-        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
         Dim users As Long = CLng(Scalar("select count(*) from dtAgScty25100"))
         um.tstbNew.PerformClick()
         um.txtFullName.Text = "No Login"
@@ -106,7 +96,7 @@ Public Class ContactsUsersTests
 
     <Fact>
     Public Sub UserManagerGroupingOptionsChooseTheGroupList()
-        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
         Assert.Contains("MENU1", um.cmbUserGroup.Items.Cast(Of String)())
         SelectNode(um.twUsers, "ADMIN")
         um.tstbEdit.PerformClick()
@@ -125,7 +115,7 @@ Public Class ContactsUsersTests
         Scalar("delete from dtAgQuLs25101 where SlsmId = ?", "T14Q")
         Scalar("insert into dtAgScty25100 (SlsmId, usr, IdEmp, slsmn) values (?, 'T14QUSR', 'T14Q', 'Queue Tester')", "T14Q")
         Scalar("insert into dtAgQuLs25101 (SlsmId, Slsmn, GrpNm) values (?, 'Queue Tester', 'OLDGRP')", "T14Q")
-        Dim um As AlvaNor.frmUserManager = Open("btnUserManager")
+        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
         SelectNode(um.twUsers, "T14QUSR")
         um.tstbEdit.PerformClick()
         Assert.Equal("OLDGRP", um.grdDisplayAgentGroups(0, 0).Value)
@@ -149,7 +139,7 @@ Public Class ContactsUsersTests
     <Fact>
     Public Sub ContactsSavesFindsEditsAndDeletesAContact()
         Scalar("delete from dtCtMstr10101 where ph = ?", "5550914")
-        Dim ct As AlvaNor.frmContacts = Open("btnContacts")
+        Dim ct As AlvaNor.frmContacts = AlvaNorTests.OpenThroughForm1("btnContacts")
         ct.tstbNew.PerformClick()
         ct.txtCustomerPhone.Text = "5550914"
         ct.txtCustomerName.Text = "Fourteen Contact"
@@ -184,7 +174,7 @@ Public Class ContactsUsersTests
 
     <Fact>
     Public Sub ContactsPhonesAndAmountsTakeDigitsOnly()
-        Dim ct As AlvaNor.frmContacts = Open("btnContacts")
+        Dim ct As AlvaNor.frmContacts = AlvaNorTests.OpenThroughForm1("btnContacts")
         Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         For Each box As TextBox In {ct.txtCelularPs, ct.txtTotalAmt}
             Dim letter As New KeyPressEventArgs("a"c)
@@ -199,7 +189,7 @@ Public Class ContactsUsersTests
 
     <Fact>
     Public Sub ContactsAddsAPictureAndOpensTheListImport()
-        Dim ct As AlvaNor.frmContacts = Open("btnContacts")
+        Dim ct As AlvaNor.frmContacts = AlvaNorTests.OpenThroughForm1("btnContacts")
         Dim picture As String = IO.Path.Combine(IO.Path.GetTempPath(), "contact14.png")
         Using bmp As New Bitmap(8, 8)
             bmp.Save(picture, Imaging.ImageFormat.Png)
@@ -239,7 +229,7 @@ Public Class ContactsUsersTests
     <Fact>
     Public Sub CrmCallBackNewSaveEditCancelDeleteExit()
         Scalar("delete from dtCrAtty60100 where ph = ?", "3055550114")
-        Dim cb As AlvaNor.frmCrmCallBack = Open("btnCrmCallBack")
+        Dim cb As AlvaNor.frmCrmCallBack = AlvaNorTests.OpenThroughForm1("btnCrmCallBack")
         cb.tstbNew.PerformClick()
         cb.txtSubject.Text = "Call Jane"
         cb.txtContactPhone.Text = "3055550114"
@@ -271,7 +261,7 @@ Public Class ContactsUsersTests
 
     <Fact>
     Public Sub QueueUsersShowsTheGroupsAndTheirUsers()
-        Dim qu As AlvaNor.frmQueueUsers = Open("btnQueueUsers")
+        Dim qu As AlvaNor.frmQueueUsers = AlvaNorTests.OpenThroughForm1("btnQueueUsers")
         Assert.Contains("SALES", qu.TreeViewQueue.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         Assert.Equal("Admin Agent", qu.grdDisplayAgentGroups(0, 0).Value)
         Assert.Equal("SALES", qu.grdSelectedDisplayAgentGroups(1, 0).Value)
