@@ -1,54 +1,238 @@
+Imports System.Data.Odbc
 Imports Xunit
 
 ''' <summary>
 ''' The agent desktop (001) as the program runs it: frmCMS from the config folder, on the database
-''' and the SIP control stand-in; its login timer opens frmLoginCMS.
+''' and the SIP control stand-in; its login timer opens frmLoginCMS. Calls from outside ring it as
+''' SIP datagrams on the port it listens on.
 ''' </summary>
 Public Class miroZaTests
 
-    <Fact>
-    Public Sub RefusesAWrongPasswordThenLogsInAndGoesOnLine()
-        ' Without MONO_IOMAP the data folder is not found and Load ends the process.
+    ''' <summary>
+    ''' Shows frmCMS as the program does and answers its login dialog with each password in turn
+    ''' (closing the refusal message in between); returns once the desk is on line.
+    ''' </summary>
+    Private Shared Function LogIn(ByRef refusals As Integer, ByVal ParamArray passwords() As String) As miroZa.frmCMS
         Assert.Equal("all", Environment.GetEnvironmentVariable("MONO_IOMAP"))
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
-
-        ' Answers the login dialog the way a user would: first a wrong password, then, once the
-        ' refusal has been shown and closed, the seed agent's own.
-        Dim attempts As Integer = 0
-        Dim refused As Boolean = False
+        ' xunit runs a shadow copy of miroZa.exe; the winmm stand-in (libwinmm.so) goes beside it,
+        ' as it stands beside the program.
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libwinmm.so"),
+                     IO.Path.Combine(IO.Path.GetDirectoryName(GetType(miroZa.frmCMS).Assembly.Location), "libwinmm.so"), True)
+        For Each popup As Form In Application.OpenForms.OfType(Of miroZa.dlgIncomingCall)().ToList()
+            popup.Close()
+        Next
+        ' A new program's state: nobody logged in, no call status carried over.
+        miroZa.CCDExVariables.boolLoginUser = False
+        miroZa.CCDExVariables.varStrStatusUserAccionFromDialerAuto = ""
+        Dim attempts As Integer = 0, refused As Integer = 0
         Dim driver As New Timer With {.Interval = 300}
         AddHandler driver.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     If f.GetType().Name = "MessageBoxForm" Then
-                        refused = True
+                        refused += 1
                         f.Close()
-                    ElseIf TypeOf f Is miroZa.frmLoginCMS AndAlso f.Visible AndAlso attempts = If(refused, 1, 0) Then
-                        Dim login As miroZa.frmLoginCMS = DirectCast(f, miroZa.frmLoginCMS)
+                    ElseIf TypeOf f Is miroZa.frmLoginCMS AndAlso f.Visible AndAlso attempts = refused AndAlso attempts < passwords.Length Then
+                        Dim dialog As miroZa.frmLoginCMS = DirectCast(f, miroZa.frmLoginCMS)
+                        dialog.txtUsername.Text = "ADMIN"
+                        dialog.txtPassword.Text = passwords(attempts)
                         attempts += 1
-                        login.txtUsername.Text = "ADMIN"
-                        login.txtPassword.Text = If(refused, "ADMIN", "WRONG")
-                        login.BeginInvoke(New MethodInvoker(AddressOf login.OK.PerformClick))
+                        dialog.BeginInvoke(New MethodInvoker(AddressOf dialog.OK.PerformClick))
                     End If
                 Next
             End Sub
         driver.Start()
-
         Dim desk As New miroZa.frmCMS()
         desk.Show()
-        Dim until As Date = Now.AddSeconds(40)
-        While desk.cmdOnOffLine.Text <> "Go Off" And Now < until
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off", 40)
+        driver.Stop()
+        refusals = refused
+        Return desk
+    End Function
+
+    ''' <summary>
+    ''' Closes the desk. The program ends when its main form closes; here the process goes on, so
+    ''' the closed desk's timers (which frmCMS never disposes) are stopped as well.
+    ''' </summary>
+    Private Shared Sub CloseDesk(ByVal desk As miroZa.frmCMS)
+        desk.Close()
+        For Each field As Reflection.FieldInfo In GetType(miroZa.frmCMS).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+            If field.FieldType Is GetType(Timer) AndAlso field.GetValue(desk) IsNot Nothing Then DirectCast(field.GetValue(desk), Timer).Dispose()
+        Next
+    End Sub
+
+    Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() And Now < until
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While
-        driver.Stop()
+    End Sub
 
-        Assert.True(refused)
-        Assert.Equal(2, attempts)
+    Private Declare Function readlink Lib "libc" (ByVal path As String, ByVal buffer() As Byte, ByVal size As Integer) As Integer
+
+    ''' <summary>
+    ''' The SIP port this process listens on (from 5060 up, the first free one): its UDP socket in
+    ''' /proc/net/udp whose inode is one of this process's descriptors.
+    ''' </summary>
+    Private Shared Function SipPort() As Integer
+        Dim inodes As New HashSet(Of String)
+        For Each fd As String In IO.Directory.GetFiles("/proc/self/fd")
+            Dim buffer(255) As Byte
+            Dim target As String = System.Text.Encoding.ASCII.GetString(buffer, 0, Math.Max(readlink(fd, buffer, 256), 0))
+            If target.StartsWith("socket:[") Then inodes.Add(target.Substring(8).TrimEnd("]"c))
+        Next
+        For Each line As String In IO.File.ReadAllLines("/proc/net/udp").Skip(1)
+            Dim fields() As String = line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim port As Integer = Convert.ToInt32(fields(1).Split(":"c)(1), 16)
+            If port >= 5060 And port < 7000 And inodes.Contains(fields(9)) Then Return port
+        Next
+        Return 5060
+    End Function
+
+    Private Shared Sub SendSip(ByVal method As String, ByVal callId As String)
+        Dim port As Integer = SipPort()
+        Dim message As String = method & " sip:101@127.0.0.1:" & port & " SIP/2.0" & vbCrLf &
+            "Via: SIP/2.0/UDP 127.0.0.1:5999" & vbCrLf & "From: ""Test Customer"" <sip:5550123@127.0.0.1>;tag=1" & vbCrLf &
+            "To: <sip:101@127.0.0.1>" & vbCrLf & "Call-ID: " & callId & vbCrLf & "CSeq: 1 " & method & vbCrLf &
+            "Content-Length: 0" & vbCrLf & vbCrLf
+        Using udp As New Net.Sockets.UdpClient()
+            Dim data() As Byte = System.Text.Encoding.ASCII.GetBytes(message)
+            udp.Send(data, data.Length, "127.0.0.1", port)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The status of the newest call record (dtLmCRcd70110) after row pAfterId ("" when none) and
+    ''' that row's id, for pAfterId = -1 (the newest id so far).
+    ''' </summary>
+    Private Shared Function Recorded(ByVal pAfterId As Integer) As Object
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim command As New OdbcCommand("select " & If(pAfterId < 0, "coalesce(max(id), 0)", "sttus") &
+                                           " from dtLmCRcd70110 where id > ? order by id desc", connection)
+            command.Parameters.AddWithValue("@id", pAfterId)
+            Return If(command.ExecuteScalar(), "")
+        End Using
+    End Function
+
+    Private Shared Function IncomingCallPopup() As miroZa.dlgIncomingCall
+        Dim popup As miroZa.dlgIncomingCall = Nothing
+        WaitFor(Function()
+                    popup = Application.OpenForms.OfType(Of miroZa.dlgIncomingCall)().FirstOrDefault()
+                    Return popup IsNot Nothing
+                End Function)
+        Return popup
+    End Function
+
+    <Fact>
+    Public Sub RefusesAWrongPasswordThenLogsInAndGoesOnLine()
+        Dim refusals As Integer
+        Dim desk As miroZa.frmCMS = LogIn(refusals, "WRONG", "ADMIN")
+
+        Assert.Equal(1, refusals)
         Assert.Equal("001", miroZa.CCDExVariables.varSalesmanId)
         Assert.Equal("Go Off", desk.cmdOnOffLine.Text)
         Assert.True(miroZa.ModuloVariables.m_gvboolHostAgentRegisteredOnline)
-        desk.Close()
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub GoesOffLineAndOnLineAgain()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+
+        desk.cmdOnOffLine.PerformClick()
+        Assert.Equal("Go On", desk.cmdOnOffLine.Text)
+        Assert.False(desk.DialDirect.Enabled)
+        desk.cmdOnOffLine.PerformClick()
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off")
+        Assert.Equal("Go Off", desk.cmdOnOffLine.Text)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub DialsANumberKeyedOnThePadHoldsItAndHangsUp()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        For Each key As Button In {desk.BtnDialPad5, desk.BtnDialPad5, desk.BtnDialPad5, desk.BtnDialPad0, desk.BtnDialPad1, desk.BtnDialPad2, desk.BtnDialPad3}
+            key.PerformClick()
+        Next
+        Assert.Equal("5550123", desk.cmbNumberToDial.Text)
+
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        Assert.True(desk.vsuao.IsLineBusy(0))
+        Assert.Equal("Test Customer", desk.txtClientName.Text)
+
+        desk.cmdHold.PerformClick()
+        Assert.True(desk.vsuao.IsLineHold(0))
+        Assert.Equal("UnHold", desk.cmdHold.Text)
+        desk.cmdHold.PerformClick()
+        Assert.False(desk.vsuao.IsLineHold(0))
+
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Not desk.vsuao.IsLineBusy(0))
+        Assert.False(desk.vsuao.IsLineBusy(0))
+        Assert.Equal("Hold", desk.cmdHold.Text)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyNumberDialsNothing()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        desk.cmbNumberToDial.Text = ""
+
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() False, 1)
+        Assert.False(desk.vsuao.IsLineBusy(0))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub AnswersAnIncomingCallFromThePopupAndRecordsIt()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "answer-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim before As Integer = Recorded(-1)
+        SendSip("INVITE", callId)
+        Dim popup As miroZa.dlgIncomingCall = IncomingCallPopup()
+        Assert.Equal("5550123", desk.txtPhoneClient.Text)
+
+        popup.OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        Assert.True(desk.vsuao.IsLineBusy(0))
+        WaitFor(Function() False, 2)
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Recorded(before).ToString() <> "")
+        Assert.Equal("ACEPTED", Recorded(before))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub RejectsAnIncomingCallFromThePopup()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "reject-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim before As Integer = Recorded(-1)
+        SendSip("INVITE", callId)
+
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        WaitFor(Function() Recorded(before).ToString() <> "")
+        Assert.Equal("REJECTED", Recorded(before))
+        Assert.False(desk.vsuao.IsLineBusy(0))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub RecordsACallThatRangOutAsMissed()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim before As Integer = Recorded(-1)
+        SendSip("INVITE", callId)
+        IncomingCallPopup()
+
+        SendSip("CANCEL", callId)
+        WaitFor(Function() Recorded(before).ToString() <> "")
+        Assert.Equal("MISSED CALL", Recorded(before))
+        CloseDesk(desk)
     End Sub
 
 End Class
