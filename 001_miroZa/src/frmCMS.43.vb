@@ -705,7 +705,8 @@ Partial Public Class frmCMS
 
     ''' <summary>
     ''' The search columns of the three grids (calls, queue calls, supervised calls): the shown
-    ''' names in cmbSearchBy*, the real names in varComboIndicesReales.
+    ''' names in cmbSearchBy*, the real names in varComboIndicesReales; and the call types the
+    ''' call filter offers.
     ''' </summary>
     Private Sub StartQueryParams()
         Dim lColumns() As String = {"ph", "nm", "CllTp", "slsmn", "dt", "sttus", "usrAcc"}
@@ -716,14 +717,36 @@ Partial Public Class frmCMS
             lSearch(lIndex).Items.Clear()
             lSearch(lIndex).Items.AddRange(lColumns)
         Next
+        cmbCallTypeFilter.Items.Clear()
+        cmbCallTypeFilter.Items.AddRange(New String() {"ALL", "InBound", "OutBound"})
+        cmbCallTypeFilter.SelectedIndex = 0
     End Sub
 
-    Private Sub fnFillQueryGrid(ByVal pIndex As Integer, ByVal pGrid As DataGrid, ByVal pSql As String, ByVal ParamArray pValues() As Object)
+    ''' <summary>
+    ''' The call records' columns the grids show, in their order: the recording's path is column
+    ''' 15 (play, export), the queue calls' 16 columns are exported.
+    ''' </summary>
+    Private ReadOnly mCallListColumns() As String = {"ph", "nm", "CllTp", "slsmId", "slsmn", "cab", "Grp", "sttus", "Cmpng", "usrAcc", "dt", "tm", "tmIni", "tmFin", "tmDur", "Pthflenm"}
+    Private ReadOnly mQueueCallColumns() As String = {"ph", "Nm", "CllTp", "Grp", "sttus", "Cmpng", "usrAcc", "dt", "tm", "InctmIni", "InctmFin", "InctmusrFin", "Incsttus", "cllid", "ani", "ExtTrnsfrd"}
+
+    Private Sub fnFillQueryGrid(ByVal pIndex As Integer, ByVal pGrid As DataGrid, ByVal pTable As String, ByVal pColumns() As String,
+                                ByVal pSql As String, ByVal pValues As List(Of Object))
         Try
-            dtb(pIndex) = fnQueryTable(pSql, pValues)
+            dtb(pIndex) = fnQueryTable(pSql, pValues.ToArray)
+            dtb(pIndex).TableName = pTable
             ds(pIndex) = New DataSet
             ds(pIndex).Tables.Add(dtb(pIndex))
             dv(pIndex) = New DataView(dtb(pIndex))
+            Dim lStyle As New DataGridTableStyle
+            lStyle.MappingName = pTable
+            For Each lColumn As String In pColumns
+                Dim lColumnStyle As New DataGridTextBoxColumn
+                lColumnStyle.MappingName = lColumn
+                lColumnStyle.HeaderText = lColumn
+                lStyle.GridColumnStyles.Add(lColumnStyle)
+            Next
+            pGrid.TableStyles.Clear()
+            pGrid.TableStyles.Add(lStyle)
             pGrid.DataSource = dv(pIndex)
         Catch ex As Exception
             UpdateLog("Error 92149 " & ex.Message, CurDir.Trim & "\Logfile.txt")
@@ -731,24 +754,65 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' The calls of the user chosen in the filter (dtLmCRcd70110).
+    ''' One more condition of a grid's query: the column equals the value chosen, unless none or
+    ''' ALL is chosen.
+    ''' </summary>
+    Private Sub fnAddQueryFilter(ByRef pSql As String, ByVal pValues As List(Of Object), ByVal pColumn As String, ByVal pValue As String)
+        If pValue.Trim = "" Or pValue.Trim = "ALL" Then Exit Sub
+        pSql = pSql & " and " & pColumn & " = ?"
+        pValues.Add(pValue.Trim)
+    End Sub
+
+    ''' <summary>
+    ''' The calls (dtLmCRcd70110) of the dates chosen, and of the times when they are used, for the
+    ''' user, call type and status chosen.
     ''' </summary>
     Private Sub StartQueryRecordedCalls()
-        fnFillQueryGrid(0, dgrdCallList, "select * from dtLmCRcd70110 where slsmId = ? order by dt desc, tm desc", If(cmbUserIDFilter.Text.Trim = "", varSalesmanId, cmbUserIDFilter.Text.Trim))
+        Dim lSql As String = "select * from dtLmCRcd70110 where dt between ? and ?"
+        Dim lValues As New List(Of Object) From {dtpInitDate.Value.ToString("yyyyMMdd"), dtpEndDate.Value.ToString("yyyyMMdd")}
+        If chkusedatetime.Checked Then
+            lSql = lSql & " and tm between ? and ?"
+            lValues.Add(dtpInitTime.Value.ToString("HH:mm:ss"))
+            lValues.Add(dtpEndTime.Value.ToString("HH:mm:ss"))
+        End If
+        fnAddQueryFilter(lSql, lValues, "slsmId", cmbUserIDFilter.Text)
+        fnAddQueryFilter(lSql, lValues, "CllTp", cmbCallTypeFilter.Text)
+        fnAddQueryFilter(lSql, lValues, "sttus", cmbDisposition.Text)
+        fnFillQueryGrid(0, dgrdCallList, "dtLmCRcd70110", mCallListColumns, lSql & " order by id desc", lValues)
     End Sub
 
     ''' <summary>
-    ''' The queue calls of the user chosen in the queue filter (dtLmCRQu70112).
+    ''' The queue calls (dtLmCRQu70112) of the dates chosen, for the user, queue and status chosen.
     ''' </summary>
     Private Sub StartQueryRecordedCallQueue()
-        fnFillQueryGrid(1, dgrdQueueCalls, "select * from dtLmCRQu70112 where slsmId = ? order by dt desc, tm desc", If(cmbUserIDFilterQ.Text.Trim = "", varSalesmanId, cmbUserIDFilterQ.Text.Trim))
+        Dim lSql As String = "select * from dtLmCRQu70112 where date(dt) between ? and ?"
+        Dim lValues As New List(Of Object) From {dtpInitDateQ.Value.Date, dtpEndDateQ.Value.Date}
+        If chkusedatetimeQ.Checked Then
+            lSql = lSql & " and time(tm) between ? and ?"
+            lValues.Add(dtpInitTimeQ.Value.ToString("HH:mm:ss"))
+            lValues.Add(dtpEndTimeQ.Value.ToString("HH:mm:ss"))
+        End If
+        fnAddQueryFilter(lSql, lValues, "slsmId", cmbUserIDFilterQ.Text)
+        fnAddQueryFilter(lSql, lValues, "Grp", cmbQueueList.Text)
+        fnAddQueryFilter(lSql, lValues, "sttus", cmbDispositionQ.Text)
+        fnFillQueryGrid(1, dgrdQueueCalls, "dtLmCRQu70112", mQueueCallColumns, lSql & " order by id desc", lValues)
     End Sub
 
     ''' <summary>
-    ''' The calls of the supervised group (dtLmCRcd70110).
+    ''' The calls (dtLmCRcd70110) of the dates chosen for supervision, of the user and queue
+    ''' chosen.
     ''' </summary>
     Private Sub StartQueryRecordedCallSupervised()
-        fnFillQueryGrid(2, dgrdSupervisions, "select * from dtLmCRcd70110 where Grp = ? order by dt desc, tm desc", varDialerAcdGroupSelected.Trim)
+        Dim lSql As String = "select * from dtLmCRcd70110 where dt between ? and ?"
+        Dim lValues As New List(Of Object) From {dtpInitDateQV.Value.ToString("yyyyMMdd"), dtpEndDateQV.Value.ToString("yyyyMMdd")}
+        If chkusedatetimeQV.Checked Then
+            lSql = lSql & " and tm between ? and ?"
+            lValues.Add(dtpInitTimeQV.Value.ToString("HH:mm:ss"))
+            lValues.Add(dtpEndTimeQv.Value.ToString("HH:mm:ss"))
+        End If
+        fnAddQueryFilter(lSql, lValues, "slsmId", cmbUserIDFilterQV.Text)
+        fnAddQueryFilter(lSql, lValues, "Grp", cmbQueueQV.Text)
+        fnFillQueryGrid(2, dgrdSupervisions, "dtLmCRcd70110", mCallListColumns, lSql & " order by id desc", lValues)
     End Sub
 
     ''' <summary>

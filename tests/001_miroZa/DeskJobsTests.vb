@@ -80,4 +80,24 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub FiltersTheCallQueueAndSupervisedListsAndFindsACallInEach()
+        Scalar("insert into dtLmCRcd70110 (ph, nm, CllTp, slsmId, sttus, dt, tm, Pthflenm) values ('5559001', 'List Search', 'InBound', '001', 'SALE', ?, '10:00:00', '')", Now.ToString("yyyyMMdd"))
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559001', 'List Search', 'SALES', 'QUEUE', now(), now())")
+        Dim desk As miroZa.frmCMS = LogIn()
+        For Each list In {Tuple.Create(desk.TabPage3, desk.cmdFilterCalls, desk.cmbSearchBy, desk.cmbSearchParams, desk.btnFind, desk.dgrdCallList),
+                          Tuple.Create(desk.TabPage7, desk.cmdFilterCallsQ, desk.cmbSearchByQ, desk.cmbSearchParamsQ, desk.btnFindQ, desk.dgrdQueueCalls),
+                          Tuple.Create(desk.TabPage5, desk.cmdFilterCallsQV, desk.cmbSearchByQV, desk.cmbSearchParamsQV, desk.btnFindQV, desk.dgrdSupervisions)}
+            desk.TabControl2.SelectedTab = list.Item1
+            list.Item2.PerformClick()
+            list.Item3.SelectedItem = "ph"
+            list.Item4.Text = "5559001"
+            list.Item5.PerformClick()
+            Assert.Equal("5559001", list.Item6(list.Item6.CurrentRowIndex, 0))
+        Next
+        Scalar("delete from dtLmCRcd70110 where ph = '5559001'")
+        Scalar("delete from dtLmCRQu70112 where ph = '5559001'")
+        desk.Close()
+    End Sub
+
 End Class
