@@ -5,9 +5,11 @@ Imports Xunit
 ''' connection settings, ODBC connections) and each of its buttons opens an admin screen.
 ''' </summary>
 Public Class AlvaNorTests
-    Implements IDisposable
 
-    ''' <summary>Shows Form1 as the program does, clicks the button, returns the screen it opened.</summary>
+    ''' <summary>
+    ''' Shows Form1 as the program does, clicks the button, returns the screen it opened. Closing
+    ''' the screen closes that Form1 too.
+    ''' </summary>
     Friend Shared Function OpenThroughForm1(ByVal pButton As String) As Form
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
         Dim main As New AlvaNor.Form1()
@@ -15,20 +17,16 @@ Public Class AlvaNorTests
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         CType(main.Controls(pButton), Button).PerformClick()
         Application.DoEvents()
-        Return Application.OpenForms.Cast(Of Form)().First(Function(f) Not before.Contains(f))
+        Dim screen As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) Not before.Contains(f) AndAlso Not f.InvokeRequired)
+        AddHandler screen.FormClosed, Sub() main.Close()
+        Return screen
     End Function
-
-    ''' <summary>Each test ends with no window of the program left open.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-    End Sub
 
     <Fact>
     Public Sub UserManagerListsTheUsers()
         Dim screen As AlvaNor.frmUserManager = OpenThroughForm1("btnUserManager")
         Assert.Contains("ADMIN", screen.twUsers.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        screen.Close()
     End Sub
 
     <Fact>
@@ -36,6 +34,7 @@ Public Class AlvaNorTests
         Dim screen As AlvaNor.frmSipServerSettings = OpenThroughForm1("btnSipServerSettings")
         Assert.Equal("LOCAL", screen.twSipAccount.Nodes(0).Nodes(0).Text)
         Assert.Equal("101", screen.dgrdSipUsers(0, 1).ToString())
+        screen.Close()
     End Sub
 
     ''' <summary>The other screens open from Form1 with their controls made.</summary>
@@ -54,6 +53,7 @@ Public Class AlvaNorTests
         Assert.Equal(pForm, screen.GetType().Name)
         Assert.True(screen.Visible)
         Assert.NotNull(screen.Controls("tstGeneral"))
+        screen.Close()
     End Sub
 
     ''' <summary>
@@ -62,7 +62,7 @@ Public Class AlvaNorTests
     ''' </summary>
     <Fact>
     Public Sub ActivationRefusesAKeyThatDoesNotVerify()
-        OpenThroughForm1("btnContacts")
+        Dim screen As Form = OpenThroughForm1("btnContacts")
         AlvaNor.ModuloVariables.m_vgstrActivationKeyMacAddressSelected = AlvaNor.Modgrl.GetMacAddress()
         Dim dialog As New AlvaNor.FrmActivationKey()
         dialog.Show()
@@ -70,6 +70,8 @@ Public Class AlvaNorTests
         dialog.cmdnext.PerformClick()
         Assert.Equal("Invalid Activation Key.", dialog.txtStatus.Text)
         Assert.False(AlvaNor.ModuloVariables.m_gvBoolAutorizationKeyAllreadyActivated)
+        dialog.Close()
+        screen.Close()
     End Sub
 
 End Class
