@@ -75,7 +75,7 @@ create table dtAcStLs55108 (id int auto_increment primary key, st varchar(60) no
 create table dtCfCfgn35001 (
   id int auto_increment primary key,
   IdLngge varchar(2) not null default '', srvlse varchar(254) not null default '', SpAccntDef varchar(60) not null default '',
-  idSlsmn varchar(20) not null default '', CltTblByCmpngOn bit not null default 0, CltTblDef varchar(60) not null default '',
+  idSlsmn varchar(20) not null default '', iddc varchar(20) not null default '', CltTblByCmpngOn bit not null default 0, CltTblDef varchar(60) not null default '',
   CltTblbkDef varchar(60) not null default '', CltDtilTblDef varchar(60) not null default '',
   CmpngDef varchar(80) not null default '', PymHrSls bit not null default 0
 );

@@ -24,9 +24,9 @@ insert into dtAcDnis55115 (PH, RtnId) values ('5550100', 'K1'), ('5550100', 'MEN
 insert into dtAcStLs55108 (st) values ('NY'), ('FL');
 
 -- Configuration rows the start-ups read
-insert into dtCfCfgn35001 (IdLngge, srvlse, SpAccntDef, idSlsmn, CltTblByCmpngOn, CltTblDef, CltTblbkDef, CltDtilTblDef,
-  CmpngDef, PymHrSls)
-values ('01', '', 'LOCAL', '1', 0, 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110', 'DEFAULT', 0);
+insert into dtCfCfgn35001 (IdLngge, srvlse, SpAccntDef, idSlsmn, iddc, CltTblByCmpngOn, CltTblDef, CltTblbkDef,
+  CltDtilTblDef, CmpngDef, PymHrSls)
+values ('01', '', 'LOCAL', '1', '1', 0, 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110', 'DEFAULT', 0);
 insert into dtCfCfGr35002 (tpMon, aMonKy, dshurl, tmShwSttusUsr, tmUpdSttusUsr) values (0, '', '', 5, 5);
 insert into dtcfCmpg35100 (Cmpng, SpAccNm, iddblsnmclt, iddblsnmcltbk, iddblsnmcltDtil)
 values ('DEFAULT', 'LOCAL', 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110');
