@@ -100,4 +100,40 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub PlaysARecordedCallAndExportsTheListAndTheRecording()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim before As Integer = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
+        Dial(desk, "5550123")
+        Helper(GetType(miroZaTests), "WaitFor", New Func(Of Boolean)(Function() False), 1)
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ?", before) > 0)
+        desk.TabControl2.SelectedTab = desk.TabPage3
+        desk.cmdFilterCalls.PerformClick()
+        desk.dgrdCallList.CurrentRowIndex = 0
+
+        desk.tstbtnPlayWave.PerformClick()
+        WaitFor(Function() desk.ProgressBarWave.Visible)
+        Assert.True(desk.ProgressBarWave.Visible)
+        desk.tstbtnStopWave.PerformClick()
+        Assert.False(desk.ProgressBarWave.Visible)
+
+        Dim driver As New Timer With {.Interval = 300}
+        AddHandler driver.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If f IsNot desk Then
+                        Console.WriteLine("FORM " & f.GetType().FullName & " " & f.Text)
+                        For Each c As Control In f.Controls
+                            Console.WriteLine("  " & c.GetType().FullName & " " & c.Text)
+                        Next
+                    End If
+                Next
+            End Sub
+        driver.Start()
+        desk.tstBtnExportSel.PerformClick()
+        driver.Stop()
+        desk.Close()
+    End Sub
+
 End Class

@@ -91,10 +91,10 @@ Public Class miroZaTests
         Return 5060
     End Function
 
-    Private Shared Sub SendSip(ByVal method As String, ByVal callId As String)
+    Private Shared Sub SendSip(ByVal method As String, ByVal callId As String, ByVal caller As String)
         Dim port As Integer = SipPort()
         Dim message As String = method & " sip:101@127.0.0.1:" & port & " SIP/2.0" & vbCrLf &
-            "Via: SIP/2.0/UDP 127.0.0.1:5999" & vbCrLf & "From: ""Test Customer"" <sip:5550123@127.0.0.1>;tag=1" & vbCrLf &
+            "Via: SIP/2.0/UDP 127.0.0.1:5999" & vbCrLf & "From: ""Test Customer"" <sip:" & caller & "@127.0.0.1>;tag=1" & vbCrLf &
             "To: <sip:101@127.0.0.1>" & vbCrLf & "Call-ID: " & callId & vbCrLf & "CSeq: 1 " & method & vbCrLf &
             "Content-Length: 0" & vbCrLf & vbCrLf
         Using udp As New Net.Sockets.UdpClient()
@@ -104,17 +104,26 @@ Public Class miroZaTests
     End Sub
 
     ''' <summary>
-    ''' The status of the newest call record (dtLmCRcd70110) after row pAfterId ("" when none) and
-    ''' that row's id, for pAfterId = -1 (the newest id so far).
+    ''' The status of the newest call record (dtLmCRcd70110) after row pAfterId for this phone or
+    ''' call id ("" when none); for pAfterId = -1, the newest id so far.
     ''' </summary>
-    Private Shared Function Recorded(ByVal pAfterId As Integer) As Object
+    Private Shared Function Recorded(ByVal pAfterId As Integer, Optional ByVal phone As String = "", Optional ByVal callId As String = "") As Object
         Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
             connection.Open()
-            Dim command As New OdbcCommand("select " & If(pAfterId < 0, "coalesce(max(id), 0)", "sttus") &
-                                           " from dtLmCRcd70110 where id > ? order by id desc", connection)
+            Dim command As New OdbcCommand(If(pAfterId < 0, "select coalesce(max(id), 0) from dtLmCRcd70110 where id > ?",
+                                              "select sttus from dtLmCRcd70110 where id > ? and (ph = ? or cllid = ?) order by id desc"), connection)
             command.Parameters.AddWithValue("@id", pAfterId)
+            If pAfterId >= 0 Then
+                command.Parameters.AddWithValue("@ph", phone)
+                command.Parameters.AddWithValue("@cllid", callId)
+            End If
             Return If(command.ExecuteScalar(), "")
         End Using
+    End Function
+
+    ''' <summary>A caller number of its own for each test (the database is shared).</summary>
+    Private Shared Function NewPhone() As String
+        Return "555" & New Random().Next(1000000, 9999999).ToString()
     End Function
 
     Private Shared Function IncomingCallPopup() As miroZa.dlgIncomingCall
@@ -192,18 +201,19 @@ Public Class miroZaTests
     Public Sub AnswersAnIncomingCallFromThePopupAndRecordsIt()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "answer-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone()
         Dim before As Integer = Recorded(-1)
-        SendSip("INVITE", callId)
+        SendSip("INVITE", callId, phone)
         Dim popup As miroZa.dlgIncomingCall = IncomingCallPopup()
-        Assert.Equal("5550123", desk.txtPhoneClient.Text)
+        Assert.Equal(phone, desk.txtPhoneClient.Text)
 
         popup.OK_Button.PerformClick()
         WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
         Assert.True(desk.vsuao.IsLineBusy(0))
         WaitFor(Function() False, 2)
         desk.cmdHangupCall.PerformClick()
-        WaitFor(Function() Recorded(before).ToString() <> "")
-        Assert.Equal("ACEPTED", Recorded(before))
+        WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
+        Assert.Equal("ACEPTED", Recorded(before, phone, callId))
         CloseDesk(desk)
     End Sub
 
@@ -211,12 +221,13 @@ Public Class miroZaTests
     Public Sub RejectsAnIncomingCallFromThePopup()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "reject-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone()
         Dim before As Integer = Recorded(-1)
-        SendSip("INVITE", callId)
+        SendSip("INVITE", callId, phone)
 
         IncomingCallPopup().Cancel_Button.PerformClick()
-        WaitFor(Function() Recorded(before).ToString() <> "")
-        Assert.Equal("REJECTED", Recorded(before))
+        WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
+        Assert.Equal("REJECTED", Recorded(before, phone, callId))
         Assert.False(desk.vsuao.IsLineBusy(0))
         CloseDesk(desk)
     End Sub
@@ -225,13 +236,47 @@ Public Class miroZaTests
     Public Sub RecordsACallThatRangOutAsMissed()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone()
         Dim before As Integer = Recorded(-1)
-        SendSip("INVITE", callId)
+        SendSip("INVITE", callId, phone)
         IncomingCallPopup()
 
-        SendSip("CANCEL", callId)
-        WaitFor(Function() Recorded(before).ToString() <> "")
-        Assert.Equal("MISSED CALL", Recorded(before))
+        SendSip("CANCEL", callId, phone)
+        WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
+        Assert.Equal("MISSED CALL", Recorded(before, phone, callId))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub PausesTheQueueAndRestarts()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+
+        desk.BnForwardTo.PerformClick()
+        WaitFor(Function() desk.tlpQueueOffLine.Visible)
+        Assert.True(desk.tlpQueueOffLine.Visible)
+        Assert.True(miroZa.CCDExVariables.vboolPDAgentPausedQueueWebBrowserLoadDialogBox)
+        desk.btnRestartQOff.PerformClick()
+        Assert.False(desk.tlpQueueOffLine.Visible)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub TransfersAConnectedCallBlindAndRecordsIt()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim phone As String = NewPhone(), callId As String = "-"
+        desk.cmbNumberToDial.Text = "5550123"
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        Dim before As Integer = Recorded(-1)
+
+        ' "Transfer to", the number, then Enter in the number box; the record names where it went.
+        desk.BnTransferDial.PerformClick()
+        Assert.Equal("Transfer to", desk.lblScrDisplay.Text)
+        desk.cmbNumberToDial.Text = phone
+        GetType(miroZa.frmCMS).GetMethod("cmbNumberToDial_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(desk, New Object() {desk.cmbNumberToDial, New KeyEventArgs(Keys.Enter)})
+        WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
+        Assert.False(desk.vsuao.IsLineBusy(0))
+        Assert.Equal("TRANSFERED", Recorded(before, phone, callId))
         CloseDesk(desk)
     End Sub
 
