@@ -31,8 +31,8 @@ Partial Public Class frmDeskPhoneLite
         Dim lConnection As Object
         Dim lCommand As Object
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
-            lConnection = sqlConncnConCallCenterDEx
-            lCommand = New OdbcCommand(pSql, sqlConncnConCallCenterDEx)
+            lConnection = New OdbcConnection(sqlConncnConCCDEx.ConnectionString)
+            lCommand = New OdbcCommand(pSql, lConnection)
         Else
             lConnection = New OleDbConnection(gStrConnectionStringDB1)
             lCommand = New OleDbCommand(pSql, lConnection)
@@ -50,8 +50,8 @@ Partial Public Class frmDeskPhoneLite
 
     ''' <summary>
     ''' Loads the SIP server account (dtSpSrvr92101, AccNm) into the SIP settings that
-    ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, the general
-    ''' login when the account gives one, and the fail-over account.
+    ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, SIP and RTP
+    ''' ports, the general login when the account gives one, and the fail-over account.
     ''' </summary>
     Public Sub SetConfigurationSipServerSettings(ByVal pSipServerAccount As String)
         Try
@@ -66,6 +66,8 @@ Partial Public Class frmDeskPhoneLite
             vstrVoIpSipOutBoundProxyServer = lRow("vopSpOPxy").ToString.Trim
             vboolVoIpSipRegisterToSipProxy = CBool(lRow("OnRgstrSipPxy"))
             vintVoIpSipTotalLine = CInt(Val(lRow("TtGrlLn").ToString))
+            vintAppSIPPortVoIP = CInt(lRow("SpPrt"))
+            vintAppSIPRptPortVoipSelected = CInt(lRow("rptPrt"))
             vboolUseGeneralVoIpSipLoginParameters = CBool(lRow("OnGrlUsrSip"))
             vboolUseGeneralVoIpSipDisplayName = CBool(lRow("OnDplyNmGrl"))
             If vboolUseGeneralVoIpSipLoginParameters Then
