@@ -280,4 +280,20 @@ Public Class miroZaTests
         CloseDesk(desk)
     End Sub
 
+    <Fact>
+    Public Sub WritesTheCallerIdFiles()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim caller As String = NewPhone(), called As String = NewPhone()
+        SendSip("INVITE", "callerid-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", caller)
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        Assert.Equal(caller, IO.File.ReadAllLines("icaller.dat").Last())
+
+        desk.cmbNumberToDial.Text = called
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() IO.File.ReadAllLines("ocaller.dat").Last() = called)
+        Assert.Equal(called, IO.File.ReadAllLines("ocaller.dat").Last())
+        desk.cmdHangupCall.PerformClick()
+        CloseDesk(desk)
+    End Sub
+
 End Class
