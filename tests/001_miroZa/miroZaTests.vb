@@ -296,4 +296,23 @@ Public Class miroZaTests
         CloseDesk(desk)
     End Sub
 
+    <Fact>
+    Public Sub SwitchesBetweenTwoLinesByTheirPictures()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        desk.cmbNumberToDial.Text = NewPhone()
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.pictImgLine1.Visible)
+        desk.cmdHold.PerformClick()
+        desk.cmbNumberToDial.Text = NewPhone()
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.pictImgLine2.Visible)
+        Assert.Equal("1", desk.pictImgLine2.Tag)
+
+        desk.pictImgLine1.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(desk.pictImgLine1, New Object() {EventArgs.Empty})
+        Assert.Equal(0, desk.cboLineSel.SelectedIndex)
+        Assert.False(desk.vsuao.IsLineHold(0))
+        Assert.True(desk.vsuao.IsLineHold(1))
+        CloseDesk(desk)
+    End Sub
+
 End Class
