@@ -1,0 +1,151 @@
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' The agent desktop's desk, data and supervisor jobs, each through frmCMS as the program builds
+''' it, logged in by miroZaTests' log-in.
+''' </summary>
+Public Class DeskJobsTests
+
+    ''' <summary>
+    ''' The other tests' own helper of that name (the desk's log-in and wait, the database value).
+    ''' </summary>
+    Private Shared Function Helper(ByVal owner As Type, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return owner.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
+    End Function
+
+    Private Shared Function LogIn() As miroZa.frmCMS
+        Return Helper(GetType(miroZaTests), "LogIn", 0, New String() {"ADMIN"})
+    End Function
+
+    Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Helper(GetType(miroZaTests), "WaitFor", condition, 10)
+    End Sub
+
+    ''' <summary>
+    ''' Raises a control's event the way a user's action does (OnDoubleClick, OnMouseHover ...).
+    ''' </summary>
+    Private Shared Sub Raise(ByVal control As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(control, New Object() {e})
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As String
+        Return Helper(GetType(DEx2PhoneTests), "DbValue", sql, values)
+    End Function
+
+    Private Shared Sub Dial(ByVal desk As miroZa.frmCMS, ByVal number As String)
+        desk.cmbNumberToDial.Text = number
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+    End Sub
+
+    <Fact>
+    Public Sub ACallOpensTheCustomersPanelsAndTheChosenDispositionIsSaved()
+        Scalar("delete from dtCtDobG10111 where ph = '5550123'")
+        Scalar("insert into dtCtDobG10111 (ph, mm, dd, dne, yy) values ('5550123', ?, ?, 0, 0)", Now.Month, Now.Day)
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim before As Integer = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
+        Dial(desk, "5550123")
+
+        Assert.True(desk.tpMoreFields.Visible And desk.tlpContactPhone.Visible And desk.tlpBirdday.Visible)
+        desk.btnMoreFields.PerformClick()
+        desk.btnCloseContactPhone.PerformClick()
+        desk.btnCloseBird.PerformClick()
+        Assert.False(desk.tpMoreFields.Visible Or desk.tlpContactPhone.Visible Or desk.tlpBirdday.Visible)
+
+        desk.lstCallDisposition.SelectedIndex = desk.lstCallDisposition.FindStringExact("CALL BACK")
+        Raise(desk.lstCallDisposition, "OnDoubleClick", EventArgs.Empty)
+        Assert.False(desk.tlpCallDispositions.Visible)
+        Assert.Equal("CALL BACK", Scalar("select sttus from dtCtMstr10101 where ph = '5550123'"))
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ?", before) > 0)
+        Assert.Equal("CALL BACK", Scalar("select sttus from dtLmCRcd70110 where id > ? order by id desc", before))
+        Scalar("delete from dtCtDobG10111 where ph = '5550123'")
+        Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
+        desk.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RenamesACustomFieldCaption()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Raise(desk.lblCustomLabel2, "OnClick", EventArgs.Empty)
+        Assert.True(desk.tlpSetNewLabel.Visible)
+
+        desk.txtCustomNewLabel.Text = "Allergies"
+        desk.btnSaveNewLabel.PerformClick()
+        Assert.False(desk.tlpSetNewLabel.Visible)
+        Assert.Equal("Allergies", desk.lblCustomLabel2.Text)
+        Assert.Equal("Allergies", Scalar("select dsc from dtDcMstr45101 where fldnm = 'UsrdfndFld2' and IdLngge = '01'"))
+        Scalar("update dtDcMstr45101 set dsc = 'Field 2' where fldnm = 'UsrdfndFld2'")
+        desk.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FiltersTheCallQueueAndSupervisedListsAndFindsACallInEach()
+        Scalar("insert into dtLmCRcd70110 (ph, nm, CllTp, slsmId, sttus, dt, tm, Pthflenm) values ('5559001', 'List Search', 'InBound', '001', 'SALE', ?, '10:00:00', '')", Now.ToString("yyyyMMdd"))
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559001', 'List Search', 'SALES', 'QUEUE', now(), now())")
+        Dim desk As miroZa.frmCMS = LogIn()
+        For Each list In {Tuple.Create(desk.TabPage3, desk.cmdFilterCalls, desk.cmbSearchBy, desk.cmbSearchParams, desk.btnFind, desk.dgrdCallList),
+                          Tuple.Create(desk.TabPage7, desk.cmdFilterCallsQ, desk.cmbSearchByQ, desk.cmbSearchParamsQ, desk.btnFindQ, desk.dgrdQueueCalls),
+                          Tuple.Create(desk.TabPage5, desk.cmdFilterCallsQV, desk.cmbSearchByQV, desk.cmbSearchParamsQV, desk.btnFindQV, desk.dgrdSupervisions)}
+            desk.TabControl2.SelectedTab = list.Item1
+            list.Item2.PerformClick()
+            list.Item3.SelectedItem = "ph"
+            list.Item4.Text = "5559001"
+            list.Item5.PerformClick()
+            Assert.Equal("5559001", list.Item6(list.Item6.CurrentRowIndex, 0))
+        Next
+        Scalar("delete from dtLmCRcd70110 where ph = '5559001'")
+        Scalar("delete from dtLmCRQu70112 where ph = '5559001'")
+        desk.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PlaysARecordedCallAndExportsTheListAndTheRecording()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim before As Integer = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
+        Dial(desk, "5550123")
+        Helper(GetType(miroZaTests), "WaitFor", New Func(Of Boolean)(Function() False), 1)
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ?", before) > 0)
+        desk.TabControl2.SelectedTab = desk.TabPage3
+        desk.cmdFilterCalls.PerformClick()
+        desk.dgrdCallList.CurrentRowIndex = 0
+
+        desk.tstbtnPlayWave.PerformClick()
+        WaitFor(Function() desk.ProgressBarWave.Visible)
+        Assert.True(desk.ProgressBarWave.Visible)
+        desk.tstbtnStopWave.PerformClick()
+        Assert.False(desk.ProgressBarWave.Visible)
+
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim driver As New Timer With {.Interval = 300}
+        AddHandler driver.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If f.Text = "Browse For Folder" Then
+                        Dim owner As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                        owner.SelectedPath = folder
+                        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                    End If
+                Next
+            End Sub
+        driver.Start()
+        desk.tstBtnExportSel.PerformClick()
+        desk.tstbtnCallRecExportXls.PerformClick()
+        desk.TabControl2.SelectedTab = desk.TabPage7
+        desk.cmdFilterCallsQ.PerformClick()
+        desk.tstbtnCallQueueExportXls.PerformClick()
+        desk.TabControl2.SelectedTab = desk.TabPage5
+        desk.cmdFilterCallsQV.PerformClick()
+        desk.tstBtnExportQualityViewer.PerformClick()
+        driver.Stop()
+        Dim files As String = String.Join(" ", IO.Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)))
+        Assert.Matches("^(?=.*5550123NONAME\d+\.wav)(?=.*rrpt\d+\.xlsx)(?=.*qrpt\d+\.xlsx)(?=.*srpt\d+\.xlsx)", files)
+        Assert.Matches("(?m)^5550123\t", IO.File.ReadAllText(IO.Directory.GetFiles(folder, "rrpt*")(0)))
+        IO.Directory.Delete(folder, True)
+        desk.Close()
+    End Sub
+
+End Class
