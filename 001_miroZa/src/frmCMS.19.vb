@@ -553,12 +553,12 @@ Partial Public Class frmCMS
     Private Sub cmbNumberToDial_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbNumberToDial.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter acts on the mode value: 1 marks the transfer done and runs the transfer dial,
-            ' 2 only marks it done, and any other value dials directly.
+            ' 2 only marks the conference done, and any other value dials directly.
             If vboolTransferConferenceCallActivate = 1 Then
                 vboolTransferCallDone = True
                 BnTransferDial_Click(sender, e)
             ElseIf vboolTransferConferenceCallActivate = 2 Then
-                vboolTransferCallDone = True
+                vboolCallConferenceDone = True
             Else
                 DialDirect_Click(sender, e)
             End If

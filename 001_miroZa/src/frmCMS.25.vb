@@ -486,8 +486,8 @@ Partial Public Class frmCMS
     End Sub
     Private Sub btnRestartWrap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestartWrap.Click
         Try
-            ' Acts only when the button text is "restart".
-            If btnRestartWrap.Text.Trim = "restart" Then
+            ' Acts only when the button text is "Restart".
+            If btnRestartWrap.Text.Trim = "Restart" Then
                 m_vboolAgentWrapupTimeOn = False
                 m_vboolAgentWrapupTimeAllreadyStarted = False
                 tlpWrapTime.Visible = False

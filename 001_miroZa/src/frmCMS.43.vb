@@ -304,6 +304,7 @@ Partial Public Class frmCMS
                 fnUnInitilize()
                 m_vboolAgentBreakTimeQueueTimeOn = True
                 UpdateStatusCallStationMon2("Break")
+                btnRestarBreakTime.Text = "Restart"
             ElseIf btnRestarBreakTime.Text = "Restart" Then
                 m_vboolAgentBreakTimeQueueTimeOn = False
                 m_vboolUnInitilizingForBreakTime = False
@@ -317,7 +318,7 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' Keys pDigits into the number box, and as DTMF on the selected line when it is busy.
+    ''' Keys pDigits into the number box.
     ''' </summary>
     Public Sub SetBtnDialPad(ByVal pDigits As String)
         For Each lDigit As Char In pDigits
@@ -705,8 +706,8 @@ Partial Public Class frmCMS
 
     ''' <summary>
     ''' The search columns of the three grids (calls, queue calls, supervised calls): the shown
-    ''' names in cmbSearchBy*, the real names in varComboIndicesReales; and the call types the
-    ''' call filter offers.
+    ''' names in cmbSearchBy*, the real names in varComboIndicesReales; the call types the call
+    ''' filter offers and the ranges the queue statistics offer (FillQueueStatistic).
     ''' </summary>
     Private Sub StartQueryParams()
         Dim lColumns() As String = {"ph", "nm", "CllTp", "slsmn", "dt", "sttus", "usrAcc"}
@@ -720,6 +721,8 @@ Partial Public Class frmCMS
         cmbCallTypeFilter.Items.Clear()
         cmbCallTypeFilter.Items.AddRange(New String() {"ALL", "InBound", "OutBound"})
         cmbCallTypeFilter.SelectedIndex = 0
+        cmbQueueRangeBy.Items.Clear()
+        cmbQueueRangeBy.Items.AddRange(New String() {"Hours", "Days", "Weekly", "Monthly", "Yearly"})
     End Sub
 
     ''' <summary>

@@ -442,6 +442,9 @@ Partial Public Class frmCMS
         TimerRefreshUsers.Enabled = True
         Timer3.Interval = 1000
         Timer3.Enabled = True
+        TimerBreakTime.Interval = 1000
+        TimerBreakTime.Enabled = True
+        TimerWrapup.Enabled = True
     End Sub
 
 

@@ -15,10 +15,6 @@ Public Class miroZaTests
     Private Shared Function LogIn(ByRef refusals As Integer, ByVal ParamArray passwords() As String) As miroZa.frmCMS
         Assert.Equal("all", Environment.GetEnvironmentVariable("MONO_IOMAP"))
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
-        ' xunit runs a shadow copy of miroZa.exe; the winmm stand-in (libwinmm.so) goes beside it,
-        ' as it stands beside the program.
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libwinmm.so"),
-                     IO.Path.Combine(IO.Path.GetDirectoryName(GetType(miroZa.frmCMS).Assembly.Location), "libwinmm.so"), True)
         For Each popup As Form In Application.OpenForms.OfType(Of miroZa.dlgIncomingCall)().ToList()
             popup.Close()
         Next
@@ -91,12 +87,12 @@ Public Class miroZaTests
         Return 5060
     End Function
 
-    Private Shared Sub SendSip(ByVal method As String, ByVal callId As String, ByVal caller As String)
+    Private Shared Sub SendSip(ByVal method As String, ByVal callId As String, ByVal caller As String, Optional ByVal body As String = "")
         Dim port As Integer = SipPort()
         Dim message As String = method & " sip:101@127.0.0.1:" & port & " SIP/2.0" & vbCrLf &
             "Via: SIP/2.0/UDP 127.0.0.1:5999" & vbCrLf & "From: ""Test Customer"" <sip:" & caller & "@127.0.0.1>;tag=1" & vbCrLf &
             "To: <sip:101@127.0.0.1>" & vbCrLf & "Call-ID: " & callId & vbCrLf & "CSeq: 1 " & method & vbCrLf &
-            "Content-Length: 0" & vbCrLf & vbCrLf
+            "Content-Length: " & body.Length & vbCrLf & vbCrLf & body
         Using udp As New Net.Sockets.UdpClient()
             Dim data() As Byte = System.Text.Encoding.ASCII.GetBytes(message)
             udp.Send(data, data.Length, "127.0.0.1", port)
@@ -120,6 +116,24 @@ Public Class miroZaTests
             Return If(command.ExecuteScalar(), "")
         End Using
     End Function
+
+    ''' <summary>
+    ''' Sets a campaign setting of the desk that no code of the program loads (frmCMS keeps it
+    ''' in a private field).
+    ''' </summary>
+    Private Shared Sub SetSetting(ByVal desk As miroZa.frmCMS, ByVal name As String, ByVal value As Object)
+        GetType(miroZa.frmCMS).GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).SetValue(desk, value)
+    End Sub
+
+    Private Shared Sub PressEnter(ByVal desk As miroZa.frmCMS)
+        GetType(miroZa.frmCMS).GetMethod("cmbNumberToDial_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(desk, New Object() {desk.cmbNumberToDial, New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    Private Shared Sub DialAndConnect(ByVal desk As miroZa.frmCMS, ByVal pLine As Integer)
+        desk.cmbNumberToDial.Text = NewPhone()
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(pLine) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+    End Sub
 
     ''' <summary>A caller number of its own for each test (the database is shared).</summary>
     Private Shared Function NewPhone() As String
@@ -273,7 +287,7 @@ Public Class miroZaTests
         desk.BnTransferDial.PerformClick()
         Assert.Equal("Transfer to", desk.lblScrDisplay.Text)
         desk.cmbNumberToDial.Text = phone
-        GetType(miroZa.frmCMS).GetMethod("cmbNumberToDial_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(desk, New Object() {desk.cmbNumberToDial, New KeyEventArgs(Keys.Enter)})
+        PressEnter(desk)
         WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
         Assert.False(desk.vsuao.IsLineBusy(0))
         Assert.Equal("TRANSFERED", Recorded(before, phone, callId))
@@ -312,6 +326,81 @@ Public Class miroZaTests
         Assert.Equal(0, desk.cboLineSel.SelectedIndex)
         Assert.False(desk.vsuao.IsLineHold(0))
         Assert.True(desk.vsuao.IsLineHold(1))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub TransfersAHeldCallToASecondLine()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        DialAndConnect(desk, 0)
+        desk.cmdHold.PerformClick()
+
+        desk.BnTransferDial.PerformClick()
+        desk.cmbNumberToDial.Text = NewPhone()
+        PressEnter(desk)
+        WaitFor(Function() desk.vsuao.IsLineBusy(1))
+        Assert.Equal(1, desk.cboLineSel.SelectedIndex)
+        desk.BnTransferDial.PerformClick()
+        Assert.Equal("TRANSFERED", miroZa.CCDExVariables.varStrStatusUserAccionFromDialerAuto)
+        Assert.Equal("Dial to", desk.lblScrDisplay.Text)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub ConferencesASecondNumberIn()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        DialAndConnect(desk, 0)
+
+        desk.BnThreeWay.PerformClick()
+        Assert.Equal("Conference to", desk.lblScrDisplay.Text)
+        desk.cmbNumberToDial.Text = NewPhone()
+        PressEnter(desk)
+        desk.BnThreeWay.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(1))
+        Assert.True(desk.vsuao.IsLineBusy(0) And desk.vsuao.IsLineBusy(1))
+        Assert.False(desk.vsuao.IsLineHold(0) Or desk.vsuao.IsLineHold(1))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub WrapsUpAfterACallAndRestarts()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        SetSetting(desk, "m_vboolAgentWrapupTimeEnabledCampaign", True)
+        SetSetting(desk, "m_vlongAgentWrapupTime", 60L)
+        miroZa.CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2
+        DialAndConnect(desk, 0)
+
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() desk.tlpWrapTime.Visible)
+        Assert.StartsWith("Wrap-up Elapsed Time", desk.lblWrapTime.Text)
+        desk.btnRestartWrap.PerformClick()
+        Assert.False(desk.tlpWrapTime.Visible)
+        WaitFor(Function() False, 2)
+        Assert.False(desk.tlpWrapTime.Visible)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub GoesOnBreakAndRestarts()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        ' A break from a minute ago for half an hour, taken by the agent (no automatic break).
+        SetSetting(desk, "varBoolEnabledLoggoffDialer", True)
+        SetSetting(desk, "m_vboolDialerUserBrakTimeAlreadyStarted", True)
+        SetSetting(desk, "m_vdteDialerUserRunBrakTimeEnabled", True)
+        SetSetting(desk, "m_vdteDialerUserRunBrakTimeIni", Now.AddMinutes(-1))
+        SetSetting(desk, "m_vdteDialerUserRunBrakTimeFin", Now.AddMinutes(30))
+        miroZa.CCDExVariables.varLogoffDialerOnBrakTime = True
+        miroZa.CCDExVariables.varTimeTotalForLogoffTimer = 3600
+
+        WaitFor(Function() desk.btnRestarBreakTime.Text = "Go break ")
+        Assert.True(desk.tlpBreakTime.Visible)
+        desk.btnRestarBreakTime.PerformClick()
+        Assert.Equal("Go On", desk.cmdOnOffLine.Text)
+        Assert.Equal("Restart", desk.btnRestarBreakTime.Text)
+        desk.btnRestarBreakTime.PerformClick()
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off")
+        Assert.Equal("Go Off", desk.cmdOnOffLine.Text)
+        Assert.False(desk.tlpBreakTime.Visible)
         CloseDesk(desk)
     End Sub
 
