@@ -85,11 +85,18 @@ drop procedure if exists spGetvalidateusrnmdtAgScty25100 //
 create procedure spGetvalidateusrnmdtAgScty25100(in p_usr varchar(60))
   select * from dtAgScty25100 where usr = p_usr order by usr, pass //
 
--- Called with (fields, agent id) by the shared code, and by the user form with its SlsmId.
+-- Called with (fields, " where SlsmId = '…'") by the shared code (FindSalesmanPrices), and by the user
+-- form with its SlsmId (bound by name).
 drop procedure if exists spGetSQLTablesAgntAgSctyFldsdtAgScty25100 //
-create procedure spGetSQLTablesAgntAgSctyFldsdtAgScty25100(in tblFieldSelect varchar(1280), in SlsmId varchar(6))
-  execute immediate concat('select ', if(tblFieldSelect = '', '*', tblFieldSelect),
-    ' from dtAgScty25100 where SlsmId = ?') using SlsmId //
+create procedure spGetSQLTablesAgntAgSctyFldsdtAgScty25100(in tblFieldSelect varchar(1280), in SlsmId varchar(1280))
+begin
+  if lower(trim(SlsmId)) like 'where %' then
+    execute immediate concat('select ', if(tblFieldSelect = '', '*', tblFieldSelect), ' from dtAgScty25100 ', SlsmId);
+  else
+    execute immediate concat('select ', if(tblFieldSelect = '', '*', tblFieldSelect),
+      ' from dtAgScty25100 where SlsmId = ?') using SlsmId;
+  end if;
+end //
 
 drop procedure if exists spInsertSQLAgntAgSctydtAgScty25100 //
 create procedure spInsertSQLAgntAgSctydtAgScty25100(in SlsmId varchar(6), in usr varchar(60), in Pass varchar(60),
