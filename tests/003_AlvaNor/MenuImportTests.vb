@@ -119,15 +119,12 @@ Public Class MenuImportTests
 
     ''' <summary>
     ''' A CSV file of four lines: two new numeric phones land in the customer table; a phone that is
-    ''' already there (also in dtCtGrCt10107, the table the phone procedure reads) and a non-numeric
-    ''' one are skipped.
+    ''' already there and a non-numeric one are skipped.
     ''' </summary>
     <Fact>
     Public Sub ListImportPutsTheNewNumericPhonesInTheCampaignTable()
         Db("delete from dtCtMstr10101 where ph like '55515%'")
-        Db("delete from dtCtGrCt10107 where ph like '55515%'")
         Db("insert into dtCtMstr10101 (ph, nm) values ('5551500', 'Old T15')")
-        Db("insert into dtCtGrCt10107 (ph, nm) values ('5551500', 'Old T15')")
         Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), "list15.csv")
         IO.File.WriteAllLines(csv, {"5551501,Ann T15,Boston", "5551502,Bob T15,Denver", "5551500,Again T15,Reno", "55515X,Bad T15,Nowhere"})
         Dim il = Open(Of AlvaNor.frmImportList)("btnImportList")
