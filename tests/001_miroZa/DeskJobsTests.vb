@@ -33,6 +33,26 @@ Public Class DeskJobsTests
         Return Helper(GetType(DEx2PhoneTests), "DbValue", sql, values)
     End Function
 
+    ''' <summary>
+    ''' A new folder that each "Browse For Folder" dialog answers (OK) until the folder is deleted.
+    ''' </summary>
+    Private Shared Function ExportFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim driver As New Timer With {.Interval = 300}
+        AddHandler driver.Tick,
+            Sub()
+                If Not IO.Directory.Exists(folder) Then driver.Stop()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(open) open.Text = "Browse For Folder").ToList()
+                    Dim owner As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                    owner.SelectedPath = folder
+                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                Next
+            End Sub
+        driver.Start()
+        Return folder
+    End Function
+
     Private Shared Sub Dial(ByVal desk As miroZa.frmCMS, ByVal number As String)
         desk.cmbNumberToDial.Text = number
         desk.DialDirect.PerformClick()
@@ -118,20 +138,7 @@ Public Class DeskJobsTests
         desk.tstbtnStopWave.PerformClick()
         Assert.False(desk.ProgressBarWave.Visible)
 
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(folder)
-        Dim driver As New Timer With {.Interval = 300}
-        AddHandler driver.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.Text = "Browse For Folder" Then
-                        Dim owner As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                        owner.SelectedPath = folder
-                        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                    End If
-                Next
-            End Sub
-        driver.Start()
+        Dim folder As String = ExportFolder()
         desk.tstBtnExportSel.PerformClick()
         desk.tstbtnCallRecExportXls.PerformClick()
         desk.TabControl2.SelectedTab = desk.TabPage7
@@ -140,11 +147,31 @@ Public Class DeskJobsTests
         desk.TabControl2.SelectedTab = desk.TabPage5
         desk.cmdFilterCallsQV.PerformClick()
         desk.tstBtnExportQualityViewer.PerformClick()
-        driver.Stop()
         Dim files As String = String.Join(" ", IO.Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)))
         Assert.Matches("^(?=.*5550123NONAME\d+\.wav)(?=.*rrpt\d+\.xlsx)(?=.*qrpt\d+\.xlsx)(?=.*srpt\d+\.xlsx)", files)
         Assert.Matches("(?m)^5550123\t", IO.File.ReadAllText(IO.Directory.GetFiles(folder, "rrpt*")(0)))
         IO.Directory.Delete(folder, True)
+        desk.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheQueueStatisticsByDayAndExportsThem()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559002', 'Statistics', ?, 'ACCEPTED', now(), now())", desk.cmbQueueStatistics.Text)
+        desk.TabControl2.SelectedTab = desk.TabPage4
+        desk.cmbQueueRangeBy.SelectedItem = "Days"
+        desk.dtpInitDateQS.Value = Today.AddDays(-6)
+        desk.dtpEndDateQS.Value = Today
+
+        desk.btnShowQStatistics.PerformClick()
+        Dim rows = desk.ListView2.Items.Cast(Of ListViewItem).ToDictionary(Function(row) row.Text, Function(row) row.SubItems)
+        Assert.Equal(9, rows("TOTAL").Count)
+        Assert.True(CInt(rows("ACCEPTED")(7).Text) >= 1 And CInt(rows("TOTAL")(8).Text) >= 1)
+        Dim folder As String = ExportFolder()
+        desk.tstBtnExportQS.PerformClick()
+        Assert.Matches("(?m)^TOTAL\t", IO.File.ReadAllText(IO.Directory.GetFiles(folder, "Qsrpt*")(0)))
+        IO.Directory.Delete(folder, True)
+        Scalar("delete from dtLmCRQu70112 where ph = '5559002'")
         desk.Close()
     End Sub
 
