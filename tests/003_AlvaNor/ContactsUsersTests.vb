@@ -7,6 +7,21 @@ Imports Xunit
 ''' read back through the program's DSN.
 ''' </summary>
 Public Class ContactsUsersTests
+    Implements IDisposable
+
+    Private ReadOnly timers As New List(Of Timer)
+
+    ''' <summary>Stops the test's timers and closes every form left open (Form1 and the screens).</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each t As Timer In timers
+            t.Stop()
+            t.Dispose()
+        Next
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+            f.Dispose()
+        Next
+    End Sub
 
     Private Shared Function Scalar(ByVal pSql As String, ParamArray pValues() As String) As Object
         Using conn As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
@@ -20,9 +35,10 @@ Public Class ContactsUsersTests
     End Function
 
     ''' <summary>Clicks pAnswer on the next message box; returns a function telling whether one came.</summary>
-    Private Shared Function Answer(ByVal pAnswer As String) As Func(Of Boolean)
+    Private Function Answer(ByVal pAnswer As String) As Func(Of Boolean)
         Dim shown As Boolean = False
         Dim t As New Timer With {.Interval = 200}
+        timers.Add(t)
         AddHandler t.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -197,6 +213,7 @@ Public Class ContactsUsersTests
         ct.tstbNew.PerformClick()
         ' Types the file name in the open-file dialog and presses Open, as a user would.
         Dim t As New Timer With {.Interval = 300}
+        timers.Add(t)
         AddHandler t.Tick,
             Sub()
                 Dim all As New List(Of Control)
