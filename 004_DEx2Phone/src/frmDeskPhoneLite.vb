@@ -1345,7 +1345,7 @@ As Integer
     Private vol As Long
     ' Mixer Declarations and functions :: End
 
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
 
     ''' <summary>
     ''' timeGetTime counts milliseconds since Windows started in a 32-bit value. It wraps to zero

@@ -1,30 +1,195 @@
+Imports System.Data.Odbc
 Imports Xunit
 
 ''' <summary>
-''' The desk phone (004) as the program runs it: from the config folder, on the database and the
-''' SIP control stand-in.
+''' The desk phone (004) as the program runs it: frmDeskPhoneLite from the config folder, on the
+''' database and the SIP control stand-in. Calls from outside ring it as SIP datagrams on the port
+''' it listens on.
 ''' </summary>
 Public Class DEx2PhoneTests
 
-    <Fact>
-    Public Sub StartsLogsTheStationAgentInAndGoesOnLine()
+    Private Shared phone As DEx2Phone.frmDeskPhoneLite
+    Private Shared phonePort As Integer
+
+    ''' <summary>
+    ''' The phone as the program starts it, on line; the phone of an earlier test goes off line
+    ''' and closes first.
+    ''' </summary>
+    Private Shared Function StartedPhone() As DEx2Phone.frmDeskPhoneLite
         ' Without MONO_IOMAP the data folder is not found and Load ends the process.
         Assert.Equal("all", Environment.GetEnvironmentVariable("MONO_IOMAP"))
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
-
-        Dim phone As New DEx2Phone.frmDeskPhoneLite()
+        For Each popup As Form In Application.OpenForms.OfType(Of DEx2Phone.dlgIncomingCall)().ToList()
+            popup.Close()
+        Next
+        If phone IsNot Nothing Then
+            If phone.cmdOnOffLine.Text = "Go Off" Then phone.cmdOnOffLine.PerformClick()
+            phone.Close()
+        End If
+        Dim before As HashSet(Of Integer) = SipPorts()
+        phone = New DEx2Phone.frmDeskPhoneLite()
         phone.Show()
-        Dim until As Date = Now.AddSeconds(20)
-        While phone.cmdOnOffLine.Text <> "Go Off" And Now < until
+        WaitFor(Function() phone.cmdOnOffLine.Text = "Go Off", 20)
+        phonePort = SipPorts().Except(before).FirstOrDefault()
+        Return phone
+    End Function
+
+    Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() And Now < until
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While
+    End Sub
+
+    Private Declare Function readlink Lib "libc" (ByVal path As String, ByVal buffer() As Byte, ByVal size As Integer) As Integer
+
+    ''' <summary>
+    ''' The SIP ports (5060 to 6999) this process listens on: its UDP sockets in /proc/net/udp.
+    ''' </summary>
+    Private Shared Function SipPorts() As HashSet(Of Integer)
+        Dim inodes As New HashSet(Of String)
+        For Each fd As String In IO.Directory.GetFiles("/proc/self/fd")
+            Dim buffer(255) As Byte
+            Dim target As String = System.Text.Encoding.ASCII.GetString(buffer, 0, Math.Max(readlink(fd, buffer, 256), 0))
+            If target.StartsWith("socket:[") Then inodes.Add(target.Substring(8).TrimEnd("]"c))
+        Next
+        Dim ports As New HashSet(Of Integer)
+        For Each line As String In IO.File.ReadAllLines("/proc/net/udp").Skip(1)
+            Dim fields() As String = line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim port As Integer = Convert.ToInt32(fields(1).Split(":"c)(1), 16)
+            If port >= 5060 And port < 7000 And inodes.Contains(fields(9)) Then ports.Add(port)
+        Next
+        Return ports
+    End Function
+
+    Private Shared Sub SendSip(ByVal method As String, ByVal callId As String)
+        Dim message As String = method & " sip:101@127.0.0.1:" & phonePort & " SIP/2.0" & vbCrLf &
+            "Via: SIP/2.0/UDP 127.0.0.1:5999" & vbCrLf & "From: ""Test Customer"" <sip:5550123@127.0.0.1>;tag=1" & vbCrLf &
+            "To: <sip:101@127.0.0.1>" & vbCrLf & "Call-ID: " & callId & vbCrLf & "CSeq: 1 " & method & vbCrLf &
+            "Content-Length: 0" & vbCrLf & vbCrLf
+        Using udp As New Net.Sockets.UdpClient()
+            Dim data() As Byte = System.Text.Encoding.ASCII.GetBytes(message)
+            udp.Send(data, data.Length, "127.0.0.1", phonePort)
+        End Using
+    End Sub
+
+    ''' <summary>One value of the database, "" when there is none.</summary>
+    Private Shared Function DbValue(ByVal sql As String, ByVal ParamArray values() As Object) As String
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim command As New OdbcCommand(sql, connection)
+            For Each value As Object In values
+                command.Parameters.AddWithValue("@p" & command.Parameters.Count, value)
+            Next
+            Return If(command.ExecuteScalar(), "").ToString()
+        End Using
+    End Function
+
+    Private Shared Function IncomingCallPopup() As DEx2Phone.dlgIncomingCall
+        Dim popup As DEx2Phone.dlgIncomingCall = Nothing
+        WaitFor(Function()
+                    popup = Application.OpenForms.OfType(Of DEx2Phone.dlgIncomingCall)().FirstOrDefault()
+                    Return popup IsNot Nothing
+                End Function)
+        Return popup
+    End Function
+
+    <Fact>
+    Public Sub StartsLogsTheStationAgentInAndGoesOnLine()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
 
         Assert.Equal("001", DEx2Phone.CCDExVariables.varSalesmanId)
         Assert.Equal("Go Off", phone.cmdOnOffLine.Text)
         Assert.True(phone.DialDirect.Enabled)
         Assert.Equal(4, phone.cboLineSel.Items.Count)
-        phone.Close()
+    End Sub
+
+    <Fact>
+    Public Sub GoesOffLineAndOnLineAgain()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+
+        phone.cmdOnOffLine.PerformClick()
+        WaitFor(Function() phone.cmdOnOffLine.Text = "Go On")
+        Assert.Equal("Go On", phone.cmdOnOffLine.Text)
+        Assert.False(phone.DialDirect.Enabled)
+        Dim before As HashSet(Of Integer) = SipPorts()
+        phone.cmdOnOffLine.PerformClick()
+        WaitFor(Function() phone.cmdOnOffLine.Text = "Go Off")
+        Assert.Equal("Go Off", phone.cmdOnOffLine.Text)
+        phonePort = SipPorts().Except(before).FirstOrDefault()
+    End Sub
+
+    <Fact>
+    Public Sub DialsANumberKeyedOnThePadHoldsItAndHangsUp()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        For Each key As Button In {phone.BtnDialPad5, phone.BtnDialPad5, phone.BtnDialPad5, phone.BtnDialPad0, phone.BtnDialPad1, phone.BtnDialPad2, phone.BtnDialPad3}
+            key.PerformClick()
+        Next
+        Assert.Equal("5550123", phone.cmbNumberToDial.Text)
+
+        phone.DialDirect.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0) And phone.cmdHangupCall.Enabled)
+        Assert.True(phone.vsuao.IsLineBusy(0))
+        Assert.Equal("Test Customer", phone.txtClientName.Text)
+
+        phone.cmdHold.PerformClick()
+        Assert.True(phone.vsuao.IsLineHold(0))
+        Assert.Equal("UnHold", phone.cmdHold.Text)
+        phone.cmdHold.PerformClick()
+        Assert.False(phone.vsuao.IsLineHold(0))
+
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() Not phone.vsuao.IsLineBusy(0))
+        Assert.False(phone.vsuao.IsLineBusy(0))
+    End Sub
+
+    <Fact>
+    Public Sub EnterDialsTheTypedNumberAndClearEmptiesTheBox()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        phone.cmbNumberToDial.Text = "5550123"
+
+        phone.GetType().GetMethod("cmbNumberToDial_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(phone, New Object() {phone.cmbNumberToDial, New KeyEventArgs(Keys.Enter)})
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        Assert.True(phone.vsuao.IsLineBusy(0))
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() Not phone.vsuao.IsLineBusy(0))
+
+        phone.Cancel.PerformClick()
+        Assert.Equal("", phone.cmbNumberToDial.Text)
+        phone.DialDirect.PerformClick()
+        WaitFor(Function() False, 1)
+        Assert.False(phone.vsuao.IsLineBusy(0))
+    End Sub
+
+    <Fact>
+    Public Sub AnswersAnIncomingCallFromThePopup()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Dim callId As String = "answer-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        SendSip("INVITE", callId)
+        Dim popup As DEx2Phone.dlgIncomingCall = IncomingCallPopup()
+        Assert.NotNull(popup)
+
+        popup.OK_Button.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        Assert.True(phone.vsuao.IsLineBusy(0))
+        Assert.Equal("5550123", phone.txtPhoneClient.Text)
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() Not phone.vsuao.IsLineBusy(0))
+        Assert.False(phone.vsuao.IsLineBusy(0))
+    End Sub
+
+    <Fact>
+    Public Sub RecordsACallThatRangOutAsMissed()
+        StartedPhone()
+        Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        SendSip("INVITE", callId)
+        IncomingCallPopup()
+
+        SendSip("CANCEL", callId)
+        WaitFor(Function() DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId) <> "")
+        Assert.Equal("MISSED CALL", DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId))
     End Sub
 
 End Class
