@@ -192,4 +192,39 @@ Public Class DEx2PhoneTests
         Assert.Equal("MISSED CALL", DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId))
     End Sub
 
+    <Fact>
+    Public Sub PausesTheQueueShowingTheElapsedTimeAndRestarts()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+
+        phone.BnForwardTo.PerformClick()
+        WaitFor(Function() phone.tlpQueueOffLine.Visible)
+        Assert.True(phone.tlpQueueOffLine.Visible)
+        Assert.StartsWith("Elapsed Time : 00:00:0", phone.lblQueueOffTimer.Text)
+
+        phone.btnRestartQOff.PerformClick()
+        Assert.False(phone.tlpQueueOffLine.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub DialsTheCustomersNumberFromTheCard()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        phone.txtPhoneClient.Text = "5550123"
+
+        phone.GetType().GetMethod("lblClickDial_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(phone, New Object() {phone.lblClickDial, EventArgs.Empty})
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        Assert.Equal("5550123", phone.cmbNumberToDial.Text)
+        Assert.True(phone.vsuao.IsLineBusy(0))
+    End Sub
+
+    <Fact>
+    Public Sub MutesTheSpeakerFromTheMarkOnTheScreen()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+
+        phone.GetType().GetMethod("lblimgmuteon_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(phone, New Object() {phone.lblimgmuteon, EventArgs.Empty})
+        Assert.True(phone.chkMuteSpk.Checked)
+        Assert.Equal("x", phone.lblimgmuteon.Text)
+    End Sub
+
 End Class
