@@ -446,7 +446,7 @@ Partial Public Class frmCMS
         End Try
     End Sub
     ''' <summary>
-    ''' Looks up the station by varStrStationHostNameMonitoring in dtLmInfo70102 and fills the
+    ''' Looks up the station by the host name given in dtLmInfo70102 and fills the
     ''' station and host name boxes. Because it writes to controls, it has to run on the form's
     ''' thread.
     ''' </summary>
@@ -470,7 +470,7 @@ Partial Public Class frmCMS
                 storedProcedureCommand.CommandType = CommandType.StoredProcedure
                 Try
                     Dim Param As OdbcParameter = storedProcedureCommand.Parameters.Add("@hstnm", Odbc.OdbcType.NVarChar, 80)
-                    Param.Value = varStrStationHostNameMonitoring.Trim
+                    Param.Value = sshStationHostName.Trim
                 Catch ex As Exception
                 End Try
 
@@ -533,7 +533,7 @@ Partial Public Class frmCMS
                 CmdCCDEx = New OleDb.OleDbCommand(mdbQueryStringCCDEx, OledbConnCCDEx4)
 
                 CmdCCDEx.CommandType = CommandType.Text
-                CmdCCDEx.Parameters.AddWithValue("@hstnm", varStrStationHostNameMonitoring.Trim)
+                CmdCCDEx.Parameters.AddWithValue("@hstnm", sshStationHostName.Trim)
 
                 Try
                     OledbConnCCDEx4.Open()

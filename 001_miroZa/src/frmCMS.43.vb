@@ -802,11 +802,11 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' The calls (dtLmCRcd70110) of the dates chosen for supervision, of the user and queue
-    ''' chosen.
+    ''' The supervised calls (SaveSupervisedCall) of the dates chosen, of the user, supervisor and
+    ''' queue chosen.
     ''' </summary>
     Private Sub StartQueryRecordedCallSupervised()
-        Dim lSql As String = "select * from dtLmCRcd70110 where dt between ? and ?"
+        Dim lSql As String = "select * from dtLmCRcd70110 where CllTp = 'SUPERVISED' and dt between ? and ?"
         Dim lValues As New List(Of Object) From {dtpInitDateQV.Value.ToString("yyyyMMdd"), dtpEndDateQV.Value.ToString("yyyyMMdd")}
         If chkusedatetimeQV.Checked Then
             lSql = lSql & " and tm between ? and ?"
@@ -814,6 +814,7 @@ Partial Public Class frmCMS
             lValues.Add(dtpEndTimeQv.Value.ToString("HH:mm:ss"))
         End If
         fnAddQueryFilter(lSql, lValues, "slsmId", cmbUserIDFilterQV.Text)
+        fnAddQueryFilter(lSql, lValues, "usrAcc", cmbSupervIDFilterQV.Text)
         fnAddQueryFilter(lSql, lValues, "Grp", cmbQueueQV.Text)
         fnFillQueryGrid(2, dgrdSupervisions, "dtLmCRcd70110", mCallListColumns, lSql & " order by id desc", lValues)
     End Sub
@@ -830,13 +831,15 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' Saves the supervisor's session on the selected supervised call (its status).
+    ''' Saves the supervisor's session as a supervised call (dtLmCRcd70110, call type SUPERVISED):
+    ''' the agent and the caller shown, the queue, the valuation, the supervisor and the talk time.
     ''' </summary>
     Private Sub SaveSupervisedCall()
         Try
-            If dtb(2) Is Nothing OrElse dgrdSupervisions.CurrentRowIndex < 0 Then Exit Sub
-            fnExecuteSql("update dtLmCRcd70110 set usrAcc = ? where cllid = ?", "SUPERVISED " & varSalesmanId,
-                         dv(2)(dgrdSupervisions.CurrentRowIndex)("cllid").ToString)
+            fnExecuteSql("insert into dtLmCRcd70110 (ph, nm, CllTp, slsmId, slsmn, cab, Grp, sttus, usrAcc, dt, tm, tmDur) values (?,?,?,?,?,?,?,?,?,?,?,?)",
+                         txtPhoneClient.Text.Trim, txtClientName.Text.Trim, "SUPERVISED", txtUserIDSelected.Text.Trim, txtUserSelected.Text.Trim,
+                         txtStationSelected.Text.Trim, txtQueueSelected.Text.Trim, cmbValuation.Text.Trim, varSalesmanId.Trim,
+                         Now.ToString("yyyyMMdd"), Now.ToString("HH:mm:ss"), txtTalkTime.Text.Trim)
         Catch ex As Exception
             UpdateLog("Error 92151 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

@@ -101,13 +101,12 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
-    Public Sub FiltersTheCallQueueAndSupervisedListsAndFindsACallInEach()
+    Public Sub FiltersTheCallAndQueueCallListsAndFindsACallInEach()
         Scalar("insert into dtLmCRcd70110 (ph, nm, CllTp, slsmId, sttus, dt, tm, Pthflenm) values ('5559001', 'List Search', 'InBound', '001', 'SALE', ?, '10:00:00', '')", Now.ToString("yyyyMMdd"))
         Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559001', 'List Search', 'SALES', 'QUEUE', now(), now())")
         Dim desk As miroZa.frmCMS = LogIn()
         For Each list In {Tuple.Create(desk.TabPage3, desk.cmdFilterCalls, desk.cmbSearchBy, desk.cmbSearchParams, desk.btnFind, desk.dgrdCallList),
-                          Tuple.Create(desk.TabPage7, desk.cmdFilterCallsQ, desk.cmbSearchByQ, desk.cmbSearchParamsQ, desk.btnFindQ, desk.dgrdQueueCalls),
-                          Tuple.Create(desk.TabPage5, desk.cmdFilterCallsQV, desk.cmbSearchByQV, desk.cmbSearchParamsQV, desk.btnFindQV, desk.dgrdSupervisions)}
+                          Tuple.Create(desk.TabPage7, desk.cmdFilterCallsQ, desk.cmbSearchByQ, desk.cmbSearchParamsQ, desk.btnFindQ, desk.dgrdQueueCalls)}
             desk.TabControl2.SelectedTab = list.Item1
             list.Item2.PerformClick()
             list.Item3.SelectedItem = "ph"
@@ -172,6 +171,45 @@ Public Class DeskJobsTests
         Assert.Matches("(?m)^TOTAL\t", IO.File.ReadAllText(IO.Directory.GetFiles(folder, "Qsrpt*")(0)))
         IO.Directory.Delete(folder, True)
         Scalar("delete from dtLmCRQu70112 where ph = '5559002'")
+        desk.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ShowsAnAgentOnTheBoardListensWhispersBargesInAndSavesTheSession()
+        Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
+        Scalar("delete from dtLmInfo70102 where hstnm = 'anahost'")
+        Scalar("insert into dtLmSttn70101 (cab, hstnm, slsmid, slsmn, GrpNm, Sttus, oln, usrExt, ph, nm) values ('Station 02', 'anahost', '002', 'Ana', 'SALES', 'Busy', 1, '701', '5551234', 'Caller Ana')")
+        Scalar("insert into dtLmInfo70102 (hstnm, cab, usrExt) values ('anahost', 'Station 02', '701')")
+        Dim desk As miroZa.frmCMS = LogIn()
+        WaitFor(Function() desk.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow).Any(Function(row) row.Cells(0).Value = "Ana"))
+        Dim agent As DataGridViewRow = desk.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow).First(Function(row) row.Cells(0).Value = "Ana")
+        Assert.Equal("Busy", agent.Cells(2).Value)
+        agent.Selected = True
+        Raise(desk.dgrdListCallStatus, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("701", desk.txtExtensionSelected.Text)
+
+        For Each session As ToolStripButton In {desk.tstbtnStartSession, desk.tstbtnWhisper}
+            session.PerformClick()
+            WaitFor(Function() desk.vsuao.IsLineBusy(0))
+            Assert.True(desk.vsuao.IsLineBusy(0))
+            desk.tstSave.PerformClick()
+            desk.tstbtnEndSession.PerformClick()
+            WaitFor(Function() Not desk.vsuao.IsLineBusy(0))
+            Assert.Equal("Stopped", desk.lblDisplayInfo.Text)
+        Next
+        desk.tstbtnStartSession.PerformClick()
+        desk.tstbtnBargeIn.PerformClick()
+        Assert.Equal("1", Scalar("select trnfrCll from dtLmInfo70102 where hstnm = 'anahost'"))
+
+        desk.TabControl2.SelectedTab = desk.TabPage5
+        desk.cmdFilterCallsQV.PerformClick()
+        desk.cmbSearchByQV.SelectedItem = "ph"
+        desk.cmbSearchParamsQV.Text = "5551234"
+        desk.btnFindQV.PerformClick()
+        Assert.Equal("Ana", desk.dgrdSupervisions(desk.dgrdSupervisions.CurrentRowIndex, 4))
+        Scalar("delete from dtLmCRcd70110 where ph = '5551234'")
+        Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
+        Scalar("delete from dtLmInfo70102 where hstnm = 'anahost'")
         desk.Close()
     End Sub
 
