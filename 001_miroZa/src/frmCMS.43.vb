@@ -820,11 +820,16 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' Refreshes the waiting-calls grid from the queue (dtLmCRQu70112, status QUEUE).
+    ''' Refreshes the waiting-calls grid from the queue (dtLmCRQu70112, status QUEUE, this agent's
+    ''' group): phone, name and how long the call has waited.
     ''' </summary>
     Private Sub FillListQueueTimeStatus()
         Try
-            dgrdListQueueTime.DataSource = fnQueryTable("select ph, Nm, Grp, tm, cllid from dtLmCRQu70112 where sttus = ? and Grp = ?", "QUEUE", varDialerAcdGroupSelected.Trim)
+            Dim lTable As DataTable = fnQueryTable("select ph, Nm, InctmIni from dtLmCRQu70112 where sttus = ? and Grp = ? order by InctmIni", "QUEUE", varDialerAcdGroupSelected.Trim)
+            dgrdListQueueTime.Rows.Clear()
+            For Each lRow As DataRow In lTable.Rows
+                dgrdListQueueTime.Rows.Add(lRow("ph").ToString.Trim, lRow("Nm").ToString.Trim, If(IsDate(lRow("InctmIni")), ElapsedTimeMS(CDate(lRow("InctmIni")), Now), ""))
+            Next
         Catch ex As Exception
             UpdateLog("Error 92150 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

@@ -213,4 +213,24 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub ListsAWaitingCallAndForwardsItDraggedOntoAnAgent()
+        Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
+        Scalar("insert into dtLmSttn70101 (cab, hstnm, slsmid, slsmn, GrpNm, Sttus, oln, usrExt) values ('Station 02', 'anahost', '002', 'Ana', 'SALES', 'Idle', 1, '701')")
+        Dim desk As miroZa.frmCMS = LogIn()
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm, InctmIni) values ('5559003', 'Waiting', ?, 'QUEUE', now(), now(), now())", miroZa.CCDExVariables.gvstrGralUserLoggedInEnployeeGroup)
+        WaitFor(Function() desk.dgrdListQueueTime.Rows.Count > 0 And desk.dgrdListCallStatus.Rows.Count > 0)
+        Dim waiting As Rectangle = desk.dgrdListQueueTime.GetCellDisplayRectangle(0, 0, False)
+        Raise(desk.dgrdListQueueTime, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, waiting.X + 5, waiting.Y + 5, 0))
+        Assert.Equal("5559003", desk.dgrdListQueueTime.Rows(0).Cells(0).Value)
+
+        Dim target As Point = desk.dgrdListCallStatus.PointToScreen(desk.dgrdListCallStatus.GetCellDisplayRectangle(0, 0, False).Location + New Size(5, 5))
+        Raise(desk.dgrdListCallStatus, "OnDragDrop", New DragEventArgs(New DataObject(desk.dgrdListQueueTime.Rows(0)), 0, target.X, target.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal("701 SALES", Scalar("select concat(ExtNo, ' ', grp) from dtCtFrwd10901 where Ph = '5559003'"))
+        Scalar("delete from dtCtFrwd10901 where Ph = '5559003'")
+        Scalar("delete from dtLmCRQu70112 where ph = '5559003'")
+        Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
+        desk.Close()
+    End Sub
+
 End Class
