@@ -418,6 +418,7 @@ Partial Public Class frmCMS
 
                 UpdateStatusCallStationMon2("Accepting")
                 WriteLogFilesCallCenter("Auto answering after 0 ring.")
+                vBoolOnAutoAnsweringCall = True
                 gIncomingCallSelectedItemIndex = nCount
                 ' The Selected arrays are grown to at least RowCount + 1 so that nCount, the index
                 ' Rows.Add returned, fits. For example, 3 rows and a UBound of 2 give a vidxCount
@@ -451,6 +452,7 @@ Partial Public Class frmCMS
                 m_vcntCountForTotalAdbandoneCallsInbound = m_vcntCountForTotalAdbandoneCallsInbound - 1
                 vgboolPDIncomingcallDetectedTimerRejectCall = False
                 vboolPDIncomingcallDetectedDialogBoxLoaded = False
+                AssignSelectedIncomingCallRemote(gIncomingCallSelectedItemIndex)
                 RemoteAnswerOnIncomingCall()
                 ' Auto-answer leaves here, so the closing log line and vboolStartClockTalkTime =
                 ' True are not reached on this path.

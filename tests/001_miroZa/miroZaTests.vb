@@ -404,4 +404,63 @@ Public Class miroZaTests
         CloseDesk(desk)
     End Sub
 
+    <Fact>
+    Public Sub AnswersByMachinePlaysTheGreetingAndRecordsTheMessage()
+        miroZa.CCDExVariables.gmboolvarAnswerMachineOn = True
+        Try
+            Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+            Dim callId As String = "machine-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+            Dim phone As String = NewPhone()
+            SendSip("INVITE", callId, phone)
+            WaitFor(Function() desk.vsuao.IsLineBusy(0))
+            Assert.Empty(Application.OpenForms.OfType(Of miroZa.dlgIncomingCall)())
+
+            ' The greeting (ccdex.ini [Queue] MesssagesWaveStart) ends, the line is held and the
+            ' caller's message recorded into the messages folder until the caller hangs up.
+            WaitFor(Function() desk.vsuao.IsLineHold(0))
+            Assert.True(desk.vsuao.IsLineHold(0))
+            Dim folder As String = GetType(miroZa.frmCMS).GetField("vStrEdPathFileRecordwaveOnAnswerMessages", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(desk).ToString()
+            SendSip("BYE", callId, phone)
+            WaitFor(Function() IO.Directory.GetFiles(folder, "*~" & phone & ".wav").Length > 0)
+            Assert.Single(IO.Directory.GetFiles(folder, "*~" & phone & ".wav"))
+            CloseDesk(desk)
+        Finally
+            miroZa.CCDExVariables.gmboolvarAnswerMachineOn = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TakesACardNumberKeyedByTheCaller()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "card-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone()
+        SendSip("INVITE", callId, phone)
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        miroZa.CCDExVariables.vgboolStartVisaIvr = True
+        miroZa.CCDExVariables.vgboolStartCreditCardNumberVisaIvr = True
+        miroZa.CCDExVariables.vintTimeOutInvalidDataVisaIvr = 3
+        Try
+            ' A number failing the check is cleared and its prompt played again (below the limit of
+            ' invalid entries); a good one passes.
+            For Each digit As Char In "4111111111111112#"
+                SendSip("INFO", callId, phone, "Signal=" & digit & vbCrLf)
+            Next
+            WaitFor(Function() miroZa.CCDExVariables.vgboolCreditCardNumberVisaIvrInvalid)
+            Assert.Equal("", miroZa.CCDExVariables.vgstrCreditCardNumberVisaIvr)
+            Assert.True(miroZa.CCDExVariables.vgboolPlayingWaveVisaIvr)
+            For Each digit As Char In "4111111111111111#"
+                SendSip("INFO", callId, phone, "Signal=" & digit & vbCrLf)
+            Next
+            WaitFor(Function() miroZa.CCDExVariables.vgboolCreditCardNumberVisaIvrValidated)
+            Assert.True(miroZa.CCDExVariables.vgboolCreditCardNumberVisaIvrValidated)
+        Finally
+            miroZa.CCDExVariables.vgboolStartVisaIvr = False
+            miroZa.CCDExVariables.vgboolStartCreditCardNumberVisaIvr = False
+            miroZa.CCDExVariables.vintTimeOutInvalidDataVisaIvr = 0
+        End Try
+        desk.cmdHangupCall.PerformClick()
+        CloseDesk(desk)
+    End Sub
+
 End Class
