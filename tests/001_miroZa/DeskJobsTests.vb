@@ -233,4 +233,23 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub SavesTheStationsSipUserFromTheToolbarAndRegistersWithIt()
+        Dim desk As miroZa.frmCMS = LogIn()
+        desk.tstbtnServerPROXY.PerformClick()
+        Dim details As miroZa.frmSipUserDetails = Application.OpenForms.OfType(Of miroZa.frmSipUserDetails)().Single()
+        WaitFor(Function() details.Controls("txtdplynm").Text <> "")
+        details.Controls("txtdplynm").Text = "Agent 101 Desk"
+
+        details.btnSave.PerformClick()
+        WaitFor(Function() Not desk.TimerQuery.Enabled)
+        Assert.False(desk.TimerQuery.Enabled)
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off" And desk.lblDisplayInfo.Text.Contains("Registered"))
+        Assert.Contains("Registered", desk.lblDisplayInfo.Text)
+        Assert.Equal("Agent 101 Desk", GetType(miroZa.frmCMS).GetField("vstrVoIpSipDisplayName", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(desk))
+        Assert.Equal("Agent 101 Desk", Scalar("select dplynm from dtLgnVopHstNm where hstnm = ?", miroZa.CCDExVariables.varStrStationHostNameMonitoring))
+        Scalar("update dtLgnVopHstNm set dplynm = 'Agent 101' where hstnm = ?", miroZa.CCDExVariables.varStrStationHostNameMonitoring)
+        desk.Close()
+    End Sub
+
 End Class
