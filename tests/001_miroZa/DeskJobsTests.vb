@@ -252,4 +252,19 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub RemindsOfTheCallBacksDueEveryFifteenSeconds()
+        Scalar("update dtCtMstr10101 set sttus = 'CALL BACK' where ph = '5550123'")
+        Dim desk As miroZa.frmCMS = LogIn()
+        desk.TimerRemember.Enabled = False
+        Dim logged As Integer = IO.File.ReadAllText("Logqccdex.txt").Length
+
+        For second As Integer = 1 To 15
+            Raise(desk.TimerRemember, "OnTick", EventArgs.Empty)
+        Next
+        Assert.Contains("Call back pending: 5550123 Test Customer", IO.File.ReadAllText("Logqccdex.txt").Substring(logged))
+        Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
+        desk.Close()
+    End Sub
+
 End Class
