@@ -463,4 +463,23 @@ Public Class miroZaTests
         CloseDesk(desk)
     End Sub
 
+    <Fact>
+    Public Sub DialsTheNextNumberOfTheListWhenADialerCallIsBusy()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        desk.TabControl2.SelectedTab = desk.TabPage3
+        desk.cmdFilterCalls.PerformClick()
+        Dim nextNumber As String = desk.dgrdCallList.Item(CInt(miroZa.CCDExVariables.varDialedNumbers), 0).ToString.Trim
+        ' A dialer call (not dialled by hand) the server answers busy: Timer2 dials the next number.
+        miroZa.CCDExVariables.CallingPhoneDialedDirect = False
+        GetType(miroZa.frmCMS).GetMethod("vsuao_OnRequestFailureResponse", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(desk, New Object() {desk.vsuao, New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnRequestFailureResponseEvent(0, 486, "Busy Here")})
+        Assert.True(desk.Timer2.Enabled)
+
+        WaitFor(Function() desk.vsuao.IsLineBusy(0))
+        Assert.True(desk.vsuao.IsLineBusy(0))
+        Assert.False(desk.Timer2.Enabled)
+        Assert.Equal(nextNumber, IO.File.ReadAllLines("ocaller.dat").Last())
+        desk.cmdHangupCall.PerformClick()
+        CloseDesk(desk)
+    End Sub
+
 End Class
