@@ -267,4 +267,39 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub SetsSpeakerAndMicrophoneVolumeAndMutesTheSpeakerFromItsMark()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Raise(desk.lblimgspk, "OnMouseHover", EventArgs.Empty)
+        Assert.True(desk.PanelSpk.Visible)
+        Raise(desk.lblimgspk, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(desk.chkMuteSpk.Checked And desk.lblimgmuteon.Visible)
+        Raise(desk.lblimgmuteon, "OnClick", EventArgs.Empty)
+        Assert.False(desk.chkMuteSpk.Checked Or desk.lblimgmuteon.Visible)
+
+        desk.SliderSpkVol.Value = 4
+        Raise(desk.SliderSpkVol, "OnScroll", EventArgs.Empty)
+        desk.SliderMicVol.Value = 2
+        Raise(desk.SliderMicVol, "OnScroll", EventArgs.Empty)
+        Assert.Equal(100, desk.vsuao.GetSpkVolume())
+        Assert.Equal(50, desk.vsuao.GetMicVolume())
+        Raise(desk.lblMicSel, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(desk.tbpMicSound.Visible)
+        desk.cmdCloseMic.PerformClick()
+        Assert.False(desk.tbpMicSound.Visible)
+        desk.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TakesTheCodecAndVoiceOptions()
+        Dim desk As miroZa.frmCMS = LogIn()
+        For Each voiceOption As CheckBox In {desk.CheckG729, desk.CheckGSM610, desk.CheckiLBC, desk.CheckG711A, desk.CheckG711U, desk.CheckEchoCancel, desk.CheckAGC, desk.CheckDisturb, desk.CheckForceInbandDTMF, desk.CheckMicBoost}
+            voiceOption.Checked = Not voiceOption.Checked
+        Next
+        Assert.Equal(desk.CheckMicBoost.Checked, desk.vsuao.IsMicBoostEnable())
+        desk.cmbCloseSettings.PerformClick()
+        Assert.False(desk.tlpSettings.Visible)
+        desk.Close()
+    End Sub
+
 End Class
