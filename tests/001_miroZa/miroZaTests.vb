@@ -406,9 +406,11 @@ Public Class miroZaTests
 
     <Fact>
     Public Sub AnswersByMachinePlaysTheGreetingAndRecordsTheMessage()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        ' The SIP account's auto answering mode (AnsMshOn), as the desk loads it; the shared
+        ' account itself stays as it is.
         miroZa.CCDExVariables.gmboolvarAnswerMachineOn = True
         Try
-            Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
             Dim callId As String = "machine-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
             Dim phone As String = NewPhone()
             SendSip("INVITE", callId, phone)
@@ -423,10 +425,10 @@ Public Class miroZaTests
             SendSip("BYE", callId, phone)
             WaitFor(Function() IO.Directory.GetFiles(folder, "*~" & phone & ".wav").Length > 0)
             Assert.Single(IO.Directory.GetFiles(folder, "*~" & phone & ".wav"))
-            CloseDesk(desk)
         Finally
             miroZa.CCDExVariables.gmboolvarAnswerMachineOn = False
         End Try
+        CloseDesk(desk)
     End Sub
 
     <Fact>
