@@ -302,4 +302,26 @@ Public Class DeskJobsTests
         desk.Close()
     End Sub
 
+    <Fact>
+    Public Sub FollowsTheRemoteCommandFlags()
+        Dim desk As miroZa.frmCMS = LogIn()
+        miroZa.CCDExVariables.vstrPDDialcallNumberToDialFromWebBrowserLoadDialogBox = "5550123"
+        miroZa.CCDExVariables.vboolPDDialcallNumberFromWebBrowserLoadDialogBox = True
+        WaitFor(Function() desk.vsuao.IsLineBusy(0))
+        Assert.True(desk.vsuao.IsLineBusy(0))
+        miroZa.CCDExVariables.vboolPDHangupCallFromWebBrowserLoadDialogBox = True
+        WaitFor(Function() Not desk.vsuao.IsLineBusy(0))
+        Assert.False(desk.vsuao.IsLineBusy(0))
+
+        desk.cmbNumberToDial.Text = ""
+        miroZa.CCDExVariables.vstrPDNumberToSetDialPadRemoteFromWebBrowserLoadDialogBox = "42"
+        miroZa.CCDExVariables.vboolPDSetDialPadRemoteFromWebBrowserLoadDialogBox = True
+        WaitFor(Function() desk.cmbNumberToDial.Text = "42")
+        Assert.Equal("42", desk.cmbNumberToDial.Text)
+        miroZa.CCDExVariables.vboolPDGoOnlineFromWebBrowserLoadDialogBox = True
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go On")
+        Assert.Equal("Go On", desk.cmdOnOffLine.Text)
+        desk.Close()
+    End Sub
+
 End Class
