@@ -194,7 +194,7 @@ Partial Module ModuloControl
                                 If fcdIndiceCombo = -1 And Not String.IsNullOrEmpty(fcdValorCampo.ToString()) And Not fcdValorCampo.ToString().Trim.ToLower = "null" Then
                                     ' Items.Add stores the value object itself. The list shows it
                                     ' through its ToString text.
-                                    fcbControlCombo.Items.Add(fcdValorCampo)
+                                    fcdIndiceCombo = fcbControlCombo.Items.Add(fcdValorCampo)
                                 End If
                                 ' An index of -1 clears any current selection in the list rather
                                 ' than raising an error.
