@@ -249,6 +249,7 @@ Public Class ContactsUsersTests
         Dim cb As AlvaNor.frmCrmCallBack = AlvaNorTests.OpenThroughForm1("btnCrmCallBack")
         cb.tstbNew.PerformClick()
         cb.txtSubject.Text = "Call Jane"
+        cb.cmbRelatedTo.Text = "Customer"
         cb.txtContactPhone.Text = "3055550114"
         cb.tstbSave.PerformClick()
         ' The new call-back got the next id number.
@@ -257,6 +258,8 @@ Public Class ContactsUsersTests
 
         SelectNode(cb.TreeViewCallBack, id)
         Assert.Equal("Call Jane", cb.txtSubject.Text)
+        ' A stored value the list lacks is added to it and shown.
+        Assert.Equal("Customer", cb.cmbRelatedTo.Text)
         cb.tstbEdit.PerformClick()
         cb.txtSubject.Text = "Not kept"
         cb.tstbCancel.PerformClick()
