@@ -410,9 +410,9 @@ Partial Public Class frmDeskPhoneLite
     End Sub
     Private Sub btnRestartWrap_Click(sender As Object, e As EventArgs) Handles btnRestartWrap.Click
         Try
-            ' The button acts only when its trimmed text is exactly "restart". The steps match the
+            ' The button acts only when its trimmed text is exactly "Restart". The steps match the
             ' expiry branch of TimerWrapup_Tick.
-            If btnRestartWrap.Text.Trim = "restart" Then
+            If btnRestartWrap.Text.Trim = "Restart" Then
                 m_vboolAgentWrapupTimeOn = False : m_vboolAgentWrapupTimeAllreadyStarted = False : tlpWrapTime.Visible = False
                 If m_vboolAgentWrapupTimeEnabledParams = True Then
                     If m_vlongAgentWrapupTimeParam2.Trim <> "" Then

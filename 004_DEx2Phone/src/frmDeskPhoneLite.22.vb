@@ -242,6 +242,7 @@ Partial Public Class frmDeskPhoneLite
         TimerIncomingCall.Enabled = True
         TimerRemember.Interval = 1000
         TimerRemember.Enabled = True
+        TimerWrapup.Enabled = True
     End Sub
 
 End Class

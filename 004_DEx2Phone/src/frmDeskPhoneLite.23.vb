@@ -272,6 +272,7 @@ Partial Public Class frmDeskPhoneLite
                 fnUnInitilize()
                 m_vboolAgentBreakTimeQueueTimeOn = True
                 UpdateStatusCallStationMon2("Break")
+                btnRestarBreakTime.Text = "Restart"
             ElseIf btnRestarBreakTime.Text = "Restart" Then
                 m_vboolAgentBreakTimeQueueTimeOn = False
                 m_vboolUnInitilizingForBreakTime = False
@@ -285,7 +286,7 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Keys pDigits into the number box, and as DTMF on the selected line when it is busy.
+    ''' Keys pDigits into the number box.
     ''' </summary>
     Public Sub SetBtnDialPad(ByVal pDigits As String)
         For Each lDigit As Char In pDigits
@@ -406,7 +407,8 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones.
+    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones,
+    ''' and opens the customer's panels: more fields, contact phones, dispositions and the birthday.
     ''' </summary>
     Public Sub FindClientDataFields(ByVal pPhone As String)
         Try
@@ -426,6 +428,18 @@ Partial Public Class frmDeskPhoneLite
                     lUserDefined(lIndex).Text = lRow("UsrdfndFld" & (lIndex + 1)).ToString.Trim
                 End If
             Next
+            ' The customer's panels open beside the call, as the birthday greeting does.
+            For Each lPanel As Control In New Control() {tpMoreFields, tlpContactPhone, tlpCallDispositions}
+                lPanel.BringToFront()
+                lPanel.Visible = True
+            Next
+            tpMoreFields.Left = 10
+            tpMoreFields.Top = 290
+            tlpContactPhone.Left = 10
+            tlpContactPhone.Top = 540
+            tlpCallDispositions.Left = 820
+            tlpCallDispositions.Top = 60
+            FindCustomerHappyBird(pPhone)
         Catch ex As Exception
             UpdateLog("Error 92140 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try
@@ -474,11 +488,16 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Refreshes the waiting-calls grid from the queue (dtLmCRQu70112, status QUEUE).
+    ''' Refreshes the waiting-calls grid from the queue (dtLmCRQu70112, status QUEUE, this agent's
+    ''' group): phone, name and how long the call has waited.
     ''' </summary>
     Private Sub FillListQueueTimeStatus()
         Try
-            dgrdListQueueTime.DataSource = fnQueryTable("select ph, Nm, Grp, tm, cllid from dtLmCRQu70112 where sttus = ? and Grp = ?", "QUEUE", varDialerAcdGroupSelected.Trim)
+            Dim lTable As DataTable = fnQueryTable("select ph, Nm, InctmIni from dtLmCRQu70112 where sttus = ? and Grp = ? order by InctmIni", "QUEUE", varDialerAcdGroupSelected.Trim)
+            dgrdListQueueTime.Rows.Clear()
+            For Each lRow As DataRow In lTable.Rows
+                dgrdListQueueTime.Rows.Add(lRow("ph").ToString.Trim, lRow("Nm").ToString.Trim, If(IsDate(lRow("InctmIni")), ElapsedTimeMS(CDate(lRow("InctmIni")), Now), ""))
+            Next
         Catch ex As Exception
             UpdateLog("Error 92150 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

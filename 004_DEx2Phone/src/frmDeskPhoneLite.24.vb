@@ -469,12 +469,12 @@ Partial Public Class frmDeskPhoneLite
     Private Sub cmbNumberToDial_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbNumberToDial.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter acts on the mode value: 1 marks the transfer done and runs the transfer dial,
-            ' 2 only marks it done, and any other value dials directly.
+            ' 2 only marks the conference done, and any other value dials directly.
             If vboolTransferConferenceCallActivate = 1 Then
                 vboolTransferCallDone = True
                 BnTransferDial_Click(sender, e)
             ElseIf vboolTransferConferenceCallActivate = 2 Then
-                vboolTransferCallDone = True
+                vboolCallConferenceDone = True
             Else
                 DialDirect_Click(sender, e)
             End If
@@ -630,13 +630,12 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' The red mark on the phone screen: mutes the speaker, or takes the mute off (the mark shows
-    ''' "x" while muted).
+    ''' The speaker mark: mutes the speaker, or takes the mute off; the red mark shows while muted.
     ''' </summary>
-    Private Sub lblimgmuteon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblimgmuteon.Click
+    Private Sub lblimgmuteon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblimgmuteon.Click, lblimgmuteon.DoubleClick, lblimgspk.DoubleClick
         chkMuteSpk.Checked = Not chkMuteSpk.Checked
         SpeakerMuteRemote()
-        lblimgmuteon.Text = If(chkMuteSpk.Checked, "x", "")
+        lblimgmuteon.Visible = chkMuteSpk.Checked
     End Sub
 
     ''' <summary>
@@ -652,7 +651,7 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     Private Sub cmbNumberToDial_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbNumberToDial.TextChanged
-
+        CCDExVariables.varTimeCountForLogoffTimer = 0
     End Sub
 
     Private Sub txtClientName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtClientName.TextChanged
@@ -704,6 +703,19 @@ Partial Public Class frmDeskPhoneLite
         End If
 
         TimerRefresh.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' The drag of a waiting call starts when the mouse leaves this rectangle round the row
+    ''' pressed (dgrdListQueueTime_MouseMove).
+    ''' </summary>
+    Private Sub dgrdListQueueTime_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgrdListQueueTime.MouseDown
+        fromIndex = dgrdListQueueTime.HitTest(e.X, e.Y).RowIndex
+        If fromIndex >= 0 Then
+            dragRect = New Rectangle(New Point(e.X - (SystemInformation.DragSize.Width \ 2), e.Y - (SystemInformation.DragSize.Height \ 2)), SystemInformation.DragSize)
+        Else
+            dragRect = Rectangle.Empty
+        End If
     End Sub
 
 End Class

@@ -86,6 +86,16 @@ Public Class DEx2PhoneTests
         End Using
     End Function
 
+    Private Shared Sub PressEnter(ByVal phone As DEx2Phone.frmDeskPhoneLite)
+        GetType(DEx2Phone.frmDeskPhoneLite).GetMethod("cmbNumberToDial_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(phone, New Object() {phone.cmbNumberToDial, New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    Private Shared Sub DialAndConnect(ByVal phone As DEx2Phone.frmDeskPhoneLite)
+        phone.cmbNumberToDial.Text = "5550123"
+        phone.DialDirect.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0) And phone.cmdHangupCall.Enabled)
+    End Sub
+
     Private Shared Function IncomingCallPopup() As DEx2Phone.dlgIncomingCall
         Dim popup As DEx2Phone.dlgIncomingCall = Nothing
         WaitFor(Function()
@@ -149,8 +159,7 @@ Public Class DEx2PhoneTests
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         phone.cmbNumberToDial.Text = "5550123"
 
-        phone.GetType().GetMethod("cmbNumberToDial_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(phone, New Object() {phone.cmbNumberToDial, New KeyEventArgs(Keys.Enter)})
+        PressEnter(phone)
         WaitFor(Function() phone.vsuao.IsLineBusy(0))
         Assert.True(phone.vsuao.IsLineBusy(0))
         phone.cmdHangupCall.PerformClick()
@@ -224,7 +233,55 @@ Public Class DEx2PhoneTests
         phone.GetType().GetMethod("lblimgmuteon_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
             Invoke(phone, New Object() {phone.lblimgmuteon, EventArgs.Empty})
         Assert.True(phone.chkMuteSpk.Checked)
-        Assert.Equal("x", phone.lblimgmuteon.Text)
+        Assert.True(phone.lblimgmuteon.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TransfersAConnectedCallBlind()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        DialAndConnect(phone)
+
+        phone.BnTransferDial.PerformClick()
+        Assert.Equal("Transfer to", phone.lblScrDisplay.Text)
+        phone.cmbNumberToDial.Text = "5550199"
+        PressEnter(phone)
+        WaitFor(Function() Not phone.vsuao.IsLineBusy(0))
+        Assert.False(phone.vsuao.IsLineBusy(0))
+        Assert.Equal("TRANSFERED", DEx2Phone.CCDExVariables.varStrStatusUserAccionFromDialerAuto)
+        Assert.Equal("Dial to", phone.lblScrDisplay.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ConferencesASecondNumberIn()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        DialAndConnect(phone)
+
+        phone.BnThreeWay.PerformClick()
+        Assert.Equal("Conference to", phone.lblScrDisplay.Text)
+        phone.cmbNumberToDial.Text = "5550199"
+        PressEnter(phone)
+        phone.BnThreeWay.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(1))
+        Assert.True(phone.vsuao.IsLineBusy(0) And phone.vsuao.IsLineBusy(1))
+    End Sub
+
+    <Fact>
+    Public Sub WrapsUpAfterACallAndRestarts()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        ' The campaign's wrap-up settings, which no code loads.
+        For Each setting As KeyValuePair(Of String, Object) In {New KeyValuePair(Of String, Object)("m_vboolAgentWrapupTimeEnabledCampaign", True),
+                                                                New KeyValuePair(Of String, Object)("m_vlongAgentWrapupTime", 60L)}
+            GetType(DEx2Phone.frmDeskPhoneLite).GetField(setting.Key, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(phone, setting.Value)
+        Next
+        DEx2Phone.CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2
+        DialAndConnect(phone)
+
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() phone.tlpWrapTime.Visible)
+        Assert.StartsWith("Wrap-up Elapsed Time", phone.lblWrapTime.Text)
+        phone.btnRestartWrap.PerformClick()
+        WaitFor(Function() False, 2)
+        Assert.False(phone.tlpWrapTime.Visible)
     End Sub
 
 End Class
