@@ -3,12 +3,14 @@ Imports Xunit
 
 ''' <summary>
 ''' The agent desktop's desk, data and supervisor jobs, each through frmCMS as the program builds
-''' it, logged in by miroZaTests' log-in.
+''' it, logged in by miroZaTests' log-in. They run in miroZaTests' own collection, one after the
+''' other with those: every desk shares the program's module state, so two cannot run side by side.
 ''' </summary>
+<Collection("Test collection for Tests.miroZaTests")>
 Public Class DeskJobsTests
 
     ''' <summary>
-    ''' The other tests' own helper of that name (the desk's log-in and wait, the database value).
+    ''' The other tests' own helper of that name (the desk's log-in, wait and close, the database value).
     ''' </summary>
     Private Shared Function Helper(ByVal owner As Type, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return owner.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
@@ -20,6 +22,10 @@ Public Class DeskJobsTests
 
     Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
         Helper(GetType(miroZaTests), "WaitFor", condition, 10)
+    End Sub
+
+    Private Shared Sub CloseDesk(ByVal desk As miroZa.frmCMS)
+        Helper(GetType(miroZaTests), "CloseDesk", desk)
     End Sub
 
     ''' <summary>
@@ -78,11 +84,11 @@ Public Class DeskJobsTests
         Assert.False(desk.tlpCallDispositions.Visible)
         Assert.Equal("CALL BACK", Scalar("select sttus from dtCtMstr10101 where ph = '5550123'"))
         desk.cmdHangupCall.PerformClick()
-        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ?", before) > 0)
-        Assert.Equal("CALL BACK", Scalar("select sttus from dtLmCRcd70110 where id > ? order by id desc", before))
+        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ? and ph = '5550123'", before) > 0)
+        Assert.Equal("CALL BACK", Scalar("select sttus from dtLmCRcd70110 where id > ? and ph = '5550123' order by id desc", before))
         Scalar("delete from dtCtDobG10111 where ph = '5550123'")
         Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -97,7 +103,7 @@ Public Class DeskJobsTests
         Assert.Equal("Allergies", desk.lblCustomLabel2.Text)
         Assert.Equal("Allergies", Scalar("select dsc from dtDcMstr45101 where fldnm = 'UsrdfndFld2' and IdLngge = '01'"))
         Scalar("update dtDcMstr45101 set dsc = 'Field 2' where fldnm = 'UsrdfndFld2'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -116,7 +122,7 @@ Public Class DeskJobsTests
         Next
         Scalar("delete from dtLmCRcd70110 where ph = '5559001'")
         Scalar("delete from dtLmCRQu70112 where ph = '5559001'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -126,7 +132,7 @@ Public Class DeskJobsTests
         Dial(desk, "5550123")
         Helper(GetType(miroZaTests), "WaitFor", New Func(Of Boolean)(Function() False), 1)
         desk.cmdHangupCall.PerformClick()
-        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ?", before) > 0)
+        WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ? and ph = '5550123'", before) > 0)
         desk.TabControl2.SelectedTab = desk.TabPage3
         desk.cmdFilterCalls.PerformClick()
         desk.dgrdCallList.CurrentRowIndex = 0
@@ -150,7 +156,7 @@ Public Class DeskJobsTests
         Assert.Matches("^(?=.*5550123NONAME\d+\.wav)(?=.*rrpt\d+\.xlsx)(?=.*qrpt\d+\.xlsx)(?=.*srpt\d+\.xlsx)", files)
         Assert.Matches("(?m)^5550123\t", IO.File.ReadAllText(IO.Directory.GetFiles(folder, "rrpt*")(0)))
         IO.Directory.Delete(folder, True)
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -171,7 +177,7 @@ Public Class DeskJobsTests
         Assert.Matches("(?m)^TOTAL\t", IO.File.ReadAllText(IO.Directory.GetFiles(folder, "Qsrpt*")(0)))
         IO.Directory.Delete(folder, True)
         Scalar("delete from dtLmCRQu70112 where ph = '5559002'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -210,7 +216,7 @@ Public Class DeskJobsTests
         Scalar("delete from dtLmCRcd70110 where ph = '5551234'")
         Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
         Scalar("delete from dtLmInfo70102 where hstnm = 'anahost'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -230,7 +236,7 @@ Public Class DeskJobsTests
         Scalar("delete from dtCtFrwd10901 where Ph = '5559003'")
         Scalar("delete from dtLmCRQu70112 where ph = '5559003'")
         Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -249,7 +255,7 @@ Public Class DeskJobsTests
         Assert.Equal("Agent 101 Desk", GetType(miroZa.frmCMS).GetField("vstrVoIpSipDisplayName", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(desk))
         Assert.Equal("Agent 101 Desk", Scalar("select dplynm from dtLgnVopHstNm where hstnm = ?", miroZa.CCDExVariables.varStrStationHostNameMonitoring))
         Scalar("update dtLgnVopHstNm set dplynm = 'Agent 101' where hstnm = ?", miroZa.CCDExVariables.varStrStationHostNameMonitoring)
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -264,7 +270,7 @@ Public Class DeskJobsTests
         Next
         Assert.Contains("Call back pending: 5550123 Test Customer", IO.File.ReadAllText("Logqccdex.txt").Substring(logged))
         Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -287,7 +293,7 @@ Public Class DeskJobsTests
         Assert.True(desk.tbpMicSound.Visible)
         desk.cmdCloseMic.PerformClick()
         Assert.False(desk.tbpMicSound.Visible)
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -299,7 +305,7 @@ Public Class DeskJobsTests
         Assert.Equal(desk.CheckMicBoost.Checked, desk.vsuao.IsMicBoostEnable())
         desk.cmbCloseSettings.PerformClick()
         Assert.False(desk.tlpSettings.Visible)
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
     <Fact>
@@ -321,7 +327,7 @@ Public Class DeskJobsTests
         miroZa.CCDExVariables.vboolPDGoOnlineFromWebBrowserLoadDialogBox = True
         WaitFor(Function() desk.cmdOnOffLine.Text = "Go On")
         Assert.Equal("Go On", desk.cmdOnOffLine.Text)
-        desk.Close()
+        CloseDesk(desk)
     End Sub
 
 End Class
