@@ -51,7 +51,8 @@ Partial Public Class frmDeskPhoneLite
     ''' <summary>
     ''' Loads the SIP server account (dtSpSrvr92101, AccNm) into the SIP settings that
     ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, SIP and RTP
-    ''' ports, the general login when the account gives one, and the fail-over account.
+    ''' ports, the general login when the account gives one, the answering machine (auto answering
+    ''' mode) and the fail-over account.
     ''' </summary>
     Public Sub SetConfigurationSipServerSettings(ByVal pSipServerAccount As String)
         Try
@@ -78,6 +79,7 @@ Partial Public Class frmDeskPhoneLite
             If vboolUseGeneralVoIpSipDisplayName Then
                 vstrVoIpSipDisplayName = lRow("DplyNm").ToString.Trim
             End If
+            CCDExVariables.gmboolvarAnswerMachineOn = CBool(lRow("AnsMshOn"))
             CCDExVariables.m_gvintEnabledRegisterFailOver = CInt(CBool(lRow("done")))
             CCDExVariables.m_gvstrSipServerAccountSelectedBackupFailOver = lRow("DomPrt").ToString.Trim
         Catch ex As Exception
