@@ -47,11 +47,13 @@ Partial Public Class frmCMS
     End Sub
 
     ''' <summary>
-    ''' The speaker mark: mutes the speaker, or takes the mute off; the red mark shows while muted.
+    ''' The speaker mark: mutes the speaker, or takes the mute off; the red mark shows, over the
+    ''' speaker's own mark, while muted.
     ''' </summary>
     Private Sub lblimgmuteon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblimgmuteon.Click, lblimgmuteon.DoubleClick, lblimgspk.DoubleClick
         chkMuteSpk.Checked = Not chkMuteSpk.Checked
         SpeakerMuteRemote()
+        lblimgmuteon.BringToFront()
         lblimgmuteon.Visible = chkMuteSpk.Checked
     End Sub
 
