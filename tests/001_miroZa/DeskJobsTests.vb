@@ -87,7 +87,7 @@ Public Class DeskJobsTests
         WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ? and ph = '5550123'", before) > 0)
         Assert.Equal("CALL BACK", Scalar("select sttus from dtLmCRcd70110 where id > ? and ph = '5550123' order by id desc", before))
         Scalar("delete from dtCtDobG10111 where ph = '5550123'")
-        Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
+        Scalar("update dtCtMstr10101 set sttus = '' where ph = '5550123'")
         CloseDesk(desk)
     End Sub
 
@@ -269,7 +269,7 @@ Public Class DeskJobsTests
             Raise(desk.TimerRemember, "OnTick", EventArgs.Empty)
         Next
         Assert.Contains("Call back pending: 5550123 Test Customer", IO.File.ReadAllText("Logqccdex.txt").Substring(logged))
-        Scalar("update dtCtMstr10101 set sttus = 'SALE' where ph = '5550123'")
+        Scalar("update dtCtMstr10101 set sttus = '' where ph = '5550123'")
         CloseDesk(desk)
     End Sub
 
