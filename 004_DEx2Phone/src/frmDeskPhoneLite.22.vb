@@ -231,6 +231,10 @@ Partial Public Class frmDeskPhoneLite
 
         vExtensionLongth = FindDialPlanInboundExtensionLen()
 
+        ' The ACD group (the log-in's queue) must be set before the queue grid reads it.
+        varDialerAcdGroupSelected = gvstrGralUserLoggedInEnployeeGroup
+        gvstrGralUserLoggedInEnployeeGroupMonitoring = gvstrGralUserLoggedInEnployeeGroup
+
         cmbNumberToDial.Focus()
         TimerRefresh.Enabled = True
         TimerRefreshAux.Enabled = True

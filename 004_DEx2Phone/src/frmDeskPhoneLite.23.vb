@@ -89,7 +89,8 @@ Partial Public Class frmDeskPhoneLite
 
     ''' <summary>
     ''' Loads this station's SIP user (login, password, authorized user, display name) from its
-    ''' SIP login row (dtLgnVopHstNm, hstnm = this host name), and the agent and station it names.
+    ''' SIP login row (dtLgnVopHstNm, hstnm = this host name), and the agent and station it names
+    ''' with the agent's queue group (dtAgScty25100).
     ''' </summary>
     Public Sub FindSipUserAccountHostname()
         Try
@@ -110,6 +111,8 @@ Partial Public Class frmDeskPhoneLite
             varSalesmanId = lRow("slsmid").ToString.Trim
             varSalesmanName = lRow("slsmn").ToString.Trim
             varStationOnSales = lRow("cab").ToString.Trim
+            Dim lAgent As DataTable = fnQueryTable("select GrpNm from dtAgScty25100 where SlsmId = ?", varSalesmanId)
+            If lAgent.Rows.Count > 0 Then gvstrGralUserLoggedInEnployeeGroup = lAgent.Rows(0)("GrpNm").ToString.Trim
         Catch ex As Exception
             UpdateLog("Error 92131 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

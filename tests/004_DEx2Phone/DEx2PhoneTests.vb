@@ -7,25 +7,18 @@ Imports Xunit
 ''' it listens on.
 ''' </summary>
 Public Class DEx2PhoneTests
+    Implements IDisposable
 
     Private Shared phone As DEx2Phone.frmDeskPhoneLite
     Private Shared phonePort As Integer
 
     ''' <summary>
-    ''' The phone as the program starts it, on line; the phone of an earlier test goes off line
-    ''' and closes first.
+    ''' The phone as the program starts it, on line.
     ''' </summary>
     Private Shared Function StartedPhone() As DEx2Phone.frmDeskPhoneLite
         ' Without MONO_IOMAP the data folder is not found and Load ends the process.
         Assert.Equal("all", Environment.GetEnvironmentVariable("MONO_IOMAP"))
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config"))
-        For Each popup As Form In Application.OpenForms.OfType(Of DEx2Phone.dlgIncomingCall)().ToList()
-            popup.Close()
-        Next
-        If phone IsNot Nothing Then
-            If phone.cmdOnOffLine.Text = "Go Off" Then phone.cmdOnOffLine.PerformClick()
-            phone.Close()
-        End If
         Dim before As HashSet(Of Integer) = SipPorts()
         phone = New DEx2Phone.frmDeskPhoneLite()
         phone.Show()
@@ -33,6 +26,21 @@ Public Class DEx2PhoneTests
         phonePort = SipPorts().Except(before).FirstOrDefault()
         Return phone
     End Function
+
+    ''' <summary>
+    ''' After each test the phone goes off line (its SIP port is free again) and closes, with any
+    ''' popup it left.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each popup As Form In Application.OpenForms.OfType(Of DEx2Phone.dlgIncomingCall)().ToList()
+            popup.Close()
+        Next
+        If phone IsNot Nothing Then
+            If phone.cmdOnOffLine.Text = "Go Off" Then phone.cmdOnOffLine.PerformClick()
+            phone.Close()
+            phone = Nothing
+        End If
+    End Sub
 
     Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
         Dim until As Date = Now.AddSeconds(seconds)
@@ -282,6 +290,20 @@ Public Class DEx2PhoneTests
         phone.btnRestartWrap.PerformClick()
         WaitFor(Function() False, 2)
         Assert.False(phone.tlpWrapTime.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ListsAWaitingCallAndTakesItDraggedOntoThePhoneScreen()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        DbValue("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm, InctmIni) values ('5559004', 'Waiting', ?, 'QUEUE', now(), now(), now())", DEx2Phone.CCDExVariables.gvstrGralUserLoggedInEnployeeGroup)
+        WaitFor(Function() phone.dgrdListQueueTime.Rows.Count > 0)
+        Assert.Equal("5559004", phone.dgrdListQueueTime.Rows(0).Cells(0).Value)
+
+        Dim drop As New DragEventArgs(New DataObject(phone.dgrdListQueueTime.Rows(0)), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(phone.PanelScreen, New Object() {drop})
+        Assert.Equal("101 SALES", DbValue("select concat(ExtNo, ' ', grp) from dtCtFrwd10901 where Ph = '5559004'"))
+        DbValue("delete from dtCtFrwd10901 where Ph = '5559004'")
+        DbValue("delete from dtLmCRQu70112 where ph = '5559004'")
     End Sub
 
 End Class
