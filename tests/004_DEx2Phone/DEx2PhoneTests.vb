@@ -38,6 +38,8 @@ Public Class DEx2PhoneTests
         If phone IsNot Nothing Then
             If phone.cmdOnOffLine.Text = "Go Off" Then phone.cmdOnOffLine.PerformClick()
             phone.Close()
+            ' Disposing stops its timers too (Close alone leaves them ticking under Mono).
+            phone.Dispose()
             phone = Nothing
         End If
     End Sub
