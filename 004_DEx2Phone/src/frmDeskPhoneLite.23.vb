@@ -412,8 +412,9 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones,
-    ''' and opens the customer's panels: more fields, contact phones, dispositions and the birthday.
+    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones.
+    ''' (The agent desktop also opens its customer panels here; on the phone they would cover the
+    ''' dial pad and have no close handlers, so they stay shut.)
     ''' </summary>
     Public Sub FindClientDataFields(ByVal pPhone As String)
         Try
@@ -433,18 +434,6 @@ Partial Public Class frmDeskPhoneLite
                     lUserDefined(lIndex).Text = lRow("UsrdfndFld" & (lIndex + 1)).ToString.Trim
                 End If
             Next
-            ' The customer's panels open beside the call, as the birthday greeting does.
-            For Each lPanel As Control In New Control() {tpMoreFields, tlpContactPhone, tlpCallDispositions}
-                lPanel.BringToFront()
-                lPanel.Visible = True
-            Next
-            tpMoreFields.Left = 10
-            tpMoreFields.Top = 290
-            tlpContactPhone.Left = 10
-            tlpContactPhone.Top = 540
-            tlpCallDispositions.Left = 820
-            tlpCallDispositions.Top = 60
-            FindCustomerHappyBird(pPhone)
         Catch ex As Exception
             UpdateLog("Error 92140 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try
