@@ -143,11 +143,13 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Clears the shared client fields and the per-line fields of the selected line. It must run
-    ''' while the line that just ended is still selected. A SelectedIndex of -1 throws here.
+    ''' Clears the shared client fields, the agent's action on the last call, and the per-line
+    ''' fields of the selected line. It must run while the line that just ended is still selected.
+    ''' A SelectedIndex of -1 throws here.
     ''' </summary>
     Sub ClearVariableCallingNow()
 
+        CCDExVariables.varStrStatusUserAccionFromDialerAuto = ""
         CCDExVariables.varPhoneClientCallingNow = ""
         CCDExVariables.varNameClientCallingNow = ""
         CCDExVariables.varAddressClientCallingNow = ""
