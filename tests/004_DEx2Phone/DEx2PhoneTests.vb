@@ -38,7 +38,10 @@ Public Class DEx2PhoneTests
         If phone IsNot Nothing Then
             If phone.cmdOnOffLine.Text = "Go Off" Then phone.cmdOnOffLine.PerformClick()
             phone.Close()
-            ' Disposing stops its timers too (Close alone leaves them ticking under Mono).
+            ' The form has no Dispose of its own for its components (the program ends with End), so
+            ' its timers are disposed here: one left ticking would take the next phone's shared
+            ' incoming-call flags.
+            DirectCast(GetType(DEx2Phone.frmDeskPhoneLite).GetField("components", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(phone), IDisposable).Dispose()
             phone.Dispose()
             phone = Nothing
         End If
@@ -115,6 +118,19 @@ Public Class DEx2PhoneTests
         Return popup
     End Function
 
+    ''' <summary>Rings the phone with a new call and gives its Call-ID.</summary>
+    Private Shared Function Ring(ByVal kind As String) As String
+        Dim callId As String = kind & "-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        SendSip("INVITE", callId)
+        Return callId
+    End Function
+
+    ''' <summary>The status the call's record is saved with, once it is saved.</summary>
+    Private Shared Function RecordedStatus(ByVal callId As String) As String
+        WaitFor(Function() DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId) <> "")
+        Return DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId)
+    End Function
+
     <Fact>
     Public Sub StartsLogsTheStationAgentInAndGoesOnLine()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
@@ -185,8 +201,7 @@ Public Class DEx2PhoneTests
     <Fact>
     Public Sub AnswersAnIncomingCallFromThePopup()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
-        Dim callId As String = "answer-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
-        SendSip("INVITE", callId)
+        Ring("answer")
         Dim popup As DEx2Phone.dlgIncomingCall = IncomingCallPopup()
         Assert.NotNull(popup)
 
@@ -202,13 +217,21 @@ Public Class DEx2PhoneTests
     <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         StartedPhone()
-        Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
-        SendSip("INVITE", callId)
+        Dim callId As String = Ring("missed")
         IncomingCallPopup()
 
         SendSip("CANCEL", callId)
-        WaitFor(Function() DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId) <> "")
-        Assert.Equal("MISSED CALL", DbValue("select sttus from dtLmCRcd70110 where cllid = ?", callId))
+        Assert.Equal("MISSED CALL", RecordedStatus(callId))
+    End Sub
+
+    <Fact>
+    Public Sub RejectsAnIncomingCallFromThePopup()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Dim callId As String = Ring("reject")
+
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        Assert.Equal("REJECTED", RecordedStatus(callId))
+        Assert.Equal(0, phone.dgrdGrdIncomingCall.Rows.Count)
     End Sub
 
     <Fact>
@@ -244,6 +267,16 @@ Public Class DEx2PhoneTests
             Invoke(phone, New Object() {phone.lblimgmuteon, EventArgs.Empty})
         Assert.True(phone.chkMuteSpk.Checked)
         Assert.True(phone.lblimgmuteon.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub SetsTheSpeakersVolumeFromItsSlider()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+
+        phone.tbSpeaker.Value = 32768
+        Dim speakers As Object = DirectCast(GetType(DEx2Phone.frmDeskPhoneLite).GetField("DevCol", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(phone), IEnumerable).
+            Cast(Of Object)().First(Function(device) device.FriendlyName = "Speakers")
+        Assert.Equal(0.5F, speakers.AudioEndpointVolume.MasterVolumeLevelScalar)
     End Sub
 
     <Fact>
