@@ -263,7 +263,7 @@ Public Class dlgIncomingCall
                     Dim cmdSQLServerEvviTixGetTablesOrderCustomerDetails As OdbcCommand
                     vintStepControl = 443
                     vstrssql = "{call spGetSQLTablesOrderCustomerDetails (?)}"
-                    cmdSQLServerEvviTixGetTablesOrderCustomerDetails = New OdbcCommand(vstrssql, sqlConncnConEvviTix)
+                    cmdSQLServerEvviTixGetTablesOrderCustomerDetails = New OdbcCommand(vstrssql, sqlConncnConCCDEx)
                     cmdSQLServerEvviTixGetTablesOrderCustomerDetails.CommandType = CommandType.StoredProcedure
                     Dim param0 As OdbcParameter
                     Try
@@ -277,7 +277,7 @@ Public Class dlgIncomingCall
                     Try
                         ' Open throws if the shared connection is already open. The Catch then
                         ' closes it, so the next call can open it again.
-                        sqlConncnConEvviTix.Open()
+                        sqlConncnConCCDEx.Open()
                         dataReadEvviTix = cmdSQLServerEvviTixGetTablesOrderCustomerDetails.ExecuteReader()
                         vintStepControl = 4
                         If dataReadEvviTix.HasRows Then
@@ -321,9 +321,9 @@ Public Class dlgIncomingCall
                             Catch expic As Exception
                             End Try
                         End If
-                        sqlConncnConEvviTix.Close()
+                        sqlConncnConCCDEx.Close()
                     Catch ex As Exception
-                        sqlConncnConEvviTix.Close()
+                        sqlConncnConCCDEx.Close()
                     End Try
                     vintStepControl = 450
                     ' The ODBC path ends here and never reaches the OleDb query.
@@ -336,13 +336,13 @@ Public Class dlgIncomingCall
                         " or bperPh = ?"
                     fcsselect = "select * from " & Trim(vgstrClientTableNameCampaign) & fcswhereExpre1
                     Try
-                        ' If the connection string is rejected, the existing OledbConnEvviTix1
+                        ' If the connection string is rejected, the existing OledbConnCCDEx1
                         ' object is used instead.
-                        OledbConnEvviTix1 = New OleDbConnection(gStrConnectionStringDB1)
+                        OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                     Catch ex As Exception
 
                     End Try
-                    Dim cmdGetClientDataNew = New OleDbCommand(fcsselect, OledbConnEvviTix1)
+                    Dim cmdGetClientDataNew = New OleDbCommand(fcsselect, OledbConnCCDEx1)
                     cmdGetClientDataNew.CommandType = CommandType.Text
                     ' OleDb parameters bind by position, not by name. These five must stay in the
                     ' same order as the five ? marks in fcswhereExpre1.
@@ -352,7 +352,7 @@ Public Class dlgIncomingCall
                     cmdGetClientDataNew.Parameters.AddWithValue("@Celph", fcsPhoneClient.Trim)
                     cmdGetClientDataNew.Parameters.AddWithValue("@bperPh", fcsPhoneClient.Trim)
                     Try
-                        OledbConnEvviTix1.Open()
+                        OledbConnCCDEx1.Open()
                         dataReadCallerDB = cmdGetClientDataNew.ExecuteReader()
                         vintStepControl = 4
                         If dataReadCallerDB.HasRows Then
@@ -391,10 +391,10 @@ Public Class dlgIncomingCall
                             Catch expic As Exception
                             End Try
                         End If
-                        OledbConnEvviTix1.Close()
+                        OledbConnCCDEx1.Close()
                         dataReadCallerDB.Close()
                     Catch ex As Exception
-                        OledbConnEvviTix1.Close()
+                        OledbConnCCDEx1.Close()
                     End Try
                 End If
 
