@@ -268,10 +268,10 @@ Partial Public Class frmUserManager
         End Try
     End Sub
     ''' <summary>
-    ''' Returns True when at least one row exists for the agent. Any failure returns the value found
-    ''' so far, which is False if no row was read.
+    ''' Returns True when the agent has a row of the group uagUserGroup. Any failure returns the value
+    ''' found so far, which is False if no row was read.
     ''' </summary>
-    Public Function FindUserQueueExist(ByVal uagAgentId As String) As Boolean
+    Public Function FindUserQueueExist(ByVal uagAgentId As String, ByVal uagUserGroup As String) As Boolean
         Dim lstrSQL As String = ""
         Dim lintCounter As Integer
         Dim lstrStoreProcedure As String
@@ -305,10 +305,8 @@ Partial Public Class frmUserManager
                     dtrQueueGroupInfo = sqlGetInfo.ExecuteReader()
                     lintCounter = 4
                     Do While dtrQueueGroupInfo.Read
-                        If dtrQueueGroupInfo.HasRows Then
+                        If dtrQueueGroupInfo("GrpNm").ToString.Trim.ToUpper = uagUserGroup.Trim.ToUpper Then
                             lblnExist = True
-                        Else
-                            lblnExist = False
                         End If
                     Loop
                     sqlConncnConCCDEx2.Close()
@@ -333,10 +331,8 @@ Partial Public Class frmUserManager
                 dtrEmployeeInfo = lcmdBringInfo.ExecuteReader
                 lintCounter = 4
                 Do While dtrEmployeeInfo.Read
-                    If dtrEmployeeInfo.HasRows Then
+                    If dtrEmployeeInfo("GrpNm").ToString.Trim.ToUpper = uagUserGroup.Trim.ToUpper Then
                         lblnExist = True
-                    Else
-                        lblnExist = False
                     End If
                 Loop
                 OledbConnCCDEx2.Close()
@@ -358,9 +354,9 @@ Partial Public Class frmUserManager
         Dim lintCounter As Integer = 0
         Dim lStrQuerySelect As String = ""
         Dim lstrSentence As String = ""
-        ' Decides update versus insert. Existence is checked by agent id only, so any row for this
-        ' agent selects the update, whichever group it holds.
-        Dim lblnNewVoiceMail As Boolean = FindUserQueueExist(uagAgentId.Trim)
+        ' Decides update versus insert: the update matches the agent and the group, so only a row of
+        ' this group selects it.
+        Dim lblnNewVoiceMail As Boolean = FindUserQueueExist(uagAgentId.Trim, uagUserGroup)
 
         Try
             If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then

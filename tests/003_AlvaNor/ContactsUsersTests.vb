@@ -126,7 +126,7 @@ Public Class ContactsUsersTests
     End Sub
 
     <Fact>
-    Public Sub UserManagerDeletesAQueueAndAddsOne()
+    Public Sub UserManagerAddsASecondQueueAndDeletesTheFirst()
         Scalar("delete from dtAgScty25100 where SlsmId = ?", "T14Q")
         Scalar("delete from dtAgQuLs25101 where SlsmId = ?", "T14Q")
         Scalar("insert into dtAgScty25100 (SlsmId, usr, IdEmp, slsmn) values (?, 'T14QUSR', 'T14Q', 'Queue Tester')", "T14Q")
@@ -135,17 +135,18 @@ Public Class ContactsUsersTests
         SelectNode(um.twUsers, "T14QUSR")
         um.tstbEdit.PerformClick()
         Assert.Equal("OLDGRP", um.grdDisplayAgentGroups(0, 0).Value)
-        um.grdDisplayAgentGroups.CurrentCell = um.grdDisplayAgentGroups(0, 0)
-        um.btnDelQueue1.PerformClick()
-        Assert.Equal(0, um.grdDisplayAgentGroups.Rows.Count)
-        Assert.Equal(0L, CLng(Scalar("select count(*) from dtAgQuLs25101 where SlsmId = ?", "T14Q")))
 
         um.OptGroupingType2.Checked = True
         um.OptGroupingType1.Checked = True
         um.cmbUserGroup.SelectedItem = "SALES"
         um.btnNewQueue1.PerformClick()
-        Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 0).Value)
+        Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 1).Value)
         Assert.Equal("*46", Scalar("select lqueuOff from dtAgQuLs25101 where SlsmId = ? and GrpNm = 'SALES'", "T14Q"))
+
+        um.grdDisplayAgentGroups.CurrentCell = um.grdDisplayAgentGroups(0, 0)
+        um.btnDelQueue1.PerformClick()
+        Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 0).Value)
+        Assert.Equal(1L, CLng(Scalar("select count(*) from dtAgQuLs25101 where SlsmId = ?", "T14Q")))
         um.tstbCancel.PerformClick()
         um.Close()
         Scalar("delete from dtAgScty25100 where SlsmId = ?", "T14Q")
