@@ -18,10 +18,14 @@ Partial Public Class frmUserManager
     End Sub
 
     ''' <summary>
-    ''' Adds the agent to the skill-set queue group pGroup with group type pGroupType.
+    ''' Adds the agent to the skill-set queue group pGroup with group type pGroupType, with the
+    ''' extension and queue codes of the skill set's own row (dtAcaMnu55101).
     ''' </summary>
     Public Sub FindInsertSkillSetQueueGroup(ByVal pGroup As String, ByVal pGroupType As Integer)
-        FindGroupInformations(pGroup)
+        vstrGroupExtension = CStr(Modgrl.FindIdFieldValueVariantAnyTable("grpNm", pGroup.Trim, "ExtNo", "dtAcaMnu55101"))
+        vstrAgentQueueDs = CStr(Modgrl.FindIdFieldValueVariantAnyTable("grpNm", pGroup.Trim, "lqueuDs", "dtAcaMnu55101"))
+        vstrLogonQueue = CStr(Modgrl.FindIdFieldValueVariantAnyTable("grpNm", pGroup.Trim, "lqueuOn", "dtAcaMnu55101"))
+        vstrLogoffQueue = CStr(Modgrl.FindIdFieldValueVariantAnyTable("grpNm", pGroup.Trim, "lqueuOff", "dtAcaMnu55101"))
         UpdateUserQueue(txtIdEmployee.Text.Trim, pGroup, txtFullName.Text.Trim, vstrGroupExtension.Trim, vstrAgentQueueDs.Trim, vstrLogonQueue.Trim, vstrLogoffQueue.Trim, pGroupType)
     End Sub
 

@@ -154,6 +154,24 @@ Public Class ContactsUsersTests
     End Sub
 
     <Fact>
+    Public Sub UserManagerAddsASkillSetQueueWithTheSkillSetsCodes()
+        Scalar("delete from dtAgQuLs25101 where SlsmId = '001' and GrpNm = ?", "T23SKILL")
+        Scalar("delete from dtAcaMnu55101 where grpNm = ?", "T23SKILL")
+        Scalar("insert into dtAcaMnu55101 (MnuNm, grpNm, ExtNo, lqueuDs, lqueuOn, lqueuOff) values ('T23MENU', ?, '623', 'T23Q', '*47', '*48')", "T23SKILL")
+        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
+        SelectNode(um.twUsers, "ADMIN")
+        um.tstbEdit.PerformClick()
+        um.OptGroupingType2.Checked = True
+        um.cmbUserGroup.SelectedItem = "T23SKILL"
+        um.btnNewQueue1.PerformClick()
+        Assert.Equal("623 T23Q *47 *48", Scalar("select concat_ws(' ', GrpExt, lqueuDs, lqueuOn, lqueuOff) from dtAgQuLs25101 where SlsmId = '001' and GrpNm = ?", "T23SKILL"))
+        um.tstbCancel.PerformClick()
+        um.Close()
+        Scalar("delete from dtAgQuLs25101 where SlsmId = '001' and GrpNm = ?", "T23SKILL")
+        Scalar("delete from dtAcaMnu55101 where grpNm = ?", "T23SKILL")
+    End Sub
+
+    <Fact>
     Public Sub ContactsSavesFindsEditsAndDeletesAContact()
         Scalar("delete from dtCtMstr10101 where ph = ?", "5550914")
         Dim ct As AlvaNor.frmContacts = AlvaNorTests.OpenThroughForm1("btnContacts")
