@@ -127,6 +127,7 @@ Module SipAccounts
                                     If repeated Then
                                         MsgBox("Syntax error, the sign " & rgxDialPlan(0).Trim & " is reapeated")
                                         fnddprc = False
+                                        tmpcol2(Rc) = "NO"
                                         ' Leaves both loops, so the entries after this one are
                                         ' neither checked nor saved.
                                         GoTo Exit0
@@ -141,6 +142,7 @@ Module SipAccounts
                                     If repeated Then
                                         MsgBox("Syntax error, the sign " & rgxDialPlan(1).Trim & " is repeated")
                                         fnddprc = False
+                                        tmpcol2(Rc) = "NO"
                                         GoTo Exit0
                                     End If
                                 End If
@@ -165,7 +167,6 @@ Module SipAccounts
                                     ElseIf PositionOpenDialPlan = 0 And PositionCloseDialPlan = 0 Then
                                         fnddprc = False
                                         ExstSpAcc = False
-                                        tmpcol2(Rc) = "NO"
                                     End If
                                 End If
 
@@ -422,21 +423,19 @@ Module SipAccounts
             Next
 
 Exit0:
+            ' A syntax error jumps here out of the delimiter rows' reader, whose connection the next
+            ' check opens again.
+            sqlConncnConCCDEx6.Close()
 
-            ' The result is True only when the last delimiter row checked found a pair and no
-            ' entry is marked NO.
-            If ExstSpAcc Then
-                ProcessDialPlanb = True
-                For Rc As Integer = 0 To UBound(tmpcol2)
-                    If tmpcol2(Rc) = "NO" Then
-                        ProcessDialPlanb = False
+            ' The result is False when an entry is marked NO: its syntax error was shown.
+            ProcessDialPlanb = True
+            For Rc As Integer = 0 To UBound(tmpcol2)
+                If tmpcol2(Rc) = "NO" Then
+                    ProcessDialPlanb = False
 
-                    End If
+                End If
 
-                Next
-            Else
-                ProcessDialPlanb = False
-            End If
+            Next
 
         Catch ex As Exception
             ' The log is written to Logfile.txt in the current directory, and the function returns
@@ -526,7 +525,7 @@ Exit0:
     ''' <summary>
     ''' Saves the dtSpSrvr92101 controls of pForm (an update when the account exists, else an insert,
     ''' after which the account tree is filled again) and then its dial plans. False, with nothing
-    ''' saved, while a required control is empty.
+    ''' saved, while a required control is empty; False too when a dial plan fails its check.
     ''' </summary>
     Public Function SaveSipAccount(ByVal pForm As Form, ByVal pDataSet As DataSet, ByVal pTree As TreeView, ByVal txtSipAccount As TextBox, ByVal txtDialPlan As TextBox, ByRef vboolNewDialPlan As Boolean) As Boolean
         ' A non-Nothing result means at least one required control is not filled.
@@ -551,8 +550,7 @@ Exit0:
                 clctrl.FillTreeveiewOledb(pTree, "AccNm", "select * from dtSpSrvr92101", 1, "SIP Domain", OledbConnCCDEx3, 0)
             End If
         End If
-        ProcessDialPlanb(True, txtDialPlan, txtSipAccount, vboolNewDialPlan)
-        Return True
+        Return ProcessDialPlanb(True, txtDialPlan, txtSipAccount, vboolNewDialPlan)
     End Function
 
     ''' <summary>

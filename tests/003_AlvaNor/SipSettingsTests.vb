@@ -82,6 +82,23 @@ Public Class SipSettingsTests
         Assert.Equal("113", Db("select LgUsr from dtSpSrvr92101 where AccNm = 'T13NEW'"))
         Assert.Equal("9", Db("select trk from dtSpDpln92001 where AccNm = 'T13NEW'"))
         Assert.Contains("T13NEW", screen.twSipAccount.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        Assert.Equal("", screen.txtDialPlan.Text)
+        screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ADialPlanThatFailsItsCheckStaysOnTheForm()
+        MakeAccount("T23BAD")
+        Dim screen = OpenServerSettingsOn("T23BAD")
+        screen.tstbEdit.PerformClick()
+        screen.txtDialPlan.Text = "<1(xxxxxxxxxx){9}"
+        PressOnMessageBox("OK")
+        screen.tstbSave.PerformClick()
+        Assert.Equal("T23BAD", screen.txtSipAccount.Text)
+        Assert.Equal("<1(xxxxxxxxxx){9}", screen.txtDialPlan.Text)
+        screen.txtDialPlan.Text = "<1>(xxxxxxxxxx){9}"
+        screen.tstbSave.PerformClick()
+        Assert.Equal("9", Db("select trk from dtSpDpln92001 where AccNm = 'T23BAD'"))
         screen.Close()
     End Sub
 
