@@ -65,16 +65,31 @@ create procedure spGetSQLTablesDetailFields2Param(in p_tblName varchar(128), in 
     ' where ', p_tblFieldWhere1, ' = ? and ', p_tblFieldWhere2, ' = ?',
     if(p_tblOrder = '', '', concat(' order by ', p_tblOrder))) using p_tblValueWhere1, p_tblValueWhere2 //
 
+-- The placeholder of a value set by the two procedures below: a numeric text bound for a number or bit
+-- column goes in as that number ("? + 0"), since a bit column takes any non-empty text, '0' too, as 1.
+drop function if exists fnSetValuePlaceholder //
+create function fnSetValuePlaceholder(p_tblName varchar(100), p_tblField varchar(100), p_tblValue varchar(200))
+  returns varchar(10) reads sql data
+  return if(p_tblValue regexp '^-?[0-9]+$' and exists (select 1 from information_schema.columns
+    where table_schema = database() and table_name = p_tblName and column_name = p_tblField
+    and numeric_precision is not null), '? + 0', '?') //
+
 drop procedure if exists spUpdateSQLTablesWith0fldParams //
 create procedure spUpdateSQLTablesWith0fldParams(in p_tblName varchar(100), in p_tblFieldset1 varchar(100),
   in p_tblValueset1 varchar(200))
-  execute immediate concat('update ', p_tblName, ' set ', p_tblFieldset1, ' = ?') using p_tblValueset1 //
+begin
+  declare v_set varchar(10) default fnSetValuePlaceholder(p_tblName, p_tblFieldset1, p_tblValueset1);
+  execute immediate concat('update ', p_tblName, ' set ', p_tblFieldset1, ' = ', v_set) using p_tblValueset1;
+end //
 
 drop procedure if exists spUpdateSQLTablesWith1fldParams //
 create procedure spUpdateSQLTablesWith1fldParams(in p_tblName varchar(100), in p_tblFieldset1 varchar(100),
   in p_tblValueset1 varchar(200), in p_tblFieldWhere varchar(100), in p_tblValueWhere varchar(160))
-  execute immediate concat('update ', p_tblName, ' set ', p_tblFieldset1, ' = ? where ', p_tblFieldWhere, ' = ?')
-    using p_tblValueset1, p_tblValueWhere //
+begin
+  declare v_set varchar(10) default fnSetValuePlaceholder(p_tblName, p_tblFieldset1, p_tblValueset1);
+  execute immediate concat('update ', p_tblName, ' set ', p_tblFieldset1, ' = ', v_set, ' where ', p_tblFieldWhere, ' = ?')
+    using p_tblValueset1, p_tblValueWhere;
+end //
 
 -- Users (dtAgScty25100)
 drop procedure if exists spGetvalidateusrnmpwddtAgScty25100 //

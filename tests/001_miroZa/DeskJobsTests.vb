@@ -202,6 +202,7 @@ Public Class DeskJobsTests
             desk.tstbtnEndSession.PerformClick()
             WaitFor(Function() Not desk.vsuao.IsLineBusy(0))
             Assert.Equal("Stopped", desk.lblDisplayInfo.Text)
+            Assert.Equal("0", Scalar("select MonOn + 0 from dtLmInfo70102 where hstnm = 'anahost'"))
         Next
         desk.tstbtnStartSession.PerformClick()
         desk.tstbtnBargeIn.PerformClick()
