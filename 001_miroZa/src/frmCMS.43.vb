@@ -112,6 +112,7 @@ Partial Public Class frmCMS
             End If
             Dim lRow As DataRow = lTable.Rows(0)
             vstrVoIpSipLoginUserId = lRow("lgusr").ToString.Trim
+            vstrUserExtension = vstrVoIpSipLoginUserId
             vstrVoIpSipPassword = lRow("pwd").ToString.Trim
             vstrVoIpSipAuthorizedUserId = lRow("lgauth").ToString.Trim
             vstrVoIpSipExtHostName = CCDExVariables.varStrStationHostNameMonitoring.Trim

@@ -207,6 +207,7 @@ Public Class DeskJobsTests
         desk.tstbtnStartSession.PerformClick()
         desk.tstbtnBargeIn.PerformClick()
         Assert.Equal("1", Scalar("select trnfrCll from dtLmInfo70102 where hstnm = 'anahost'"))
+        Assert.Equal("101", Scalar("select trnfrExt from dtLmInfo70102 where hstnm = 'anahost'"))
 
         desk.TabControl2.SelectedTab = desk.TabPage5
         desk.cmdFilterCallsQV.PerformClick()
