@@ -66,6 +66,9 @@ Partial Public Class frmCMS
             gmboolvarDialerOnOutBoundCall = False
             m_gvlngTotalLinesOpenNow = (m_gvlngTotalLinesOpenNow - 1)
             If m_gvlngTotalLinesOpenNow < 1 Then m_gvlngTotalLinesOpenNow = 0
+            ' The end of a call taken by Barge-In or Intercept (every supervisor button off) ends
+            ' the session as End does.
+            If Not (tstbtnStartSession.Enabled Or tstbtnEndSession.Enabled) Then cmdDisconnect()
         Catch ex As Exception
             ' Errors are logged to Logfile.txt in the current directory and not rethrown, so the
             ' control's event never receives an exception.

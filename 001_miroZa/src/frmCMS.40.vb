@@ -215,8 +215,8 @@ Partial Public Class frmCMS
     Private Sub cmdTakeCall()
         Dim intError As Integer
         Dim strResString As String = ""
-        ' Barge-in leaves all five toolbar buttons disabled, and this method enables none of them
-        ' again.
+        ' Barge-in leaves all five toolbar buttons disabled until the taken call ends
+        ' (vsuao_OnDisconnectCall, cmdHangupCallClick).
         tstbtnStartSession.Enabled = False
         tstbtnEndSession.Enabled = False
         tstbtnBargeIn.Enabled = False

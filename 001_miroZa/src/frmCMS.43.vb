@@ -265,6 +265,7 @@ Partial Public Class frmCMS
             lblScrDisplay.Text = "Dial to"
             vintTempVarWhoHangupClick = 0
             UpdateStatusCallStationMon2("Hangup")
+            If Not (tstbtnStartSession.Enabled Or tstbtnEndSession.Enabled) Then cmdDisconnect()
         Catch ex As Exception
             UpdateLog("Error 92132 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

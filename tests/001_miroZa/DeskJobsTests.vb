@@ -208,6 +208,13 @@ Public Class DeskJobsTests
         desk.tstbtnBargeIn.PerformClick()
         Assert.Equal("1", Scalar("select trnfrCll from dtLmInfo70102 where hstnm = 'anahost'"))
         Assert.Equal("101", Scalar("select trnfrExt from dtLmInfo70102 where hstnm = 'anahost'"))
+        ' The taken call reaches the desk's extension, is answered and ends: a session can start again.
+        Helper(GetType(miroZaTests), "SendSip", "INVITE", "taken-1", "5551234", "")
+        DirectCast(Helper(GetType(miroZaTests), "IncomingCallPopup"), miroZa.dlgIncomingCall).OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0))
+        Helper(GetType(miroZaTests), "SendSip", "BYE", "taken-1", "5551234", "")
+        WaitFor(Function() desk.tstbtnStartSession.Enabled)
+        Assert.True(desk.tstbtnStartSession.Enabled And desk.tstbtnWhisper.Enabled)
 
         desk.TabControl2.SelectedTab = desk.TabPage5
         desk.cmdFilterCallsQV.PerformClick()
