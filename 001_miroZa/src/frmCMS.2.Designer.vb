@@ -358,6 +358,7 @@ Partial Class frmCMS
         Me.ToolStrip4.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ToolStrip4.CanOverflow = False
         Me.ToolStrip4.Dock = System.Windows.Forms.DockStyle.None
+        Me.ToolStrip4.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ToolStrip4.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tstbtnStartSession, Me.ToolStripLabel13, Me.tstbtnEndSession, Me.tstbtnBargeIn, Me.ToolStripLabel14, Me.tstbtnIntercept, Me.ToolStripLabel15, Me.tstbtnWhisper})
         Me.ToolStrip4.Location = New System.Drawing.Point(2, 611)

@@ -187,6 +187,7 @@ Public Class DeskJobsTests
         Scalar("insert into dtLmSttn70101 (cab, hstnm, slsmid, slsmn, GrpNm, Sttus, oln, usrExt, ph, nm) values ('Station 02', 'anahost', '002', 'Ana', 'SALES', 'Busy', 1, '701', '5551234', 'Caller Ana')")
         Scalar("insert into dtLmInfo70102 (hstnm, cab, usrExt) values ('anahost', 'Station 02', '701')")
         Dim desk As miroZa.frmCMS = LogIn()
+        Assert.Equal(ToolStripItemPlacement.Main, desk.tstbtnWhisper.Placement)
         WaitFor(Function() desk.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow).Any(Function(row) row.Cells(0).Value = "Ana"))
         Dim agent As DataGridViewRow = desk.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow).First(Function(row) row.Cells(0).Value = "Ana")
         Assert.Equal("Busy", agent.Cells(2).Value)
