@@ -48,6 +48,14 @@ Partial Public Class frmCMS
         cmbUserIDFilterQ.SelectedIndex = cmbUserFilterQ.SelectedIndex
     End Sub
 
+    Private Sub cmbUserFilterQV_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbUserFilterQV.SelectedIndexChanged
+        cmbUserIDFilterQV.SelectedIndex = cmbUserFilterQV.SelectedIndex
+    End Sub
+
+    Private Sub cmbSupervFilterQV_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSupervFilterQV.SelectedIndexChanged
+        cmbSupervIDFilterQV.SelectedIndex = cmbSupervFilterQV.SelectedIndex
+    End Sub
+
     Private Sub cmdFilterCallsQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFilterCallsQ.Click
         If cmbUserFilterQ.Text = "" Then
             MsgBox("Must to select the criteria.", MsgBoxStyle.Critical)

@@ -554,6 +554,10 @@ Partial Public Class frmCMS
         cmbDisposition.Items.Add("MISSED CALL")
         cmbDisposition.SelectedIndex = BuscarIndiceCombo(cmbDisposition, "ALL")
 
+        ' The statuses the queue records are written with.
+        cmbDispositionQ.Items.AddRange(New String() {"ALL", "OFFERED", "QUEUE", "ACCEPTED", "REJECTED", "REJECTED BUSY", "DISCONNECTED"})
+        cmbDispositionQ.SelectedIndex = BuscarIndiceCombo(cmbDispositionQ, "ALL")
+
         cmbQueueList.Items.Add("ALL")
         cmbQueueList.SelectedIndex = BuscarIndiceCombo(cmbQueueList, "ALL")
 

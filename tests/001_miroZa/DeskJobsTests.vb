@@ -126,6 +126,37 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub FiltersTheQueueCallsByStatusAndTheSupervisedCallsByUserAndSupervisor()
+        Scalar("delete from dtAgScty25100 where SlsmId = '002'")
+        Scalar("insert into dtAgScty25100 (SlsmId, usr, pass, slsmn, nm, GrpNm) values ('002', 'ANA', 'ANA', 'Ana', 'Ana', 'SALES')")
+        For Each status As String In {"ACCEPTED", "REJECTED"}
+            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559004', 'Filters', 'SALES', ?, now(), now())", status)
+        Next
+        For Each user As String In {"001", "002"}
+            Scalar("insert into dtLmCRcd70110 (ph, nm, CllTp, slsmId, usrAcc, dt, tm) values ('5559004', 'Filters', 'SUPERVISED', ?, ?, ?, '10:00:00')", user, user, Now.ToString("yyyyMMdd"))
+        Next
+        Dim desk As miroZa.frmCMS = LogIn()
+        desk.TabControl2.SelectedTab = desk.TabPage7
+        desk.cmbDispositionQ.SelectedItem = "REJECTED"
+        desk.cmdFilterCallsQ.PerformClick()
+        Dim queueCalls As DataView = desk.dgrdQueueCalls.DataSource
+        Assert.Equal({"REJECTED"}, queueCalls.Cast(Of DataRowView).Select(Function(row) row("sttus").ToString()).Distinct())
+
+        desk.TabControl2.SelectedTab = desk.TabPage5
+        For Each byName In {Tuple.Create(desk.cmbUserFilterQV, "slsmId"), Tuple.Create(desk.cmbSupervFilterQV, "usrAcc")}
+            byName.Item1.SelectedItem = "Ana"
+            desk.cmdFilterCallsQV.PerformClick()
+            Dim supervised As DataView = desk.dgrdSupervisions.DataSource
+            Assert.Equal({"002"}, supervised.Cast(Of DataRowView).Select(Function(row) row(byName.Item2).ToString()).Distinct())
+            byName.Item1.SelectedItem = "ALL"
+        Next
+        Scalar("delete from dtLmCRQu70112 where ph = '5559004'")
+        Scalar("delete from dtLmCRcd70110 where ph = '5559004'")
+        Scalar("delete from dtAgScty25100 where SlsmId = '002'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub PlaysARecordedCallAndExportsTheListAndTheRecording()
         Dim desk As miroZa.frmCMS = LogIn()
         Dim before As Integer = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
