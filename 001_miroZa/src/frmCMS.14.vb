@@ -449,10 +449,10 @@ Partial Public Class frmCMS
                     fstrCustName = pdate.ToString("yyyyMMdd")
                     param = cmdStored.Parameters.Add("@dt", Odbc.OdbcType.DateTime)
                     param.Value = pdate
-                    fstrCustName = ptime.ToString("hh:mm:ss")
+                    fstrCustName = ptime.ToString("HH:mm:ss")
                     param = cmdStored.Parameters.Add("@tm", Odbc.OdbcType.DateTime)
                     param.Value = pdate
-                    fstrCustName = ptime.ToString("hh:mm:ss")
+                    fstrCustName = ptime.ToString("HH:mm:ss")
                     param = cmdStored.Parameters.Add("@InctmIni", Odbc.OdbcType.DateTime)
                     param.Value = pdate
                     lintStep = 460
@@ -529,9 +529,9 @@ Partial Public Class frmCMS
 
                 lintStep = 19
                 lstrFieldList += ",tm"
-                ' The hh pattern is a 12-hour clock with no AM/PM marker, so a ptime of 15:45:10
-                ' is written as '03:45:10'.
-                lstrFieldQuestionList += ",'" & ptime.ToString("hh:mm:ss") & "'"
+                ' The HH pattern is the 24-hour clock, so a ptime of 15:45:10 is written as
+                ' '15:45:10'.
+                lstrFieldQuestionList += ",'" & ptime.ToString("HH:mm:ss") & "'"
 
                 fstrCustName = pdate.ToString("yyyyMMdd")
 

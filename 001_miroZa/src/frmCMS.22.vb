@@ -182,20 +182,20 @@ Partial Public Class frmCMS
                                     ' rFDR places the login start against this band: 1 is inside
                                     ' ntmIni..ntmFin inclusive, 2 is before ntmIni, 3 is after
                                     ' ntmFin.
-                                    If varLoginDialerStartTime.ToString("hh:mm:ss") >= OdbcsqlRdr("ntmIni") And varLoginDialerStartTime.ToString("hh:mm:ss") <= OdbcsqlRdr("ntmFin") Then
+                                    If varLoginDialerStartTime.ToString("HH:mm:ss") >= OdbcsqlRdr("ntmIni") And varLoginDialerStartTime.ToString("HH:mm:ss") <= OdbcsqlRdr("ntmFin") Then
                                         rFDR = 1
-                                    ElseIf varLoginDialerStartTime.ToString("hh:mm:ss") < OdbcsqlRdr("ntmIni") Then
+                                    ElseIf varLoginDialerStartTime.ToString("HH:mm:ss") < OdbcsqlRdr("ntmIni") Then
                                         rFDR = 2
-                                    ElseIf varLoginDialerStartTime.ToString("hh:mm:ss") > OdbcsqlRdr("ntmfin") Then
+                                    ElseIf varLoginDialerStartTime.ToString("HH:mm:ss") > OdbcsqlRdr("ntmfin") Then
                                         rFDR = 3
                                     End If
                                     ' rTDR places the logout time against the same band with the
                                     ' same codes 1, 2 and 3.
-                                    If (varLoginDialerEndTime.ToString("hh:mm:ss") >= OdbcsqlRdr("ntmIni") And varLoginDialerEndTime.ToString("hh:mm:ss") <= OdbcsqlRdr("ntmFin")) Then
+                                    If (varLoginDialerEndTime.ToString("HH:mm:ss") >= OdbcsqlRdr("ntmIni") And varLoginDialerEndTime.ToString("HH:mm:ss") <= OdbcsqlRdr("ntmFin")) Then
                                         rTDR = 1
-                                    ElseIf varLoginDialerEndTime.ToString("hh:mm:ss") < OdbcsqlRdr("ntmIni") Then
+                                    ElseIf varLoginDialerEndTime.ToString("HH:mm:ss") < OdbcsqlRdr("ntmIni") Then
                                         rTDR = 2
-                                    ElseIf varLoginDialerEndTime.ToString("hh:mm:ss") > OdbcsqlRdr("ntmfin") Then
+                                    ElseIf varLoginDialerEndTime.ToString("HH:mm:ss") > OdbcsqlRdr("ntmfin") Then
                                         rTDR = 3
                                     End If
                                     ' Both ends fall in the same place relative to the band. If
@@ -502,18 +502,18 @@ Partial Public Class frmCMS
                             ' This loop uses the same classification and pricing as the ODBC loop
                             ' above. Any change to one loop has to be copied to the other.
                             Do While sqlRdr.Read()
-                                If varLoginDialerStartTime.ToString("hh:mm:ss") >= sqlRdr("ntmIni") And varLoginDialerStartTime.ToString("hh:mm:ss") <= sqlRdr("ntmFin") Then
+                                If varLoginDialerStartTime.ToString("HH:mm:ss") >= sqlRdr("ntmIni") And varLoginDialerStartTime.ToString("HH:mm:ss") <= sqlRdr("ntmFin") Then
                                     rFDR = 1
-                                ElseIf varLoginDialerStartTime.ToString("hh:mm:ss") < sqlRdr("ntmIni") Then
+                                ElseIf varLoginDialerStartTime.ToString("HH:mm:ss") < sqlRdr("ntmIni") Then
                                     rFDR = 2
-                                ElseIf varLoginDialerStartTime.ToString("hh:mm:ss") > sqlRdr("ntmfin") Then
+                                ElseIf varLoginDialerStartTime.ToString("HH:mm:ss") > sqlRdr("ntmfin") Then
                                     rFDR = 3
                                 End If
-                                If (varLoginDialerEndTime.ToString("hh:mm:ss") >= sqlRdr("ntmIni") And varLoginDialerEndTime.ToString("hh:mm:ss") <= sqlRdr("ntmFin")) Then
+                                If (varLoginDialerEndTime.ToString("HH:mm:ss") >= sqlRdr("ntmIni") And varLoginDialerEndTime.ToString("HH:mm:ss") <= sqlRdr("ntmFin")) Then
                                     rTDR = 1
-                                ElseIf varLoginDialerEndTime.ToString("hh:mm:ss") < sqlRdr("ntmIni") Then
+                                ElseIf varLoginDialerEndTime.ToString("HH:mm:ss") < sqlRdr("ntmIni") Then
                                     rTDR = 2
-                                ElseIf varLoginDialerEndTime.ToString("hh:mm:ss") > sqlRdr("ntmfin") Then
+                                ElseIf varLoginDialerEndTime.ToString("HH:mm:ss") > sqlRdr("ntmfin") Then
                                     rTDR = 3
                                 End If
                                 ' Same rule as the ODBC loop: both ends in the same place relative
@@ -940,8 +940,8 @@ ExCalc:
                                   "ehh,emm,ess,tmtDur,thh,tmm,tss,hPrc,hePrc,hmto,hemto,ttMto ) " & _
                                   "values (?,?,?,'" & _
                                   FormatDateInUse(Now) & "','" & _
-                                  FormatDateTime(Now, DateFormat.GeneralDate) & "','" & varLoginDialerStartTime.ToString("hh:mm:ss") & "','" & _
-                                  varLoginDialerEndTime.ToString("hh:mm:ss") & "','" & varElapsedTime & "','" & _
+                                  FormatDateTime(Now, DateFormat.GeneralDate) & "','" & varLoginDialerStartTime.ToString("HH:mm:ss") & "','" & _
+                                  varLoginDialerEndTime.ToString("HH:mm:ss") & "','" & varElapsedTime & "','" & _
                                   Strings.Left(varElapsedTime, 2) & "','" & _
                                   Mid(varElapsedTime, 4, 2) & "','" & _
                                   Strings.Right(varElapsedTime, 2) & "','" & varElapsedETime & "','" & _

@@ -184,9 +184,9 @@ Partial Public Class frmCMS
                         newParamSP = sqlCmd.Parameters.Add("@dt", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
-                        ' "hh" is the 12-hour clock with no AM/PM marker, so 14:05:09 is written
-                        ' as 02:05:09. The same format is used for InctmIni and InctmFin.
-                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        ' "HH" is the 24-hour clock, so 14:05:09 is written as 14:05:09. The same
+                        ' format is used for InctmIni and InctmFin.
+                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss")
                         newParamSP = sqlCmd.Parameters.Add("@tm", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
@@ -214,12 +214,12 @@ Partial Public Class frmCMS
                         newParamSP.Value = varPathFileNameRecordingCallNow(srcdLineNo).Trim
 
                         'Agent Parameters section
-                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss")
                         newParamSP = sqlCmd.Parameters.Add("@InctmIni", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmFin", Odbc.OdbcType.NVarChar, 8)
-                        newParamSP.Value = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss")
+                        newParamSP.Value = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss")
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmDur", Odbc.OdbcType.NVarChar, 50)
                         newParamSP.Value = m_vstrRecordingPreIncomingCallDuration(srcdLineNo)
@@ -303,7 +303,7 @@ Partial Public Class frmCMS
                 strFieldValueInUse &= "," & m_gvstrTodayDate
 
                 strFieldNameInUse &= ",tm"
-                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss") & "'"
 
 
                 strFieldNameInUse &= ",tmIni"
@@ -328,10 +328,10 @@ Partial Public Class frmCMS
 
                 'Agent Parameters section
                 strFieldNameInUse &= ",InctmIni"
-                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmFin"
-                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmDur"
                 strFieldValueInUse &= ",'" & Replace(m_vstrRecordingPreIncomingCallDuration(srcdLineNo), "'", "''") & "'"
@@ -523,7 +523,7 @@ Partial Public Class frmCMS
                         newParamSP = sqlCmd.Parameters.Add("@dt", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
-                        strDateInsert = pdteAgentStart.ToString("hh:mm:ss")
+                        strDateInsert = pdteAgentStart.ToString("HH:mm:ss")
                         newParamSP = sqlCmd.Parameters.Add("@tm", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
@@ -549,13 +549,13 @@ Partial Public Class frmCMS
                         newParamSP.Value = strPathFileNameBeingRecorded.Trim
 
                         'Agent Parameters section
-                        strDateInsert = pdteAgentEnd.ToString("hh:mm:ss")
+                        strDateInsert = pdteAgentEnd.ToString("HH:mm:ss")
                         ' InctmIni gets the agent end time, the same value as InctmFin.
                         newParamSP = sqlCmd.Parameters.Add("@InctmIni", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmFin", Odbc.OdbcType.NVarChar, 8)
-                        newParamSP.Value = pdteAgentEnd.ToString("hh:mm:ss")
+                        newParamSP.Value = pdteAgentEnd.ToString("HH:mm:ss")
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmDur", Odbc.OdbcType.NVarChar, 50)
                         newParamSP.Value = strRecordingPreIncomingCallDuration
@@ -633,7 +633,7 @@ Partial Public Class frmCMS
                 strFieldValueInUse &= "," & m_gvstrTodayDate
 
                 strFieldNameInUse &= ",tm"
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
 
 
                 strFieldNameInUse &= ",tmIni"
@@ -660,10 +660,10 @@ Partial Public Class frmCMS
                 'Agent Parameters section
                 strFieldNameInUse &= ",InctmIni"
                 ' InctmIni and InctmFin both hold the agent end time.
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmFin"
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmDur"
                 strFieldValueInUse &= ",'" & Replace(strRecordingPreIncomingCallDuration, "'", "''") & "'"

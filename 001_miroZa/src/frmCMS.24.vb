@@ -374,9 +374,9 @@ ExitSubroutine:
                         mySQLParameter.Value = srcUserAccion.Trim()
                         mySQLParameter = mySQLCommand.Parameters.Add("@sttus", Odbc.OdbcType.NVarChar, 60)
                         mySQLParameter.Value = srcStatus.Trim()
-                        ' The start time is sent as hh:mm:ss, eight characters, which fits the
-                        ' NVarChar 8 slot. The 12-hour clock drops the AM/PM distinction.
-                        vStringFormatDateTimeMDY = srcIncStartTime.ToString("hh:mm:ss")
+                        ' The start time is sent as HH:mm:ss, eight characters, which fits the
+                        ' NVarChar 8 slot.
+                        vStringFormatDateTimeMDY = srcIncStartTime.ToString("HH:mm:ss")
                         mySQLParameter = mySQLCommand.Parameters.Add("@InctmusrFin", Odbc.OdbcType.NVarChar, 8)
                         mySQLParameter.Value = vStringFormatDateTimeMDY.Trim()
                         mySQLParameter = mySQLCommand.Parameters.Add("@svcslvl", Odbc.OdbcType.BigInt)
@@ -438,7 +438,7 @@ ExitSubroutine:
                 ' added first, then the WHERE values, matching the ? order in sqlString.
                 varOleDbCommand.Parameters.AddWithValue("@usrAcc", srcUserAccion.Trim())
                 varOleDbCommand.Parameters.AddWithValue("@sttus", srcStatus.Trim())
-                varOleDbCommand.Parameters.AddWithValue("@InctmusrFin", srcIncStartTime.ToString("hh:mm:ss"))
+                varOleDbCommand.Parameters.AddWithValue("@InctmusrFin", srcIncStartTime.ToString("HH:mm:ss"))
                 If srcOptsel = 0 Then
                     varOleDbCommand.Parameters.AddWithValue("@ph", srcPhone.Trim())
                     varOleDbCommand.Parameters.AddWithValue("@ExtTrnsfrd", srcExtension.Trim())

@@ -214,20 +214,19 @@ Partial Public Class frmCMS
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@dt", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
 
-                        ' "hh" is the 12-hour clock with no AM/PM marker, so 13:05:09 is sent as
-                        ' "01:05:09". Each time string is eight characters, which fits the size of
-                        ' 8.
-                        varNowDateConnect = varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        ' "HH" is the 24-hour clock, so 13:05:09 is sent as "13:05:09". Each time
+                        ' string is eight characters, which fits the size of 8.
+                        varNowDateConnect = varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss")
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@tm", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
 
-                        varNowDateConnect = varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        varNowDateConnect = varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss")
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@tmini", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
 
-                        varNowDateConnect = varRecordingCallEndTime(srcdLineNo).ToString("hh:mm:ss")
+                        varNowDateConnect = varRecordingCallEndTime(srcdLineNo).ToString("HH:mm:ss")
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@tmfin", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
@@ -247,12 +246,12 @@ Partial Public Class frmCMS
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@Pthflenm", OdbcType.NVarChar, 254)
                         vodRvcParameter.Value = varPathFileNameRecordingCallNow(srcdLineNo).Trim()
 
-                        varNowDateConnect = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        varNowDateConnect = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss")
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@InctmIni", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
 
-                        varNowDateConnect = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss")
+                        varNowDateConnect = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss")
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@InctmFin", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
@@ -362,15 +361,15 @@ Partial Public Class frmCMS
 
                 InsertStatement = InsertStatement & ",tm"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss"))
+                insertParameters.Add(varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 InsertStatement = InsertStatement & ",tmIni"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss"))
+                insertParameters.Add(varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 InsertStatement = InsertStatement & ",tmFin"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(varRecordingCallEndTime(srcdLineNo).ToString("hh:mm:ss"))
+                insertParameters.Add(varRecordingCallEndTime(srcdLineNo).ToString("HH:mm:ss"))
 
 
                 '* Duration.
@@ -397,11 +396,11 @@ Partial Public Class frmCMS
 
                 InsertStatement = InsertStatement & ",InctmIni"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss"))
+                insertParameters.Add(m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 InsertStatement = InsertStatement & ",InctmFin"
                 InsertValue = InsertValue & ",?"
-                insertParameters.Add(m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss"))
+                insertParameters.Add(m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss"))
                 intPositionReturned = 29
 
                 InsertStatement = InsertStatement & ",InctmDur"

@@ -87,9 +87,9 @@ Partial Public Class frmCMS
                     parameter = cmdSimpleSQL.Parameters.Add("@Grp", OdbcType.NVarChar, 80)
                     parameter.Value = pQueueSelected.Trim
                     parameter = cmdSimpleSQL.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
-                    parameter.Value = pDateStart.ToString("hh:mm:ss")
+                    parameter.Value = pDateStart.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    parameter.Value = pDateStart.ToString("hh:mm:ss")
+                    parameter.Value = pDateStart.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@UseTm", OdbcType.Int)
                     parameter.Value = iTimeEnable
 
@@ -131,13 +131,13 @@ Partial Public Class frmCMS
                         If vboolTimeEnable Then
                             ' Style 112 of convert renders dt as yyyyMMdd text, so comparing it as
                             ' a string against the same format follows date order.
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= " & pDateStart.ToString("hh") & " and datepart(Hh,tm) <= " & pDateStart.ToString("hh")
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= " & pDateStart.ToString("HH") & " and datepart(Hh,tm) <= " & pDateStart.ToString("HH")
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable Then
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("hh") & "'"
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("HH") & "'"
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
@@ -145,7 +145,7 @@ Partial Public Class frmCMS
                 Else
                     ' Equal start and end dates give a single-day match instead of a range.
                     If (vboolTimeEnable) Then
-                        sConditional = sConditional & " convert(nvarchar(8),dt,112)" & " = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "'"
+                        sConditional = sConditional & " convert(nvarchar(8),dt,112)" & " = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         sConditional = sConditional & " convert(nvarchar(8),dt,112)" & " = '" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -223,13 +223,13 @@ Partial Public Class frmCMS
                     If vboolTimeEnable Then
                         ' Access reads #...# date literals in month/day/year order, so the dates
                         ' are formatted that way.
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pDateStart.ToString("hh")
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH")
                     Else
                         sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pDateStart.ToString("hh") & "'"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "'"
                     Else
                         ' As in the SQL Server branch, the end day is left out only when
                         ' pExcludeLast is on and no hour filter is used.
@@ -238,7 +238,7 @@ Partial Public Class frmCMS
                 End If
             Else
                 If vboolTimeEnable Then
-                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If
@@ -374,9 +374,9 @@ Partial Public Class frmCMS
                     parameter = cmdSimpleSQL.Parameters.Add("@Grp", OdbcType.NVarChar, 80)
                     parameter.Value = pQueueSelected.Trim
                     parameter = cmdSimpleSQL.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
-                    parameter.Value = pDateStart.ToString("hh:mm:ss")
+                    parameter.Value = pDateStart.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    parameter.Value = pDateStart.ToString("hh:mm:ss")
+                    parameter.Value = pDateStart.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@UseTm", OdbcType.Int)
                     parameter.Value = iTimeEnable
                 Catch ex As Exception
@@ -406,14 +406,14 @@ Partial Public Class frmCMS
                 If pDateStart <> pdateEnd Then
                     If Not (pExcludeLast) Then
                         If vboolTimeEnable Then
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("hh") & "'"
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("HH") & "'"
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
 
                     Else
                         If vboolTimeEnable Then
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("hh") & "'"
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("HH") & "'"
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
@@ -421,7 +421,7 @@ Partial Public Class frmCMS
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " convert(nvarchar(8),dt,112)" & " = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "'"
+                        sConditional = sConditional & " convert(nvarchar(8),dt,112)" & " = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         sConditional = sConditional & " convert(nvarchar(8),dt,112)" & " = '" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -511,20 +511,20 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not (pExcludeLast) Then
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pDateStart.ToString("hh")
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH")
                     Else
                         sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pDateStart.ToString("hh") & "'"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "'"
                     Else
                         sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable Then
-                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If

@@ -91,10 +91,10 @@ Partial Public Class frmCMS
                     ' The hour bounds come from the same Date values as the day bounds. The
                     ' hh:mm:ss text is eight characters, which fits the size of 8.
                     commandParameter = objCommand.Parameters.Add("@tmIni", Odbc.OdbcType.NVarChar, 8)
-                    commandParameter.Value = pDateStart.ToString("hh:mm:ss")
+                    commandParameter.Value = pDateStart.ToString("HH:mm:ss")
 
                     commandParameter = objCommand.Parameters.Add("@tmFin", Odbc.OdbcType.NVarChar, 8)
-                    commandParameter.Value = pdateEnd.ToString("hh:mm:ss")
+                    commandParameter.Value = pdateEnd.ToString("HH:mm:ss")
 
                     commandParameter = objCommand.Parameters.Add("@UseTm", Odbc.OdbcType.Int)
                     commandParameter.Value = mBoolUseTime
@@ -129,20 +129,20 @@ Partial Public Class frmCMS
                 If Not (pDateStart = pdateEnd) Then
                     If pExcludeLast = False Then
                         If vboolTimeEnable Then
-                            strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable Then
-                            strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     End If
                 Else
                     If vboolTimeEnable Then
-                        strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "'"
+                        strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         strSQLWhere = strSQLWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -234,20 +234,20 @@ Partial Public Class frmCMS
                         ' Access reads date literals between # signs as month/day/year, hence the
                         ' MM/dd/yyyy format. The hour bounds apply to each day separately, not as
                         ' one continuous span from the start time to the end time.
-                        strSQLWhere = strSQLWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pdateEnd.ToString("hh")
+                        strSQLWhere = strSQLWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
                         strSQLWhere = strSQLWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        strSQLWhere = strSQLWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pdateEnd.ToString("hh") & "'"
+                        strSQLWhere = strSQLWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         strSQLWhere = strSQLWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable Then
-                    strSQLWhere = strSQLWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    strSQLWhere = strSQLWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     strSQLWhere = strSQLWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If

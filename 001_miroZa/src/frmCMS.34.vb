@@ -95,9 +95,9 @@ Partial Public Class frmCMS
                     ' stored procedure decides how blank values filter.
                     varParam.Value = pQueueSelected.Trim
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
-                    varParam.Value = pDateStart.ToString("hh:mm:ss")
+                    varParam.Value = pDateStart.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    varParam.Value = pDateStart.ToString("hh:mm:ss")
+                    varParam.Value = pDateStart.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@UseTm", OdbcType.Int)
                     ' 1 when vboolTimeEnable is set, otherwise 0. This tells the procedure whether
                     ' to apply the time bounds.
@@ -157,7 +157,7 @@ Partial Public Class frmCMS
 
 
                         If vboolTimeEnable = True Then
-                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             ' Style 112 turns dt into yyyyMMdd text, which sorts in the same order
                             ' as the dates it comes from. The string comparisons therefore behave
@@ -168,7 +168,7 @@ Partial Public Class frmCMS
                     Else
 
                         If vboolTimeEnable = True Then
-                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             ' With pExcludeLast set and no hour filter, the end day is left out: a
                             ' range from day 1 to day 8 counts days 1 through 7. With the hour
@@ -181,7 +181,7 @@ Partial Public Class frmCMS
                 Else
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "'"
+                        vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -299,14 +299,14 @@ Partial Public Class frmCMS
                     If vboolTimeEnable = True Then
                         ' Access reads #...# literals in month/day/year order, so this text must
                         ' stay in MM/dd/yyyy form.
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pdateEnd.ToString("hh")
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
                         vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pdateEnd.ToString("hh") & "'"
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
@@ -315,7 +315,7 @@ Partial Public Class frmCMS
             Else
 
                 If vboolTimeEnable = True Then
-                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If
@@ -501,9 +501,9 @@ Partial Public Class frmCMS
                     varParam = objCmdSelectOdbc.Parameters.Add("@Grp", OdbcType.NVarChar, 80)
                     varParam.Value = pQueueSelected.Trim
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
-                    varParam.Value = pDateStart.ToString("hh:mm:ss")
+                    varParam.Value = pDateStart.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    varParam.Value = pDateStart.ToString("hh:mm:ss")
+                    varParam.Value = pDateStart.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@UseTm", OdbcType.Int)
                     varParam.Value = vintType
 
@@ -556,7 +556,7 @@ Partial Public Class frmCMS
                             ' svcslvl and svcslvlcfg are two columns of the same row, so each call
                             ' is measured against its own configured threshold rather than a
                             ' single value for the whole query.
-                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                         Else
                             vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and svcslvl < svcslvlcfg "
 
@@ -564,7 +564,7 @@ Partial Public Class frmCMS
                     Else
 
                         If vboolTimeEnable = True Then
-                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                            vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                         Else
                             ' As in the plain count, pExcludeLast drops the end day only when the
                             ' hour filter is off.
@@ -576,7 +576,7 @@ Partial Public Class frmCMS
                 Else
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                     Else
                         vstrFilter = vstrFilter & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and svcslvl < svcslvlcfg "
                     End If
@@ -684,14 +684,14 @@ Partial Public Class frmCMS
                 If Not pExcludeLast Then
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pdateEnd.ToString("hh") & " and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & " and svcslvl < svcslvlcfg "
                     Else
                         vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
                     End If
                 Else
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pdateEnd.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                     Else
                         ' Here the end day is excluded by the strict < on the Access date literal,
                         ' matching the SQL Server text branch.
@@ -702,7 +702,7 @@ Partial Public Class frmCMS
             Else
 
                 If vboolTimeEnable = True Then
-                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                 Else
                     vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
                 End If

@@ -77,9 +77,9 @@ Partial Public Class frmCMS
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@Grp", Odbc.OdbcType.NVarChar, 80)
                     vSqlParam.Value = pQueueSelected.Trim
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmIni", Odbc.OdbcType.NVarChar, 8)
-                    vSqlParam.Value = pDateStart.ToString("hh:mm:ss")
+                    vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmFin", Odbc.OdbcType.NVarChar, 8)
-                    vSqlParam.Value = pDateStart.ToString("hh:mm:ss")
+                    vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
                     ' @UseTm is 1 only when vboolTimeEnable is set, otherwise 0.
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@UseTm", Odbc.OdbcType.Int)
                     vSqlParam.Value = vintConHora
@@ -115,7 +115,7 @@ Partial Public Class frmCMS
                 If pDateStart <> pdateEnd Then
                     If Not pExcludeLast Then
                         If vboolTimeEnable Then
-                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                             vstrWhere = vstrSQLQuery
                         Else
                             vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and svcslvl < svcslvlcfg "
@@ -123,7 +123,7 @@ Partial Public Class frmCMS
                         End If
                     Else
                         If vboolTimeEnable Then
-                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                             vstrWhere = vstrSQLQuery
                         Else
                             vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "' and svcslvl < svcslvlcfg "
@@ -133,7 +133,7 @@ Partial Public Class frmCMS
                     End If
                 Else
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrWhere = vstrWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and svcslvl < svcslvlcfg "
@@ -200,7 +200,7 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not pExcludeLast Then
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pDateStart.ToString("hh") & " and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH") & " and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
@@ -210,7 +210,7 @@ Partial Public Class frmCMS
                     ' With the hour filter on, both pExcludeLast branches build the same
                     ' condition, so the flag changes nothing in that case.
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pDateStart.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
                         ' With pExcludeLast set, the end day itself is left out: a start on day D
@@ -225,7 +225,7 @@ Partial Public Class frmCMS
                 ' included, so a start and an end on the same day at different hours take the
                 ' range branch.
                 If vboolTimeEnable Then
-                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "' and svcslvl < svcslvlcfg "
+                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                     vstrWhere = vstrSQLQuery
                 Else
                     vstrWhere = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
@@ -347,9 +347,9 @@ Partial Public Class frmCMS
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@Grp", Odbc.OdbcType.NVarChar, 80)
                     vSqlParam.Value = pQueueSelected.Trim
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmIni", Odbc.OdbcType.NVarChar, 8)
-                    vSqlParam.Value = pDateStart.ToString("hh:mm:ss")
+                    vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmFin", Odbc.OdbcType.NVarChar, 8)
-                    vSqlParam.Value = pDateStart.ToString("hh:mm:ss")
+                    vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@UseTm", Odbc.OdbcType.Int)
                     vSqlParam.Value = vintConHora
                 Catch ex As Exception
@@ -397,7 +397,7 @@ Partial Public Class frmCMS
                 If pDateStart <> pdateEnd Then
                     If Not pExcludeLast Then
                         If vboolTimeEnable Then
-                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                             vstrWhere = vstrSQLQuery
                         Else
                             vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
@@ -405,7 +405,7 @@ Partial Public Class frmCMS
                         End If
                     Else
                         If vboolTimeEnable Then
-                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                             vstrWhere = vstrSQLQuery
                         Else
                             vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
@@ -415,7 +415,7 @@ Partial Public Class frmCMS
                     End If
                 Else
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "'"
+                        vstrSQLQuery = vstrWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "'"
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrWhere = vstrWhere & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "'"
@@ -481,7 +481,7 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not pExcludeLast Then
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pDateStart.ToString("hh")
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH")
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
@@ -489,7 +489,7 @@ Partial Public Class frmCMS
                     End If
                 Else
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pDateStart.ToString("hh") & "'"
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "'"
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
@@ -499,7 +499,7 @@ Partial Public Class frmCMS
                 End If
             Else
                 If vboolTimeEnable Then
-                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                     vstrWhere = vstrSQLQuery
                 Else
                     vstrWhere = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"

@@ -90,9 +90,9 @@ Partial Public Class frmCMS
                     ' The time bounds come from the same date arguments. @UseTm is 1 only when
                     ' vboolTimeEnable is True.
                     paramOdbcEvviTix1400 = cmda1.Parameters.Add("@tmIni", System.Data.Odbc.OdbcType.NVarChar, 8)
-                    paramOdbcEvviTix1400.Value = pDateStart.ToString("hh:mm:ss")
+                    paramOdbcEvviTix1400.Value = pDateStart.ToString("HH:mm:ss")
                     paramOdbcEvviTix1400 = cmda1.Parameters.Add("@tmFin", System.Data.Odbc.OdbcType.NVarChar, 8)
-                    paramOdbcEvviTix1400.Value = pdateEnd.ToString("hh:mm:ss")
+                    paramOdbcEvviTix1400.Value = pdateEnd.ToString("HH:mm:ss")
                     paramOdbcEvviTix1400 = cmda1.Parameters.Add("@UseTm", System.Data.Odbc.OdbcType.Int)
                     paramOdbcEvviTix1400.Value = vinttimeEnable
 
@@ -144,13 +144,13 @@ Partial Public Class frmCMS
                         If vboolTimeEnable Then
                             ' Style 112 renders dt as yyyyMMdd text, so comparing the strings
                             ' orders them by date.
-                            vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable = True Then
-                            vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
 
                         Else
                             vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
@@ -158,7 +158,7 @@ Partial Public Class frmCMS
                     End If
                 Else
                     If vboolTimeEnable = True Then
-                        vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("hh") & "'"
+                        vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         vstrQuery1 = vstrQuery1 & " convert(nvarchar(8),dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -250,20 +250,20 @@ Partial Public Class frmCMS
                 If pExcludeLast = False Then
                     If vboolTimeEnable Then
                         vstrQuery1 = vstrQuery1 & " dt >= #" & _
-                            pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pdateEnd.ToString("hh")
+                            pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
                         vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable = True Then
-                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("hh") & "' and hour(tm) <= '" & pdateEnd.ToString("hh") & "'"
+                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable = True Then
-                    vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If

@@ -90,10 +90,10 @@ Partial Public Class frmCMS
                         prmTemp.Value = ""
 
                         prmTemp = pcmdTransaction.Parameters.Add("@tmIni", Data.Odbc.OdbcType.NVarChar, 8)
-                        prmTemp.Value = pDateStart.ToString("hh:mm:ss")
+                        prmTemp.Value = pDateStart.ToString("HH:mm:ss")
 
                         prmTemp = pcmdTransaction.Parameters.Add("@tmFin", Data.Odbc.OdbcType.NVarChar, 8)
-                        prmTemp.Value = pDateStart.ToString("hh:mm:ss")
+                        prmTemp.Value = pDateStart.ToString("HH:mm:ss")
 
 
                         prmTemp = pcmdTransaction.Parameters.Add("@UseTm", Data.Odbc.OdbcType.Int)
@@ -155,13 +155,13 @@ Partial Public Class frmCMS
                                 ' Style 112 turns dt into yyyymmdd text. Because that text is
                                 ' fixed width and year first, comparing it as a string follows
                                 ' date order.
-                                strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("hh") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pdateEnd.ToString("hh") & "'"
+                                strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                             Else
                                 strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'"
                             End If
                         Else
                             If vboolTimeEnable = True Then
-                                strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("hh") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pdateEnd.ToString("hh") & "'"
+                                strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                             Else
                                 strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) < " & "'" & pdateEnd.ToString("yyyyMMdd") & "'"
                             End If
@@ -170,7 +170,7 @@ Partial Public Class frmCMS
                     Else
 
                         If vboolTimeEnable = True Then
-                            strFrom += " convert(nvarchar(8),dt,112) = " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) = " & "'" & pDateStart.ToString("hh") & "'"
+                            strFrom += " convert(nvarchar(8),dt,112) = " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) = " & "'" & pDateStart.ToString("HH") & "'"
                         Else
                             strFrom += " convert(nvarchar(8),dt,112) = " & "'" & pDateStart.ToString("yyyyMMdd") & "'"
                         End If
@@ -230,13 +230,13 @@ Partial Public Class frmCMS
                         If vboolTimeEnable = True Then
                             ' Access reads #...# date literals in month/day/year order, which is
                             ' why this path uses MM/dd/yyyy rather than yyyyMMdd.
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pDateStart.ToString("hh") & ""
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH") & ""
                         Else
                             strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                         End If
                     Else
                         If vboolTimeEnable = True Then
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("hh") & "'" & " and hour(tm) <= " & "'" & pDateStart.ToString("hh") & "'"
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pDateStart.ToString("HH") & "'"
                         Else
                             strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                         End If
@@ -244,7 +244,7 @@ Partial Public Class frmCMS
 
                 Else
                     If vboolTimeEnable = True Then
-                        strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                        strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                     End If
@@ -382,10 +382,10 @@ final:
                     prmTemp.Value = "HANG UP"
 
                     prmTemp = pcmdTransaction.Parameters.Add("@tmIni", Data.Odbc.OdbcType.NVarChar, 8)
-                    prmTemp.Value = pDateStart.ToString("hh:mm:ss")
+                    prmTemp.Value = pDateStart.ToString("HH:mm:ss")
 
                     prmTemp = pcmdTransaction.Parameters.Add("@tmFin", Data.Odbc.OdbcType.NVarChar, 8)
-                    prmTemp.Value = pDateStart.ToString("hh:mm:ss")
+                    prmTemp.Value = pDateStart.ToString("HH:mm:ss")
 
 
                     prmTemp = pcmdTransaction.Parameters.Add("@UseTm", Data.Odbc.OdbcType.Int)
@@ -427,13 +427,13 @@ final:
                 If pDateStart <> pdateEnd Then
                     If pExcludeLast = False Then
                         If vboolTimeEnable = True Then
-                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & pDateStart.ToString("hh") & " and " & "datepart(Hh,tm) <= " & pDateStart.ToString("hh") & ""
+                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & pDateStart.ToString("HH") & " and " & "datepart(Hh,tm) <= " & pDateStart.ToString("HH") & ""
                         Else
                             strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable = True Then
-                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("hh") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pDateStart.ToString("hh") & "'"
+                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pDateStart.ToString("HH") & "'"
                         Else
                             strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) < " & "'" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
@@ -441,7 +441,7 @@ final:
 
                 Else
                     If vboolTimeEnable = True Then
-                        strFrom += " convert(nvarchar(8),dt,112) = " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) = " & "'" & pDateStart.ToString("hh") & "'"
+                        strFrom += " convert(nvarchar(8),dt,112) = " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) = " & "'" & pDateStart.ToString("HH") & "'"
                     Else
                         strFrom += " convert(nvarchar(8),dt,112) = " & "'" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -498,13 +498,13 @@ final:
             If pDateStart <> pdateEnd Then
                 If pExcludeLast = False Then
                     If vboolTimeEnable = True Then
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("hh") & " and hour(tm) <= " & pDateStart.ToString("hh") & ""
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH") & ""
                     Else
                         strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable = True Then
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("hh") & "'" & " and hour(tm) <= " & "'" & pDateStart.ToString("hh") & "'"
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pDateStart.ToString("HH") & "'"
                     Else
                         strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
@@ -512,7 +512,7 @@ final:
 
             Else
                 If vboolTimeEnable = True Then
-                    strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("hh") & "'"
+                    strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If

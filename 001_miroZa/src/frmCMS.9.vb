@@ -253,9 +253,9 @@ Partial Public Class frmCMS
                 ' Eight digits: year, then month, then day.
                 sqlComm1.Parameters("@dt").Value = Now.ToString("yyyyMMdd")
                 sqlComm1.Parameters.Add(New Odbc.OdbcParameter("@tM", Odbc.OdbcType.NText, 8))
-                ' "hh" is a 12-hour hour with no AM/PM marker, so morning and afternoon times with
-                ' the same clock reading are stored alike.
-                sqlComm1.Parameters("@tM").Value = Now.ToString("hh:mm:ss")
+                ' "HH" is the 24-hour hour, so morning and afternoon times with the same clock
+                ' reading are stored apart.
+                sqlComm1.Parameters("@tM").Value = Now.ToString("HH:mm:ss")
                 sqlComm1.Parameters.Add(New Odbc.OdbcParameter("@IpAddr", Odbc.OdbcType.NText, 40))
                 sqlComm1.Parameters("@IpAddr").Value = CCDExVariables.vstrLocalIpAddressHostName.Trim
                 sqlComm1.Parameters.Add(New Odbc.OdbcParameter("@MnPort", Odbc.OdbcType.NText, 10))
@@ -336,7 +336,7 @@ Partial Public Class frmCMS
                         CCDExVariables.varSalesmanId.Trim, _
                         Trim(sshAgentName), _
                         Now.ToString("MM/dd/yyyy"), _
-                        Now.ToString("hh:mm:ss"), _
+                        Now.ToString("HH:mm:ss"), _
                         Trim(CCDExVariables.vstrLocalIpAddressHostName), _
                         CCDExVariables.m_gintInitListenerPort.ToString.Trim, _
                         CCDExVariables.m_gintInitListenerPort.ToString.Trim, _

@@ -96,10 +96,10 @@ Partial Public Class frmCMS
                     paramGroup.Value = pQueueSelected.Trim
 
                     paramIniTime = m_cmdGetOdbcStoreConf.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
-                    paramIniTime.Value = pDateStart.ToString("hh:mm:ss")
+                    paramIniTime.Value = pDateStart.ToString("HH:mm:ss")
 
                     paramFinTime = m_cmdGetOdbcStoreConf.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    paramFinTime.Value = pdateEnd.ToString("hh:mm:ss")
+                    paramFinTime.Value = pdateEnd.ToString("HH:mm:ss")
 
                     paramUseTime = m_cmdGetOdbcStoreConf.Parameters.Add("@UseTm", OdbcType.Int)
                     ' A parameter error only disposes the command and exits before the connection
@@ -159,20 +159,20 @@ Partial Public Class frmCMS
                         If vboolTimeEnable Then
                             ' Style 112 renders a.dt as yyyymmdd, so comparing it as a string
                             ' against yyyyMMdd orders the same way as comparing dates.
-                            strWhere = strWhere & " convert(nvarchar(8),a.dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),a.dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,a.tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,a.tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            strWhere = strWhere & " convert(nvarchar(8),a.dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),a.dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,a.tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,a.tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             strWhere = strWhere & " convert(nvarchar(8),a.dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),a.dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable Then
-                            strWhere = strWhere & " convert(nvarchar(8),a.dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),a.dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,a.tm) >= '" & pDateStart.ToString("hh") & "' and datepart(Hh,a.tm) <= '" & pdateEnd.ToString("hh") & "'"
+                            strWhere = strWhere & " convert(nvarchar(8),a.dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),a.dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,a.tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,a.tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             strWhere = strWhere & " convert(nvarchar(8),a.dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "' and convert(nvarchar(8),a.dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     End If
                 Else
                     If vboolTimeEnable Then
-                        strWhere = strWhere & " convert(nvarchar(8),a.dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,a.tm) = '" & pDateStart.ToString("hh") & "'"
+                        strWhere = strWhere & " convert(nvarchar(8),a.dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "' and datepart(Hh,a.tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
                         strWhere = strWhere & " convert(nvarchar(8),a.dt,112) = '" & pDateStart.ToString("yyyyMMdd") & "'"
                     End If
@@ -253,13 +253,13 @@ Partial Public Class frmCMS
                     If vboolTimeEnable Then
                         ' Access date literals are written between # signs in month/day/year
                         ' order, hence MM/dd/yyyy rather than yyyyMMdd.
-                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(a.tm) >= " & pDateStart.ToString("hh") & " and hour(a.tm) <= " & pdateEnd.ToString("hh")
+                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(a.tm) >= " & pDateStart.ToString("HH") & " and hour(a.tm) <= " & pdateEnd.ToString("HH")
                     Else
                         strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(a.tm) >= '" & pDateStart.ToString("hh") & "' and hour(a.tm) <= '" & pdateEnd.ToString("hh") & "'"
+                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(a.tm) >= '" & pDateStart.ToString("HH") & "' and hour(a.tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         ' With pExcludeLast set, rows dated on pdateEnd itself are left out.
                         strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
@@ -267,7 +267,7 @@ Partial Public Class frmCMS
                 End If
             Else
                 If vboolTimeEnable Then
-                    strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(a.tm) = '" & pDateStart.ToString("hh") & "'"
+                    strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(a.tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
                     strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
                 End If

@@ -202,30 +202,30 @@ Partial Public Class frmDeskPhoneLite
                                     ' it lies between ntmIni and ntmFin inclusive, 2 when it is
                                     ' before ntmIni, 3 when it is after ntmFin. These comparisons
                                     ' are made on the text of the times.
-                                    If varLoginDialerStartTime.ToString("hh:mm:ss") >= sqlReader("ntmIni") And _
-                                        varLoginDialerStartTime.ToString("hh:mm:ss") <= sqlReader("ntmFin") Then
+                                    If varLoginDialerStartTime.ToString("HH:mm:ss") >= sqlReader("ntmIni") And _
+                                        varLoginDialerStartTime.ToString("HH:mm:ss") <= sqlReader("ntmFin") Then
                                         uIniHour = 1
                                     Else
-                                        If varLoginDialerStartTime.ToString("hh:mm:ss") < sqlReader("ntmIni") Then
+                                        If varLoginDialerStartTime.ToString("HH:mm:ss") < sqlReader("ntmIni") Then
                                             uIniHour = 2
                                         Else
                                             ' Data reader lookups by name fall back to a
                                             ' case-insensitive match, so "ntmFin" and "ntmfin"
                                             ' read the same column.
-                                            If varLoginDialerStartTime.ToString("hh:mm:ss") > sqlReader("ntmfin") Then
+                                            If varLoginDialerStartTime.ToString("HH:mm:ss") > sqlReader("ntmfin") Then
                                                 uIniHour = 3
                                             End If
                                         End If
                                     End If
                                     ' Same classification for the logout time, giving uFinishHour.
-                                    If varLoginDialerEndTime.ToString("hh:mm:ss") >= sqlReader("ntmIni") And _
-                                        varLoginDialerEndTime.ToString("hh:mm:ss") <= sqlReader("ntmFin") Then
+                                    If varLoginDialerEndTime.ToString("HH:mm:ss") >= sqlReader("ntmIni") And _
+                                        varLoginDialerEndTime.ToString("HH:mm:ss") <= sqlReader("ntmFin") Then
                                         uFinishHour = 1
                                     Else
-                                        If varLoginDialerEndTime.ToString("hh:mm:ss") < sqlReader("ntmIni") Then
+                                        If varLoginDialerEndTime.ToString("HH:mm:ss") < sqlReader("ntmIni") Then
                                             uFinishHour = 2
                                         Else
-                                            If varLoginDialerEndTime.ToString("hh:mm:ss") > sqlReader("ntmfin") Then
+                                            If varLoginDialerEndTime.ToString("HH:mm:ss") > sqlReader("ntmfin") Then
                                                 uFinishHour = 3
                                             End If
                                         End If
@@ -624,26 +624,26 @@ Partial Public Class frmDeskPhoneLite
                                 ' Same per-row rules as the stored-procedure branch: each row
                                 ' replaces the results, so the last row read wins.
                                 Do While sqlReader.Read()
-                                    If varLoginDialerStartTime.ToString("hh:mm:ss") >= sqlReader("ntmIni") And _
-                                        varLoginDialerStartTime.ToString("hh:mm:ss") <= sqlReader("ntmFin") Then
+                                    If varLoginDialerStartTime.ToString("HH:mm:ss") >= sqlReader("ntmIni") And _
+                                        varLoginDialerStartTime.ToString("HH:mm:ss") <= sqlReader("ntmFin") Then
                                         uIniHour = 1
                                     Else
-                                        If varLoginDialerStartTime.ToString("hh:mm:ss") < sqlReader("ntmIni") Then
+                                        If varLoginDialerStartTime.ToString("HH:mm:ss") < sqlReader("ntmIni") Then
                                             uIniHour = 2
                                         Else
-                                            If varLoginDialerStartTime.ToString("hh:mm:ss") > sqlReader("ntmfin") Then
+                                            If varLoginDialerStartTime.ToString("HH:mm:ss") > sqlReader("ntmfin") Then
                                                 uIniHour = 3
                                             End If
                                         End If
                                     End If
-                                    If varLoginDialerEndTime.ToString("hh:mm:ss") >= sqlReader("ntmIni") And _
-                                        varLoginDialerEndTime.ToString("hh:mm:ss") <= sqlReader("ntmFin") Then
+                                    If varLoginDialerEndTime.ToString("HH:mm:ss") >= sqlReader("ntmIni") And _
+                                        varLoginDialerEndTime.ToString("HH:mm:ss") <= sqlReader("ntmFin") Then
                                         uFinishHour = 1
                                     Else
-                                        If varLoginDialerEndTime.ToString("hh:mm:ss") < sqlReader("ntmIni") Then
+                                        If varLoginDialerEndTime.ToString("HH:mm:ss") < sqlReader("ntmIni") Then
                                             uFinishHour = 2
                                         Else
-                                            If varLoginDialerEndTime.ToString("hh:mm:ss") > sqlReader("ntmfin") Then
+                                            If varLoginDialerEndTime.ToString("HH:mm:ss") > sqlReader("ntmfin") Then
                                                 uFinishHour = 3
                                             End If
                                         End If
@@ -1139,8 +1139,8 @@ Partial Public Class frmDeskPhoneLite
                     ' tM, tmIni and tmFin are sent as text here, where the ODBC branch sends
                     ' DateTime values.
                     commandCalljUpdate.Parameters.AddWithValue("@tM", FormatDateTime(Now, DateFormat.GeneralDate))
-                    commandCalljUpdate.Parameters.AddWithValue("@tmIni", varLoginDialerStartTime.ToString("hh:mm:ss"))
-                    commandCalljUpdate.Parameters.AddWithValue("@tmFin", varLoginDialerEndTime.ToString("hh:mm:ss"))
+                    commandCalljUpdate.Parameters.AddWithValue("@tmIni", varLoginDialerStartTime.ToString("HH:mm:ss"))
+                    commandCalljUpdate.Parameters.AddWithValue("@tmFin", varLoginDialerEndTime.ToString("HH:mm:ss"))
                     commandCalljUpdate.Parameters.AddWithValue("@tmDur", varHollydayDuration)
                     commandCalljUpdate.Parameters.AddWithValue("@hh", Strings.Left(varHollydayDuration, 2))
                     commandCalljUpdate.Parameters.AddWithValue("@mm", Mid(varHollydayDuration, 4, 2))

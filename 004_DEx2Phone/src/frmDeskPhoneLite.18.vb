@@ -188,17 +188,17 @@ Partial Public Class frmDeskPhoneLite
                         prmParameter = CmdInsertRecords.Parameters.Add("@dt", OdbcType.NVarChar, 8)
                         prmParameter.Value = today
                         rc = 456
-                        ' "hh" is the 12-hour hour with no AM/PM, so a start at 14:05:00 and one
-                        ' at 02:05:00 are stored as the same text. Both paths use this format.
-                        today = varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        ' "HH" is the 24-hour hour, so a start at 14:05:00 and one at 02:05:00
+                        ' are stored apart. Both paths use this format.
+                        today = varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss")
                         prmParameter = CmdInsertRecords.Parameters.Add("@tm", OdbcType.NVarChar, 8)
                         prmParameter.Value = today
                         rc = 457
-                        today = varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        today = varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss")
                         prmParameter = CmdInsertRecords.Parameters.Add("@tmini", OdbcType.NVarChar, 8)
                         prmParameter.Value = today
                         rc = 458
-                        today = varRecordingCallEndTime(srcdLineNo).ToString("hh:mm:ss")
+                        today = varRecordingCallEndTime(srcdLineNo).ToString("HH:mm:ss")
                         prmParameter = CmdInsertRecords.Parameters.Add("@tmfin", OdbcType.NVarChar, 8)
                         prmParameter.Value = today
                         rc = 459
@@ -219,12 +219,12 @@ Partial Public Class frmDeskPhoneLite
 
                         'Para inbound
                         rc = 464
-                        today = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        today = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss")
                         prmParameter = CmdInsertRecords.Parameters.Add("@InctmIni", OdbcType.NVarChar, 8)
                         prmParameter.Value = today
 
                         rc = 465
-                        today = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss")
+                        today = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss")
                         prmParameter = CmdInsertRecords.Parameters.Add("@InctmFin", OdbcType.NVarChar, 8)
                         prmParameter.Value = today
 
@@ -323,15 +323,15 @@ Partial Public Class frmDeskPhoneLite
                 rc = 19
                 sqlColumns = sqlColumns & ",tm"
                 sqlValues = sqlValues & ",?"
-                sqlParams.Add(varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss"))
+                sqlParams.Add(varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 sqlColumns = sqlColumns & ",tmIni"
                 sqlValues = sqlValues & ",?"
-                sqlParams.Add(varRecordingCallStartTime(srcdLineNo).ToString("hh:mm:ss"))
+                sqlParams.Add(varRecordingCallStartTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 sqlColumns = sqlColumns & ",tmFin"
                 sqlValues = sqlValues & ",?"
-                sqlParams.Add(varRecordingCallEndTime(srcdLineNo).ToString("hh:mm:ss"))
+                sqlParams.Add(varRecordingCallEndTime(srcdLineNo).ToString("HH:mm:ss"))
 
 
                 sqlColumns = sqlColumns & ",tmDur"
@@ -357,11 +357,11 @@ Partial Public Class frmDeskPhoneLite
                 'Para inbound
                 sqlColumns = sqlColumns & ",InctmIni"
                 sqlValues = sqlValues & ",?"
-                sqlParams.Add(m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss"))
+                sqlParams.Add(m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 sqlColumns = sqlColumns & ",InctmFin"
                 sqlValues = sqlValues & ",?"
-                sqlParams.Add(m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss"))
+                sqlParams.Add(m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss"))
 
                 rc = 29
                 sqlColumns = sqlColumns & ",InctmDur"

@@ -1078,9 +1078,9 @@ Partial Public Class frmDeskPhoneLite
                         newParamSP = sqlCmd.Parameters.Add("@dt", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
-                        ' "hh" is the 12-hour clock with no AM/PM marker, so 14:05:09 is written
-                        ' as 02:05:09. The same format is used for InctmIni and InctmFin.
-                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        ' "HH" is the 24-hour clock, so 14:05:09 is written as 14:05:09. The same
+                        ' format is used for InctmIni and InctmFin.
+                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss")
                         newParamSP = sqlCmd.Parameters.Add("@tm", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
@@ -1108,12 +1108,12 @@ Partial Public Class frmDeskPhoneLite
                         newParamSP.Value = varPathFileNameRecordingCallNow(srcdLineNo).Trim
 
                         'Agent Parameters section
-                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss")
+                        strDateInsert = m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss")
                         newParamSP = sqlCmd.Parameters.Add("@InctmIni", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmFin", Odbc.OdbcType.NVarChar, 8)
-                        newParamSP.Value = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss")
+                        newParamSP.Value = m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss")
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmDur", Odbc.OdbcType.NVarChar, 50)
                         newParamSP.Value = m_vstrRecordingPreIncomingCallDuration(srcdLineNo)
@@ -1197,7 +1197,7 @@ Partial Public Class frmDeskPhoneLite
                 strFieldValueInUse &= "," & m_gvstrTodayDate
 
                 strFieldNameInUse &= ",tm"
-                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss") & "'"
 
 
                 strFieldNameInUse &= ",tmIni"
@@ -1222,10 +1222,10 @@ Partial Public Class frmDeskPhoneLite
 
                 'Agent Parameters section
                 strFieldNameInUse &= ",InctmIni"
-                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentStartTime(srcdLineNo).ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmFin"
-                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & m_vdteIncomingCallAgentEndTime(srcdLineNo).ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmDur"
                 strFieldValueInUse &= ",'" & Replace(m_vstrRecordingPreIncomingCallDuration(srcdLineNo), "'", "''") & "'"
@@ -1415,7 +1415,7 @@ Partial Public Class frmDeskPhoneLite
                         newParamSP = sqlCmd.Parameters.Add("@dt", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
-                        strDateInsert = pdteAgentStart.ToString("hh:mm:ss")
+                        strDateInsert = pdteAgentStart.ToString("HH:mm:ss")
                         newParamSP = sqlCmd.Parameters.Add("@tm", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
@@ -1441,13 +1441,13 @@ Partial Public Class frmDeskPhoneLite
                         newParamSP.Value = strPathFileNameBeingRecorded.Trim
 
                         'Agent Parameters section
-                        strDateInsert = pdteAgentEnd.ToString("hh:mm:ss")
+                        strDateInsert = pdteAgentEnd.ToString("HH:mm:ss")
                         ' InctmIni gets the agent end time, the same value as InctmFin.
                         newParamSP = sqlCmd.Parameters.Add("@InctmIni", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmFin", Odbc.OdbcType.NVarChar, 8)
-                        newParamSP.Value = pdteAgentEnd.ToString("hh:mm:ss")
+                        newParamSP.Value = pdteAgentEnd.ToString("HH:mm:ss")
 
                         newParamSP = sqlCmd.Parameters.Add("@InctmDur", Odbc.OdbcType.NVarChar, 50)
                         newParamSP.Value = strRecordingPreIncomingCallDuration
@@ -1525,7 +1525,7 @@ Partial Public Class frmDeskPhoneLite
                 strFieldValueInUse &= "," & m_gvstrTodayDate
 
                 strFieldNameInUse &= ",tm"
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
 
 
                 strFieldNameInUse &= ",tmIni"
@@ -1552,10 +1552,10 @@ Partial Public Class frmDeskPhoneLite
                 'Agent Parameters section
                 strFieldNameInUse &= ",InctmIni"
                 ' InctmIni and InctmFin both hold the agent end time.
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmFin"
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmDur"
                 strFieldValueInUse &= ",'" & Replace(strRecordingPreIncomingCallDuration, "'", "''") & "'"
@@ -1685,9 +1685,9 @@ Partial Public Class frmDeskPhoneLite
                         mySQLParameter.Value = srcUserAccion.Trim()
                         mySQLParameter = mySQLCommand.Parameters.Add("@sttus", Odbc.OdbcType.NVarChar, 60)
                         mySQLParameter.Value = srcStatus.Trim()
-                        ' The start time is sent as hh:mm:ss, eight characters, which fits the
-                        ' NVarChar 8 slot. The 12-hour clock drops the AM/PM distinction.
-                        vStringFormatDateTimeMDY = srcIncStartTime.ToString("hh:mm:ss")
+                        ' The start time is sent as HH:mm:ss, eight characters, which fits the
+                        ' NVarChar 8 slot.
+                        vStringFormatDateTimeMDY = srcIncStartTime.ToString("HH:mm:ss")
                         mySQLParameter = mySQLCommand.Parameters.Add("@InctmusrFin", Odbc.OdbcType.NVarChar, 8)
                         mySQLParameter.Value = vStringFormatDateTimeMDY.Trim()
                         mySQLParameter = mySQLCommand.Parameters.Add("@svcslvl", Odbc.OdbcType.BigInt)
@@ -1749,7 +1749,7 @@ Partial Public Class frmDeskPhoneLite
                 ' added first, then the WHERE values, matching the ? order in sqlString.
                 varOleDbCommand.Parameters.AddWithValue("@usrAcc", srcUserAccion.Trim())
                 varOleDbCommand.Parameters.AddWithValue("@sttus", srcStatus.Trim())
-                varOleDbCommand.Parameters.AddWithValue("@InctmusrFin", srcIncStartTime.ToString("hh:mm:ss"))
+                varOleDbCommand.Parameters.AddWithValue("@InctmusrFin", srcIncStartTime.ToString("HH:mm:ss"))
                 If srcOptsel = 0 Then
                     varOleDbCommand.Parameters.AddWithValue("@ph", srcPhone.Trim())
                     varOleDbCommand.Parameters.AddWithValue("@ExtTrnsfrd", srcExtension.Trim())

@@ -471,13 +471,13 @@ Partial Public Class frmDeskPhoneLite
                     olderParamter1 = ODdbCmd1.Parameters.Add("@dt", Odbc.OdbcType.DateTime)
                     olderParamter1.Value = pdate
 
-                    vstrStrTimeToInsert = ptime.ToString("hh:mm:ss")
+                    vstrStrTimeToInsert = ptime.ToString("HH:mm:ss")
                     ' Both @tm and @InctmIni receive pdate rather than ptime, so on this path the
                     ' time of day stored is the one carried inside pdate.
                     olderParamter1 = ODdbCmd1.Parameters.Add("@tm", Odbc.OdbcType.DateTime)
                     olderParamter1.Value = pdate
 
-                    vstrStrTimeToInsert = ptime.ToString("hh:mm:ss")
+                    vstrStrTimeToInsert = ptime.ToString("HH:mm:ss")
                     olderParamter1 = ODdbCmd1.Parameters.Add("@InctmIni", Odbc.OdbcType.DateTime)
                     olderParamter1.Value = pdate
 

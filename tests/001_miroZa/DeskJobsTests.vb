@@ -212,6 +212,23 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub CountsAnEveningQueueCallInItsHour()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559008', 'Evening', ?, 'ACCEPTED', ?, ?)", desk.cmbQueueStatistics.Text, Today.AddHours(21.5), Today.AddHours(21.5))
+        desk.TabControl2.SelectedTab = desk.TabPage4
+        desk.cmbQueueRangeBy.SelectedItem = "Hours"
+        desk.dtpInitDateQS.Value = Today
+        desk.dtpEndDateQS.Value = Today
+        desk.dtpInitTimeQS.Value = Today.AddHours(21)
+
+        desk.btnShowQStatistics.PerformClick()
+        Dim accepted = desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "ACCEPTED").SubItems
+        Assert.Equal("1", accepted(1).Text)
+        Scalar("delete from dtLmCRQu70112 where ph = '5559008'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsAnAgentOnTheBoardListensWhispersBargesInAndSavesTheSession()
         Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
         Scalar("delete from dtLmInfo70102 where hstnm = 'anahost'")
