@@ -691,14 +691,17 @@ Partial Public Class frmCMS
 
     ''' <summary>
     ''' The customers waiting for a call back (status CALL BACK in the campaign's customer table),
-    ''' written to the call-center log.
+    ''' written to the call-center log and shown on the display (AddToStatusLog).
     ''' </summary>
     Private Sub ShowTodayCallBackPending()
         Try
             Dim lTable As DataTable = fnQueryTable("select ph, nm from " & vgstrClientTableNameCampaign.Trim & " where sttus = ?", "CALL BACK")
+            Dim lPending As String = ""
             For Each lRow As DataRow In lTable.Rows
                 WriteLogFilesCallCenter("Call back pending: " & lRow("ph").ToString.Trim & " " & lRow("nm").ToString.Trim)
+                lPending = lPending & " " & lRow("ph").ToString.Trim & " " & lRow("nm").ToString.Trim
             Next
+            If lPending <> "" Then AddToStatusLog("Call back pending:" & lPending)
         Catch ex As Exception
             UpdateLog("Error 92148 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

@@ -86,7 +86,8 @@ Partial Public Class frmCMS
 
     ''' <summary>
     ''' Call-back reminder: every vintReminderCallBackTimeCount ticks (seconds) the call-backs
-    ''' due today are written to the call-center log (ShowTodayCallBackPending).
+    ''' due today are written to the call-center log and shown on the display
+    ''' (ShowTodayCallBackPending).
     ''' </summary>
     Private Sub TimerRemember_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRemember.Tick
         vintReminderCallBackTimeCounter = vintReminderCallBackTimeCounter + 1

@@ -327,6 +327,7 @@ Public Class DeskJobsTests
             Raise(desk.TimerRemember, "OnTick", EventArgs.Empty)
         Next
         Assert.Contains("Call back pending: 5550123 Test Customer", IO.File.ReadAllText("Logqccdex.txt").Substring(logged))
+        Assert.Equal("Call back pending: 5550123 Test Customer", desk.lblDisplayInfo.Text)
         Scalar("update dtCtMstr10101 set sttus = '' where ph = '5550123'")
         CloseDesk(desk)
     End Sub

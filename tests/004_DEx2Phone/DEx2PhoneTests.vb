@@ -248,6 +248,20 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub ShowsTheCallBacksDueOnTheDisplayEveryFifteenSeconds()
+        DbValue("update dtCtMstr10101 set sttus = 'CALL BACK' where ph = '5550123'")
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        phone.TimerRemember.Enabled = False
+
+        For second As Integer = 1 To 15
+            phone.GetType().GetMethod("TimerRemember_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(phone, New Object() {phone.TimerRemember, EventArgs.Empty})
+        Next
+        Assert.Equal("Call back pending: 5550123 Test Customer", phone.lblDisplayInfo.Text)
+        DbValue("update dtCtMstr10101 set sttus = '' where ph = '5550123'")
+    End Sub
+
+    <Fact>
     Public Sub DialsTheCustomersNumberFromTheCard()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         phone.txtPhoneClient.Text = "5550123"
