@@ -126,6 +126,37 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub FiltersTheQueueCallsByStatusAndTheSupervisedCallsByUserAndSupervisor()
+        Scalar("delete from dtAgScty25100 where SlsmId = '002'")
+        Scalar("insert into dtAgScty25100 (SlsmId, usr, pass, slsmn, nm, GrpNm) values ('002', 'ANA', 'ANA', 'Ana', 'Ana', 'SALES')")
+        For Each status As String In {"ACCEPTED", "REJECTED"}
+            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559004', 'Filters', 'SALES', ?, now(), now())", status)
+        Next
+        For Each user As String In {"001", "002"}
+            Scalar("insert into dtLmCRcd70110 (ph, nm, CllTp, slsmId, usrAcc, dt, tm) values ('5559004', 'Filters', 'SUPERVISED', ?, ?, ?, '10:00:00')", user, user, Now.ToString("yyyyMMdd"))
+        Next
+        Dim desk As miroZa.frmCMS = LogIn()
+        desk.TabControl2.SelectedTab = desk.TabPage7
+        desk.cmbDispositionQ.SelectedItem = "REJECTED"
+        desk.cmdFilterCallsQ.PerformClick()
+        Dim queueCalls As DataView = desk.dgrdQueueCalls.DataSource
+        Assert.Equal({"REJECTED"}, queueCalls.Cast(Of DataRowView).Select(Function(row) row("sttus").ToString()).Distinct())
+
+        desk.TabControl2.SelectedTab = desk.TabPage5
+        For Each byName In {Tuple.Create(desk.cmbUserFilterQV, "slsmId"), Tuple.Create(desk.cmbSupervFilterQV, "usrAcc")}
+            byName.Item1.SelectedItem = "Ana"
+            desk.cmdFilterCallsQV.PerformClick()
+            Dim supervised As DataView = desk.dgrdSupervisions.DataSource
+            Assert.Equal({"002"}, supervised.Cast(Of DataRowView).Select(Function(row) row(byName.Item2).ToString()).Distinct())
+            byName.Item1.SelectedItem = "ALL"
+        Next
+        Scalar("delete from dtLmCRQu70112 where ph = '5559004'")
+        Scalar("delete from dtLmCRcd70110 where ph = '5559004'")
+        Scalar("delete from dtAgScty25100 where SlsmId = '002'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub PlaysARecordedCallAndExportsTheListAndTheRecording()
         Dim desk As miroZa.frmCMS = LogIn()
         Dim before As Integer = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
@@ -181,12 +212,30 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub CountsAnEveningQueueCallInItsHour()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559008', 'Evening', ?, 'ACCEPTED', ?, ?)", desk.cmbQueueStatistics.Text, Today.AddHours(21.5), Today.AddHours(21.5))
+        desk.TabControl2.SelectedTab = desk.TabPage4
+        desk.cmbQueueRangeBy.SelectedItem = "Hours"
+        desk.dtpInitDateQS.Value = Today
+        desk.dtpEndDateQS.Value = Today
+        desk.dtpInitTimeQS.Value = Today.AddHours(21)
+
+        desk.btnShowQStatistics.PerformClick()
+        Dim accepted = desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "ACCEPTED").SubItems
+        Assert.Equal("1", accepted(1).Text)
+        Scalar("delete from dtLmCRQu70112 where ph = '5559008'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsAnAgentOnTheBoardListensWhispersBargesInAndSavesTheSession()
         Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
         Scalar("delete from dtLmInfo70102 where hstnm = 'anahost'")
         Scalar("insert into dtLmSttn70101 (cab, hstnm, slsmid, slsmn, GrpNm, Sttus, oln, usrExt, ph, nm) values ('Station 02', 'anahost', '002', 'Ana', 'SALES', 'Busy', 1, '701', '5551234', 'Caller Ana')")
         Scalar("insert into dtLmInfo70102 (hstnm, cab, usrExt) values ('anahost', 'Station 02', '701')")
         Dim desk As miroZa.frmCMS = LogIn()
+        Assert.Equal(ToolStripItemPlacement.Main, desk.tstbtnWhisper.Placement)
         WaitFor(Function() desk.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow).Any(Function(row) row.Cells(0).Value = "Ana"))
         Dim agent As DataGridViewRow = desk.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow).First(Function(row) row.Cells(0).Value = "Ana")
         Assert.Equal("Busy", agent.Cells(2).Value)
@@ -202,10 +251,19 @@ Public Class DeskJobsTests
             desk.tstbtnEndSession.PerformClick()
             WaitFor(Function() Not desk.vsuao.IsLineBusy(0))
             Assert.Equal("Stopped", desk.lblDisplayInfo.Text)
+            Assert.Equal("0", Scalar("select MonOn + 0 from dtLmInfo70102 where hstnm = 'anahost'"))
         Next
         desk.tstbtnStartSession.PerformClick()
         desk.tstbtnBargeIn.PerformClick()
         Assert.Equal("1", Scalar("select trnfrCll from dtLmInfo70102 where hstnm = 'anahost'"))
+        Assert.Equal("101", Scalar("select trnfrExt from dtLmInfo70102 where hstnm = 'anahost'"))
+        ' The taken call reaches the desk's extension, is answered and ends: a session can start again.
+        Helper(GetType(miroZaTests), "SendSip", "INVITE", "taken-1", "5551234", "")
+        DirectCast(Helper(GetType(miroZaTests), "IncomingCallPopup"), miroZa.dlgIncomingCall).OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0))
+        Helper(GetType(miroZaTests), "SendSip", "BYE", "taken-1", "5551234", "")
+        WaitFor(Function() desk.tstbtnStartSession.Enabled)
+        Assert.True(desk.tstbtnStartSession.Enabled And desk.tstbtnWhisper.Enabled)
 
         desk.TabControl2.SelectedTab = desk.TabPage5
         desk.cmdFilterCallsQV.PerformClick()
@@ -269,6 +327,7 @@ Public Class DeskJobsTests
             Raise(desk.TimerRemember, "OnTick", EventArgs.Empty)
         Next
         Assert.Contains("Call back pending: 5550123 Test Customer", IO.File.ReadAllText("Logqccdex.txt").Substring(logged))
+        Assert.Equal("Call back pending: 5550123 Test Customer", desk.lblDisplayInfo.Text)
         Scalar("update dtCtMstr10101 set sttus = '' where ph = '5550123'")
         CloseDesk(desk)
     End Sub
