@@ -97,7 +97,8 @@ create table dtCfcabn35115 (
 create table dtcfCmpg35100 (
   id int auto_increment primary key,
   Cmpng varchar(80) not null default '', SpAccNm varchar(60) not null default '', iddblsnmclt varchar(60) not null default '',
-  iddblsnmcltbk varchar(60) not null default '', iddblsnmcltDtil varchar(60) not null default ''
+  iddblsnmcltbk varchar(60) not null default '', iddblsnmcltDtil varchar(60) not null default '',
+  OnWrpTm bit not null default 0, WrpTm int not null default 0, WrpTmTpCll int not null default 0
 );
 
 create table dtCfstts35108 (

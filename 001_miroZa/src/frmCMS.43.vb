@@ -263,7 +263,6 @@ Partial Public Class frmCMS
             vboolEnabledDialTo = False
             lblScrDisplay.Text = "Dial to"
             vintTempVarWhoHangupClick = 0
-            UpdateStatusCallStationMon2("Hangup")
         Catch ex As Exception
             UpdateLog("Error 92132 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try
@@ -621,13 +620,29 @@ Partial Public Class frmCMS
 #Region "Start-up readers"
 
     ''' <summary>
-    ''' The campaign's settings (dtcfCmpg35100): the campaign shown and its client tables.
+    ''' The running campaign name is stored in upper case, while the voicemail campaign keeps the
+    ''' case as selected. Both values are trimmed. gvarDialerCampaignSelected must not be Nothing.
     ''' </summary>
     Private Sub cmdSetCampaign()
+        vgstrRunningCampaignName = gvarDialerCampaignSelected.Trim.ToUpper
+        varDialerVoiceMailCampaignSelected = gvarDialerCampaignSelected.Trim
+
+        SetCampaingFields(gvarDialerCampaignSelected.Trim.ToUpper)
+    End Sub
+
+    ''' <summary>
+    ''' The campaign's settings (dtcfCmpg35100, Cmpng): its client tables and its agents' wrap-up
+    ''' after a call (OnWrpTm on, WrpTm seconds, WrpTmTpCll the call type: 0 outbound, 1 inbound,
+    ''' 2 any).
+    ''' </summary>
+    Public Sub SetCampaingFields(ByVal scfCampaign As String)
         Try
-            If gvarDialerCampaignSelected.Trim = "" Then gvarDialerCampaignSelected = varDialerCampaingDefault
-            If vgboolEnabledClientTableNameByCampaign = True Then
-                vgstrClientTableNameCampaign = FindCampaignCustomerTableName(gvarDialerCampaignSelected, "iddblsnmclt")
+            Modgrl.SetClientCampaignTable(scfCampaign)
+            Dim lTable As DataTable = fnQueryTable("select * from dtcfCmpg35100 where Cmpng = ?", scfCampaign.Trim)
+            If lTable.Rows.Count > 0 Then
+                m_vboolAgentWrapupTimeEnabledCampaign = CBool(lTable.Rows(0)("OnWrpTm"))
+                m_vlongAgentWrapupTime = CLng(lTable.Rows(0)("WrpTm"))
+                CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = CInt(lTable.Rows(0)("WrpTmTpCll"))
             End If
         Catch ex As Exception
             UpdateLog("Error 92144 " & ex.Message, CurDir.Trim & "\Logfile.txt")

@@ -89,6 +89,7 @@ Partial Public Class frmDeskPhoneLite
             If CCDExVariables.boolLoginUser = False Then
                 FindStationHostName()
                 FindSipUserAccountHostname()
+                CCDExVariables.gvarDialerCampaignSelected = FindIdFieldValueVariant("CmpngDef", 0)
                 CCDExVariables.boolLoginUser = varSalesmanId.Trim <> ""
             End If
 
@@ -214,6 +215,9 @@ Partial Public Class frmDeskPhoneLite
         If vgstrClientTableNameCampaign.Trim() = "" Then
             vgstrClientTableNameCampaign = "dtCtMstr10101"
         End If
+
+        cmdSetCampaign()
+        lblCampaign.Text = "Campaign: " & gvarDialerCampaignSelected.Trim().ToLower() + " "
 
         lblStation.Text = "     " & varStationOnSales.Trim().ToLower
         lblUserid.Text = "     " & varSalesmanName.ToLower.Trim

@@ -3,8 +3,8 @@ Imports System.Data.OleDb
 Imports System.IO
 
 ''' <summary>
-''' Members the form's handlers call that the first commit holds nowhere: as the agent desktop
-''' (frmCMS) has them written, and SetCampaingFields, which only the phone calls.
+''' Members the form's handlers call that the first commit holds nowhere, as the agent desktop
+''' (frmCMS) has them written.
 ''' </summary>
 Partial Public Class frmDeskPhoneLite
 
@@ -234,7 +234,6 @@ Partial Public Class frmDeskPhoneLite
             vboolEnabledDialTo = False
             lblScrDisplay.Text = "Dial to"
             vintTempVarWhoHangupClick = 0
-            UpdateStatusCallStationMon2("Hangup")
         Catch ex As Exception
             UpdateLog("Error 92132 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try
@@ -552,11 +551,22 @@ Partial Public Class frmDeskPhoneLite
 
     End Sub
     ''' <summary>
-    ''' The campaign's client tables (and label) once it is set.
+    ''' The campaign's settings (dtcfCmpg35100, Cmpng): its client tables and its agents' wrap-up
+    ''' after a call (OnWrpTm on, WrpTm seconds, WrpTmTpCll the call type: 0 outbound, 1 inbound,
+    ''' 2 any).
     ''' </summary>
     Public Sub SetCampaingFields(ByVal scfCampaign As String)
-        Modgrl.SetClientCampaignTable(scfCampaign)
-        lblCampaign.Text = "Campaign: " & scfCampaign.Trim.ToLower
+        Try
+            Modgrl.SetClientCampaignTable(scfCampaign)
+            Dim lTable As DataTable = fnQueryTable("select * from dtcfCmpg35100 where Cmpng = ?", scfCampaign.Trim)
+            If lTable.Rows.Count > 0 Then
+                m_vboolAgentWrapupTimeEnabledCampaign = CBool(lTable.Rows(0)("OnWrpTm"))
+                m_vlongAgentWrapupTime = CLng(lTable.Rows(0)("WrpTm"))
+                CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = CInt(lTable.Rows(0)("WrpTmTpCll"))
+            End If
+        Catch ex As Exception
+            UpdateLog("Error 92144 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+        End Try
     End Sub
 
     ''' <summary>

@@ -368,20 +368,32 @@ Public Class miroZaTests
 
     <Fact>
     Public Sub WrapsUpAfterACallAndRestarts()
-        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
-        SetSetting(desk, "m_vboolAgentWrapupTimeEnabledCampaign", True)
-        SetSetting(desk, "m_vlongAgentWrapupTime", 60L)
-        miroZa.CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2
-        DialAndConnect(desk, 0)
+        ' The campaign's wrap-up (dtcfCmpg35100), which the desk loads at log-in: 60 s after a call
+        ' of any type.
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim command As New OdbcCommand("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'DEFAULT'", connection)
+            command.ExecuteNonQuery()
+            Try
+                Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+                DialAndConnect(desk, 0)
 
-        desk.cmdHangupCall.PerformClick()
-        WaitFor(Function() desk.tlpWrapTime.Visible)
-        Assert.StartsWith("Wrap-up Elapsed Time", desk.lblWrapTime.Text)
-        desk.btnRestartWrap.PerformClick()
-        Assert.False(desk.tlpWrapTime.Visible)
-        WaitFor(Function() False, 2)
-        Assert.False(desk.tlpWrapTime.Visible)
-        CloseDesk(desk)
+                desk.cmdHangupCall.PerformClick()
+                WaitFor(Function() desk.tlpWrapTime.Visible)
+                Assert.StartsWith("Wrap-up Elapsed Time", desk.lblWrapTime.Text)
+                Dim status As New OdbcCommand("select Sttus from dtLmSttn70101 where hstnm = ?", connection)
+                status.Parameters.AddWithValue("@hstnm", miroZa.CCDExVariables.varStrStationHostNameMonitoring)
+                Assert.Equal("Wrap-up", status.ExecuteScalar().ToString())
+                desk.btnRestartWrap.PerformClick()
+                Assert.False(desk.tlpWrapTime.Visible)
+                WaitFor(Function() False, 2)
+                Assert.False(desk.tlpWrapTime.Visible)
+                CloseDesk(desk)
+            Finally
+                command.CommandText = "update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'DEFAULT'"
+                command.ExecuteNonQuery()
+            End Try
+        End Using
     End Sub
 
     <Fact>

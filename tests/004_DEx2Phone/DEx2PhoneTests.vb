@@ -310,21 +310,25 @@ Public Class DEx2PhoneTests
 
     <Fact>
     Public Sub WrapsUpAfterACallAndRestarts()
-        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
-        ' The campaign's wrap-up settings, which no code loads.
-        For Each setting As KeyValuePair(Of String, Object) In {New KeyValuePair(Of String, Object)("m_vboolAgentWrapupTimeEnabledCampaign", True),
-                                                                New KeyValuePair(Of String, Object)("m_vlongAgentWrapupTime", 60L)}
-            GetType(DEx2Phone.frmDeskPhoneLite).GetField(setting.Key, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(phone, setting.Value)
-        Next
-        DEx2Phone.CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2
-        DialAndConnect(phone)
+        ' The campaign's wrap-up (dtcfCmpg35100), which the phone loads when it starts: 60 s after a
+        ' call of any type.
+        DbValue("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'DEFAULT'")
+        Try
+            Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+            DialAndConnect(phone)
+            Dim status As Func(Of String) = Function() DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", DEx2Phone.CCDExVariables.varStrStationHostNameMonitoring)
+            WaitFor(Function() status() = "Call connected")
 
-        phone.cmdHangupCall.PerformClick()
-        WaitFor(Function() phone.tlpWrapTime.Visible)
-        Assert.StartsWith("Wrap-up Elapsed Time", phone.lblWrapTime.Text)
-        phone.btnRestartWrap.PerformClick()
-        WaitFor(Function() False, 2)
-        Assert.False(phone.tlpWrapTime.Visible)
+            phone.cmdHangupCall.PerformClick()
+            WaitFor(Function() phone.tlpWrapTime.Visible)
+            Assert.StartsWith("Wrap-up Elapsed Time", phone.lblWrapTime.Text)
+            Assert.Equal("Wrap-up", status())
+            phone.btnRestartWrap.PerformClick()
+            WaitFor(Function() False, 2)
+            Assert.False(phone.tlpWrapTime.Visible)
+        Finally
+            DbValue("update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'DEFAULT'")
+        End Try
     End Sub
 
     <Fact>
