@@ -53,11 +53,12 @@ insert into dtMnOpls95002 (grp, dsc, KeyOpt, ImgIdx, tagPrfle)
 values ('A', 'Users', 'A1', 0, 'P1'), ('A', 'Queues', 'A2', 0, 'P1');
 insert into dtPfSolP35250 (tagprfle, enbld) values ('P1', 1);
 
--- SIP account pointing at this machine
+-- SIP account pointing at this machine; its answering machine's messages go under config/messages (the programs
+-- run from config/ and make the folder at start-up)
 insert into dtSpSrvr92101 (AccNm, SpAccntDef, Locdom, DomPrt, SpPrt, rptPrt, LgUsr, Pwd, DplyNm, vopSpPxy, vopSpOPxy,
-  TtGrlLn, TtRngsToHngpOutss, LgUsrAcd, PwdAcd, TtGrlLnAcd, OnRgstrSipPxy, cdcG711U, vopEchoCncl, done)
+  MsgRecPath, TtGrlLn, TtRngsToHngpOutss, LgUsrAcd, PwdAcd, TtGrlLnAcd, OnRgstrSipPxy, cdcG711U, vopEchoCncl, done)
 values ('LOCAL', 'LOCAL', '127.0.0.1', '5060', 5060, 7000, '101', '101', 'Agent 101', '127.0.0.1', '',
-  '4', '6', '600', '600', '4', 1, 1, 1, 1);
+  '.\\messages', '4', '6', '600', '600', '4', 1, 1, 1, 1);
 -- Dial-plan signs (src "open|close") and the dial-plan columns they fill; one plan as the form's example
 -- "<1>(xxxxxxxxxx){9}" is stored.
 insert into dtSpDSrc92002 (src, FldSrc, FldRes, FldLng)

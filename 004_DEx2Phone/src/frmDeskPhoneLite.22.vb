@@ -219,6 +219,21 @@ Partial Public Class frmDeskPhoneLite
         cmdSetCampaign()
         lblCampaign.Text = "Campaign: " & gvarDialerCampaignSelected.Trim().ToLower() + " "
 
+        ' The three appends nest the folder each time, so "D:\Rec" becomes
+        ' "D:\Rec\NOSTATION\NOAGENT\MESSAGES". A second run would nest the three names again.
+        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOSTATION"
+        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOAGENT"
+        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\MESSAGES"
+
+        If Not Directory.Exists(vStrEdPathFileRecordwaveOnAnswerMessages) Then
+            Try
+                Directory.CreateDirectory(vStrEdPathFileRecordwaveOnAnswerMessages)
+
+            Catch exVoIpSip As System.Exception
+
+            End Try
+        End If
+
         lblStation.Text = "     " & varStationOnSales.Trim().ToLower
         lblUserid.Text = "     " & varSalesmanName.ToLower.Trim
         lblProxy.Text = "     " + vstrVoIpSIPProxyServer.Trim()

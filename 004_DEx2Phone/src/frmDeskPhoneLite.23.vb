@@ -52,7 +52,7 @@ Partial Public Class frmDeskPhoneLite
     ''' Loads the SIP server account (dtSpSrvr92101, AccNm) into the SIP settings that
     ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, SIP and RTP
     ''' ports, the general login when the account gives one, the answering machine (auto answering
-    ''' mode) and the fail-over account.
+    ''' mode) and its message folder, the call recordings' folder and the fail-over account.
     ''' </summary>
     Public Sub SetConfigurationSipServerSettings(ByVal pSipServerAccount As String)
         Try
@@ -80,6 +80,8 @@ Partial Public Class frmDeskPhoneLite
                 vstrVoIpSipDisplayName = lRow("DplyNm").ToString.Trim
             End If
             CCDExVariables.gmboolvarAnswerMachineOn = CBool(lRow("AnsMshOn"))
+            vStrEdPathFileRecordwaveOnAnswerMessages = lRow("MsgRecPath").ToString.Trim
+            vStrPathToRecordCall = lRow("CallRecPath").ToString.Trim
             CCDExVariables.m_gvintEnabledRegisterFailOver = CInt(CBool(lRow("done")))
             CCDExVariables.m_gvstrSipServerAccountSelectedBackupFailOver = lRow("DomPrt").ToString.Trim
         Catch ex As Exception

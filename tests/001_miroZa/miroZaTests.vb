@@ -434,17 +434,47 @@ Public Class miroZaTests
             Assert.Empty(Application.OpenForms.OfType(Of miroZa.dlgIncomingCall)())
 
             ' The greeting (ccdex.ini [Queue] MesssagesWaveStart) ends, the line is held and the
-            ' caller's message recorded into the messages folder until the caller hangs up.
+            ' caller's message recorded under the account's message folder (MsgRecPath) until the
+            ' caller hangs up.
             WaitFor(Function() desk.vsuao.IsLineHold(0))
             Assert.True(desk.vsuao.IsLineHold(0))
-            Dim folder As String = GetType(miroZa.frmCMS).GetField("vStrEdPathFileRecordwaveOnAnswerMessages", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(desk).ToString()
+            Dim folder As String
+            Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+                connection.Open()
+                folder = New OdbcCommand("select MsgRecPath from dtSpSrvr92101 where AccNm = 'LOCAL'", connection).ExecuteScalar().ToString()
+            End Using
             SendSip("BYE", callId, phone)
-            WaitFor(Function() IO.Directory.GetFiles(folder, "*~" & phone & ".wav").Length > 0)
-            Assert.Single(IO.Directory.GetFiles(folder, "*~" & phone & ".wav"))
+            WaitFor(Function() IO.Directory.GetFiles(folder, "*~" & phone & ".wav", IO.SearchOption.AllDirectories).Length > 0)
+            Assert.Single(IO.Directory.GetFiles(folder, "*~" & phone & ".wav", IO.SearchOption.AllDirectories))
         Finally
             miroZa.CCDExVariables.gmboolvarAnswerMachineOn = False
         End Try
         CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub RecordsACallUnderTheAccountsRecordingFolder()
+        ' The SIP account's call recording folder (CallRecPath), which the desk loads at log-in.
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "calls-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim command As New OdbcCommand("update dtSpSrvr92101 set CallRecPath = ? where AccNm = 'LOCAL'", connection)
+            command.Parameters.AddWithValue("@CallRecPath", folder)
+            command.ExecuteNonQuery()
+            Try
+                Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+                DialAndConnect(desk, 0)
+                desk.cmdHangupCall.PerformClick()
+                WaitFor(Function() IO.Directory.GetFiles(folder, "*.wav", IO.SearchOption.AllDirectories).Length > 0)
+                Assert.Single(IO.Directory.GetFiles(folder, "*.wav", IO.SearchOption.AllDirectories))
+                CloseDesk(desk)
+            Finally
+                command.Parameters(0).Value = ""
+                command.ExecuteNonQuery()
+                IO.Directory.Delete(folder, True)
+            End Try
+        End Using
     End Sub
 
     <Fact>
