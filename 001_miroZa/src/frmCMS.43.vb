@@ -64,7 +64,7 @@ Partial Public Class frmCMS
     ''' Loads the SIP server account (dtSpSrvr92101, AccNm) into the SIP settings that
     ''' fnInitialize uses: proxy, domain, outbound proxy, register flag, total lines, SIP and RTP
     ''' ports, the general login when the account gives one, the answering machine (auto answering
-    ''' mode) and the fail-over account.
+    ''' mode) and its message folder, the call recordings' folder and the fail-over account.
     ''' </summary>
     Public Sub SetConfigurationSipServerSettings(ByVal pSipServerAccount As String)
         Try
@@ -92,6 +92,8 @@ Partial Public Class frmCMS
                 vstrVoIpSipDisplayName = lRow("DplyNm").ToString.Trim
             End If
             CCDExVariables.gmboolvarAnswerMachineOn = CBool(lRow("AnsMshOn"))
+            vStrEdPathFileRecordwaveOnAnswerMessages = lRow("MsgRecPath").ToString.Trim
+            vStrPathToRecordCall = lRow("CallRecPath").ToString.Trim
             CCDExVariables.m_gvintEnabledRegisterFailOver = CInt(CBool(lRow("done")))
             CCDExVariables.m_gvstrSipServerAccountSelectedBackupFailOver = lRow("DomPrt").ToString.Trim
         Catch ex As Exception
@@ -264,7 +266,6 @@ Partial Public Class frmCMS
             vboolEnabledDialTo = False
             lblScrDisplay.Text = "Dial to"
             vintTempVarWhoHangupClick = 0
-            UpdateStatusCallStationMon2("Hangup")
             If Not (tstbtnStartSession.Enabled Or tstbtnEndSession.Enabled) Then cmdDisconnect()
         Catch ex As Exception
             UpdateLog("Error 92132 " & ex.Message, CurDir.Trim & "\Logfile.txt")
@@ -623,13 +624,29 @@ Partial Public Class frmCMS
 #Region "Start-up readers"
 
     ''' <summary>
-    ''' The campaign's settings (dtcfCmpg35100): the campaign shown and its client tables.
+    ''' The running campaign name is stored in upper case, while the voicemail campaign keeps the
+    ''' case as selected. Both values are trimmed. gvarDialerCampaignSelected must not be Nothing.
     ''' </summary>
     Private Sub cmdSetCampaign()
+        vgstrRunningCampaignName = gvarDialerCampaignSelected.Trim.ToUpper
+        varDialerVoiceMailCampaignSelected = gvarDialerCampaignSelected.Trim
+
+        SetCampaingFields(gvarDialerCampaignSelected.Trim.ToUpper)
+    End Sub
+
+    ''' <summary>
+    ''' The campaign's settings (dtcfCmpg35100, Cmpng): its client tables and its agents' wrap-up
+    ''' after a call (OnWrpTm on, WrpTm seconds, WrpTmTpCll the call type: 0 outbound, 1 inbound,
+    ''' 2 any).
+    ''' </summary>
+    Public Sub SetCampaingFields(ByVal scfCampaign As String)
         Try
-            If gvarDialerCampaignSelected.Trim = "" Then gvarDialerCampaignSelected = varDialerCampaingDefault
-            If vgboolEnabledClientTableNameByCampaign = True Then
-                vgstrClientTableNameCampaign = FindCampaignCustomerTableName(gvarDialerCampaignSelected, "iddblsnmclt")
+            Modgrl.SetClientCampaignTable(scfCampaign)
+            Dim lTable As DataTable = fnQueryTable("select * from dtcfCmpg35100 where Cmpng = ?", scfCampaign.Trim)
+            If lTable.Rows.Count > 0 Then
+                m_vboolAgentWrapupTimeEnabledCampaign = CBool(lTable.Rows(0)("OnWrpTm"))
+                m_vlongAgentWrapupTime = CLng(lTable.Rows(0)("WrpTm"))
+                CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = CInt(lTable.Rows(0)("WrpTmTpCll"))
             End If
         Catch ex As Exception
             UpdateLog("Error 92144 " & ex.Message, CurDir.Trim & "\Logfile.txt")

@@ -89,6 +89,7 @@ Partial Public Class frmDeskPhoneLite
             If CCDExVariables.boolLoginUser = False Then
                 FindStationHostName()
                 FindSipUserAccountHostname()
+                CCDExVariables.gvarDialerCampaignSelected = FindIdFieldValueVariant("CmpngDef", 0)
                 CCDExVariables.boolLoginUser = varSalesmanId.Trim <> ""
             End If
 
@@ -213,6 +214,24 @@ Partial Public Class frmDeskPhoneLite
 
         If vgstrClientTableNameCampaign.Trim() = "" Then
             vgstrClientTableNameCampaign = "dtCtMstr10101"
+        End If
+
+        cmdSetCampaign()
+        lblCampaign.Text = "Campaign: " & gvarDialerCampaignSelected.Trim().ToLower() + " "
+
+        ' The three appends nest the folder each time, so "D:\Rec" becomes
+        ' "D:\Rec\NOSTATION\NOAGENT\MESSAGES". A second run would nest the three names again.
+        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOSTATION"
+        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOAGENT"
+        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\MESSAGES"
+
+        If Not Directory.Exists(vStrEdPathFileRecordwaveOnAnswerMessages) Then
+            Try
+                Directory.CreateDirectory(vStrEdPathFileRecordwaveOnAnswerMessages)
+
+            Catch exVoIpSip As System.Exception
+
+            End Try
         End If
 
         lblStation.Text = "     " & varStationOnSales.Trim().ToLower

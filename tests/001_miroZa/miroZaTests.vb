@@ -368,20 +368,32 @@ Public Class miroZaTests
 
     <Fact>
     Public Sub WrapsUpAfterACallAndRestarts()
-        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
-        SetSetting(desk, "m_vboolAgentWrapupTimeEnabledCampaign", True)
-        SetSetting(desk, "m_vlongAgentWrapupTime", 60L)
-        miroZa.CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2
-        DialAndConnect(desk, 0)
+        ' The campaign's wrap-up (dtcfCmpg35100), which the desk loads at log-in: 60 s after a call
+        ' of any type.
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim command As New OdbcCommand("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'DEFAULT'", connection)
+            command.ExecuteNonQuery()
+            Try
+                Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+                DialAndConnect(desk, 0)
 
-        desk.cmdHangupCall.PerformClick()
-        WaitFor(Function() desk.tlpWrapTime.Visible)
-        Assert.StartsWith("Wrap-up Elapsed Time", desk.lblWrapTime.Text)
-        desk.btnRestartWrap.PerformClick()
-        Assert.False(desk.tlpWrapTime.Visible)
-        WaitFor(Function() False, 2)
-        Assert.False(desk.tlpWrapTime.Visible)
-        CloseDesk(desk)
+                desk.cmdHangupCall.PerformClick()
+                WaitFor(Function() desk.tlpWrapTime.Visible)
+                Assert.StartsWith("Wrap-up Elapsed Time", desk.lblWrapTime.Text)
+                Dim status As New OdbcCommand("select Sttus from dtLmSttn70101 where hstnm = ?", connection)
+                status.Parameters.AddWithValue("@hstnm", miroZa.CCDExVariables.varStrStationHostNameMonitoring)
+                Assert.Equal("Wrap-up", status.ExecuteScalar().ToString())
+                desk.btnRestartWrap.PerformClick()
+                Assert.False(desk.tlpWrapTime.Visible)
+                WaitFor(Function() False, 2)
+                Assert.False(desk.tlpWrapTime.Visible)
+                CloseDesk(desk)
+            Finally
+                command.CommandText = "update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'DEFAULT'"
+                command.ExecuteNonQuery()
+            End Try
+        End Using
     End Sub
 
     <Fact>
@@ -422,17 +434,47 @@ Public Class miroZaTests
             Assert.Empty(Application.OpenForms.OfType(Of miroZa.dlgIncomingCall)())
 
             ' The greeting (ccdex.ini [Queue] MesssagesWaveStart) ends, the line is held and the
-            ' caller's message recorded into the messages folder until the caller hangs up.
+            ' caller's message recorded under the account's message folder (MsgRecPath) until the
+            ' caller hangs up.
             WaitFor(Function() desk.vsuao.IsLineHold(0))
             Assert.True(desk.vsuao.IsLineHold(0))
-            Dim folder As String = GetType(miroZa.frmCMS).GetField("vStrEdPathFileRecordwaveOnAnswerMessages", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(desk).ToString()
+            Dim folder As String
+            Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+                connection.Open()
+                folder = New OdbcCommand("select MsgRecPath from dtSpSrvr92101 where AccNm = 'LOCAL'", connection).ExecuteScalar().ToString()
+            End Using
             SendSip("BYE", callId, phone)
-            WaitFor(Function() IO.Directory.GetFiles(folder, "*~" & phone & ".wav").Length > 0)
-            Assert.Single(IO.Directory.GetFiles(folder, "*~" & phone & ".wav"))
+            WaitFor(Function() IO.Directory.GetFiles(folder, "*~" & phone & ".wav", IO.SearchOption.AllDirectories).Length > 0)
+            Assert.Single(IO.Directory.GetFiles(folder, "*~" & phone & ".wav", IO.SearchOption.AllDirectories))
         Finally
             miroZa.CCDExVariables.gmboolvarAnswerMachineOn = False
         End Try
         CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub RecordsACallUnderTheAccountsRecordingFolder()
+        ' The SIP account's call recording folder (CallRecPath), which the desk loads at log-in.
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "calls-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim command As New OdbcCommand("update dtSpSrvr92101 set CallRecPath = ? where AccNm = 'LOCAL'", connection)
+            command.Parameters.AddWithValue("@CallRecPath", folder)
+            command.ExecuteNonQuery()
+            Try
+                Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+                DialAndConnect(desk, 0)
+                desk.cmdHangupCall.PerformClick()
+                WaitFor(Function() IO.Directory.GetFiles(folder, "*.wav", IO.SearchOption.AllDirectories).Length > 0)
+                Assert.Single(IO.Directory.GetFiles(folder, "*.wav", IO.SearchOption.AllDirectories))
+                CloseDesk(desk)
+            Finally
+                command.Parameters(0).Value = ""
+                command.ExecuteNonQuery()
+                IO.Directory.Delete(folder, True)
+            End Try
+        End Using
     End Sub
 
     <Fact>
