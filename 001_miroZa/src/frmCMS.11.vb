@@ -48,6 +48,7 @@ Partial Public Class frmCMS
             ' The ring counters are reset so the next incoming call counts from zero.
             RingCount = 0
             RingCount2 = 0
+            UpdateStatusCallStationMon2("Disconnected Call")
 
         Catch ex As Exception
             ' Failures are only logged and never rethrown, so no exception leaves this event
@@ -604,8 +605,6 @@ Partial Public Class frmCMS
         m_gboolAutoRegisterIsTrying = False
         m_gboolAutoRegisterIsActive = False
 
-        UpdateStatusCallStationMon2("Registered")
-
         AddToStatusLog("Registered successfully.")
         lblDisplayInfo.Text = "On line"
         pictOffLine.Visible = False
@@ -637,6 +636,7 @@ Partial Public Class frmCMS
 
         'Can dial phones on line
         vboolExtensionHostOnLine = True
+        UpdateStatusCallStationMon2("Registered")
 
         If m_gvboolAsteriskQueueEnabled = True Then
             'start queue accept calls asterisk call in 

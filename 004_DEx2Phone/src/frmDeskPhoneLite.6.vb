@@ -54,6 +54,7 @@ Partial Public Class frmDeskPhoneLite
             ' The ring counters restart at zero so the next call counts from one.
             RingCount = 0
             RingCount2 = 0
+            UpdateStatusCallStationMon2("Disconnected Call")
 
         Catch ex As Exception
             Modgrl.WriteLogFilesACD("logacderr.log", "Message: " & Err.Description & ". Please notify your system manager. [OnIncRingStop]")
@@ -510,7 +511,6 @@ Partial Public Class frmDeskPhoneLite
         m_gboolAutoRegisterIsTrying = False
         m_gboolAutoRegisterIsActive = False
 
-        UpdateStatusCallStationMon2("Registered")
         AddToStatusLog("Registered successfully.")
         lblDisplayInfo.Text = "On line"
         pictOffLine.Visible = False
@@ -534,6 +534,7 @@ Partial Public Class frmDeskPhoneLite
 
         vgboolDialerRegisterOnline = True
         vboolExtensionHostOnLine = True
+        UpdateStatusCallStationMon2("Registered")
 
         ' The queue login runs only after the online flags above are set.
         If CCDExVariables.m_gvboolAsteriskQueueEnabled = True Then

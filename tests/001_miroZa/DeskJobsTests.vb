@@ -181,6 +181,28 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub ShowsTheStationOnLineItsRungOutCallAndOffLineInItsStatusRow()
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim host As String = Net.Dns.GetHostName()
+        Assert.Equal("Registered", Scalar("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+
+        Dim callId As String = "rowring-" & Guid.NewGuid().ToString("N")
+        Helper(GetType(miroZaTests), "SendSip", "INVITE", callId, "5550123", "")
+        Helper(GetType(miroZaTests), "IncomingCallPopup")
+        Assert.Equal("Incoming Call", Scalar("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+        Helper(GetType(miroZaTests), "SendSip", "CANCEL", callId, "5550123", "")
+        WaitFor(Function() Scalar("select Sttus from dtLmSttn70101 where hstnm = ?", host) <> "Incoming Call")
+        Assert.Equal("Disconnected Call", Scalar("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+
+        desk.cmdOnOffLine.PerformClick()
+        Assert.Equal("Off line", Scalar("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+        desk.cmdOnOffLine.PerformClick()
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off")
+        Assert.Equal("Registered", Scalar("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsAnAgentOnTheBoardListensWhispersBargesInAndSavesTheSession()
         Scalar("delete from dtLmSttn70101 where hstnm = 'anahost'")
         Scalar("delete from dtLmInfo70102 where hstnm = 'anahost'")
