@@ -142,6 +142,23 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub WritesTheStationsStatusRowOnLineThroughARungOutCallAndOffLine()
+        Dim host As String = Net.Dns.GetHostName()
+        DbValue("delete from dtLmSttn70101 where hstnm = ?", host)
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Assert.Equal("Registered", DbValue("select Sttus from dtLmSttn70101 where hstnm = ? and oln <> 0", host))
+
+        Dim callId As String = Ring("rowring")
+        IncomingCallPopup()
+        SendSip("CANCEL", callId)
+        WaitFor(Function() DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", host) <> "Incoming Call")
+        Assert.Equal("Disconnected Call", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+
+        phone.cmdOnOffLine.PerformClick()
+        Assert.Equal("Off line", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+    End Sub
+
+    <Fact>
     Public Sub GoesOffLineAndOnLineAgain()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
 
