@@ -44,7 +44,9 @@ Partial Public Class frmDeskPhoneLite
             ListViewLineStatus.Columns.Add("Status", 140)
 
             Try
+                m_gvboolEnabledUpdatedAgentStatusLiveMonitoring = CBool(objIniFile.GetString("GlobalSettings", "UpdatedAgentStatusLive", "False"))
                 m_gvintWorkingStoreProc_SQLServer_Enabled = CInt(objIniFile.GetString("SQLParameters", "StoredProcedures", "0"))
+                m_gvintUpdateAnswerDurationCallStation = CInt(objIniFile.GetString("GeneralSettings", "UpdateAnswerDurationCallStation", "0"))
             Catch ex As Exception
                 MsgBox(Err.Description)
             End Try

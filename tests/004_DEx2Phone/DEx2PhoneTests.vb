@@ -159,6 +159,20 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub PublishesItsLiveStatusWhenCCDExIniTurnsItOn()
+        Dim ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config", "CCDEx.ini")
+        Dim settings As String = IO.File.ReadAllText(ini)
+        IO.File.WriteAllText(ini, settings.Replace("UpdatedAgentStatusLive=False", "UpdatedAgentStatusLive=True"))
+        Try
+            StartedPhone()
+        Finally
+            IO.File.WriteAllText(ini, settings)
+        End Try
+        WaitFor(Function() DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", Net.Dns.GetHostName()) = "Idle")
+        Assert.Equal("Idle", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", Net.Dns.GetHostName()))
+    End Sub
+
+    <Fact>
     Public Sub GoesOffLineAndOnLineAgain()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
 
