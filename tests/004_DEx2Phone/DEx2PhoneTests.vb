@@ -142,6 +142,37 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub WritesTheStationsStatusRowOnLineThroughARungOutCallAndOffLine()
+        Dim host As String = Net.Dns.GetHostName()
+        DbValue("delete from dtLmSttn70101 where hstnm = ?", host)
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Assert.Equal("Registered", DbValue("select Sttus from dtLmSttn70101 where hstnm = ? and oln <> 0", host))
+
+        Dim callId As String = Ring("rowring")
+        IncomingCallPopup()
+        SendSip("CANCEL", callId)
+        WaitFor(Function() DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", host) <> "Incoming Call")
+        Assert.Equal("Disconnected Call", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+
+        phone.cmdOnOffLine.PerformClick()
+        Assert.Equal("Off line", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", host))
+    End Sub
+
+    <Fact>
+    Public Sub PublishesItsLiveStatusWhenCCDExIniTurnsItOn()
+        Dim ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config", "CCDEx.ini")
+        Dim settings As String = IO.File.ReadAllText(ini)
+        IO.File.WriteAllText(ini, settings.Replace("UpdatedAgentStatusLive=False", "UpdatedAgentStatusLive=True"))
+        Try
+            StartedPhone()
+        Finally
+            IO.File.WriteAllText(ini, settings)
+        End Try
+        WaitFor(Function() DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", Net.Dns.GetHostName()) = "Idle")
+        Assert.Equal("Idle", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", Net.Dns.GetHostName()))
+    End Sub
+
+    <Fact>
     Public Sub GoesOffLineAndOnLineAgain()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
 
