@@ -412,7 +412,8 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
-    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones.
+    ''' Fills the customer boxes from the campaign's customer table, found by any of its phones;
+    ''' with no customer found they are emptied (a blank row).
     ''' (The agent desktop also opens its customer panels here; on the phone they would cover the
     ''' dial pad and have no close handlers, so they stay shut.)
     ''' </summary>
@@ -421,9 +422,13 @@ Partial Public Class frmDeskPhoneLite
             Dim lTable As DataTable = fnQueryTable("select * from " & vgstrClientTableNameCampaign.Trim &
                                                    " where ph = ? or Rsdtlph = ? or OffcePh = ? or Celph = ? or bperPh = ?",
                                                    pPhone, pPhone, pPhone, pPhone, pPhone)
-            If lTable.Rows.Count = 0 Then Exit Sub
-            Dim lRow As DataRow = lTable.Rows(0)
+            Dim lRow As DataRow = If(lTable.Rows.Count = 0, lTable.NewRow(), lTable.Rows(0))
             txtClientName.Text = lRow("Nm").ToString.Trim
+            txtAddressClient.Text = lRow("addr").ToString.Trim
+            txtClientCity.Text = lRow("cty").ToString.Trim
+            txtClientState.Text = lRow("st").ToString.Trim
+            txtClientZipCode.Text = lRow("zpcd").ToString.Trim
+            txtEmailClient.Text = lRow("eml").ToString.Trim
             txtResidentialPhone.Text = lRow("Rsdtlph").ToString.Trim
             txtOfficePhone.Text = lRow("OffcePh").ToString.Trim
             txtMobilePhone.Text = lRow("Celph").ToString.Trim

@@ -215,6 +215,21 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub FillsTheCardForAKnownCallerAndEmptiesItForAnUnknownNumber()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Ring("card")
+        IncomingCallPopup()
+        Assert.Equal("1 Main St", phone.txtAddressClient.Text)
+        Assert.Equal("Springfield", phone.txtClientCity.Text)
+
+        phone.txtPhoneClient.Text = "5559999"
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(phone.txtPhoneClient, New Object() {New ComponentModel.CancelEventArgs()})
+        Assert.Equal("", phone.txtClientName.Text)
+        Assert.Equal("", phone.txtAddressClient.Text)
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         StartedPhone()
         Dim callId As String = Ring("missed")
