@@ -639,6 +639,14 @@ Partial Public Class frmDeskPhoneLite
     End Sub
 
     ''' <summary>
+    ''' The speaker volume pop-up (PanelSpk), hidden again by the number box's mouse handler.
+    ''' </summary>
+    Private Sub lblimgspk_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblimgspk.MouseHover, lblimgmuteon.MouseHover
+        PanelSpk.BringToFront()
+        PanelSpk.Visible = True
+    End Sub
+
+    ''' <summary>
     ''' Call-back reminder: every vintReminderCallBackTimeCount ticks (seconds) the call-backs
     ''' due today are written to the call-center log (ShowTodayCallBackPending).
     ''' </summary>

@@ -287,6 +287,9 @@ Public Class DEx2PhoneTests
     <Fact>
     Public Sub SetsTheSpeakersVolumeFromItsSlider()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        GetType(Control).GetMethod("OnMouseHover", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(phone.lblimgspk, New Object() {EventArgs.Empty})
+        Assert.True(phone.PanelSpk.Visible)
 
         phone.tbSpeaker.Value = 32768
         Dim speakers As Object = DirectCast(GetType(DEx2Phone.frmDeskPhoneLite).GetField("DevCol", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(phone), IEnumerable).
