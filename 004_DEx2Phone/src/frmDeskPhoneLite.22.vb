@@ -69,6 +69,7 @@ Partial Public Class frmDeskPhoneLite
         cmbNumberToDial.Enabled = False
 
         fnSetOffPictLastLine(0)
+        tbSpeaker.Maximum = 65535
 
         m_vintCallCenterDExProgramInitialized = True
 

@@ -106,7 +106,6 @@ Partial Public Class frmDeskPhoneLite
         Me.tbSpeaker.AutoSize = False
         Me.tbSpeaker.BackColor = System.Drawing.Color.Gray
         Me.tbSpeaker.Location = New System.Drawing.Point(2, 3)
-        Me.tbSpeaker.Maximum = 65535
         Me.tbSpeaker.Name = "tbSpeaker"
         Me.tbSpeaker.Orientation = System.Windows.Forms.Orientation.Vertical
         Me.tbSpeaker.Size = New System.Drawing.Size(21, 59)
