@@ -178,6 +178,10 @@ Partial Public Class frmCMS
                                 Exit Sub
                             End If
 
+                            varPDPhoneClientCallingNow(LineNo) = Me.cmbNumberToDial.Text
+                            varPDNameClientCallingNow(LineNo) = ""
+                            SetRecordingParamsOnOutBound(LineNo)
+
                             ' Audio list positions are shifted down by one, so list entry 0 is
                             ' passed as device -1 and entry 1 as device 0.
                             vResult = vsuao.Connect(LineNo, vSipAddress, Me.ListAudioIn.SelectedIndex - 1, _
@@ -309,6 +313,10 @@ Partial Public Class frmCMS
                     UpdateListLine(LineNo)
 
                 End If
+
+                varPDPhoneClientCallingNow(LineNo) = Me.cmbNumberToDial.Text
+                varPDNameClientCallingNow(LineNo) = ""
+                SetRecordingParamsOnOutBound(LineNo)
 
                 Result = vsuao.Connect(LineNo, oHoldValue, Me.ListAudioIn.SelectedIndex - 1, _
                                             Me.ListAudioOut.SelectedIndex - 1)

@@ -2364,6 +2364,10 @@ ExitSubroutine:
                                 Exit Sub
                             End If
 
+                            varPDPhoneClientCallingNow(LineNo) = Me.cmbNumberToDial.Text
+                            varPDNameClientCallingNow(LineNo) = ""
+                            SetRecordingParamsOnOutBound(LineNo)
+
                             ' Audio list positions are shifted down by one, so list entry 0 is
                             ' passed as device -1 and entry 1 as device 0.
                             vResult = vsuao.Connect(LineNo, vSipAddress, Me.ListAudioIn.SelectedIndex - 1, _

@@ -77,6 +77,10 @@ Partial Public Class frmDeskPhoneLite
 
                 End If
 
+                varPDPhoneClientCallingNow(LineNo) = Me.cmbNumberToDial.Text
+                varPDNameClientCallingNow(LineNo) = ""
+                SetRecordingParamsOnOutBound(LineNo)
+
                 Result = vsuao.Connect(LineNo, oHoldValue, Me.ListAudioIn.SelectedIndex - 1, _
                                             Me.ListAudioOut.SelectedIndex - 1)
 

@@ -340,13 +340,16 @@ Public Class miroZaTests
         desk.cmdHold.PerformClick()
 
         desk.BnTransferDial.PerformClick()
-        desk.cmbNumberToDial.Text = NewPhone()
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+        desk.cmbNumberToDial.Text = phone
         PressEnter(desk)
-        WaitFor(Function() desk.vsuao.IsLineBusy(1))
+        WaitFor(Function() desk.pictImgLine2.Visible)
         Assert.Equal(1, desk.cboLineSel.SelectedIndex)
         desk.BnTransferDial.PerformClick()
         Assert.Equal("TRANSFERED", miroZa.CCDExVariables.varStrStatusUserAccionFromDialerAuto)
         Assert.Equal("Dial to", desk.lblScrDisplay.Text)
+        ' The second leg is recorded as the desk's own dial records a call.
+        Assert.Equal("TRANSFERED", Recorded(before, phone))
         CloseDesk(desk)
     End Sub
 
@@ -357,12 +360,20 @@ Public Class miroZaTests
 
         desk.BnThreeWay.PerformClick()
         Assert.Equal("Conference to", desk.lblScrDisplay.Text)
-        desk.cmbNumberToDial.Text = NewPhone()
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+        desk.cmbNumberToDial.Text = phone
         PressEnter(desk)
         desk.BnThreeWay.PerformClick()
-        WaitFor(Function() desk.vsuao.IsLineBusy(1))
+        WaitFor(Function() desk.pictImgLine2.Visible)
         Assert.True(desk.vsuao.IsLineBusy(0) And desk.vsuao.IsLineBusy(1))
         Assert.False(desk.vsuao.IsLineHold(0) Or desk.vsuao.IsLineHold(1))
+
+        Assert.Equal(phone, IO.File.ReadAllLines("ocaller.dat").Last())
+
+        ' End ends the second leg, frees its line and records it.
+        desk.cmdHangupCall.PerformClick()
+        Assert.False(desk.vsuao.IsLineBusy(1))
+        Assert.True(Recorded(-1) > before)
         CloseDesk(desk)
     End Sub
 

@@ -301,11 +301,18 @@ Public Class DEx2PhoneTests
 
         phone.BnThreeWay.PerformClick()
         Assert.Equal("Conference to", phone.lblScrDisplay.Text)
+        Dim before As String = DbValue("select coalesce(max(id), 0) from dtLmCRcd70110")
         phone.cmbNumberToDial.Text = "5550199"
         PressEnter(phone)
         phone.BnThreeWay.PerformClick()
-        WaitFor(Function() phone.vsuao.IsLineBusy(1))
+        WaitFor(Function() phone.pictImgLine2.Visible)
         Assert.True(phone.vsuao.IsLineBusy(0) And phone.vsuao.IsLineBusy(1))
+        Assert.Equal("5550199", IO.File.ReadAllLines("ocaller.dat").Last())
+
+        ' End ends the second leg, frees its line and records it.
+        phone.cmdHangupCall.PerformClick()
+        Assert.False(phone.vsuao.IsLineBusy(1))
+        Assert.Equal("5550199", DbValue("select ph from dtLmCRcd70110 where id > ?", before))
     End Sub
 
     <Fact>
