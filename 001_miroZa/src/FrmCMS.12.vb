@@ -132,10 +132,11 @@ Partial Public Class frmCMS
         End Try
     End Sub
     ''' <summary>
-    ''' Resets the shared customer fields to empty strings and zero amounts, then clears the entries
-    ''' for the selected line.
+    ''' Resets the shared customer fields and the agent's action on the last call to empty strings
+    ''' and zero amounts, then clears the entries for the selected line.
     ''' </summary>
     Public Sub ClearVariableCallingNow()
+        CCDExVariables.varStrStatusUserAccionFromDialerAuto = ""
         varPhoneClientCallingNow = ""
         varNameClientCallingNow = ""
         varAddressClientCallingNow = ""
@@ -164,6 +165,8 @@ Partial Public Class frmCMS
         ' An index of -1 throws IndexOutOfRangeException.
         varPDPhoneClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ""
+        varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = ""
+        varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex) = ""
         varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDStateClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDCityClientCallingNow(cboLineSel.SelectedIndex) = ""

@@ -60,6 +60,8 @@ Partial Public Class frmCMS
 
             ' Column 2 of the incoming grid holds the call id used by RejectCall and AcceptCall.
             CallId = (dgrdGrdIncomingCall.Rows.Item(SelectedItemIndex).Cells(2).Value)
+            varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex) = ClearInvalidCharFromName(dgrdGrdIncomingCall.Rows.Item(SelectedItemIndex).Cells(1).Value)
+            varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = dgrdGrdIncomingCall.Rows.Item(SelectedItemIndex).Cells(0).Value
             Result = vsuao.RejectCall(CallId)
             ' On a failed reject the method leaves before the row is removed or anything is
             ' logged.

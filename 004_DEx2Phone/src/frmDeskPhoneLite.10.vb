@@ -54,6 +54,8 @@ Partial Public Class frmDeskPhoneLite
             End If
             varIndex = 6
             Dim newValueItem As String = dgrdGrdIncomingCall.Rows(SelectedItemIndex).Cells(2).Value
+            varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex) = ClearInvalidCharFromName(dgrdGrdIncomingCall.Rows(SelectedItemIndex).Cells(1).Value)
+            varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = dgrdGrdIncomingCall.Rows(SelectedItemIndex).Cells(0).Value
 
             ' If RejectCall fails, the error is shown and nothing is recorded. The call id also
             ' stays in the list.

@@ -973,11 +973,11 @@ Partial Public Class frmDeskPhoneLite
             If LCase(Trim(varCallTypeRecordingCallNow(srcdLineNo))) = "inbound" Then
 
                 ' The textbox phone is taken only when the inbound phone is empty, or when the
-                ' outbound phone is "NOPHONE", and the textbox holds text. In every other case,
-                ' including when a phone is already held, "NOPHONE" is stored.
+                ' outbound phone is "NOPHONE", and the textbox holds text. A phone already held is
+                ' kept; with none, "NOPHONE" is stored.
                 If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE") And txtPhoneClient.Text.Trim <> "" Then
                     varPDPhoneClientCallingInboundNow(srcdLineNo) = txtPhoneClient.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingInboundNow(srcdLineNo).Trim = "" Then
                     varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE"
                 End If
 

@@ -175,6 +175,8 @@ Partial Public Class frmDeskPhoneLite
 
         varPDPhoneClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ""
+        varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = ""
+        varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex) = ""
         varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDStateClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDCityClientCallingNow(cboLineSel.SelectedIndex) = ""

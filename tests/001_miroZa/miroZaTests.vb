@@ -251,6 +251,22 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub RecordsACallRejectedAfterAnAnsweredOneWithItsOwnCaller()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        SendSip("INVITE", "answered-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", NewPhone())
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        desk.cmdHangupCall.PerformClick()
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+
+        SendSip("INVITE", "reject-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", phone)
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        WaitFor(Function() Recorded(before, phone).ToString() <> "")
+        Assert.Equal("REJECTED", Recorded(before, phone))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"

@@ -231,6 +231,7 @@ Public Class DEx2PhoneTests
 
         IncomingCallPopup().Cancel_Button.PerformClick()
         Assert.Equal("REJECTED", RecordedStatus(callId))
+        Assert.Equal("5550123", DbValue("select ph from dtLmCRcd70110 where cllid = ?", callId))
         Assert.Equal(0, phone.dgrdGrdIncomingCall.Rows.Count)
     End Sub
 
