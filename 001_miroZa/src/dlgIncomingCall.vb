@@ -4,9 +4,9 @@ Imports System.Data.OleDb
 Imports System.Data.Odbc
 
 ''' <summary>
-''' Borderless, always-on-top popup for the call at index 0 of the incoming-call arrays. The agent's
-''' choice is written to the "Selected" arrays and the inbound counters, then shared dialer flags
-''' are cleared.
+''' Borderless, always-on-top popup for the ringing call, the entry gIdxCallerIdICall - 1 of the
+''' incoming-call arrays (where each call is added). The agent's choice is written to the
+''' "Selected" arrays and the inbound counters, then shared dialer flags are cleared.
 ''' </summary>
 Public Class dlgIncomingCall
     Dim drag As Boolean = False
@@ -32,9 +32,9 @@ Public Class dlgIncomingCall
         ReDim Preserve gArrayRingingStartIncomingCallListSelected(vidxCount)
         ReDim Preserve gArrayRingingEndIncomingCallListSelected(vidxCount)
         ReDim Preserve gArrayResultIncomingCallListSelected(vidxCount)
-        ' Throws if the ringing-start list has no element 0. This handler has no Try, so the
+        ' Throws if the ringing-start list has no such element. This handler has no Try, so the
         ' dialog then stays open.
-        gArrayRingingStartIncomingCallListSelected(gIncomingCallSelectedItemIndex) = gArrayRingingStartIncomingCallList(0)
+        gArrayRingingStartIncomingCallListSelected(gIncomingCallSelectedItemIndex) = gArrayRingingStartIncomingCallList(gIdxCallerIdICall - 1)
         gArrayRingingEndIncomingCallListSelected(gIncomingCallSelectedItemIndex) = Now
         gArrayResultIncomingCallListSelected(gIncomingCallSelectedItemIndex) = "ACEPTED"
         gIncomingCallSelectedItemIndexArray = gIncomingCallSelectedItemIndex
@@ -72,7 +72,7 @@ Public Class dlgIncomingCall
             ReDim Preserve gArrayRingingStartIncomingCallListSelected(vidxCount)
             ReDim Preserve gArrayRingingEndIncomingCallListSelected(vidxCount)
             ReDim Preserve gArrayResultIncomingCallListSelected(vidxCount)
-            gArrayRingingStartIncomingCallListSelected(gIncomingCallSelectedItemIndex) = gArrayRingingStartIncomingCallList(0)
+            gArrayRingingStartIncomingCallListSelected(gIncomingCallSelectedItemIndex) = gArrayRingingStartIncomingCallList(gIdxCallerIdICall - 1)
             gArrayRingingEndIncomingCallListSelected(gIncomingCallSelectedItemIndex) = Now
             gArrayResultIncomingCallListSelected(gIncomingCallSelectedItemIndex) = "REJECTED"
             gIncomingCallSelectedItemIndexArray = gIncomingCallSelectedItemIndex
@@ -203,8 +203,9 @@ Public Class dlgIncomingCall
         TimerCall.Enabled = True
     End Sub
     ''' <summary>
-    ''' Shows only entry 0. Both the call id and the caller number must be non-blank, or the label
-    ''' keeps its previous text. An empty array is caught and logged as 240007.
+    ''' Shows only the ringing call's entry. Both the call id and the caller number must be
+    ''' non-blank, or the label keeps its previous text. An empty array is caught and logged as
+    ''' 240007.
     ''' </summary>
     Public Sub FillIncomingCallViewList()
 
@@ -217,7 +218,7 @@ Public Class dlgIncomingCall
         Dim vstrRingingStart As String
         Try
             Dim vintSize As Integer = 0
-            i = 0
+            i = gIdxCallerIdICall - 1
 
             If UCase(Trim(gArrayCallIdIncomingCallList(i))) <> "" And _
                 Trim(gArrayCallerIdIncomingCallList(i)) <> "" Then

@@ -380,6 +380,7 @@ Partial Public Class frmCMS
                         ReDim Preserve gArrayCallerNameIncomingCallList(gIdxCallerNameICall)
                         varWarningThing = 50
                         ReDim Preserve gArrayRingingIncomingCallList(gIdxRingCountICall)
+                        ReDim Preserve gArrayRingingStartIncomingCallList(gIdxCallerIdICall)
                         varWarningThing = 51
                         ' All four lists are written at the same index gIdx - 1. A later read at
                         ' gIdxCallerIdICall - 1 therefore refers to the most recently appended

@@ -366,6 +366,7 @@ Partial Public Class frmDeskPhoneLite
                         ReDim Preserve gArrayCallerNameIncomingCallList(gIdxCallerNameICall)
                         i = 50
                         ReDim Preserve gArrayRingingIncomingCallList(gIdxRingCountICall)
+                        ReDim Preserve gArrayRingingStartIncomingCallList(gIdxCallerIdICall)
                         i = 51
                         gArrayCallIdIncomingCallList(gIdxCallerIdICall - 1) = e.callId
                         i = 52

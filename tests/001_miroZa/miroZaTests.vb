@@ -267,6 +267,20 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub ShowsTheSecondRingingCallInThePopup()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        SendSip("INVITE", "first-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", NewPhone())
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        Dim phone As String = NewPhone()
+
+        SendSip("INVITE", "second-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", phone)
+        Dim popup As miroZa.dlgIncomingCall = IncomingCallPopup()
+        WaitFor(Function() popup.lblDisplayInfo.Text.StartsWith(phone), 3)
+        Assert.StartsWith(phone & " ", popup.lblDisplayInfo.Text)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
