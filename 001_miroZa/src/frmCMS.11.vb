@@ -20,8 +20,6 @@ Partial Public Class frmCMS
         Try
             'IF THE CALLER HANGS UP THE CALL IS SAVED AS A MISSED CALL
 
-            RemoveCallIdFromList(e.callId)
-
             StopTone()
 
             Dim vphoneclient As String = "NOPHONE"

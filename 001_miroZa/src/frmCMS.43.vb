@@ -374,16 +374,16 @@ Partial Public Class frmCMS
     End Function
 
     ''' <summary>
-    ''' Closes the queue row of a call (dtLmCRQu70112): its status, the agent's action, the end
-    ''' time and who it went to.
+    ''' Closes the queue row of a call (dtLmCRQu70112): its status, the agent's action and the end
+    ''' time; the extension it went to stays as it is.
     ''' </summary>
     Public Sub UpdateRecordedCallQueue(ByVal pCallType As String, ByVal pCallId As String, ByVal pStart As Date,
                                        ByVal pStatus As String, ByVal pUserAction As String, ByVal pPhone As String,
                                        ByVal pName As String, ByVal pExtension As String, ByVal pIntCall As Integer,
                                        ByVal pSlsmId As String, ByVal pSvcLevel As Integer)
         Try
-            fnExecuteSql("update dtLmCRQu70112 set sttus = ?, usrAcc = ?, InctmFin = ?, ExtTrnsfrd = ?, Intcll = ?, svcslvl = ? where cllid = ?",
-                         pStatus, pUserAction, Now, pExtension, pIntCall, pSvcLevel, pCallId)
+            fnExecuteSql("update dtLmCRQu70112 set sttus = ?, usrAcc = ?, InctmFin = ?, Intcll = ?, svcslvl = ? where cllid = ?",
+                         pStatus, pUserAction, Now.ToString("hh:mm:ss"), pIntCall, pSvcLevel, pCallId)
         Catch ex As Exception
             UpdateLog("Error 92136 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try

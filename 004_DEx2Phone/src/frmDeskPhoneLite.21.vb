@@ -1441,8 +1441,8 @@ Partial Public Class frmDeskPhoneLite
                         newParamSP.Value = strPathFileNameBeingRecorded.Trim
 
                         'Agent Parameters section
-                        strDateInsert = pdteAgentEnd.ToString("hh:mm:ss")
-                        ' InctmIni gets the agent end time, the same value as InctmFin.
+                        strDateInsert = pdteAgentStart.ToString("hh:mm:ss")
+                        ' InctmIni gets the agent start time, InctmFin the end time.
                         newParamSP = sqlCmd.Parameters.Add("@InctmIni", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
@@ -1551,8 +1551,8 @@ Partial Public Class frmDeskPhoneLite
 
                 'Agent Parameters section
                 strFieldNameInUse &= ",InctmIni"
-                ' InctmIni and InctmFin both hold the agent end time.
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"
+                ' InctmIni holds the agent start time, InctmFin the end time.
+                strFieldValueInUse &= ",'" & pdteAgentStart.ToString("hh:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmFin"
                 strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("hh:mm:ss") & "'"

@@ -23,7 +23,6 @@ Partial Public Class frmDeskPhoneLite
     ''' </summary>
     Private Sub vsuao_OnIncomingCallRingingStop(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStopEvent) Handles vsuao.OnIncomingCallRingingStop
         Try
-            Call RemoveCallIdFromList(e.callId)
             StopTone()
 
             ' ---- For campaign incoming call, not direct

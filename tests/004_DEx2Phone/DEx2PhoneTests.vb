@@ -217,11 +217,19 @@ Public Class DEx2PhoneTests
     <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         StartedPhone()
-        Dim callId As String = Ring("missed")
+        Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        DbValue("insert into dtLmCRQu70112 (ph, sttus, ExtTrnsfrd, cllid, dt, tm, InctmIni) values ('5550123', 'QUEUE', '101', ?, now(), now(), now())", callId)
+        SendSip("INVITE", callId)
         IncomingCallPopup()
+        WaitFor(Function() False, 2)
 
         SendSip("CANCEL", callId)
         Assert.Equal("MISSED CALL", RecordedStatus(callId))
+        Assert.NotEqual(DbValue("select InctmIni from dtLmCRcd70110 where cllid = ?", callId), DbValue("select InctmFin from dtLmCRcd70110 where cllid = ?", callId))
+        ' The queue row keeps the extension the call went to and gets the time it ended.
+        Assert.Equal("101", DbValue("select ExtTrnsfrd from dtLmCRQu70112 where cllid = ?", callId))
+        Assert.Matches("^\d\d:\d\d:\d\d$", DbValue("select InctmFin from dtLmCRQu70112 where cllid = ?", callId))
+        DbValue("delete from dtLmCRQu70112 where cllid = ?", callId)
     End Sub
 
     <Fact>
