@@ -18,6 +18,7 @@ Partial Public Class frmCMS
         ' throws.
         CCDExVariables.varTimeCountForLogoffTimer = 0
         CCDExVariables.gmboolvarDialerDialingCall = False
+        CCDExVariables.gmboolvarDialerOnOutBoundCall = False
         vboolDialerDialingOutboundCallConecting = False
         CCDExVariables.vgPDboolTimerCycleCloseDialNext = False
         CCDExVariables.vgPDboolTimerCycleOpenDialNext = False

@@ -25,6 +25,7 @@ Partial Public Class frmDeskPhoneLite
     Sub fmTAPIExHangup()
         CCDExVariables.varTimeCountForLogoffTimer = 0
         CCDExVariables.gmboolvarDialerDialingCall = False 'Not currently dialing cancel if is dialing
+        CCDExVariables.gmboolvarDialerOnOutBoundCall = False
         vboolDialerDialingOutboundCallConecting = False
         CCDExVariables.vgPDboolTimerCycleCloseDialNext = False
         CCDExVariables.vgPDboolTimerCycleOpenDialNext = False

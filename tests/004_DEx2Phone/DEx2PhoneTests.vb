@@ -215,6 +215,22 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub RecordsAnIncomingCallAfterAnOutboundOneAsInbound()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        DialAndConnect(phone)
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() Not phone.vsuao.IsLineBusy(0))
+
+        Dim callId As String = Ring("inbound")
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        WaitFor(Function() False, 2)
+        phone.cmdHangupCall.PerformClick()
+        Assert.Equal("ACEPTED", RecordedStatus(callId))
+        Assert.Equal("InBound", DbValue("select clltp from dtLmCRcd70110 where cllid = ?", callId))
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         StartedPhone()
         Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
