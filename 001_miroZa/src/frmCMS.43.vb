@@ -278,8 +278,9 @@ Partial Public Class frmCMS
             Else
                 If vsuao.HoldLine(lLine) = False Then
                     Call ErrorMessages()
+                Else
+                    cmdHold.Text = "UnHold"
                 End If
-                cmdHold.Text = "UnHold"
             End If
             fnCheckPickLineHold(lLine)
         Catch ex As Exception

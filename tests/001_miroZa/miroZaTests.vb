@@ -205,6 +205,16 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub HoldWithNoCallLeavesTheButtonAtHold()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+
+        desk.cmdHold.PerformClick()
+        Assert.False(desk.vsuao.IsLineHold(0))
+        Assert.Equal("Hold", desk.cmdHold.Text)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyNumberDialsNothing()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         desk.cmbNumberToDial.Text = ""
