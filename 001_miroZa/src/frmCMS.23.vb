@@ -79,11 +79,11 @@ Partial Public Class frmCMS
             If LCase(Trim(varCallTypeRecordingCallNow(srcdLineNo))) = "inbound" Then
 
                 ' The textbox phone is taken only when the inbound phone is empty, or when the
-                ' outbound phone is "NOPHONE", and the textbox holds text. In every other case,
-                ' including when a phone is already held, "NOPHONE" is stored.
+                ' outbound phone is "NOPHONE", and the textbox holds text. A phone already held is
+                ' kept; with none, "NOPHONE" is stored.
                 If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE") And txtPhoneClient.Text.Trim <> "" Then
                     varPDPhoneClientCallingInboundNow(srcdLineNo) = txtPhoneClient.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingInboundNow(srcdLineNo).Trim = "" Then
                     varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE"
                 End If
 
@@ -549,8 +549,8 @@ Partial Public Class frmCMS
                         newParamSP.Value = strPathFileNameBeingRecorded.Trim
 
                         'Agent Parameters section
-                        strDateInsert = pdteAgentEnd.ToString("HH:mm:ss")
-                        ' InctmIni gets the agent end time, the same value as InctmFin.
+                        strDateInsert = pdteAgentStart.ToString("HH:mm:ss")
+                        ' InctmIni gets the agent start time, InctmFin the end time.
                         newParamSP = sqlCmd.Parameters.Add("@InctmIni", Odbc.OdbcType.NVarChar, 8)
                         newParamSP.Value = strDateInsert
 
@@ -659,8 +659,8 @@ Partial Public Class frmCMS
 
                 'Agent Parameters section
                 strFieldNameInUse &= ",InctmIni"
-                ' InctmIni and InctmFin both hold the agent end time.
-                strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"
+                ' InctmIni holds the agent start time, InctmFin the end time.
+                strFieldValueInUse &= ",'" & pdteAgentStart.ToString("HH:mm:ss") & "'"
 
                 strFieldNameInUse &= ",InctmFin"
                 strFieldValueInUse &= ",'" & pdteAgentEnd.ToString("HH:mm:ss") & "'"

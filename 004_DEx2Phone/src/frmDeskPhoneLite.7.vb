@@ -25,6 +25,7 @@ Partial Public Class frmDeskPhoneLite
     Sub fmTAPIExHangup()
         CCDExVariables.varTimeCountForLogoffTimer = 0
         CCDExVariables.gmboolvarDialerDialingCall = False 'Not currently dialing cancel if is dialing
+        CCDExVariables.gmboolvarDialerOnOutBoundCall = False
         vboolDialerDialingOutboundCallConecting = False
         CCDExVariables.vgPDboolTimerCycleCloseDialNext = False
         CCDExVariables.vgPDboolTimerCycleOpenDialNext = False
@@ -175,6 +176,8 @@ Partial Public Class frmDeskPhoneLite
 
         varPDPhoneClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ""
+        varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = ""
+        varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex) = ""
         varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDStateClientCallingNow(cboLineSel.SelectedIndex) = ""
         varPDCityClientCallingNow(cboLineSel.SelectedIndex) = ""

@@ -205,6 +205,16 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub HoldWithNoCallLeavesTheButtonAtHold()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+
+        desk.cmdHold.PerformClick()
+        Assert.False(desk.vsuao.IsLineHold(0))
+        Assert.Equal("Hold", desk.cmdHold.Text)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyNumberDialsNothing()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         desk.cmbNumberToDial.Text = ""
@@ -247,6 +257,36 @@ Public Class miroZaTests
         WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
         Assert.Equal("REJECTED", Recorded(before, phone, callId))
         Assert.False(desk.vsuao.IsLineBusy(0))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub RecordsACallRejectedAfterAnAnsweredOneWithItsOwnCaller()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        SendSip("INVITE", "answered-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", NewPhone())
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        desk.cmdHangupCall.PerformClick()
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+
+        SendSip("INVITE", "reject-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", phone)
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        WaitFor(Function() Recorded(before, phone).ToString() <> "")
+        Assert.Equal("REJECTED", Recorded(before, phone))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheSecondRingingCallInThePopup()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        SendSip("INVITE", "first-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", NewPhone())
+        IncomingCallPopup().Cancel_Button.PerformClick()
+        Dim phone As String = NewPhone()
+
+        SendSip("INVITE", "second-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", phone)
+        Dim popup As miroZa.dlgIncomingCall = IncomingCallPopup()
+        WaitFor(Function() popup.lblDisplayInfo.Text.StartsWith(phone), 3)
+        Assert.StartsWith(phone & " ", popup.lblDisplayInfo.Text)
         CloseDesk(desk)
     End Sub
 
@@ -340,13 +380,16 @@ Public Class miroZaTests
         desk.cmdHold.PerformClick()
 
         desk.BnTransferDial.PerformClick()
-        desk.cmbNumberToDial.Text = NewPhone()
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+        desk.cmbNumberToDial.Text = phone
         PressEnter(desk)
-        WaitFor(Function() desk.vsuao.IsLineBusy(1))
+        WaitFor(Function() desk.pictImgLine2.Visible)
         Assert.Equal(1, desk.cboLineSel.SelectedIndex)
         desk.BnTransferDial.PerformClick()
         Assert.Equal("TRANSFERED", miroZa.CCDExVariables.varStrStatusUserAccionFromDialerAuto)
         Assert.Equal("Dial to", desk.lblScrDisplay.Text)
+        ' The second leg is recorded as the desk's own dial records a call.
+        Assert.Equal("TRANSFERED", Recorded(before, phone))
         CloseDesk(desk)
     End Sub
 
@@ -357,12 +400,20 @@ Public Class miroZaTests
 
         desk.BnThreeWay.PerformClick()
         Assert.Equal("Conference to", desk.lblScrDisplay.Text)
-        desk.cmbNumberToDial.Text = NewPhone()
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+        desk.cmbNumberToDial.Text = phone
         PressEnter(desk)
         desk.BnThreeWay.PerformClick()
-        WaitFor(Function() desk.vsuao.IsLineBusy(1))
+        WaitFor(Function() desk.pictImgLine2.Visible)
         Assert.True(desk.vsuao.IsLineBusy(0) And desk.vsuao.IsLineBusy(1))
         Assert.False(desk.vsuao.IsLineHold(0) Or desk.vsuao.IsLineHold(1))
+
+        Assert.Equal(phone, IO.File.ReadAllLines("ocaller.dat").Last())
+
+        ' End ends the second leg, frees its line and records it.
+        desk.cmdHangupCall.PerformClick()
+        Assert.False(desk.vsuao.IsLineBusy(1))
+        Assert.True(Recorded(-1) > before)
         CloseDesk(desk)
     End Sub
 

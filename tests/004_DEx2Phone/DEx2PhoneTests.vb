@@ -261,13 +261,37 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub RecordsAnIncomingCallAfterAnOutboundOneAsInbound()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        DialAndConnect(phone)
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() Not phone.vsuao.IsLineBusy(0))
+
+        Dim callId As String = Ring("inbound")
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        WaitFor(Function() False, 2)
+        phone.cmdHangupCall.PerformClick()
+        Assert.Equal("ACEPTED", RecordedStatus(callId))
+        Assert.Equal("InBound", DbValue("select clltp from dtLmCRcd70110 where cllid = ?", callId))
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         StartedPhone()
-        Dim callId As String = Ring("missed")
+        Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        DbValue("insert into dtLmCRQu70112 (ph, sttus, ExtTrnsfrd, cllid, dt, tm, InctmIni) values ('5550123', 'QUEUE', '101', ?, now(), now(), now())", callId)
+        SendSip("INVITE", callId)
         IncomingCallPopup()
+        WaitFor(Function() False, 2)
 
         SendSip("CANCEL", callId)
         Assert.Equal("MISSED CALL", RecordedStatus(callId))
+        Assert.NotEqual(DbValue("select InctmIni from dtLmCRcd70110 where cllid = ?", callId), DbValue("select InctmFin from dtLmCRcd70110 where cllid = ?", callId))
+        ' The queue row keeps the extension the call went to and gets the time it ended.
+        Assert.Equal("101", DbValue("select ExtTrnsfrd from dtLmCRQu70112 where cllid = ?", callId))
+        Assert.Matches("^\d\d:\d\d:\d\d$", DbValue("select InctmFin from dtLmCRQu70112 where cllid = ?", callId))
+        DbValue("delete from dtLmCRQu70112 where cllid = ?", callId)
     End Sub
 
     <Fact>
@@ -277,6 +301,7 @@ Public Class DEx2PhoneTests
 
         IncomingCallPopup().Cancel_Button.PerformClick()
         Assert.Equal("REJECTED", RecordedStatus(callId))
+        Assert.Equal("5550123", DbValue("select ph from dtLmCRcd70110 where cllid = ?", callId))
         Assert.Equal(0, phone.dgrdGrdIncomingCall.Rows.Count)
     End Sub
 
@@ -364,11 +389,18 @@ Public Class DEx2PhoneTests
 
         phone.BnThreeWay.PerformClick()
         Assert.Equal("Conference to", phone.lblScrDisplay.Text)
+        Dim before As String = DbValue("select coalesce(max(id), 0) from dtLmCRcd70110")
         phone.cmbNumberToDial.Text = "5550199"
         PressEnter(phone)
         phone.BnThreeWay.PerformClick()
-        WaitFor(Function() phone.vsuao.IsLineBusy(1))
+        WaitFor(Function() phone.pictImgLine2.Visible)
         Assert.True(phone.vsuao.IsLineBusy(0) And phone.vsuao.IsLineBusy(1))
+        Assert.Equal("5550199", IO.File.ReadAllLines("ocaller.dat").Last())
+
+        ' End ends the second leg, frees its line and records it.
+        phone.cmdHangupCall.PerformClick()
+        Assert.False(phone.vsuao.IsLineBusy(1))
+        Assert.Equal("5550199", DbValue("select ph from dtLmCRcd70110 where id > ?", before))
     End Sub
 
     <Fact>
