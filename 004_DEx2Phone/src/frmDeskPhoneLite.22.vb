@@ -222,6 +222,12 @@ Partial Public Class frmDeskPhoneLite
         cmdSetCampaign()
         lblCampaign.Text = "Campaign: " & gvarDialerCampaignSelected.Trim().ToLower() + " "
 
+        ' The answering machine's greeting, from ccdex.ini as the agent desktop's
+        ' InitChargesVariables reads it.
+        Dim LcmPathIni As String = varRutaDatos & "ccdex.ini"
+        Dim ArchIni As New IniFile(LcmPathIni)
+        vStrVoiceMessagesRingStart = ArchIni.GetString("Queue", "MesssagesWaveStart", "")
+
         ' The three appends nest the folder each time, so "D:\Rec" becomes
         ' "D:\Rec\NOSTATION\NOAGENT\MESSAGES". A second run would nest the three names again.
         vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOSTATION"

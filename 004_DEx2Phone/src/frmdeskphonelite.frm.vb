@@ -398,6 +398,7 @@ Partial Public Class frmDeskPhoneLite
             If gmboolvarAnswerMachineOn Then
                 UpdateStatusCallStationMon2("Accepting")
                 WriteLogFilesCallCenter("Auto answering after 0 ring.")
+                vBoolOnAutoAnsweringCall = True
                 gIncomingCallSelectedItemIndex = nCount
                 ' The selected-call lists are grown to one slot past the larger of the grid row
                 ' count and their current bound, so the new row index fits. With 3 rows and bound
@@ -425,6 +426,7 @@ Partial Public Class frmDeskPhoneLite
 
                 vgboolPDIncomingcallDetectedTimerRejectCall = False
                 vboolPDIncomingcallDetectedDialogBoxLoaded = False
+                AssignSelectedIncomingCallRemote(gIncomingCallSelectedItemIndex)
                 Call RemoteAnswerOnIncomingCall()
                 ' Leaving here skips setting vboolStartClockTalkTime and the closing log line that
                 ' the other paths reach.

@@ -246,6 +246,34 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub AnswersByMachinePlaysTheGreetingAndRecordsTheMessage()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        ' The SIP account's auto answering mode (AnsMshOn), as the phone loads it; the shared
+        ' account itself stays as it is.
+        DEx2Phone.CCDExVariables.gmboolvarAnswerMachineOn = True
+        Try
+            ' The caller's message file is named by caller; an earlier run's is older than the call.
+            Dim folder As String = DbValue("select MsgRecPath from dtSpSrvr92101 where AccNm = 'LOCAL'")
+            Dim rung As Date = Now.AddSeconds(-1)
+            Dim messages As Func(Of Integer) = Function() IO.Directory.GetFiles(folder, "*~5550123.wav", IO.SearchOption.AllDirectories).Count(Function(file) IO.File.GetLastWriteTime(file) > rung)
+            Dim callId As String = Ring("machine")
+            WaitFor(Function() phone.vsuao.IsLineBusy(0))
+            Assert.Empty(Application.OpenForms.OfType(Of DEx2Phone.dlgIncomingCall)())
+
+            ' The greeting (ccdex.ini [Queue] MesssagesWaveStart) ends, the line is held and the
+            ' caller's message recorded under the account's message folder (MsgRecPath) until the
+            ' caller hangs up.
+            WaitFor(Function() phone.vsuao.IsLineHold(0))
+            Assert.True(phone.vsuao.IsLineHold(0))
+            SendSip("BYE", callId)
+            WaitFor(Function() messages() > 0)
+            Assert.Equal(1, messages())
+        Finally
+            DEx2Phone.CCDExVariables.gmboolvarAnswerMachineOn = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FillsTheCardForAKnownCallerAndEmptiesItForAnUnknownNumber()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         Ring("card")
