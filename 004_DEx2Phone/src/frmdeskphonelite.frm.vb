@@ -426,7 +426,6 @@ Partial Public Class frmDeskPhoneLite
 
                 vgboolPDIncomingcallDetectedTimerRejectCall = False
                 vboolPDIncomingcallDetectedDialogBoxLoaded = False
-                AssignSelectedIncomingCallRemote(gIncomingCallSelectedItemIndex)
                 Call RemoteAnswerOnIncomingCall()
                 ' Leaving here skips setting vboolStartClockTalkTime and the closing log line that
                 ' the other paths reach.
