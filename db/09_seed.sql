@@ -26,10 +26,12 @@ insert into dtAcStLs55108 (st) values ('NY'), ('FL');
 -- Configuration rows the start-ups read
 insert into dtCfCfgn35001 (IdLngge, srvlse, SpAccntDef, idSlsmn, iddc, CltTblByCmpngOn, CltTblDef, CltTblbkDef,
   CltDtilTblDef, CmpngDef, PymHrSls)
-values ('01', '', 'LOCAL', '1', '1', 0, 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110', 'DEFAULT', 0);
+values ('01', '', 'LOCAL', '1', '1', 0, 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110', 'SALES', 0);
 insert into dtCfCfGr35002 (tpMon, aMonKy, dshurl, tmShwSttusUsr, tmUpdSttusUsr) values (0, '', '', 5, 5);
+-- The campaign carries its group's name: the desks write their campaign into their station row's GrpNm, which the
+-- boards (002's of the menu's group, 001's of the agent's group) match with the group
 insert into dtcfCmpg35100 (Cmpng, SpAccNm, iddblsnmclt, iddblsnmcltbk, iddblsnmcltDtil)
-values ('DEFAULT', 'LOCAL', 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110');
+values ('SALES', 'LOCAL', 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110');
 insert into dtCfCpny35100 (nm) values ('Call Center');
 insert into dtCmStff85125 (SlsmId, ntmIni, ntmFin, hPrc, hePrc) values ('001', '08:00:00', '17:00:00', 10, 15);
 

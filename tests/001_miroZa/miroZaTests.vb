@@ -423,7 +423,7 @@ Public Class miroZaTests
         ' of any type.
         Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
             connection.Open()
-            Dim command As New OdbcCommand("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'DEFAULT'", connection)
+            Dim command As New OdbcCommand("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'SALES'", connection)
             command.ExecuteNonQuery()
             Try
                 Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
@@ -441,7 +441,7 @@ Public Class miroZaTests
                 Assert.False(desk.tlpWrapTime.Visible)
                 CloseDesk(desk)
             Finally
-                command.CommandText = "update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'DEFAULT'"
+                command.CommandText = "update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'SALES'"
                 command.ExecuteNonQuery()
             End Try
         End Using

@@ -64,8 +64,26 @@ Public Class zalvoVoTests
     <Fact>
     Public Sub TakesTheCampaignFromTheSettings()
         Dim acd = StartAcd()
-        Assert.Equal("DEFAULT", zalvoVo.CCDExVariables.vgstrRunningCampaignName)
+        Assert.Equal("SALES", zalvoVo.CCDExVariables.vgstrRunningCampaignName)
         acd.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The seed's agent logged in at the agent desktop (its only campaign) is on the board of the
+    ''' seed's menu.
+    ''' </summary>
+    <Fact>
+    Public Sub BoardListsTheAgentLoggedInAtTheDesk()
+        Dim desks As Type = GetType(miroZaTests)
+        Dim desk As miroZa.frmCMS = desks.GetMethod("LogIn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {0, New String() {"ADMIN"}})
+        Dim acd = StartAcd()
+        Try
+            WaitFor(Function() acd.dgrdListCallStatus.Rows.Count > 0)
+            Assert.Contains("Admin Agent", acd.dgrdListCallStatus.Rows.Cast(Of DataGridViewRow)().Select(Function(row) CStr(row.Cells(0).Value)))
+        Finally
+            acd.Close()
+            desks.GetMethod("CloseDesk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {desk})
+        End Try
     End Sub
 
     ''' <summary>

@@ -128,7 +128,7 @@ Public Class MenuImportTests
         Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), "list15.csv")
         IO.File.WriteAllLines(csv, {"5551501,Ann T15,Boston", "5551502,Bob T15,Denver", "5551500,Again T15,Reno", "55515X,Bad T15,Nowhere"})
         Dim il = Open(Of AlvaNor.frmImportList)("btnImportList")
-        Pick(il.twCampaignList, "DEFAULT")
+        Pick(il.twCampaignList, "SALES")
         ' Types the whole path in the file name box of the open-file dialog and presses Open.
         OnNextForm("DialogForm", Sub(f)
                                      f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = csv

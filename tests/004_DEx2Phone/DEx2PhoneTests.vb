@@ -407,7 +407,7 @@ Public Class DEx2PhoneTests
     Public Sub WrapsUpAfterACallAndRestarts()
         ' The campaign's wrap-up (dtcfCmpg35100), which the phone loads when it starts: 60 s after a
         ' call of any type.
-        DbValue("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'DEFAULT'")
+        DbValue("update dtcfCmpg35100 set OnWrpTm = 1, WrpTm = 60, WrpTmTpCll = 2 where Cmpng = 'SALES'")
         Try
             Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
             DialAndConnect(phone)
@@ -422,7 +422,7 @@ Public Class DEx2PhoneTests
             WaitFor(Function() False, 2)
             Assert.False(phone.tlpWrapTime.Visible)
         Finally
-            DbValue("update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'DEFAULT'")
+            DbValue("update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'SALES'")
         End Try
     End Sub
 
