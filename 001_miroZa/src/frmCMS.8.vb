@@ -217,7 +217,7 @@ Partial Public Class frmCMS
         Modgrl.WriteLogFilesCallCenter("Getting Queue informations")
         UpdateMonitoringSipExtInfo()
 
-        SetearStationHostName(varStationOnSales, varSalesmanName)
+        SetearStationHostName(varStationOnSales, varSalesmanName, vstrVoIpSipLoginUserId)
         Dim varSelectDps As Integer = 1
         Dim vIMonthEnde As Integer = 1
         varDialedNumbers = 0
