@@ -36,10 +36,9 @@ Partial Public Class frmCMS
             If CCDExVariables.varLogoffDialerOnBrakTime = True And m_vboolDialerUserBrakTimeAlreadyStarted = True Then
                 vintPos = 7
                 vintPos = 10
-                ' These compare formatted text, not dates. The fixed-width "hh:mm:ss" fields sort
-                ' like times of day. "hh" is the 12-hour field, so 13:05 and 01:05 produce the
-                ' same text. Both window ends are inclusive.
-                If Now.ToString("hh:mm:ss") >= m_vdteDialerUserRunBrakTimeIni.ToString("hh:mm:ss") And Now.ToString("hh:mm:ss") <= m_vdteDialerUserRunBrakTimeFin.ToString("hh:mm:ss") Then
+                ' These compare formatted text, not dates. The fixed-width 24-hour "HH:mm:ss"
+                ' fields sort like times of day. Both window ends are inclusive.
+                If Now.ToString("HH:mm:ss") >= m_vdteDialerUserRunBrakTimeIni.ToString("HH:mm:ss") And Now.ToString("HH:mm:ss") <= m_vdteDialerUserRunBrakTimeFin.ToString("HH:mm:ss") Then
                     vintPos = 11
                     If m_vboolDialerUserBrakTimeAlreadyRunning = False Then
                         vintPos = 12
@@ -51,7 +50,7 @@ Partial Public Class frmCMS
                                 ' open) Or any line busy. And does not short-circuit, so every
                                 ' IsLineBusy/IsLineOpen call runs each tick.
                                 If vsuao.IsLineBusy(cboLineSel.SelectedIndex) And vsuao.IsLineOpen(cboLineSel.SelectedIndex) = True Or FindAnyLineBusy() = True Then
-                                    m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeIni.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
+                                    m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeIni.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
                                     ' The duration text is parsed back as a time and turned into
                                     ' seconds, e.g. 00:05:30 gives 0*3600 + 5*60 + 30 = 330. Abs
                                     ' wraps only the hour term here. The notice branch wraps the
@@ -108,7 +107,7 @@ Partial Public Class frmCMS
                                     tlpBreakTime.Visible = True
                                 End If
                                 vintPos = 20
-                                m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeIni.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
+                                m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeIni.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
                                 m_vlongTimeForBreakTimeStart = System.Math.Abs(Hour(CDate(m_vstrDurationForBreakStart))) * 3600 + Minute(CDate(m_vstrDurationForBreakStart)) * 60 + Second(CDate(m_vstrDurationForBreakStart))
                                 vintPos = 21
                                 If vsuao.IsLineBusy(cboLineSel.SelectedIndex) And vsuao.IsLineOpen(cboLineSel.SelectedIndex) = True Or FindAnyLineBusy() = True Then
@@ -140,10 +139,10 @@ Partial Public Class frmCMS
                         ' This branch runs while a break is running and before its end time. It
                         ' shows the time left until Fin and writes it to the database on every
                         ' tick.
-                        If Now.ToString("hh:mm:ss") <= m_vdteDialerUserRunBrakTimeFin.ToString("hh:mm:ss") And m_vdteDialerUserRunBrakTimeEnabled = True Then
+                        If Now.ToString("HH:mm:ss") <= m_vdteDialerUserRunBrakTimeFin.ToString("HH:mm:ss") And m_vdteDialerUserRunBrakTimeEnabled = True Then
                             vintPos = 25
-                            m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeFin.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
-                            m_vstrDurationForBreakStartinseconds = getElapsedTimeInSeconds(CDate(m_vdteDialerUserRunBrakTimeFin.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
+                            m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeFin.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
+                            m_vstrDurationForBreakStartinseconds = getElapsedTimeInSeconds(CDate(m_vdteDialerUserRunBrakTimeFin.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
                             m_vlongTimeForBreakTimeStart = Hour(CDate(m_vstrDurationForBreakStart)) * 3600 + Minute(CDate(m_vstrDurationForBreakStart)) * 60 + Second(CDate(m_vstrDurationForBreakStart))
                             vintPos = 26
                             If tlpBreakTime.Visible = False Then
@@ -171,9 +170,9 @@ Partial Public Class frmCMS
                     End If
                 Else
                     vintPos = 30
-                    If Now.ToString("hh:mm:ss") < m_vdteDialerUserRunBrakTimeIni.ToString("hh:mm:ss") And m_vdteDialerUserRunBrakTimeEnabled = True And m_vboolDialerUserBrakTimeAlreadyRunning = False And m_vboolAgentNotifyAutoBreakTimeEnabledCampaign = True Then
+                    If Now.ToString("HH:mm:ss") < m_vdteDialerUserRunBrakTimeIni.ToString("HH:mm:ss") And m_vdteDialerUserRunBrakTimeEnabled = True And m_vboolDialerUserBrakTimeAlreadyRunning = False And m_vboolAgentNotifyAutoBreakTimeEnabledCampaign = True Then
                         vintPos = 31
-                        m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeIni.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
+                        m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeIni.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
                         m_vlongTimeForBreakTimeStart = System.Math.Abs(Hour(CDate(m_vstrDurationForBreakStart)) * 3600 + Minute(CDate(m_vstrDurationForBreakStart)) * 60 + Second(CDate(m_vstrDurationForBreakStart)))
                         vintPos = 33
                         If m_vlongTimeForBreakTimeStart >= m_vLongAgentCounterNotifyAutoBreakTimeCampaign Then
@@ -199,9 +198,9 @@ Partial Public Class frmCMS
                         vintPos = 37
                         ' After the end time, while the break is still flagged as running, the
                         ' label shows the time past the end instead.
-                        If Now.ToString("hh:mm:ss") > m_vdteDialerUserRunBrakTimeFin.ToString("hh:mm:ss") And m_vdteDialerUserRunBrakTimeEnabled = True And m_vboolDialerUserBrakTimeAlreadyRunning = True Then
+                        If Now.ToString("HH:mm:ss") > m_vdteDialerUserRunBrakTimeFin.ToString("HH:mm:ss") And m_vdteDialerUserRunBrakTimeEnabled = True And m_vboolDialerUserBrakTimeAlreadyRunning = True Then
                             vintPos = 38
-                            m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeFin.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
+                            m_vstrDurationForBreakStart = ElapsedTimeMS(CDate(m_vdteDialerUserRunBrakTimeFin.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
                             m_vlongTimeForBreakTimeStart = Hour(CDate(m_vstrDurationForBreakStart)) * 3600 + Minute(CDate(m_vstrDurationForBreakStart)) * 60 + Second(CDate(m_vstrDurationForBreakStart))
                             vintPos = 40
                             If tlpBreakTime.Visible = False Then
@@ -249,9 +248,9 @@ Partial Public Class frmCMS
 
             vintPos = 45
             If varRestartDialerByTimer = True Then
-                ' This is a text comparison of the two-digit 12-hour field against the stored
+                ' This is a text comparison of the two-digit 24-hour field against the stored
                 ' restart hour.
-                If Now.ToString("hh") >= varHourTimeToRestartDialer Then
+                If Now.ToString("HH") >= varHourTimeToRestartDialer Then
                     CCDExVariables.varTimeCountForLogoffTimer = 0
                     varRestartDialerByTimer = False
                 End If
