@@ -159,7 +159,7 @@ Partial Class dlgIncomingCall
         '
         Me.lblDisplayInfo.AutoSize = True
         Me.lblDisplayInfo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblDisplayInfo.ForeColor = System.Drawing.Color.Transparent
+        Me.lblDisplayInfo.ForeColor = System.Drawing.Color.White
         Me.lblDisplayInfo.Location = New System.Drawing.Point(5, 3)
         Me.lblDisplayInfo.Name = "lblDisplayInfo"
         Me.lblDisplayInfo.Size = New System.Drawing.Size(172, 16)

@@ -920,7 +920,7 @@ Partial Class frmDeskPhoneLite
         '
         Me.lblDisplayInfo.AutoSize = True
         Me.lblDisplayInfo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblDisplayInfo.ForeColor = System.Drawing.Color.Transparent
+        Me.lblDisplayInfo.ForeColor = System.Drawing.Color.White
         Me.lblDisplayInfo.Image = Global.DEx2Phone.My.Resources.Resources.imgpanel3
         Me.lblDisplayInfo.Location = New System.Drawing.Point(8, 17)
         Me.lblDisplayInfo.Name = "lblDisplayInfo"
