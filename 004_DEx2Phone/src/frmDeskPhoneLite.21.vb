@@ -2271,6 +2271,9 @@ ExitSubroutine:
 
                         System.Threading.Thread.Sleep(225)
 
+                        vResult = vsuao.Disconnect(LineNo)
+                        If vResult = False Then ErrorMessages()
+
                         ' The open-line count is clamped so it never goes negative. For example, 0
                         ' becomes -1 and is then reset to 0.
                         m_gvlngTotalLinesOpenNow = m_gvlngTotalLinesOpenNow - 1
@@ -2285,7 +2288,12 @@ ExitSubroutine:
                             fmTAPIExStopRecord(vstrVoIpSipFileNameBeingRecorded(LineNo), LineNo)
                         End If
                         vboolTransferConferenceCallActivate = 0
-                        Me.cmbNumberToDial.Text = ""
+                        RefreshSelectedLine()
+                        If varCallTypeRecordingCallNow(cboLineSel.SelectedIndex) = "OutBound" Then
+                            Me.cmbNumberToDial.Text = varPDPhoneClientCallingNow(cboLineSel.SelectedIndex)
+                        Else
+                            Me.cmbNumberToDial.Text = varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex)
+                        End If
 
                         lblScrDisplay.Text = "Dial to"
                         vintLineNo2ToTrnasferFrom = -1

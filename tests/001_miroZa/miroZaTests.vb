@@ -377,6 +377,7 @@ Public Class miroZaTests
     Public Sub TransfersAHeldCallToASecondLine()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         DialAndConnect(desk, 0)
+        Dim first As String = desk.cmbNumberToDial.Text
         desk.cmdHold.PerformClick()
 
         desk.BnTransferDial.PerformClick()
@@ -390,6 +391,10 @@ Public Class miroZaTests
         Assert.Equal("Dial to", desk.lblScrDisplay.Text)
         ' The second leg is recorded as the desk's own dial records a call.
         Assert.Equal("TRANSFERED", Recorded(before, phone))
+        ' End ends the first leg: no line stays busy, and that leg has its record too.
+        desk.cmdHangupCall.PerformClick()
+        Assert.False(desk.vsuao.IsLineBusy(0) Or desk.vsuao.IsLineBusy(1))
+        Assert.Equal("TRANSFERED", Recorded(before, first))
         CloseDesk(desk)
     End Sub
 

@@ -383,6 +383,25 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub TransfersAHeldCallToASecondLineAndEndsBothLegs()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        DialAndConnect(phone)
+        WaitFor(Function() phone.pictImgLine1.Visible)
+        phone.cmdHold.PerformClick()
+        Dim before As String = DbValue("select coalesce(max(id), 0) from dtLmCRcd70110")
+
+        phone.BnTransferDial.PerformClick()
+        phone.cmbNumberToDial.Text = "5550199"
+        PressEnter(phone)
+        WaitFor(Function() phone.pictImgLine2.Visible)
+        phone.BnTransferDial.PerformClick()
+        ' End ends the first leg: no line stays busy, and each leg has its record.
+        phone.cmdHangupCall.PerformClick()
+        Assert.False(phone.vsuao.IsLineBusy(0) Or phone.vsuao.IsLineBusy(1))
+        Assert.Equal("5550123 5550199", DbValue("select group_concat(ph order by ph separator ' ') from dtLmCRcd70110 where id > ?", before))
+    End Sub
+
+    <Fact>
     Public Sub ConferencesASecondNumberIn()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         DialAndConnect(phone)
