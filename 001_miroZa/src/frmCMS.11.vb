@@ -462,6 +462,7 @@ Partial Public Class frmCMS
             If gmboolvarDialerOnOutBoundCall Then 'open line
                 State = 3
                 m_vintAgentWrapupTimeCallTypeInbound(e.lineNo) = 0
+                m_vStrIncomingCallAgentCallId(e.lineNo) = ""
                 intAuxVarCodeGoTo = 18
 
                 gdtConnected = Now 'to be recorded on recordedcall

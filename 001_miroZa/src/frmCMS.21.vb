@@ -399,6 +399,11 @@ Partial Public Class frmCMS
                 Exit Sub
             End If
             vintLineInUseOutBound = CInt(LineNo)
+            cmbNumberToDial.Text = vstrCleanAsteriskStringToDial
+            varPDPhoneClientCallingNow(LineNo) = cmbNumberToDial.Text
+            varPDNameClientCallingNow(LineNo) = ""
+            SetRecordingParamsOnOutBound(LineNo)
+            CCDExVariables.gmboolvarDialerOnOutBoundCall = True
             vintVoIpSipTotalLineLoopCounter = 4
             vintVoIpSipTotalLineLoopCounter = 5
 

@@ -618,6 +618,7 @@ Partial Public Class frmCMS
             ' SelectedIndex is -1 when no line is chosen in cboLineSel, and that value is passed
             ' to Disconnect unchanged.
             LineNo = cboLineSel.SelectedIndex
+            CCDExVariables.gmboolvarDialerOnOutBoundCall = False
 
 
             varGetResponse = vsuao.Disconnect(LineNo)

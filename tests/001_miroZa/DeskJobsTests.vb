@@ -264,6 +264,15 @@ Public Class DeskJobsTests
         agent.Selected = True
         Raise(desk.dgrdListCallStatus, "OnDoubleClick", EventArgs.Empty)
         Assert.Equal("701", desk.txtExtensionSelected.Text)
+        ' The monitoring call ended with End is recorded as the desk's own call: outbound, with the
+        ' number it dialled and no name, not as an inbound call of the caller on the screen.
+        Dim before As String = Scalar("select coalesce(max(id), 0) from dtLmCRcd70110")
+        desk.tstbtnStartSession.PerformClick()
+        WaitFor(Function() desk.pictImgLine1.Visible)
+        desk.cmdHangupCall.PerformClick()
+        Assert.Equal("OutBound,,,701,NONAME", Scalar("select concat_ws(',', CllTp, ph, nm) from dtLmCRcd70110 where id > ?", before))
+        desk.tstbtnEndSession.PerformClick()
+        Raise(desk.dgrdListCallStatus, "OnDoubleClick", EventArgs.Empty)
 
         For Each session As ToolStripButton In {desk.tstbtnStartSession, desk.tstbtnWhisper}
             session.PerformClick()
