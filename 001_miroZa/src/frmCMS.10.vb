@@ -69,6 +69,7 @@ Partial Public Class frmCMS
             ' The end of a call taken by Barge-In or Intercept (every supervisor button off) ends
             ' the session as End does.
             If Not (tstbtnStartSession.Enabled Or tstbtnEndSession.Enabled) Then cmdDisconnect()
+            ClearVariableCallingNow()
         Catch ex As Exception
             ' Errors are logged to Logfile.txt in the current directory and not rethrown, so the
             ' control's event never receives an exception.

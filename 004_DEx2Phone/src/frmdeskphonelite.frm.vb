@@ -67,6 +67,7 @@ Partial Public Class frmDeskPhoneLite
             gmboolvarDialerOnOutBoundCall = False
             m_gvlngTotalLinesOpenNow = m_gvlngTotalLinesOpenNow - 1
             If m_gvlngTotalLinesOpenNow < 1 Then m_gvlngTotalLinesOpenNow = 0
+            ClearVariableCallingNow()
 
         Catch ex As Exception
             Call UpdateLog("Error 40001 " & ex.Message, CurDir.Trim & "\Logfile.txt")

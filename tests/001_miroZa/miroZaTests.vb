@@ -277,6 +277,27 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub RecordsACallDialledAfterOneTheCallerHungUpWithItsOwnStatus()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "hungup-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone(), before As Integer = Recorded(-1)
+        SendSip("INVITE", callId, phone)
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        SendSip("BYE", callId, phone)
+        WaitFor(Function() Recorded(before, phone, callId).ToString() <> "")
+        Assert.Equal("CUSTOMER HANGUP", Recorded(before, phone, callId))
+        Dim hungUp As Integer = Recorded(-1)
+
+        ' The call the agent dials next and ends is stored as one with no hang-up before it.
+        DialAndConnect(desk, 0)
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Recorded(-1) > hungUp)
+        Assert.Equal("", Recorded(hungUp, desk.cmbNumberToDial.Text))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsTheSecondRingingCallInThePopup()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         SendSip("INVITE", "first-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", NewPhone())

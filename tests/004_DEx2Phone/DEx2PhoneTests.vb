@@ -305,6 +305,24 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub RecordsACallDialledAfterOneTheCallerHungUpWithItsOwnStatus()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Dim callId As String = Ring("hungup")
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        SendSip("BYE", callId)
+        Assert.Equal("CUSTOMER HANGUP", RecordedStatus(callId))
+        Dim before As String = DbValue("select coalesce(max(id), 0) from dtLmCRcd70110")
+
+        ' The call the agent dials next and ends is stored as one with no hang-up before it.
+        DialAndConnect(phone)
+        WaitFor(Function() phone.pictImgLine1.Visible)
+        phone.cmdHangupCall.PerformClick()
+        WaitFor(Function() DbValue("select count(*) from dtLmCRcd70110 where id > ?", before) <> "0")
+        Assert.Equal("", DbValue("select sttus from dtLmCRcd70110 where id > ?", before))
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         StartedPhone()
         Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
