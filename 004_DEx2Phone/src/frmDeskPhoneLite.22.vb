@@ -222,11 +222,14 @@ Partial Public Class frmDeskPhoneLite
         cmdSetCampaign()
         lblCampaign.Text = "Campaign: " & gvarDialerCampaignSelected.Trim().ToLower() + " "
 
-        ' The answering machine's greeting, from ccdex.ini as the agent desktop's
-        ' InitChargesVariables reads it.
+        ' The answering machine's greeting and the queue settings, from ccdex.ini, and the status
+        ' update interval, as the agent desktop reads them at start-up.
         Dim LcmPathIni As String = varRutaDatos & "ccdex.ini"
         Dim ArchIni As New IniFile(LcmPathIni)
         vStrVoiceMessagesRingStart = ArchIni.GetString("Queue", "MesssagesWaveStart", "")
+        CCDExVariables.m_gvlongTimerForCallQueueRefresh = ArchIni.GetString("Queue", "TimerCounterQueueStatusRefresh", "1")
+        CCDExVariables.m_gvboolEnabledShowTrnasferCallScreenLog = ArchIni.GetString("Queue", "EnabledShowTransferCallLog", "False")
+        m_vlongTimeInSecondsForStatusUpdate = FindIdFieldValueVariantAnyTableCfg("tmUpdSttusUsr", "dtCfCfGr35002", 0)
 
         ' The three appends nest the folder each time, so "D:\Rec" becomes
         ' "D:\Rec\NOSTATION\NOAGENT\MESSAGES". A second run would nest the three names again.

@@ -159,15 +159,10 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
-    Public Sub PublishesItsLiveStatusWhenCCDExIniTurnsItOn()
-        Dim ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "config", "CCDEx.ini")
-        Dim settings As String = IO.File.ReadAllText(ini)
-        IO.File.WriteAllText(ini, settings.Replace("UpdatedAgentStatusLive=False", "UpdatedAgentStatusLive=True"))
-        Try
-            StartedPhone()
-        Finally
-            IO.File.WriteAllText(ini, settings)
-        End Try
+    Public Sub FollowsItsSettingsAndPublishesItsLiveStatus()
+        StartedPhone()
+        Assert.Equal(1L, DEx2Phone.CCDExVariables.m_gvlongTimerForCallQueueRefresh)
+        Assert.Equal(5L, DEx2Phone.CCDExVariables.m_vlongTimeInSecondsForStatusUpdate)
         WaitFor(Function() DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", Net.Dns.GetHostName()) = "Idle")
         Assert.Equal("Idle", DbValue("select Sttus from dtLmSttn70101 where hstnm = ?", Net.Dns.GetHostName()))
     End Sub
