@@ -20,10 +20,12 @@ Public Class dlgIncomingCall
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 
         vgboolPDIncomingcallDetectedTimerRemoteAttendedCall = True
-        gIncomingCallSelectedItemIndex = 0
+        ' The call shown, by its index in the incoming-call lists; the answer finds its grid row by
+        ' its call id.
+        gIncomingCallSelectedItemIndex = gIdxCallerIdICall - 1
         ' Grow the three "Selected" arrays to one past the larger upper bound. For example, UBound
         ' 2 for call ids and 0 for selected gives vidxCount 3, so indices 0..3 exist. They grow on
-        ' every click and never shrink, but only index 0 is written.
+        ' every click and never shrink; the shown call's index is written.
         If UBound(gArrayCallIdIncomingCallList) >= UBound(gArrayRingingStartIncomingCallListSelected) Then
             vidxCount = UBound(gArrayCallIdIncomingCallList) + 1
         Else
@@ -62,7 +64,7 @@ Public Class dlgIncomingCall
         ' with Cancel.
         Try
             vgboolPDIncomingcallDetectedTimerRemoteAttendedCall = True
-            gIncomingCallSelectedItemIndex = 0
+            gIncomingCallSelectedItemIndex = gIdxCallerIdICall - 1
             vidxCount = 1
             If UBound(gArrayCallIdIncomingCallList) >= UBound(gArrayRingingStartIncomingCallListSelected) Then
                 vidxCount = UBound(gArrayCallIdIncomingCallList) + 1

@@ -457,7 +457,7 @@ Partial Public Class frmCMS
                 m_vcntCountForTotalAdbandoneCallsInbound = m_vcntCountForTotalAdbandoneCallsInbound - 1
                 vgboolPDIncomingcallDetectedTimerRejectCall = False
                 vboolPDIncomingcallDetectedDialogBoxLoaded = False
-                AssignSelectedIncomingCallRemote(gIncomingCallSelectedItemIndex)
+                AssignSelectedIncomingCallRemote(gIdxCallerIdICall - 1)
                 RemoteAnswerOnIncomingCall()
                 ' Auto-answer leaves here, so the closing log line and vboolStartClockTalkTime =
                 ' True are not reached on this path.

@@ -30,6 +30,10 @@ Partial Public Class frmCMS
             If Not PhoneNumberOnCllerIdMissed.Trim = "" Then
                 vphoneclient = PhoneNumberOnCllerIdMissed.Trim
             End If
+            ' PhoneNumberOnCllerIdMissed is the newest caller's number: with two calls ringing the
+            ' number this call rang with is taken from its own entry of the incoming-call lists.
+            Dim vidxMissedCall As Integer = Array.IndexOf(gArrayCallIdIncomingCallList, e.callId)
+            If vidxMissedCall >= 0 Then vphoneclient = gArrayCallerIdIncomingCallList(vidxMissedCall).Trim
 
             Dim vdateIncomingCallAgentStartTimeInboundHangUpBy As Date = FindCallIdTimeStarted(e.callId)
 
@@ -41,7 +45,9 @@ Partial Public Class frmCMS
             ' Saved as a missed call whose end time is now, so its duration runs from the call
             ' id's start time until ringing stopped.
             SaveRecordedCallDurationRejectedMissedCall(vphoneclient.Trim, e.callId, vdateIncomingCallAgentStartTimeInboundHangUpBy, Now, CCDExVariables.varSalesmanId.Trim, CCDExVariables.varSalesmanName.Trim, lblStationInf.Text.Trim, CCDExVariables.gvarDialerCampaignSelected.Trim, "MISSED CALL")
-            vboolExitIncomingcallPopupRingingStop = True
+            ' Only the call the popup shows (the newest entry) closes it: another call's stop would
+            ' close it while the shown call rings, or, with no popup open, the next call's popup.
+            If vidxMissedCall = gIdxCallerIdICall - 1 Then vboolExitIncomingcallPopupRingingStop = True
 
             ' The ring counters are reset so the next incoming call counts from zero.
             RingCount = 0

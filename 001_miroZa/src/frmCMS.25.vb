@@ -386,17 +386,18 @@ Partial Public Class frmCMS
             If Me.dgrdGrdIncomingCall.Rows.Count > 0 Then
                 'Selection row command in datagrid
                 For vintHerramienta = 0 To Me.dgrdGrdIncomingCall.Rows.Count - 1
-                    ' A match is the same as the index lying between 0 and Count - 1.
-                    If vintHerramienta = ascSelectedIndex Then
+                    ' ascSelectedIndex is the call's index in the incoming-call lists, not its grid
+                    ' row: the row is the one holding that call id (cell 2).
+                    If CStr(Me.dgrdGrdIncomingCall.Rows(vintHerramienta).Cells(2).Value) = gArrayCallIdIncomingCallList(ascSelectedIndex).Trim Then
                         'flag that contact Found and Selected
-                        Me.dgrdGrdIncomingCall.Rows(ascSelectedIndex).Selected = True
-                        Me.dgrdGrdIncomingCall.CurrentCell = Me.dgrdGrdIncomingCall.Rows(ascSelectedIndex).Cells(0)
+                        Me.dgrdGrdIncomingCall.Rows(vintHerramienta).Selected = True
+                        Me.dgrdGrdIncomingCall.CurrentCell = Me.dgrdGrdIncomingCall.Rows(vintHerramienta).Cells(0)
                         vboolRowSelected = True
                         Exit For
                     End If
                 Next
-                ' An index outside the grid, such as 5 with three rows, selects row 0 instead. An
-                ' empty grid selects nothing and the function returns False.
+                ' A call not in the grid selects row 0 instead. An empty grid selects nothing and
+                ' the function returns False.
                 If Not vboolRowSelected Then
                     'flag that contact Found and Selected
                     Me.dgrdGrdIncomingCall.Rows(0).Selected = True

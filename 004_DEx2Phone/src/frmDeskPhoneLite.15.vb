@@ -326,8 +326,9 @@ Partial Public Class frmDeskPhoneLite
         End Try
     End Sub
     ''' <summary>
-    ''' Selects the row at ascSelectedIndex when it is between 0 and the row count minus one. Any
-    ''' other index selects the first row. Returns False only when the grid has no rows or selection
+    ''' Selects, and makes current (the answer and the reject take the current row), the row whose
+    ''' call id (cell 2) is the call at ascSelectedIndex of the incoming-call lists. A call not in
+    ''' the grid selects the first row. Returns False only when the grid has no rows or selection
     ''' fails.
     ''' </summary>
     Public Function AssignSelectedIncomingCallRemote(ByVal ascSelectedIndex As Integer) As Boolean
@@ -337,8 +338,9 @@ Partial Public Class frmDeskPhoneLite
             vboolRecordFound = False
             If dgrdGrdIncomingCall.Rows.Count > 0 Then
                 For vintindex = 0 To dgrdGrdIncomingCall.Rows.Count - 1
-                    If vintindex = ascSelectedIndex Then
-                        dgrdGrdIncomingCall.Rows(ascSelectedIndex).Selected = True
+                    If CStr(dgrdGrdIncomingCall.Rows(vintindex).Cells(2).Value) = gArrayCallIdIncomingCallList(ascSelectedIndex).Trim Then
+                        dgrdGrdIncomingCall.Rows(vintindex).Selected = True
+                        dgrdGrdIncomingCall.CurrentCell = dgrdGrdIncomingCall.Rows(vintindex).Cells(0)
                         vboolRecordFound = True
                         Exit For
                     End If

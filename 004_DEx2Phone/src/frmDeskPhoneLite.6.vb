@@ -38,6 +38,10 @@ Partial Public Class frmDeskPhoneLite
             If PhoneNumberOnCllerIdMissed.Trim <> "" Then
                 vlstrPhoneNumberOnCaller = PhoneNumberOnCllerIdMissed.Trim
             End If
+            ' PhoneNumberOnCllerIdMissed is the newest caller's number: with two calls ringing the
+            ' number this call rang with is taken from its own entry of the incoming-call lists.
+            Dim vidxMissedCall As Integer = Array.IndexOf(gArrayCallIdIncomingCallList, e.callId)
+            If vidxMissedCall >= 0 Then vlstrPhoneNumberOnCaller = gArrayCallerIdIncomingCallList(vidxMissedCall).Trim
             vlcdtmStarted = FindCallIdTimeStarted(e.callId)
 
             Call UpdateRecordedCallQueue(vlstrPhoneNumberOnCaller.Trim, e.callId, vlcdtmStarted, "DISCONNECTED", "CALL DISCONNECTED", "", "", "", 0, "", 0)
@@ -48,8 +52,10 @@ Partial Public Class frmDeskPhoneLite
             Call SaveRecordedCallDurationRejectedMissedCall(vlstrPhoneNumberOnCaller.Trim, e.callId, vlcdtmStarted, Now(), varSalesmanId.Trim, varSalesmanName.Trim, lblStation.Text.Trim,
                     CCDExVariables.gvarDialerCampaignSelected.Trim, "MISSED CALL")
 
-            ' This flag tells the incoming-call popup to close.
-            CCDExVariables.vboolExitIncomingcallPopupRingingStop = True
+            ' This flag tells the incoming-call popup to close. Only the call the popup shows (the
+            ' newest entry) sets it: another call's stop would close it while the shown call rings,
+            ' or, with no popup open, the next call's popup.
+            If vidxMissedCall = gIdxCallerIdICall - 1 Then CCDExVariables.vboolExitIncomingcallPopupRingingStop = True
             ' The ring counters restart at zero so the next call counts from one.
             RingCount = 0
             RingCount2 = 0

@@ -312,6 +312,27 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub AnswersTheCallThePopupShowsWhenTwoRingAndTheOtherRingsOutWithItsOwnPhone()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim first As String = "first-" & Guid.NewGuid().ToString("N") & "@127.0.0.1", second As String = "second-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim firstPhone As String = NewPhone(), phone As String = NewPhone(), before As Integer = Recorded(-1)
+        SendSip("INVITE", first, firstPhone)
+        Dim popup As miroZa.dlgIncomingCall = IncomingCallPopup()
+        SendSip("INVITE", second, phone)
+        WaitFor(Function() popup.lblDisplayInfo.Text.StartsWith(phone), 3)
+
+        popup.OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        SendSip("CANCEL", first, firstPhone)
+        WaitFor(Function() Recorded(before, firstPhone, "-").ToString() <> "")
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Recorded(before, "-", second).ToString() <> "")
+        Assert.Equal("ACEPTED", Recorded(before, "-", second))
+        Assert.Equal("MISSED CALL", Recorded(before, firstPhone, "-"))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub RecordsACallThatRangOutAsMissed()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "missed-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"

@@ -341,6 +341,20 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub AnswersTheCallThePopupShowsWhenTwoRing()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Ring("first")
+        Dim popup As DEx2Phone.dlgIncomingCall = IncomingCallPopup()
+        Dim callId As String = Ring("second")
+        WaitFor(Function() phone.dgrdGrdIncomingCall.Rows.Count = 2)
+
+        popup.OK_Button.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        phone.cmdHangupCall.PerformClick()
+        Assert.Equal("ACEPTED", RecordedStatus(callId))
+    End Sub
+
+    <Fact>
     Public Sub RejectsAnIncomingCallFromThePopup()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         Dim callId As String = Ring("reject")
