@@ -426,10 +426,9 @@ Partial Public Class frmCMS
             TimerWrapup.Enabled = False
             'verify if the wrap up time is on
             If m_vboolAgentWrapupTimeOn Then
-                ' Only the 12-hour clock time is compared. The date and AM/PM are dropped, so
-                ' 13:00:05 is read as 01:00:05, and a wrap-up that runs past 12:00 or 1:00
-                ' compares times taken from different halves of the day.
-                m_vstrDurationForWrapupTimeStart = ConnModule.ElapsedTimeMS(CDate(m_vdteWrapupTimeStart.ToString("hh:mm:ss")), CDate(Now.ToString("hh:mm:ss")))
+                ' The two dates themselves are compared, date and all, so a wrap-up that runs
+                ' past one o'clock or midnight counts its seconds as at any other hour.
+                m_vstrDurationForWrapupTimeStart = ConnModule.ElapsedTimeMS(m_vdteWrapupTimeStart, Now)
                 ' Turns the elapsed text back into seconds, forced non-negative: "00:01:35" gives
                 ' 0*3600 + 1*60 + 35 = 95. That count is compared with m_vlongAgentWrapupTime, so
                 ' the limit is in seconds.

@@ -373,7 +373,7 @@ Partial Public Class frmCMS
 
                             ' Both values are passed as time-of-day only, so the date part of each
                             ' column plays no part in the elapsed seconds.
-                            pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("hh:mm:ss")), CDate(pdtfin.ToString("hh:mm:ss")))
+                            pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("HH:mm:ss")), CDate(pdtfin.ToString("HH:mm:ss")))
 
                             intStatus = 7
 
@@ -454,7 +454,7 @@ Partial Public Class frmCMS
                                 pdtFinHSop = CDate(OdbcreaderStatisticValue("InctmIni"))
                                 pdtfin = CDate(OdbcreaderStatisticValue("InctmFin"))
 
-                                pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("hh:mm:ss")), CDate(pdtfin.ToString("hh:mm:ss")))
+                                pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("HH:mm:ss")), CDate(pdtfin.ToString("HH:mm:ss")))
 
                                 intStatus = 7
 
@@ -536,7 +536,7 @@ Partial Public Class frmCMS
                             pdtFinHSop = CDate(OleDbReaderHoldTime("InctmIni"))
                             pdtfin = CDate(OleDbReaderHoldTime("InctmFin"))
 
-                            pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("hh:mm:ss")), CDate(pdtfin.ToString("hh:mm:ss")))
+                            pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("HH:mm:ss")), CDate(pdtfin.ToString("HH:mm:ss")))
 
                             intStatus = 7
 

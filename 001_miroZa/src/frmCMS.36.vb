@@ -115,7 +115,7 @@ Partial Public Class frmCMS
                             vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
                             ' Both values are reduced to time-of-day text before subtracting, so
                             ' the date parts of the two columns play no role.
-                            vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("hh:mm:ss")), CDate(vstrDTFin.ToString("hh:mm:ss")))
+                            vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
                             vintWfIV = 7
 
                             vintWfIV = 8
@@ -216,7 +216,7 @@ Partial Public Class frmCMS
                             If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmusrFin").ToString) = False Then
                                 vStrDTini = CDate(vodbcdtast.Item("InctmIni"))
                                 vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
-                                vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("hh:mm:ss")), CDate(vstrDTFin.ToString("hh:mm:ss")))
+                                vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
                                 vintWfIV = 7
 
                                 vintWfIV = 8
@@ -317,7 +317,7 @@ Partial Public Class frmCMS
                         If String.IsNullOrEmpty(voledtast("InctmIni").ToString) = False And String.IsNullOrEmpty(voledtast("InctmusrFin").ToString) = False Then
                             vStrDTini = CDate(voledtast.Item("InctmIni"))
                             vstrDTFin = CDate(voledtast.Item("InctmFin"))
-                            vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("hh:mm:ss")), CDate(vstrDTFin.ToString("hh:mm:ss")))
+                            vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
                             vintWfIV = 7
 
                             vintWfIV = 8

@@ -123,7 +123,7 @@ Partial Public Class frmCMS
                                     vdtmDateFin = vrdrTransaction("tmFin")
                                     ' Only the time of day is passed on, so the date part of each
                                     ' value plays no part in the elapsed seconds.
-                                    dblElapsedMs = getElapsedTimeInSeconds(vdtmDateIni.ToString("hh:mm:ss"), vdtmDateFin.ToString("hh:mm:ss"))
+                                    dblElapsedMs = getElapsedTimeInSeconds(vdtmDateIni.ToString("HH:mm:ss"), vdtmDateFin.ToString("HH:mm:ss"))
                                     vintStep = 7
                                     vintStep = 8
                                     dblElapsedTotals += dblElapsedMs
@@ -203,7 +203,7 @@ Partial Public Class frmCMS
 
                                     vdtmDateIni = vrdrTransaction("tmIni")
                                     vdtmDateFin = vrdrTransaction("tmFin")
-                                    dblElapsedMs = getElapsedTimeInSeconds(vdtmDateIni.ToString("hh:mm:ss"), vdtmDateFin.ToString("hh:mm:ss"))
+                                    dblElapsedMs = getElapsedTimeInSeconds(vdtmDateIni.ToString("HH:mm:ss"), vdtmDateFin.ToString("HH:mm:ss"))
                                     vintStep = 7
                                     vintStep = 8
                                     dblElapsedTotals += dblElapsedMs
@@ -279,7 +279,7 @@ Partial Public Class frmCMS
 
                                 vdtmDateIni = vrdrtTransaction("tmIni")
                                 vdtmDateFin = vrdrtTransaction("tmFin")
-                                dblElapsedMs = getElapsedTimeInSeconds(vdtmDateIni.ToString("hh:mm:ss"), vdtmDateFin.ToString("hh:mm:ss"))
+                                dblElapsedMs = getElapsedTimeInSeconds(vdtmDateIni.ToString("HH:mm:ss"), vdtmDateFin.ToString("HH:mm:ss"))
                                 vintStep = 7
                                 vintStep = 8
                                 dblElapsedTotals += dblElapsedMs

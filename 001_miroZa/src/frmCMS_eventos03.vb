@@ -127,7 +127,7 @@ Partial Public Class frmCMS
                         If Not String.IsNullOrEmpty(dtrQueue.Item("InctmIni").ToString) And Not String.IsNullOrEmpty(dtrQueue.Item("InctmFin").ToString) Then
                             vdatTimestart = dtrQueue.Item("InctmIni")
                             vdatTimeEnd = dtrQueue.Item("InctmFin")
-                            strElapsedTime = getElapsedTime(vdatTimestart.ToString("hh:mm:ss"), vdatTimeEnd.ToString("hh:mm:ss"))
+                            strElapsedTime = getElapsedTime(vdatTimestart.ToString("HH:mm:ss"), vdatTimeEnd.ToString("HH:mm:ss"))
                             timeElapsed = Trim(strElapsedTime)
                             lngIntOperative = 7
                             ' Only the hour, minute and second of the elapsed value are read. Any
@@ -224,7 +224,7 @@ Partial Public Class frmCMS
                             If Not String.IsNullOrEmpty(dtrQueue.Item("InctmIni").ToString) And Not String.IsNullOrEmpty(dtrQueue.Item("InctmFin").ToString) Then
                                 vdatTimestart = dtrQueue.Item("InctmIni")
                                 vdatTimeEnd = dtrQueue.Item("InctmFin")
-                                strElapsedTime = getElapsedTime(vdatTimestart.ToString("hh:mm:ss"), vdatTimeEnd.ToString("hh:mm:ss"))
+                                strElapsedTime = getElapsedTime(vdatTimestart.ToString("HH:mm:ss"), vdatTimeEnd.ToString("HH:mm:ss"))
                                 timeElapsed = Trim(strElapsedTime)
                                 lngIntOperative = 7
                                 intElapsedSeconds = (Hour(timeElapsed) * 3600) + (Minute(timeElapsed) * 60) + (Second(timeElapsed))
@@ -316,7 +316,7 @@ Partial Public Class frmCMS
                         If Not String.IsNullOrEmpty(dtrQueueMs.Item("InctmIni").ToString) And Not String.IsNullOrEmpty(dtrQueueMs.Item("InctmFin").ToString) Then
                             vdatTimestart = dtrQueueMs.Item("InctmIni")
                             vdatTimeEnd = dtrQueueMs.Item("InctmFin")
-                            strElapsedTime = getElapsedTime(vdatTimestart.ToString("hh:mm:ss"), vdatTimeEnd.ToString("hh:mm:ss"))
+                            strElapsedTime = getElapsedTime(vdatTimestart.ToString("HH:mm:ss"), vdatTimeEnd.ToString("HH:mm:ss"))
                             timeElapsed = Trim(strElapsedTime)
                             lngIntOperative = 7
                             intElapsedSeconds = (Hour(timeElapsed) * 3600) + (Minute(timeElapsed) * 60) + (Second(timeElapsed))

@@ -368,7 +368,7 @@ Partial Public Class frmDeskPhoneLite
             ' next interval counts from when this tick finishes.
             TimerWrapup.Enabled = False
             If m_vboolAgentWrapupTimeOn = True Then
-                m_vstrDurationForWrapupTimeStart = ElapsedTimeMS(m_vdteWrapupTimeStart.ToString("hh:mm:ss"), Now.ToString("hh:mm:ss"))
+                m_vstrDurationForWrapupTimeStart = ElapsedTimeMS(m_vdteWrapupTimeStart, Now)
                 ' The duration string is read as a time of day and turned into seconds. For
                 ' example, 00:01:05 gives 0*3600 + 1*60 + 5 = 65.
                 m_vlongTimeForWrapupTimeStart = Math.Abs((Hour(m_vstrDurationForWrapupTimeStart) * 3600) + (Minute(m_vstrDurationForWrapupTimeStart) * 60) + (Second(m_vstrDurationForWrapupTimeStart)))

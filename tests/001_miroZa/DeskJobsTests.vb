@@ -229,6 +229,30 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub AveragesTheTalkTimeOfACallFromBeforeOneToAfterIt()
+        ' A call from 12:59:00 to 13:01:00, its times written as the code writes them (24-hour
+        ' text): 120 s, which 12-hour text made -43080 s (11:58:00 on the screen).
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim day As Date = #1/2/2024#, queue As String = desk.cmbQueueStatistics.Text
+        Scalar("insert into dtLmCRcd70110 (ph, dt, tm, tmIni, tmFin, InctmIni, InctmFin, cllid) values ('5559010', ?, '12:59:00', '12:59:00', '13:01:00', '12:59:00', '13:01:00', 'x-5559010')", day.ToString("yyyyMMdd"))
+        Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm, InctmIni, InctmFin, InctmusrFin, cllid) values ('5559010', 'One', ?, 'ACCEPTED', ?, ?, ?, '13:01:00', '13:01:00', 'x-5559010')", queue, day.AddMinutes(779), day.AddMinutes(779), day.AddMinutes(779))
+        desk.TabControl2.SelectedTab = desk.TabPage4
+        desk.cmbQueueRangeBy.SelectedItem = "Days"
+        desk.dtpInitDateQS.Value = day
+        desk.dtpEndDateQS.Value = day
+
+        desk.btnShowQStatistics.PerformClick()
+        Assert.Equal("00:02:00", desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "TALK AVG.").SubItems(1).Text)
+        ' The queue's average durations, on the same times (no screen shows them yet).
+        Assert.Equal(120L, desk.FindQueueStatisticPromDurMidSeconds(day, day, False, queue, False))
+        Assert.Equal(120L, desk.FindQueueStatisticPromDurMidSecondsStatus(day, day, "", False, queue, False))
+        Assert.Equal(120L, desk.FindQueueStatisticCallDurSecondsStatus(day, day, "", False, queue, False))
+        Scalar("delete from dtLmCRcd70110 where ph = '5559010'")
+        Scalar("delete from dtLmCRQu70112 where ph = '5559010'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsTheStationOnLineItsRungOutCallAndOffLineInItsStatusRow()
         Dim desk As miroZa.frmCMS = LogIn()
         Dim host As String = Net.Dns.GetHostName()

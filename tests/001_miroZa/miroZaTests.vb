@@ -465,6 +465,14 @@ Public Class miroZaTests
                 Assert.False(desk.tlpWrapTime.Visible)
                 WaitFor(Function() False, 2)
                 Assert.False(desk.tlpWrapTime.Visible)
+                ' The next call's wrap-up, begun (as set here) twelve hours back, ends at the next
+                ' tick: as 12-hour "hh:mm:ss" text its start was now's, read as 0 s, never ending.
+                DialAndConnect(desk, 0)
+                desk.cmdHangupCall.PerformClick()
+                WaitFor(Function() desk.tlpWrapTime.Visible)
+                desk.m_vdteWrapupTimeStart = Now.AddHours(-12)
+                WaitFor(Function() Not desk.tlpWrapTime.Visible)
+                Assert.Equal("Restarting", status.ExecuteScalar().ToString())
                 CloseDesk(desk)
             Finally
                 command.CommandText = "update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'SALES'"

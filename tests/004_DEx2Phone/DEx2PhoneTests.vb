@@ -486,6 +486,15 @@ Public Class DEx2PhoneTests
             phone.btnRestartWrap.PerformClick()
             WaitFor(Function() False, 2)
             Assert.False(phone.tlpWrapTime.Visible)
+            ' The next call's wrap-up, begun (as set here) twelve hours back, ends at the next tick:
+            ' as 12-hour "hh:mm:ss" text its start was now's, read as 0 s, never ending.
+            DialAndConnect(phone)
+            WaitFor(Function() status() = "Call connected")
+            phone.cmdHangupCall.PerformClick()
+            WaitFor(Function() phone.tlpWrapTime.Visible)
+            phone.m_vdteWrapupTimeStart = Now.AddHours(-12)
+            WaitFor(Function() Not phone.tlpWrapTime.Visible)
+            Assert.Equal("Restarting", status())
         Finally
             DbValue("update dtcfCmpg35100 set OnWrpTm = 0, WrpTm = 0, WrpTmTpCll = 0 where Cmpng = 'SALES'")
         End Try
