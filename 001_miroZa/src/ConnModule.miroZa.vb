@@ -29,6 +29,27 @@ Partial Module ConnModule
     End Function
 
     ''' <summary>
+    ''' The answering machine's message folder under pPath, made when it is missing. The three
+    ''' appends nest the folder each time, so "D:\Rec" becomes "D:\Rec\NOSTATION\NOAGENT\MESSAGES".
+    ''' A second call with that result would nest the three names again.
+    ''' </summary>
+    Public Function AnswerMessagesFolder(ByVal pPath As String) As String
+        pPath = pPath.Trim() + "\NOSTATION"
+        pPath = pPath.Trim() + "\NOAGENT"
+        pPath = pPath.Trim() + "\MESSAGES"
+
+        If Not IO.Directory.Exists(pPath) Then
+            Try
+                IO.Directory.CreateDirectory(pPath)
+
+            Catch exVoIpSip As System.Exception
+
+            End Try
+        End If
+        Return pPath
+    End Function
+
+    ''' <summary>
     ''' Keeps one row per monitoring host name in dtLmSttn70101, updated if present and inserted if
     ''' not. Both database paths follow this check-then-write order. sshSipUser is the desk's SIP user
     ''' (its extension, usrExt).

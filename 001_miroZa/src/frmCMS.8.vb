@@ -226,20 +226,7 @@ Partial Public Class frmCMS
         BoolvarStatusFromDialerAuto = True
 
         Modgrl.WriteLogFilesCallCenter("Setting init values for sound control")
-        ' The three appends nest the folder each time, so "D:\Rec" becomes
-        ' "D:\Rec\NOSTATION\NOAGENT\MESSAGES". A second run would nest the three names again.
-        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOSTATION"
-        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOAGENT"
-        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\MESSAGES"
-
-        If Not Directory.Exists(vStrEdPathFileRecordwaveOnAnswerMessages) Then
-            Try
-                Directory.CreateDirectory(vStrEdPathFileRecordwaveOnAnswerMessages)
-
-            Catch exVoIpSip As System.Exception
-
-            End Try
-        End If
+        vStrEdPathFileRecordwaveOnAnswerMessages = AnswerMessagesFolder(vStrEdPathFileRecordwaveOnAnswerMessages)
         FillLocalAreaCodeList()
 
         ' This uses the current working directory, which is not necessarily the application

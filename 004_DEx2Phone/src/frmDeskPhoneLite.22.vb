@@ -231,20 +231,7 @@ Partial Public Class frmDeskPhoneLite
         CCDExVariables.m_gvboolEnabledShowTrnasferCallScreenLog = ArchIni.GetString("Queue", "EnabledShowTransferCallLog", "False")
         m_vlongTimeInSecondsForStatusUpdate = FindIdFieldValueVariantAnyTableCfg("tmUpdSttusUsr", "dtCfCfGr35002", 0)
 
-        ' The three appends nest the folder each time, so "D:\Rec" becomes
-        ' "D:\Rec\NOSTATION\NOAGENT\MESSAGES". A second run would nest the three names again.
-        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOSTATION"
-        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\NOAGENT"
-        vStrEdPathFileRecordwaveOnAnswerMessages = vStrEdPathFileRecordwaveOnAnswerMessages.Trim() + "\MESSAGES"
-
-        If Not Directory.Exists(vStrEdPathFileRecordwaveOnAnswerMessages) Then
-            Try
-                Directory.CreateDirectory(vStrEdPathFileRecordwaveOnAnswerMessages)
-
-            Catch exVoIpSip As System.Exception
-
-            End Try
-        End If
+        vStrEdPathFileRecordwaveOnAnswerMessages = AnswerMessagesFolder(vStrEdPathFileRecordwaveOnAnswerMessages)
 
         lblStation.Text = "     " & varStationOnSales.Trim().ToLower
         lblUserid.Text = "     " & varSalesmanName.ToLower.Trim
