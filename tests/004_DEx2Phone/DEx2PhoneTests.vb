@@ -344,7 +344,7 @@ Public Class DEx2PhoneTests
         WaitFor(Function() phone.dgrdGrdIncomingCall.Rows.Count = 2)
 
         popup.OK_Button.PerformClick()
-        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        WaitFor(Function() phone.vsuao.IsLineBusy(0) And phone.lblDisplayInfo.Text.Contains("Success to connect"))
         phone.cmdHangupCall.PerformClick()
         Assert.Equal("ACEPTED", RecordedStatus(callId))
     End Sub
