@@ -49,9 +49,13 @@ Partial Friend Class MyApplication
             End Select
 
             resStm = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(myResource)
-            ReDim resbuf(CInt(resStm.Length))
-            resStm.Read(resbuf, 0, CInt(resStm.Length))
-            Return System.Reflection.Assembly.Load(resbuf)
+            Try
+                ReDim resbuf(CInt(resStm.Length))
+                resStm.Read(resbuf, 0, CInt(resStm.Length))
+                Return System.Reflection.Assembly.Load(resbuf)
+            Finally
+                If resStm IsNot Nothing Then resStm.Dispose()
+            End Try
         Catch ex As Exception
             ' A missing resource makes the stream Nothing, so reading its length throws and lands
             ' here.
