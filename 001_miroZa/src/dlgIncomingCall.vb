@@ -296,7 +296,9 @@ Public Class dlgIncomingCall
                                             If System.IO.File.Exists(firstCleanPhoto) Then
                                                 ' Image.FromFile keeps the photo file open while the
                                                 ' image is in use.
+                                                Dim vOldImg As System.Drawing.Image = pictContactImg.Image
                                                 pictContactImg.Image = System.Drawing.Image.FromFile(firstCleanPhoto)
+                                                If vOldImg IsNot Nothing Then vOldImg.Dispose()
                                                 pictContactImg.Refresh()
                                             End If
                                         Catch exload As Exception
@@ -366,7 +368,9 @@ Public Class dlgIncomingCall
                                     If firstCleanPhoto.Trim <> "" Then
                                         Try
                                             If System.IO.File.Exists(firstCleanPhoto) Then
+                                                Dim vOldImg As System.Drawing.Image = pictContactImg.Image
                                                 pictContactImg.Image = System.Drawing.Image.FromFile(firstCleanPhoto)
+                                                If vOldImg IsNot Nothing Then vOldImg.Dispose()
                                                 pictContactImg.Refresh()
                                             End If
                                         Catch exload As Exception
