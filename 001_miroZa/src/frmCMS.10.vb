@@ -40,7 +40,7 @@ Partial Public Class frmCMS
             If vgBoolPredictiveDialerCampaignStarted Then
                 m_vdteIncomingCallAgentEndTime(e.lineNo) = Now
                 vStrtxtCallDuration = ElapsedTimeMS(m_vdteIncomingCallAgentStartTime(e.lineNo), m_vdteIncomingCallAgentEndTime(e.lineNo))
-                UpdateDurationCallStation(vStrtxtCallDuration, m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentEndTime(cboLineSel.SelectedIndex))
+                UpdateDurationCallStation(vStrtxtCallDuration, m_vdteIncomingCallAgentStartTime(e.lineNo), m_vdteIncomingCallAgentEndTime(e.lineNo))
             End If
             ' The proprietary-command flag suppresses this one display update and is cleared right
             ' after, so it affects a single event only.
@@ -64,7 +64,6 @@ Partial Public Class frmCMS
             gmboolvarDialerAnsweringCall = False
             gmboolvarDialerDialingCall = False
             gmboolvarDialerOnOutBoundCall = False
-            m_gvlngTotalLinesOpenNow = (m_gvlngTotalLinesOpenNow - 1)
             If m_gvlngTotalLinesOpenNow < 1 Then m_gvlngTotalLinesOpenNow = 0
             ' The end of a call taken by Barge-In or Intercept (every supervisor button off) ends
             ' the session as End does.
