@@ -159,6 +159,8 @@ Partial Public Class frmCMS
                     sqlConncnConCCDEx.Close()
                     Exit Sub
                 Catch ex2 As Exception
+                    UpdateLog("Error 91010 " + ex2.Message.ToString(), System.IO.Directory.GetCurrentDirectory.Trim + "\Logfile.txt")
+                    If sqlConncnConCCDEx IsNot Nothing Then sqlConncnConCCDEx.Close()
                     Exit Sub
                 End Try
             End If
@@ -252,6 +254,7 @@ Partial Public Class frmCMS
                 OledbConnCCDEx1.Close()
             Catch ex As Exception
                 UpdateLog("Error 91010 " + ex.Message.ToString(), System.IO.Directory.GetCurrentDirectory.Trim + "\Logfile.txt")
+                If OledbConnCCDEx1 IsNot Nothing Then OledbConnCCDEx1.Close()
             End Try
         Catch ex As Exception
             UpdateLog("Error 91016 " + ex.Message.ToString(), System.IO.Directory.GetCurrentDirectory.Trim + "\Logfile.txt")
