@@ -56,7 +56,7 @@ Partial Public Class frmCMS
         vboolEnabledAmountChargebyeChk = Modgrl.FindIdFieldValueVariantAnyTableCfg("OnmtoeChk", "dtCfCfGr35002", 4)
         vintTypeAmountChargebyeChk = Modgrl.FindIdFieldValueVariantAnyTableCfg("TpChrgeeChk", "dtCfCfGr35002", 1)
         ' The e-check operation type is read from TpOprtneChk.
-        vintTypeOperationChargebyCrdt = Modgrl.FindIdFieldValueVariantAnyTableCfg("TpOprtneChk", "dtCfCfGr35002", 1)
+        vintTypeOperationChargebyeChk = Modgrl.FindIdFieldValueVariantAnyTableCfg("TpOprtneChk", "dtCfCfGr35002", 1)
 
         ' INI values are text converted implicitly to the target type. "True"/"False" and numbers
         ' convert; other text throws InvalidCastException.
@@ -463,6 +463,7 @@ Partial Public Class frmCMS
                     End If
                     sqlConncnConCCDExStatus.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     sqlConncnConCCDExStatus.Close()
                 End Try
                 FindStationHostName = varHostName.Trim
@@ -503,6 +504,7 @@ Partial Public Class frmCMS
                     OledbConnCCDEx4.Close()
                     leeragntOle.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     OledbConnCCDEx4.Close()
                 End Try
 
