@@ -92,6 +92,7 @@ Partial Public Class frmCMS
                     ModuloConexion.sqlConncnConCCDExStatus.Close()
                     Exit Sub
                 Catch ex As Exception
+                    Modgrl.UpdateLog("Error 92116 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                     ModuloConexion.sqlConncnConCCDExStatus.Close()
                 End Try
 
@@ -136,6 +137,7 @@ Partial Public Class frmCMS
                 ModuloConexion.OledbConnCCDEx4.Close()
 
             Catch ex As Exception
+                Modgrl.UpdateLog("Error 92116 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                 ModuloConexion.OledbConnCCDEx4.Close()
             End Try
 
@@ -302,6 +304,7 @@ Partial Public Class frmCMS
                     ModuloConexion.sqlConncnConCCDExStatusTick1.Close()
                     GoTo EndParam
                 Catch ex As Exception
+                    Modgrl.UpdateLog("Error 92116 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                     ModuloConexion.sqlConncnConCCDExStatusTick1.Close()
                 End Try
 
@@ -343,6 +346,7 @@ EndParam:
                 Dim intNumRecordsplusLocalDDBB As Integer = objOleDbExecCommandLocalDDBB.ExecuteNonQuery
                 ModuloConexion.OledbConnCCDEx4SttusTick1.Close()
             Catch ex As Exception
+                Modgrl.UpdateLog("Error 92116 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                 ModuloConexion.OledbConnCCDEx4SttusTick1.Close()
             End Try
 
@@ -460,6 +464,7 @@ Endcol2:
                     ModuloConexion.sqlConncnConCCDExStatusTick2.Close()
                     GoTo EndParam
                 Catch ex As Exception
+                    Modgrl.UpdateLog("Error 92116 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                     ModuloConexion.sqlConncnConCCDExStatusTick2.Close()
                 End Try
 
