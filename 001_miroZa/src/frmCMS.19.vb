@@ -324,6 +324,10 @@ Partial Public Class frmCMS
             varCallStartTime = Now
 
         Catch ex As Exception
+            CCDExVariables.gmboolvarDialerDialingCall = False
+            CCDExVariables.gmboolvarDialerOnOutBoundCall = False
+            lblDisplayInfo.Text = "ERROR "
+            WriteLogFilesACD("logCall.log", "Direct dial error: " & ex.Message.ToString())
         End Try
     End Sub
 
@@ -526,17 +530,16 @@ Partial Public Class frmCMS
                         lblimgspk.Text = ""
                     End If
                     If dev.State.ToString().Trim().ToLower() = "active" Then
-                        ' Mute is toggled, not copied from chkMuteSpk.Checked. Each change flips
-                        ' every matching active device once, so the device state follows the
-                        ' checkbox only while both start out in step.
-                        dev.AudioEndpointVolume.Mute = Not dev.AudioEndpointVolume.Mute
+                        ' Mute is copied from chkMuteSpk.Checked, so every matching active device
+                        ' follows the checkbox.
+                        dev.AudioEndpointVolume.Mute = chkMuteSpk.Checked
                     End If
                 ElseIf dev.FriendlyName.ToString().ToLower().Trim() = "headphones" Then
                     If lblimgspk.Text = "x" Then
                         lblimgspk.Text = ""
                     End If
                     If dev.State.ToString().Trim().ToLower() = "active" Then
-                        dev.AudioEndpointVolume.Mute = Not dev.AudioEndpointVolume.Mute
+                        dev.AudioEndpointVolume.Mute = chkMuteSpk.Checked
                     End If
                 End If
             Catch ex As Exception
