@@ -300,6 +300,7 @@ Partial Public Class frmCMS
                 Me.cmbNumberToDial.Focus()
 
             ElseIf vboolCallConferenceDone = True Then
+                If Me.cmbNumberToDial.Text.Trim = "" Then Exit Sub
                 vboolEnabledDialTo = False
 
                 vDialString = vfullDialString(Me.cmbNumberToDial.Text.Trim)
@@ -388,6 +389,7 @@ Partial Public Class frmCMS
             ' This always brings the agent back online, unlike the toggle in BnForwardTo_Click.
             ' Its status rules are the same.
             Me.m_vboolAgentOffLineQueueTimeOn = False
+            CCDExVariables.vboolPDAgentPausedQueueWebBrowserLoadDialogBox = Me.m_vboolAgentOffLineQueueTimeOn
 
             Me.tlpQueueOffLine.Visible = False
 
@@ -430,10 +432,10 @@ Partial Public Class frmCMS
             End If
 
             If Me.m_vboolAgentOffLineQueueTimeOn = True Then
-                ' Both ends are cut to time of day before the subtraction, so the date and any
-                ' fractional seconds are dropped. A span that crosses midnight therefore ends
-                ' earlier than it starts.
-                m_vstrDurationForAgentOffLineQueueTimeStart = ElapsedTimeMS(CDate(m_vdteAgentOffLineQueueTimeStart.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
+                ' Both ends are cut to whole seconds before the subtraction, so any fractional
+                ' seconds are dropped while the date is kept.
+                Dim vdteNowOffLine As Date = Now
+                m_vstrDurationForAgentOffLineQueueTimeStart = ElapsedTimeMS(New Date(m_vdteAgentOffLineQueueTimeStart.Ticks - (m_vdteAgentOffLineQueueTimeStart.Ticks Mod TimeSpan.TicksPerSecond)), New Date(vdteNowOffLine.Ticks - (vdteNowOffLine.Ticks Mod TimeSpan.TicksPerSecond)))
 
                 ' The panel is placed and brought to the front only while it is hidden, which is
                 ' on the first tick after going offline.
