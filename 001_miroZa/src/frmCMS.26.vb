@@ -58,7 +58,7 @@ Partial Public Class frmCMS
 
 
                         param = sqlComm.Parameters.Add("@tblValueset1", OdbcType.NVarChar, 200)
-                        param.Value = fcsData.Trim
+                        param.Value = CStr(fcsData & "").Trim()
 
 
                         param = sqlComm.Parameters.Add("@tblFieldWhere", OdbcType.NVarChar, 100)
