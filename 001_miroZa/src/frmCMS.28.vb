@@ -16,27 +16,26 @@ Partial Public Class frmCMS
     Public Sub SetClientDataFields(ByVal sdfRowDialedNumbers As Long)
         Try
 
-            ' CStr throws on a DBNull cell. The ToString calls further down give an empty string
-            ' instead. So a null name, state, zip, address or city ends the copy here, and every
-            ' later field keeps the previous customer's value.
-            CCDExVariables.varNameClientCallingNow = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionNameClientList)))
+            ' Convert.ToString gives an empty string for a DBNull cell, as the ToString calls
+            ' further down do, so a null name, state, zip, address or city is copied as empty text.
+            CCDExVariables.varNameClientCallingNow = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionNameClientList)))
             ' Only the per-line copy goes through ClearInvalidCharFromName. The shared name above
             ' stays as read, so the two can differ for the same customer.
-            varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ClearInvalidCharFromName(Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionNameClientList))))
+            varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ClearInvalidCharFromName(Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionNameClientList))))
 
-            CCDExVariables.varStateClientCallingNow = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionStateClientList)))
-            varPDStateClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionStateClientList)))
+            CCDExVariables.varStateClientCallingNow = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionStateClientList)))
+            varPDStateClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionStateClientList)))
 
-            CCDExVariables.varZipCodeClientCallingNow = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionZipCodeClientList)))
-            varPDZipCodeClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionZipCodeClientList)))
+            CCDExVariables.varZipCodeClientCallingNow = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionZipCodeClientList)))
+            varPDZipCodeClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionZipCodeClientList)))
             ' The zip is kept a third time in vstrtxtCallingZipCode, apart from the shared and
             ' per-line copies.
-            vstrtxtCallingZipCode = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionZipCodeClientList)))
+            vstrtxtCallingZipCode = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionZipCodeClientList)))
 
-            CCDExVariables.varAddressClientCallingNow = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionAddressClientList)))
-            varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionAddressClientList)))
-            CCDExVariables.varCityClientCallingNow = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionCityClientList)))
-            varPDCityClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionCityClientList)))
+            CCDExVariables.varAddressClientCallingNow = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionAddressClientList)))
+            varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionAddressClientList)))
+            CCDExVariables.varCityClientCallingNow = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionCityClientList)))
+            varPDCityClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionCityClientList)))
 
             CCDExVariables.varNextDateToCallClientCallingNow = dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionNextDateToCallClientList).ToString.Trim
             varPDNextDateToCallClientCallingNow(cboLineSel.SelectedIndex) = dgrdCallList.Item(sdfRowDialedNumbers, vIntPositionNextDateToCallClientList).ToString.Trim
@@ -165,9 +164,9 @@ Partial Public Class frmCMS
                     End If
                     sqlConncnConCCDExStatus.Close()
                 Catch ex As Exception
-                    ' A failed lookup leaves sldExist at its default of False, so the insert
-                    ' branch runs.
+                    ' A failed lookup is passed to the outer handler, so neither branch runs.
                     sqlConncnConCCDExStatus.Close()
+                    Throw
                 End Try
 
                 If sldExist = True Then
@@ -187,8 +186,8 @@ Partial Public Class frmCMS
 
                         param = cmd.Parameters.Add("@ttLst", Data.Odbc.OdbcType.Double)
                         ' The three totals arrive as strings and are bound as Double. Text that is
-                        ' not a number fails at execution, and that failure is swallowed below, so
-                        ' the row is not written.
+                        ' not a number fails at execution, and that failure is passed to the outer
+                        ' handler below, so the row is not written.
                         param.Value = sldTotalList
 
                         param = cmd.Parameters.Add("@ttClled", Data.Odbc.OdbcType.Double)
@@ -233,6 +232,7 @@ Partial Public Class frmCMS
                         sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        Throw
                     End Try
                 Else
 
@@ -290,6 +290,7 @@ Partial Public Class frmCMS
                         sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        Throw
                     End Try
                 End If
 
@@ -332,10 +333,11 @@ Partial Public Class frmCMS
                     reader1.Close()
                 Catch ex As Exception
                     ModuloConexion.OledbConnCCDEx4.Close()
+                    Throw
                 End Try
 
-                ' The same failure rule applies here: a failed lookup leaves sldExist False, so a
-                ' new row is inserted.
+                ' The same failure rule applies here: a failed lookup is passed to the outer
+                ' handler, so no row is written.
                 If sldExist = True Then
                     sldUpdateSentences = ""
 
@@ -399,6 +401,7 @@ Partial Public Class frmCMS
                         ModuloConexion.OledbConnCCDEx3.Close()
                     Catch ex As Exception
                         ModuloConexion.OledbConnCCDEx3.Close()
+                        Throw
                     End Try
                 Else
                     ' The column list and the value list are built in step. Each column added here
@@ -484,15 +487,16 @@ Partial Public Class frmCMS
                         ModuloConexion.OledbConnCCDEx3.Close()
                     Catch ex As Exception
                         ModuloConexion.OledbConnCCDEx3.Close()
+                        Throw
                     End Try
 
                 End If
             End If
-            ' This is set whenever the sub gets this far, even if a write failed and was swallowed
-            ' above. The Long index is stored as its digit text.
+            ' This is set only when the sub gets this far; a failed lookup or write is passed to
+            ' the outer handler and skips it. The Long index is stored as its digit text.
             vstrtxtLastNumberDialed = sldNumberIndex
         Catch ex As Exception
-            ' Errors not caught by an inner block are logged with the same fixed message as
+            ' Errors that reach this block are logged with the same fixed message as
             ' SetClientDataFields.
             WriteLogFilesACD("logcall.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
         End Try
