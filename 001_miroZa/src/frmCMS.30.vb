@@ -515,12 +515,15 @@ foundinchannel:
                     sqlConncnConEvviTix.Close()
                 Catch ex As Exception
                     sqlConncnConEvviTix.Close()
+                    WriteLogFilesACD("logAcd.log", "Message: " & ex.Message & ".[refreshstatus]")
+                    MsgBox("Error, " & ex.Message)
                 End Try
             Else
 
                 Try
                     ' A new OLE DB connection is created on each refresh and replaces the one held
                     ' in OledbConnEvviTix1.
+                    If OledbConnEvviTix1 IsNot Nothing Then OledbConnEvviTix1.Dispose()
                     OledbConnEvviTix1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
                 Catch aE As Exception
                     WriteLogFilesACD("logAcd.log", "Error 1001002, Setting activation key. Please Contact your system manager." & Err.Description)
@@ -786,9 +789,11 @@ foundinchannel2:
                 Catch ex As Exception
                     OledbConnEvviTix1.Close()
                     WriteLogFilesACD("logAcd.log", "Error 1001004, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
-                    ' Only a failure on the OLE DB path shows a message box. A failure on the ODBC
-                    ' path only closes the connection.
+                    ' A failure on either path is logged and shows a message box.
                     MsgBox("Error, " & Err.Description)
+                Finally
+                    If rs2 IsNot Nothing Then rs2.Close()
+                    cmdGetAllRows.Dispose()
                 End Try
 
 
