@@ -64,12 +64,12 @@ Partial Public Class frmCMS
 
         Try
 
-            ' Unlike the recorded-call filter, any error from the queue query is discarded without
-            ' a message.
+            ' As with the recorded-call filter, any error from the queue query is shown in a
+            ' message.
             StartQueryRecordedCallQueue()
 
         Catch ex As Exception
-
+            MsgBox("Message: " & Err.Description)
         End Try
     End Sub
 
@@ -83,7 +83,7 @@ Partial Public Class frmCMS
 
         Try
             ' Column 15 holds the recording's full file path. If the grid has no current row,
-            ' reading the cell throws and the empty Catch ends the click with no message.
+            ' reading the cell throws and the Catch ends the click with the error's message.
             If Not String.IsNullOrEmpty(dgrdCallList(dgrdCallList.CurrentRowIndex, 15)) Then
                 vstrFileName = dgrdCallList(dgrdCallList.CurrentRowIndex, 15)
             Else
@@ -112,13 +112,13 @@ Partial Public Class frmCMS
             If vstrNewPath.Trim <> "" Then
                 ' The copy keeps the original file name. If a file of that name already exists in
                 ' the chosen folder, File.Copy throws and the Catch leaves that file unchanged
-                ' without telling the user.
+                ' and shows the error.
                 System.IO.File.Copy(vstrFileName, vstrNewPath & "\" & vstrNewFileName)
             End If
 
 
         Catch ex As Exception
-
+            MsgBox("Message: " & Err.Description)
         End Try
     End Sub
 
@@ -165,14 +165,19 @@ Partial Public Class frmCMS
                         vstrNewFileName = System.IO.Path.GetFileName(vstrFileName)
 
                         ' File.Copy without overwrite throws when the target name already exists.
-                        ' The inner Catch then exits the whole sub, so rows after the first clash
-                        ' are not copied.
+                        ' The inner Catch records the failure and goes on with the next row; the
+                        ' failures are shown once the rows run out.
                         System.IO.File.Copy(vstrFileName, vstrNewPath & "\" & vstrNewFileName)
                     End If
 
                 Catch ex As Exception
-                    vboolSearching = False
-                    Exit Sub
+                    If i < dgrdCallList.BindingContext(dgrdCallList.DataSource, dgrdCallList.DataMember).Count Then
+                        vstrMsg = vstrMsg & "Row " & (i + 1) & ": " & ex.Message & vbCrLf
+                    Else
+                        vboolSearching = False
+                        If vstrMsg <> "" Then MsgBox(vstrMsg, MsgBoxStyle.Critical)
+                        Exit Sub
+                    End If
                 End Try
 
                 i = i + 1
@@ -188,9 +193,9 @@ Partial Public Class frmCMS
     Private Sub tstbtnCallRecExportXls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstbtnCallRecExportXls.Click
         Dim vxlWorkBook As Excel.Workbook
         Dim vxlWorkSheet As Excel.Worksheet
-        ' hh is the 12-hour hour, so exports made at 02:00 and 14:00 on the same day get the same
+        ' HH is the 24-hour hour, so exports made at 02:00 and 14:00 on the same day get different
         ' hour digits in the name.
-        Dim vstrNewFileName As String = "rrpt" & DateAndTime.Now.ToString("yyyyMMddhhmmss") & ".xlsx"
+        Dim vstrNewFileName As String = "rrpt" & DateAndTime.Now.ToString("yyyyMMddHHmmss") & ".xlsx"
         Dim vobjAppExcel As New Excel.Application
         Dim obj As Object = System.Reflection.Missing.Value
         Dim i As Integer = 0
@@ -256,9 +261,13 @@ Partial Public Class frmCMS
 
             ' The file name is fixed by the timestamp above, and only the folder comes from the
             ' dialog.
-            vxlWorkSheet.SaveAs(vstrNewPath & "\" & vstrNewFileName)
+            Try
+                vxlWorkSheet.SaveAs(vstrNewPath & "\" & vstrNewFileName)
+            Catch ex As Exception
+                MsgBox("Message: " & Err.Description)
+            End Try
 
-            vxlWorkBook.Close()
+            vxlWorkBook.Close(False)
             xlApp.Quit()
             ' The COM references are released after Quit so that these references do not keep the
             ' Excel process alive.
@@ -294,6 +303,10 @@ Partial Public Class frmCMS
         Try
 
             ' Each play creates a new Audio object, and Stop and Pause act only on the latest one.
+            If g_audioFile IsNot Nothing Then
+                g_audioFile.Stop()
+                g_audioFile.Dispose()
+            End If
             g_audioFile = New Audio(pstrPathFile)
 
             g_audioFile.Play()

@@ -79,6 +79,11 @@ Namespace Global.Microsoft.DirectX.AudioVideoPlayback
             mPaused = False
         End Sub
 
+        ' The stand-in holds no file or device, so there is nothing more to release than Stop does.
+        Public Sub Dispose()
+            [Stop]()
+        End Sub
+
     End Class
 
 End Namespace
