@@ -375,6 +375,7 @@ Partial Public Class frmCMS
 
                 Catch myerror As Exception
                     sqlConncnConCCDEx.Close()
+                    UpdateLog("Error 640001 " & myerror.Message, CurDir.Trim & "\Logfile.txt")
                 End Try
 
                 vintPosiition = 450
@@ -462,6 +463,7 @@ Partial Public Class frmCMS
         Dim myReaderCCDEx As System.Data.OleDb.OleDbDataReader
         Dim mdbQueryStringCCDEx As String
 
+        SetMonitoringHostNameInfo = True
         Try
             If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
                 vstrsql = "{call spGetSQLSttnHstnmdtLmInfo70102 (?)}"
@@ -512,9 +514,9 @@ Partial Public Class frmCMS
                             End If
 
                             If (Not String.IsNullOrEmpty(sqlReader("MnPort").ToString)) Then
-                                m_vstrAsteriskUserExtensionMon = CType(sqlReader("MnPort"), String)
+                                vstrPortToFillTxt = CType(sqlReader("MnPort"), String)
                             Else
-                                m_vstrAsteriskUserExtensionMon = ""
+                                vstrPortToFillTxt = ""
                             End If
                         End While
                     End If
@@ -525,6 +527,8 @@ Partial Public Class frmCMS
 
                 Catch myerror As Exception
                     sqlConncnConCCDExStatus.Close()
+                    UpdateLog("Error 92116 " & myerror.Message, CurDir.Trim & "\Logfile.txt")
+                    SetMonitoringHostNameInfo = False
                 End Try
 
             Else
@@ -585,6 +589,7 @@ Partial Public Class frmCMS
             End If
         Catch ex As Exception
             UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+            SetMonitoringHostNameInfo = False
         End Try
     End Function
 #End Region
@@ -658,7 +663,10 @@ Partial Public Class frmCMS
 
             ' The lookup refreshes txtStationSelected and txtHostnameSelected, so it must run
             ' before vstrStation and vstrHostName are read from them below.
-            SetMonitoringHostNameInfo(Trim(txtHostnameSelected.Text))
+            If Not SetMonitoringHostNameInfo(Trim(txtHostnameSelected.Text)) Then
+                MsgBox("The station information could not be read", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
 
             lintPosicion = 1
 
