@@ -49,9 +49,14 @@ Partial Public Class frmCMS
             ' this host.
             Call ChangeIdFieldValueVariantAnyTable("hstnm", vstrHostName.Trim(), "MonOn", 0, "dtLmInfo70102")
         Catch ex As Exception
-
+            Call UpdateLog("Error cmdDisconnect " & intError.ToString & " " & ex.Message, CurDir.Trim & "\Logfile.txt")
+            Try
+                Call ChangeIdFieldValueVariantAnyTable("hstnm", vstrHostName.Trim(), "MonOn", 0, "dtLmInfo70102")
+            Catch ex2 As Exception
+                Call UpdateLog("Error cmdDisconnect MonOn " & ex2.Message, CurDir.Trim & "\Logfile.txt")
+            End Try
         End Try
-        ' These resets run even if a step above threw, because the exception is swallowed. The
+        ' These resets run even if a step above threw, because the exception is caught. The
         ' toolbar is already back in its idle state from the top of the method.
         lblDisplayInfo.Text = "Stopped"
         TimerSupMonitoring.Enabled = False
@@ -196,9 +201,12 @@ Partial Public Class frmCMS
                 End If
             End If
         Catch ex As Exception
+            Call UpdateLog("Error cmdConnectWhisper " & intError.ToString & " " & ex.Message, CurDir.Trim & "\Logfile.txt")
+            Me.lblDisplayInfo.Text = "Connection failed"
+            Exit Sub
         End Try
-        ' Runs after every branch and after a swallowed exception, so "Connected" is shown even
-        ' when dialling failed. Only the early exits above skip it.
+        ' Runs after every branch that completes without an exception. The early exits above and
+        ' a failed step skip it.
         Me.lblDisplayInfo.Text = "Connected"
     End Sub
     Private Sub cmdListen()
@@ -499,9 +507,9 @@ Partial Public Class frmCMS
     End Sub
 
     Private Sub tstBtnExportQualityViewer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstBtnExportQualityViewer.Click
-        ' "hh" is the 12-hour clock, so a report made at 15:04:05 gets "030405" in its name, the
-        ' same as one made at 03:04:05 on that day.
-        Dim varnewFileNameExcel As String = "srpt" & Now().ToString("yyyyMMddhhmmss") & ".xlsx"
+        ' "HH" is the 24-hour clock, so a report made at 15:04:05 gets "150405" in its name and
+        ' one made at 03:04:05 gets "030405".
+        Dim varnewFileNameExcel As String = "srpt" & Now().ToString("yyyyMMddHHmmss") & ".xlsx"
         Dim objApp_Module As New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim oBook As Microsoft.Office.Interop.Excel.Workbook
         Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
@@ -536,15 +544,14 @@ Partial Public Class frmCMS
 
             vSIndex = 0
 
-            ' Rows are read until dgrdSupervisions.Item throws past the last row, and that
-            ' exception is the only way out of the loop. With 3 rows, grid rows 0 to 2 go to sheet
-            ' rows 2 to 4.
-            While varExisteAlgoEnListRecepMsgs
+            ' Rows are read up to the grid's row count, or until reading a row throws. With 3 rows,
+            ' grid rows 0 to 2 go to sheet rows 2 to 4.
+            While varExisteAlgoEnListRecepMsgs And j < dgrdSupervisions.BindingContext(dgrdSupervisions.DataSource, dgrdSupervisions.DataMember).Count
                 Try
                     For vSIndex = 0 To 10
                         ' Columns 0 to 10 are copied, but headers come only from the first 10
                         ' column styles. Empty cells are left blank in the sheet.
-                        If Not String.IsNullOrEmpty(dgrdSupervisions.Item(j, vSIndex)) Then
+                        If Not String.IsNullOrEmpty(Convert.ToString(dgrdSupervisions.Item(j, vSIndex))) Then
 
                             ' Sheet row 1 holds the headers and Excel cells are 1-based, hence j +
                             ' 2 and vSIndex + 1.
