@@ -23,7 +23,7 @@ Partial Public Class frmCMS
         Dim vstrExcelFileNameToSave As String
         ' The name is "Qsrpt", then 14 timestamp digits (year, month, day, hour, minute, second),
         ' then ".xlsx".
-        vstrExcelFileNameToSave = "Qsrpt" + Now.ToString("yyyyMMddhhmmss") + ".xlsx"
+        vstrExcelFileNameToSave = "Qsrpt" + Now.ToString("yyyyMMddHHmmss") + ".xlsx"
 
         Dim ExcelApp As Excel.Application
         ExcelApp = New Excel.Application
@@ -38,7 +38,7 @@ Partial Public Class frmCMS
         Dim vstrValueLastCell As String = ""
         FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog
         Try
-            oXL = New Excel.Application
+            oXL = ExcelApp
             oWb = oXL.Workbooks.Add(MissingType)
             oSheet = oWb.Sheets(1)
 
@@ -53,6 +53,11 @@ Partial Public Class frmCMS
 
                 vRootFolder = FolderBrowserDialog1.RootFolder
             ElseIf vDialogResult = Windows.Forms.DialogResult.Cancel Then
+                oWb.Close(False)
+                oXL.Quit()
+                Marshal.ReleaseComObject(oSheet)
+                Marshal.ReleaseComObject(oWb)
+                Marshal.ReleaseComObject(oXL)
                 Exit Sub
             End If
             'END IMPROVE
@@ -91,12 +96,17 @@ Partial Public Class frmCMS
 
             Next
 
-            ' The file goes directly into the chosen folder, joined with a backslash.
-            oSheet.SaveAs(vstrFileToUpdateResult + "\" + vstrExcelFileNameToSave)
+            ' The file goes directly into the chosen folder, joined with a backslash. A failed
+            ' save is shown, and the workbook is still closed and Excel quit below.
+            Try
+                oSheet.SaveAs(vstrFileToUpdateResult + "\" + vstrExcelFileNameToSave)
+            Catch ex As Exception
+                MessageBox.Show("Error: " + ex.Message)
+            End Try
 
             ' The workbook is closed and Excel quit before the COM references are released, so the
             ' Excel process is not left holding the workbook.
-            oWb.Close()
+            oWb.Close(False)
             oXL.Quit()
 
             Marshal.ReleaseComObject(oXL)
@@ -469,7 +479,6 @@ Partial Public Class frmCMS
         'Fill the parameters of the command
         If psqlType <> 1 And pSqlQuery.Trim() = "" Then
             Try
-                MsgBox(" start Paremeters update ")
                 Dim v_Parameter As OdbcParameter
 
                 v_Parameter = sqlComm.Parameters.Add("@tblName", OdbcType.NVarChar, 128)
