@@ -42,7 +42,7 @@ Partial Public Class frmCMS
                     varPDNameClientCallingInboundNow(vsuaoLineNo) = "NONAME"
                 End If
             End If
-            If ((varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "") Or (varPDPhoneClientCallingNow(vsuaoLineNo).Trim = "NOPHONE")) And (Not txtPhoneClient.Text.Trim = "") Then
+            If ((varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "") Or (varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "NOPHONE")) And (Not txtPhoneClient.Text.Trim = "") Then
                 varPDPhoneClientCallingInboundNow(vsuaoLineNo) = txtPhoneClient.Text.Trim
 
             ElseIf varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "" Then
@@ -110,6 +110,7 @@ Partial Public Class frmCMS
                 End If
 
             Catch ex As Exception
+                WriteLogFilesCallCenter("Error " & ex.Message)
             End Try
         End If
 
@@ -125,6 +126,9 @@ Partial Public Class frmCMS
                 Result = vsuao.StartRecording(vsuaoLineNo, 2, True)
                 If Result = False Then
                     Call ErrorMessages()
+                    vBoolOnRecordingCall(vsuaoLineNo) = False
+                    vstrVoIpSipFileNameBeingRecorded(vsuaoLineNo) = ""
+                    varPathFileNameRecordingCallNow(vsuaoLineNo) = ""
                     ' Leaving here on failure skips the closing log line.
                     Exit Sub
                 End If
@@ -172,9 +176,9 @@ Partial Public Class frmCMS
                         varPDNameClientCallingInboundNow(vsuaoLineNo) = "NONAME"
                     End If
                 End If
-                If (varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "" Or varPDPhoneClientCallingNow(vsuaoLineNo) = "NOPHONE") And Not txtPhoneClient.Text.Trim = "" Then
+                If (varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "" Or varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "NOPHONE") And Not txtPhoneClient.Text.Trim = "" Then
                     varPDPhoneClientCallingInboundNow(vsuaoLineNo) = txtPhoneClient.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "" Then
                     varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "NOPHONE"
 
                 End If
@@ -184,7 +188,7 @@ Partial Public Class frmCMS
                 End If
                 If varPDPhoneClientCallingNow(vsuaoLineNo) = "" And Not cmbNumberToDial.Text.Trim = "" Then
                     varPDPhoneClientCallingNow(vsuaoLineNo) = cmbNumberToDial.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingNow(vsuaoLineNo).Trim = "" Then
                     varPDPhoneClientCallingNow(vsuaoLineNo) = "NOPHONE"
                 End If
             End If
@@ -296,10 +300,10 @@ Partial Public Class frmCMS
         End Try
 
         Try
-            ' FindString returns the first item that starts with the text, ignoring case.
+            ' FindStringExact returns the first item that matches the text exactly, ignoring case.
             ' ListIncomingCall and ListIncomingCallIds are parallel lists, so the same index is
             ' removed from both to keep them in step.
-            index = ListIncomingCallIds.FindString(CallId)
+            index = ListIncomingCallIds.FindStringExact(CallId)
             If index <> -1 Then
                 ListIncomingCall.Items.RemoveAt(index)
                 ListIncomingCallIds.Items.RemoveAt(index)
@@ -471,7 +475,8 @@ Partial Public Class frmCMS
         Dim vCurListStatus As String = ""
         Dim pnItem As Integer = 0, nItem As Integer, vCallStatusTapex As String = ""
         Dim objItem As System.Windows.Forms.ListViewItem.ListViewSubItem, vboolListenerEnabled As Boolean = False
-        Dim vIdleStatus As String = "", vboolUpdateHasStarted As Boolean = False, vboolUpdateIdleHasStarted As Boolean = False
+        Dim vIdleStatus As String = "", vboolUpdateIdleHasStarted As Boolean = False
+        Static vboolUpdateHasStarted As Boolean = False
 
         ' The status list is built only while it is empty: one row per line, each with three
         ' sub-items set to "free". Sub-item 1 holds the line status.
@@ -597,7 +602,8 @@ Partial Public Class frmCMS
             End If
 
         Catch ex As Exception
-
+            UpdateLog(ex.Message, CurDir.Trim & "\Logfile.txt")
+            vboolUpdateStatusCallStationRunning = False
         End Try
     End Sub
 
