@@ -106,7 +106,7 @@ Partial Public Class frmCMS
                             ' undone.
                             tbSpeaker.Value = vTbSoundLevel
                         Else
-                            vboolSettingInitSoundA = True
+                            vboolSettingInitSoundA = False
                             vboolSettingInitSoundT = True
                             vSnSoundPercent = dev.AudioEndpointVolume.MasterVolumeLevelScalar * 100
                             vTbSoundPercent = vSnSoundPercent
@@ -170,7 +170,7 @@ Partial Public Class frmCMS
 
         End Try
 
-        Return intgDeviceType
+        Return intCountSounds
 
     End Function
 
@@ -181,6 +181,10 @@ Partial Public Class frmCMS
     ''' </summary>
     Private Sub AudioEndpointVolumeSpk_OnVolumeNotification(ByVal Data As AudioVolumeNotificationData)
         Try
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New Action(Of AudioVolumeNotificationData)(AddressOf AudioEndpointVolumeSpk_OnVolumeNotification), Data)
+                Return
+            End If
 
             ' Any notification shows that an endpoint is reachable, so the "x" marker left by a
             ' failed enumeration is cleared.
@@ -503,7 +507,7 @@ Partial Public Class frmCMS
         vboolExitAuxPhoneRemoteFromDialogBox = False
 
         varTimeCountForLogoffTimer = 0
-        vstrPathOnDialPhone = varRutaDatos & "CallingNow\" & Now.ToString("DDMMYYYY")
+        vstrPathOnDialPhone = varRutaDatos & "CallingNow\" & Now.ToString("ddMMyyyy")
         ' A failure to create the folder is ignored.
         If Not System.IO.Directory.Exists(vstrPathOnDialPhone) Then
             Try
@@ -552,6 +556,7 @@ Partial Public Class frmCMS
         cmbDisposition.Items.Add("CONNECTED")
         cmbDisposition.Items.Add("REJECTED")
         cmbDisposition.Items.Add("MISSED CALL")
+        cmbDisposition.Items.Add("ALL")
         cmbDisposition.SelectedIndex = BuscarIndiceCombo(cmbDisposition, "ALL")
 
         ' The statuses the queue records are written with.
