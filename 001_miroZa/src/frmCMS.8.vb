@@ -309,9 +309,9 @@ Partial Public Class frmCMS
             Catch ex As Exception
             End Try
         End If
-        ' Directory.Exists is used here, so the flag is set only when a folder with this name
-        ' exists; a plain file does not count.
-        If Directory.Exists(varRutaDatos + "Predictive\PredStart.str") Then
+        ' File.Exists is used here, so the flag is set only when a file with this name exists;
+        ' a folder does not count.
+        If File.Exists(varRutaDatos + "Predictive\PredStart.str") Then
             vgBoolPredictiveDialerCampaignStarted = True
         End If
         GenerateStatusList()
