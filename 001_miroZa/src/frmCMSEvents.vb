@@ -100,8 +100,8 @@ Partial Public Class frmCMS
                                 ' clears the flag, so no greeting is shown. Any other row sets it.
                                 ' Each row overwrites the flag, so the last row read decides the
                                 ' result.
-                                If Not String.IsNullOrEmpty(trDataReader.Item("dne").ToString) And trDataReader.Item("dne") = 1 Then
-                                    If Not String.IsNullOrEmpty(trDataReader.Item("yy").ToString) And trDataReader.Item("yy") = Year(Now) Then
+                                If Not String.IsNullOrEmpty(trDataReader.Item("dne").ToString) AndAlso trDataReader.Item("dne") = 1 Then
+                                    If Not String.IsNullOrEmpty(trDataReader.Item("yy").ToString) AndAlso trDataReader.Item("yy") = Year(Now) Then
                                         fchHaveBirDayThisYear = False
                                     Else
                                         fchHaveBirDayThisYear = True
@@ -145,8 +145,8 @@ Partial Public Class frmCMS
                                 ' This is the same rule as the SQL Server branch. dne of 1 with yy
                                 ' equal to this year means no greeting, and the last row read
                                 ' decides.
-                                If Not String.IsNullOrEmpty(dataReaderSQLAccess.Item("dne").ToString) And dataReaderSQLAccess.Item("dne") = 1 Then
-                                    If Not String.IsNullOrEmpty(dataReaderSQLAccess.Item("yy").ToString) And dataReaderSQLAccess.Item("yy") = Year(Now) Then
+                                If Not String.IsNullOrEmpty(dataReaderSQLAccess.Item("dne").ToString) AndAlso dataReaderSQLAccess.Item("dne") = 1 Then
+                                    If Not String.IsNullOrEmpty(dataReaderSQLAccess.Item("yy").ToString) AndAlso dataReaderSQLAccess.Item("yy") = Year(Now) Then
                                         fchHaveBirDayThisYear = False
                                     Else
                                         fchHaveBirDayThisYear = True
@@ -202,9 +202,9 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                ' Up also sets fwd to True, so Up, Down and Enter all move forward in the tab
-                ' order.
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                ' Enter also sets fwd to True, so Down and Enter move forward in the tab order
+                ' and Up moves backward.
+                If e.KeyCode = Keys.Enter Then fwd = True
                 ' The loop keeps stepping until it reaches a control that can take focus and is a
                 ' tab stop, so controls that fail either test are passed over.
                 Do
@@ -384,9 +384,9 @@ Partial Public Class frmCMS
             ' txtSuperisorName and txtTalkTime. No country is passed, so none appears in the
             ' marker.
             m_gvstrLocationAddressMappingOnlineWeb = LocationToString(txtNote.Text.Trim, txtUserSelected.Text.Trim, txtSuperisorName.Text.Trim, txtTalkTime.Text.Trim)
-            ' The joined address is appended to the marker parameter as it stands, and the
+            ' The joined address is URL-encoded and appended to the marker parameter, and the
             ' requested image is 250 by 115 pixels.
-            WebBrowserMap.Navigate("http://maps.google.com/maps/api/staticmap?size=250x115&maptype=roadmap\&" & "markers=size:mid|color:red|" & m_gvstrLocationAddressMappingOnlineWeb & "&sensor=false")
+            WebBrowserMap.Navigate("http://maps.google.com/maps/api/staticmap?size=250x115&maptype=roadmap&" & "markers=size:mid|color:red|" & Uri.EscapeDataString(m_gvstrLocationAddressMappingOnlineWeb) & "&sensor=false")
 
         Catch ex As Exception
             UpdateLog("Error 210010 " & ex.Message, CurDir.Trim & "\Logfile.txt")
