@@ -86,11 +86,11 @@ Partial Public Class frmSmartAcd
                             'recupera una lista para ver 
                             vIntArraySize = 0
                             While varReadStatusOdbcDataReader.Read
-                                If Not String.IsNullOrEmpty(varReadStatusOdbcDataReader("sttus")) Then
+                                If Not String.IsNullOrEmpty(varReadStatusOdbcDataReader("sttus").ToString()) Then
                                     objWriter.Write(varReadStatusOdbcDataReader("sttus").ToString.Trim)
-                                    If Not String.IsNullOrEmpty(varReadStatusOdbcDataReader("sttusClor")) Then
+                                    If Not String.IsNullOrEmpty(varReadStatusOdbcDataReader("sttusClor").ToString()) Then
                                         ' ReDim Preserve grows the array by one slot for each row
-                                        ' that has both a status and a colour. If no row
+                                        ' that has a status, holding 0 when the colour is empty. If no row
                                         ' qualifies, the array keeps the contents from the
                                         ' previous call. If fewer rows qualify than before, the
                                         ' array is cut to the new count.
@@ -99,6 +99,10 @@ Partial Public Class frmSmartAcd
                                         ' returns a Double. For example, "255" gives 255 and text
                                         ' with no leading digits gives 0.
                                         vlstStatusColorArray(vIntArraySize) = Val(varReadStatusOdbcDataReader("sttusClor"))
+                                        vIntArraySize = vIntArraySize + 1
+                                    Else
+                                        ReDim Preserve vlstStatusColorArray(vIntArraySize)
+                                        vlstStatusColorArray(vIntArraySize) = 0.0
                                         vIntArraySize = vIntArraySize + 1
                                     End If
                                 End If
@@ -136,11 +140,15 @@ Partial Public Class frmSmartAcd
                         vIntTriggerError = 9
                         'recupera una lista para ver 
                         While varReadStatusOleDbDataReader.Read
-                            If Not String.IsNullOrEmpty(varReadStatusOleDbDataReader("sttus")) Then
+                            If Not String.IsNullOrEmpty(varReadStatusOleDbDataReader("sttus").ToString()) Then
                                 objWriter.Write(varReadStatusOleDbDataReader("sttus").ToString.Trim)
-                                If Not String.IsNullOrEmpty(varReadStatusOleDbDataReader("sttusClor")) Then
+                                If Not String.IsNullOrEmpty(varReadStatusOleDbDataReader("sttusClor").ToString()) Then
                                     ReDim Preserve vlstStatusColorArray(vIntArraySize)
                                     vlstStatusColorArray(vIntArraySize) = Val(varReadStatusOleDbDataReader("sttusClor"))
+                                    vIntArraySize = vIntArraySize + 1
+                                Else
+                                    ReDim Preserve vlstStatusColorArray(vIntArraySize)
+                                    vlstStatusColorArray(vIntArraySize) = 0.0
                                     vIntArraySize = vIntArraySize + 1
                                 End If
                             End If
@@ -222,7 +230,7 @@ Partial Public Class frmSmartAcd
                             ' no SIP account. It is later passed to DisplayDNIS as the routing id.
                             txtMenuName.Text = fuiGroupMenu.Trim
                             vIntTriggerError = 5
-                            If Not String.IsNullOrEmpty(varLookSkillMenuOdbcDataReader("spAccNm")) And varLookSkillMenuOdbcDataReader("spAccNm").ToString.Trim <> "" Then
+                            If Not String.IsNullOrEmpty(varLookSkillMenuOdbcDataReader("spAccNm").ToString()) And varLookSkillMenuOdbcDataReader("spAccNm").ToString.Trim <> "" Then
                                 vstrSipServerAccountSelected = varLookSkillMenuOdbcDataReader("spAccNm").ToString.Trim
                             Else
                                 vstrSipServerAccountSelected = ""
@@ -373,7 +381,7 @@ Partial Public Class frmSmartAcd
                         vIntTriggerError = 5
                         ' Both sides of And are evaluated, so the column is read twice even when
                         ' the first test fails.
-                        If Not String.IsNullOrEmpty(varLookSkillMenuOleDbDataReader("spAccNm")) And varLookSkillMenuOleDbDataReader("spAccNm").ToString.Trim <> "" Then
+                        If Not String.IsNullOrEmpty(varLookSkillMenuOleDbDataReader("spAccNm").ToString()) And varLookSkillMenuOleDbDataReader("spAccNm").ToString.Trim <> "" Then
                             vstrSipServerAccountSelected = varLookSkillMenuOleDbDataReader("spAccNm").ToString.Trim
                         Else
                             vstrSipServerAccountSelected = ""
@@ -727,6 +735,7 @@ Partial Public Class frmSmartAcd
                 ' the Access path.
                 Exit Sub
             Catch ex As Exception
+                If OledbConnEvviTix1 IsNot Nothing Then OledbConnEvviTix1.Close()
                 WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
                 Exit Sub
             End Try
