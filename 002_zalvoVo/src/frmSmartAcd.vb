@@ -759,7 +759,7 @@ Partial Public Class frmSmartAcd
     ''' 2^32 ms, about 49.7 days. An elapsed time measured across the wrap must take the difference
     ''' modulo 2^32, or it comes out negative.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
     ''' <summary>
     ''' A Declare with no Ansi, Unicode or Auto modifier marshals strings as ANSI, which matches the
     ''' PlaySoundA entry point. Any character in lpszName outside the current code page is converted
@@ -767,9 +767,9 @@ Partial Public Class frmSmartAcd
     ''' Passing Nothing as lpszName stops a sound that is playing, including a looped one. The
     ''' return value is nonzero on success.
     ''' </summary>
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As IntPtr, ByVal dwFlags As Integer) As Integer
 
-    Private Declare Function waveOutGetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Long) As Integer
+    Private Declare Function waveOutGetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByRef dwVolume As Integer) As Integer
     ''' <summary>
     ''' dwVolume packs two channels into one value. The low 16 bits are the left level and the high
     ''' 16 bits are the right level, each from 0 to &amp;HFFFF. For example, &amp;HFFFFFFFF is full
@@ -777,6 +777,6 @@ Partial Public Class frmSmartAcd
     ''' the low word. Lib "Winmm" resolves to winmm.dll because the loader appends .dll to a name
     ''' without an extension. The call returns 0 on success.
     ''' </summary>
-    Private Declare Function waveOutSetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Long) As Integer
+    Private Declare Function waveOutSetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Integer) As Integer
 
 End Class
