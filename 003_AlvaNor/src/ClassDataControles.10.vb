@@ -113,9 +113,10 @@ Partial Friend Class ClassDataControles
             Else
                 'Update NameTabla Set campo1 = @campo1, campo2 = @campo3 Where campo4 = @campo4
                 bdrCampoDbSp = bdrKeyTabla
-                ' In this single-key branch the key name is not stored in
-                ' bdrArrCamposToUpdateFields. Key parameters below take their names from that
+                ' In this single-key branch the key name is stored in
+                ' bdrArrCamposToUpdateFields too. Key parameters below take their names from that
                 ' array.
+                bdrArrCamposToUpdateFields(intNumMaxDatosInserHistorial) = bdrCampoDbSp
                 sqlComando = sqlComando & sbCadendaData & " Where " & bdrCampoDbSp & " = @" & bdrCampoDbSp & ";"
             End If
             'Desmembrando los Valores Key de Tabla...
@@ -191,7 +192,7 @@ Partial Friend Class ClassDataControles
                             End If
                         Next
                     Catch ex
-                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         bdrCampoModificado = "@" & bdrCampoModificado
@@ -200,12 +201,13 @@ Partial Friend Class ClassDataControles
                         ' assignments below replace that value.
                         SaveDataChangePedidoCom.Parameters.Add(New SqlParameter(bdrCampoModificado, bdrTipoDato))
                     Catch ex
-                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         If bdrStrTipoDato.ToUpper = "SYSTEM.DATETIME" Then
-                            ' A blank date assigns no value here.
+                            ' A blank date is stored as NULL.
                             If bdrArrDataValueToUpdate(intNumMaxDatosInserHistorial).Trim = "" Then
+                                SaveDataChangePedidoCom.Parameters(bdrCampoModificado).Value = DBNull.Value
                             Else
                                 SaveDataChangePedidoCom.Parameters(bdrCampoModificado).Value = CType(bdrArrDataValueToUpdate(intNumMaxDatosInserHistorial), Date)
                             End If
@@ -236,10 +238,10 @@ Partial Friend Class ClassDataControles
 
             'Params de Comparacion Key de Tabla
             intNumMaxDatosInserHistorial = 0
-            ' Key parameters are built only for values followed by a comma. Each one takes its
+            ' Key parameters are built for each value, the last one with or without a comma. Each one takes its
             ' name from bdrArrCamposToUpdateFields at the same position, so key values must be
             ' listed in the same order as key names.
-            For Each bdrStrChar In bdrValueKeyTabla.ToString.Trim
+            For Each bdrStrChar In bdrValueKeyTabla.ToString.Trim & If(Microsoft.VisualBasic.Right(bdrValueKeyTabla.ToString.Trim, 1) = ",", "", ",")
                 If bdrStrChar.ToString = "," Then
                     bdrArrDataValueKeyTableValues(intNumMaxDatosInserHistorial) = bdrStrKeyAtoincremnetAValorTablaCamposInsertar
                     bdrCampoModificado = bdrArrCamposToUpdateFields(intNumMaxDatosInserHistorial)
@@ -313,6 +315,7 @@ Partial Friend Class ClassDataControles
             bdrDatosUpdateModifiPedidoSql = False
             ' Also reached when building a parameter throws outside the inner handlers. Note that
             ' the message says Insert although the command is an update.
+            bdrSqlConexion.Close()
             MsgBox("Creando Comando Insert. " & Err.Description & " " & bdrSqlComando)
         End Try
         'Return...
@@ -402,9 +405,9 @@ Partial Friend Class ClassDataControles
                     End If
                 Next
             Else
-                ' Unlike the direct version, a single key without a trailing comma is stored here.
-                ' It becomes the parameter name only if its value in bdrValueKeyTabla ends with a
-                ' comma.
+                ' As in the direct version, a single key without a trailing comma is stored here.
+                ' It becomes the parameter name of the first value in bdrValueKeyTabla, with or
+                ' without a trailing comma.
                 bdrArrCamposToUpdateFields(intNumMaxDatosInserHistorial) = bdrKeyTabla
             End If
             'Desmembrando los Valores Key de Tabla...
@@ -506,9 +509,9 @@ Partial Friend Class ClassDataControles
 
             'Params de Comparacion Key de Tabla
             intNumMaxDatosInserHistorial = 0
-            ' Key parameters are added after the update parameters, one for each comma-terminated
-            ' key value. Each is named from bdrArrCamposToUpdateFields at the same index.
-            For Each bdrStrChar In bdrValueKeyTabla.ToString.Trim
+            ' Key parameters are added after the update parameters, one for each key value, the
+            ' last one with or without a comma. Each is named from bdrArrCamposToUpdateFields at the same index.
+            For Each bdrStrChar In bdrValueKeyTabla.ToString.Trim & If(Microsoft.VisualBasic.Right(bdrValueKeyTabla.ToString.Trim, 1) = ",", "", ",")
                 If bdrStrChar.ToString = "," Then
                     bdrArrDataValueKeyTableValues(intNumMaxDatosInserHistorial) = bdrStrKeyAtoincremnetAValorTablaCamposInsertar
                     bdrCampoModificado = bdrArrCamposToUpdateFields(intNumMaxDatosInserHistorial)
