@@ -41,7 +41,7 @@ Partial Friend Class ClassDataControles
             i = 0
             ' Each field becomes "name = @name," so fields A and B give "A = @A,B = @B," before
             ' the trailing comma is cut.
-            For i = 0 To (bdrArrayStrFieldsToUpdate.GetUpperBound(0) - 1)
+            For i = 0 To bdrArrayStrFieldsToUpdate.GetUpperBound(0)
 
                 bdrCampo = bdrArrayStrFieldsToUpdate(i)
 
@@ -69,7 +69,7 @@ Partial Friend Class ClassDataControles
             ' Key fields are joined with " and ". Their parameter names are built the same way as
             ' the Set names, so a key must not also appear in the Set list, or the same @name is
             ' added twice.
-            For i = 0 To (bdrKeyFieldWhereTable.GetUpperBound(0) - 1)
+            For i = 0 To bdrKeyFieldWhereTable.GetUpperBound(0)
 
                 bdrStrCampoPR = bdrKeyFieldWhereTable(i)
 
@@ -93,12 +93,14 @@ Partial Friend Class ClassDataControles
         End Try
 
         '' Le agregamos ahora los parametros , lo que creemos conveniente
+        Dim bdrConexionAbierta As Boolean = False
         Try
             bdrStrSQL = bdrStrQUERY
 
             ' Open throws if the connection is already open. That lands in the outer Catch, so the
             ' function returns False without running anything.
             bdrSqlConexion.Open()
+            bdrConexionAbierta = True
             Dim xtrans As SqlTransaction
             ' Everything is sent in one ReadCommitted transaction, so a failed execute leaves the
             ' table untouched after the rollback.
@@ -112,7 +114,7 @@ Partial Friend Class ClassDataControles
             i = 0
             ' The loop is bounded by the value array but reads names by the same index, so the
             ' name array must be at least as long as the value array.
-            For i = 0 To (bdrArrayObjDataValueToUpdate.GetUpperBound(0) - 1)
+            For i = 0 To bdrArrayObjDataValueToUpdate.GetUpperBound(0)
 
                 bdrParmsQuery = bdrArrayStrFieldsToUpdate(i)
 
@@ -127,7 +129,7 @@ Partial Friend Class ClassDataControles
                         End If
                     Next
                 Catch ex As Exception
-                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -172,7 +174,7 @@ Partial Friend Class ClassDataControles
             i = 0
             ' Key values are bound the same way as the Set values. The key name array must be at
             ' least as long as the key value array.
-            For i = 0 To (bdrKeyValueWhereTable.GetUpperBound(0) - 1)
+            For i = 0 To bdrKeyValueWhereTable.GetUpperBound(0)
 
                 bdrParmsQuery = bdrKeyFieldWhereTable(i)
 
@@ -184,7 +186,7 @@ Partial Friend Class ClassDataControles
                         End If
                     Next
                 Catch ex As Exception
-                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -250,6 +252,7 @@ Partial Friend Class ClassDataControles
 
         Catch ex As Exception
             bdrBRetorno = False
+            If bdrConexionAbierta Then bdrSqlConexion.Close()
             MsgBox("Creando Comando Insert. " & Err.Description & " " & bdrStrSQL)
 
         End Try
@@ -315,7 +318,7 @@ Partial Friend Class ClassDataControles
             Dim dc As New DataColumn
             Dim bdrParmsQuery As String
             i = 0
-            For i = 0 To (bdrArrayObjDataValueToUpdate.GetUpperBound(0) - 1)
+            For i = 0 To bdrArrayObjDataValueToUpdate.GetUpperBound(0)
 
                 bdrParmsQuery = bdrArrayStrFieldsToUpdate(i)
 
@@ -365,7 +368,7 @@ Partial Friend Class ClassDataControles
 
             ''Seteamos el valor a los parametros de la condicion where
             i = 0
-            For i = 0 To (bdrKeyValueWhereTable.GetUpperBound(0) - 1)
+            For i = 0 To bdrKeyValueWhereTable.GetUpperBound(0)
 
                 bdrParmsQuery = bdrKeyFieldWhereTable(i)
 
@@ -462,12 +465,14 @@ Partial Friend Class ClassDataControles
         Dim row As Integer = 0
 
         sqlqueryC = idtStoreProcName
+        Dim idtConexionAbierta As Boolean = False
 
         Try
 
             Dim xtrans As SqlTransaction
 
             idtSqlConexion.Open()
+            idtConexionAbierta = True
 
             xtrans = idtSqlConexion.BeginTransaction(Data.IsolationLevel.ReadCommitted)
 
@@ -532,7 +537,8 @@ Partial Friend Class ClassDataControles
             idtSqlConexion.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            If idtConexionAbierta Then idtSqlConexion.Close()
         End Try
 
     End Sub
