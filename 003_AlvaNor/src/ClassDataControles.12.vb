@@ -183,8 +183,8 @@ Partial Friend Class ClassDataControles
                     idtstrSpNombredeCampos += idtstrNombreCamposDT
                     idtstrSpnombredeValores &= "@" & idtstrNombreCamposDT
                     '-----------------------------
-                    Select Case idtTypeString
-                        ' These labels are upper-case, and idtTypeString is not upper-cased before
+                    Select Case idtTypeString.ToUpper
+                        ' These labels are upper-case, and idtTypeString is upper-cased for
                         ' this Select. A type with no matching Case adds only the separator.
                         Case "SYSTEM.DATETIME"
                             idtSpCreate &= "@" & idtstrNombreCamposDT & " datetime"
@@ -230,7 +230,7 @@ Partial Friend Class ClassDataControles
 
             idtSpCreate &= " )" & vbCrLf & "as " & vbCrLf
             idtstrSpNombredeCampos &= " )" & vbCrLf
-            idtstrSpnombredeValores = ") end;"
+            idtstrSpnombredeValores &= ") end;"
 
             '---------
             idtSpCreateFinal = idtSpCreate & idtstrSpNombredeCampos & idtstrSpnombredeValores
@@ -430,11 +430,13 @@ Partial Friend Class ClassDataControles
                     ' The value at index n takes the type of the field at the same index in the
                     ' name list.
                     bdrstrNombreCamposDT = bdrArrayCamposRec(bdrCounter)
+                    bdrParameterDataType = New Object
+                    bdrTypeString = ""
 
                     Try
                         For Each dc In bdrDs.Tables(bdrNombreTabla.Trim).Columns
-                            ' The match is trimmed and case-insensitive. If no column matches, the
-                            ' type from the previous field, or the initial one, is kept.
+                            ' The match is trimmed and case-insensitive. If no column matches, no
+                            ' type is set and the raw string is passed.
                             If dc.ToString.Trim.ToUpper = bdrstrNombreCamposDT.Trim.ToUpper Then
                                 bdrParameterDataType = dc.DataType
                                 bdrTypeString = dc.DataType.ToString
@@ -456,8 +458,9 @@ Partial Friend Class ClassDataControles
                         'Si es string entonces revisamos si tiene coma en los valores
                         Select Case bdrTypeString.ToUpper
                             Case "SYSTEM.DATETIME"
-                                ' A blank date assigns no value to its parameter.
+                                ' A blank date is sent as NULL.
                                 If bdrArrayDatosRec(bdrCounter).Trim = "" Then
+                                    bdrtCmdSql.Parameters(bdrstrNombreCamposDT).Value = DBNull.Value
                                 Else
                                     bdrtCmdSql.Parameters(bdrstrNombreCamposDT).Value = CDate(bdrArrayDatosRec(bdrCounter))
                                 End If
@@ -517,6 +520,7 @@ Partial Friend Class ClassDataControles
 
         Catch exp As Exception
             bdrFound = False
+            bdrSqlConexion.Close()
             MsgBox("Creando Comando Insert. " & Err.Description & " " & bdrLinea)
         End Try
         Return bdrFound
