@@ -128,12 +128,12 @@ Partial Friend Class ClassDataControles
                     & "was encountered while inserting the data.")
                 Console.WriteLine("Neither record was written to database.")
             End Try
-            ' This line is reached only when no exception escapes to the outer handler. Any other
-            ' path leaves the connection open, and the next Open on it throws.
-            idtSqlConexion.Close()
         Catch excsql As Exception
             Console.WriteLine(("An exception of type " _
                         & (excsql.GetType.ToString() & " was encountered while attempting to create parameters for the transaction.")))
+        Finally
+            ' The connection is closed on every path, so the next Open on it can succeed.
+            idtSqlConexion.Close()
         End Try
     End Sub
 
@@ -199,7 +199,7 @@ Partial Friend Class ClassDataControles
                 lSqlInsert = lSqlInsert & " Where "
                 For Each ltComaPresente In idtIndiceBusqueda.ToString
                     If ltComaPresente.ToString = "," Then
-                        lCamposTabla(lCtrCampos) = lLlenarCampos
+                        lCamposTabla(lCtrCampos) = Trim(lLlenarCampos)
                         ' Each key adds "Name = @Name and ". With "Id,Linea," the text becomes
                         ' "Delete From T Where Id = @Id and Linea = @Linea and ".
                         lSqlInsert = lSqlInsert & lCamposTabla(lCtrCampos) & " = @" & lCamposTabla(lCtrCampos) & " and "
@@ -223,8 +223,8 @@ Partial Friend Class ClassDataControles
             MessageBox.Show(ex1.Message)
         End Try
 
-        ' The outer handler below is empty, so a failure to open the connection, begin the
-        ' transaction or add parameters ends the call with no message.
+        ' The outer handler below only writes to the console, so a failure to open the connection,
+        ' begin the transaction or add parameters is not passed to the caller.
         Try
             Dim lTypeDataTypeCampos As Object
             idtSqlConexion.Open()
@@ -264,8 +264,11 @@ Partial Friend Class ClassDataControles
                 Console.WriteLine("Neither record was written to database.")
             End Try
 
-            idtSqlConexion.Close()
         Catch excsql As Exception
+            Console.WriteLine(("An exception of type " _
+                        & (excsql.GetType.ToString() & " was encountered while attempting to create parameters for the transaction.")))
+        Finally
+            idtSqlConexion.Close()
         End Try
     End Sub
 
@@ -327,7 +330,7 @@ Partial Friend Class ClassDataControles
             If VB.Right(idtIndiceBusqueda.ToString.Trim, 1) = "," Then
                 For Each ltComaPresente In idtIndiceBusqueda.ToString
                     If ltComaPresente.ToString = "," Then
-                        lCamposTabla(lCtrCampos) = lLlenarCampos
+                        lCamposTabla(lCtrCampos) = Trim(lLlenarCampos)
                         lCtrCampos = lCtrCampos + 1
                         lLlenarCampos = ""
                     Else
@@ -379,8 +382,11 @@ Partial Friend Class ClassDataControles
                 Console.WriteLine("Neither record was written to database.")
             End Try
 
-            idtSqlConexion.Close()
         Catch excsql As Exception
+            Console.WriteLine(("An exception of type " _
+                        & (excsql.GetType.ToString() & " was encountered while attempting to create parameters for the transaction.")))
+        Finally
+            idtSqlConexion.Close()
         End Try
     End Sub
 
@@ -457,7 +463,7 @@ Partial Friend Class ClassDataControles
                     ' Columns with no value are skipped, matching the list built above.
                     If Not lStrValorParametro Is Nothing Then
                         lSqlInsertComand.Parameters.Add(New SqlParameter((lNomCampoTabla), lStrValorParametro))
-                        Select Case lTypeDataTypeNomCampos
+                        Select Case lTypeDataTypeNomCampos.ToUpper
                             Case "SYSTEM.DATETIME"
                                 lSqlInsertComand.Parameters((lNomCampoTabla)).Value = CType(lStrValorParametro, Date)
                             Case "SYSTEM.STRING"
@@ -474,9 +480,10 @@ Partial Friend Class ClassDataControles
             ' closed connection.
             idtSqlConexion.Open()
             lFilasAfectadas = lSqlInsertComand.ExecuteNonQuery()
-            idtSqlConexion.Close()
         Catch ex2 As Exception
             MessageBox.Show(ex2.Message & " Errores ")
+        Finally
+            idtSqlConexion.Close()
         End Try
 
     End Sub
@@ -576,8 +583,8 @@ Partial Friend Class ClassDataControles
                         Select Case lIdfTypeDataCampos.ToUpper
                             Case "SYSTEM.DATETIME"
                                 ' A blank date skips the conversion, which would otherwise throw.
-                                ' The parameter then keeps the value given by its constructor.
-                                If bdrDatos(bdrPosDato).Trim = "" Then GoTo SkiPoint
+                                ' The parameter then gets a null value.
+                                If bdrDatos(bdrPosDato).Trim = "" Then bdrSqlInsertComand.Parameters(lStrDatosCampo).Value = DBNull.Value : GoTo SkiPoint
                                 ' Converting a string to Date with CType follows the current
                                 ' culture's date format.
                                 bdrSqlInsertComand.Parameters(lStrDatosCampo).Value = CType(bdrDatos(bdrPosDato), Date)
@@ -609,11 +616,12 @@ SkiPoint:
                 ' The row count stays local. The function has no Return, so it always gives
                 ' Nothing.
                 bdrFilasAfectadas = bdrSqlInsertComand.ExecuteNonQuery()
-                bdrSqlConexion.Close()
                 Exit Try
             Catch ex002 As Exception
                 MsgBox("Error: " & Err.Description & ". Insertando Registros Directo.", MsgBoxStyle.Critical)
                 MessageBox.Show(ex002.Message)
+            Finally
+                bdrSqlConexion.Close()
             End Try
         Catch ex01 As Exception
             MsgBox("Creando Comando Insert. " & Err.Description & " " & bdrSqlInsert)
