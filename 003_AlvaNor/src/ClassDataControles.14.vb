@@ -4,8 +4,9 @@ Partial Friend Class ClassDataControles
     Public Function InsertarDataSetDirect(ByVal idrStrCamposInsertar() As String, ByVal idrDatosInsertar() As Object, ByVal idrNombreTabla As String, ByVal idrdsDataSet As DataSet) As Object
 
         ' Adds one row to the named table of idrdsDataSet, pairing each field name with the value
-        ' at the same index. Names are trimmed and blank names are skipped. With three names
-        ' (UBound 2), the loop visits indexes 0 and 1 only. The function always returns Nothing,
+        ' at the same index. Names are trimmed and blank or unset names are skipped, so a spare
+        ' last slot left empty by the caller adds nothing. With three names (UBound 2), the loop
+        ' visits indexes 0, 1 and 2. The function always returns Nothing,
         ' and errors are shown in message boxes rather than raised.
         Dim idrdsGrupoLocal As DataSet
         Dim idrResultadoTotal As Object
@@ -59,7 +60,7 @@ Partial Friend Class ClassDataControles
             idrNewRow = idrdsDataSet.Tables(idrNombreTabla).NewRow()
 
             'Hace la Insercion
-            For idrIndex = 0 To UBound(idrStrCamposInsertar) - 1
+            For idrIndex = 0 To UBound(idrStrCamposInsertar)
 
 
                 idrstrNombreCampoQueSeInsertaraDato = idrStrCamposInsertar(idrIndex)
@@ -67,7 +68,7 @@ Partial Friend Class ClassDataControles
                 ' shorter array throws IndexOutOfRangeException, which is caught and shown.
                 idrDatosEnCampo = idrDatosInsertar(idrIndex)
 
-                If Not idrstrNombreCampoQueSeInsertaraDato.Trim = "" Then
+                If Not Trim(idrstrNombreCampoQueSeInsertaraDato) = "" Then
                     ' An unknown column name, or a value the column's type cannot take, throws
                     ' here.
                     idrNewRow.Item(idrstrNombreCampoQueSeInsertaraDato.Trim) = idrDatosEnCampo
@@ -103,7 +104,7 @@ Partial Friend Class ClassDataControles
     Public Function InsertarDataTableDirect(ByVal idrStrCamposInsertar() As String, ByVal idrDatosInsertar() As Object, ByVal idrNombreTabla As String, ByVal idrdsDataTable As DataTable) As Object
 
         ' Works like InsertarDataSetDirect, but adds the row straight to idrdsDataTable;
-        ' idrNombreTabla is not read. With three names (UBound 2), only indexes 0 and 1 are
+        ' idrNombreTabla is not read. With three names (UBound 2), indexes 0, 1 and 2 are
         ' written. The function always returns Nothing.
         Dim idrdtGrupoLocal As DataTable
         Dim idrResultadoTotal As Object
@@ -155,7 +156,7 @@ Partial Friend Class ClassDataControles
             idrNewRow = idrdsDataTable.NewRow()
 
             'Hace la Insercion
-            For idrIndex = 0 To UBound(idrStrCamposInsertar) - 1
+            For idrIndex = 0 To UBound(idrStrCamposInsertar)
 
 
                 idrstrNombreCampoQueSeInsertaraDato = idrStrCamposInsertar(idrIndex)
@@ -163,7 +164,7 @@ Partial Friend Class ClassDataControles
                 ' IndexOutOfRangeException is caught and shown.
                 idrDatosEnCampo = idrDatosInsertar(idrIndex)
 
-                If Not idrstrNombreCampoQueSeInsertaraDato.Trim = "" Then
+                If Not Trim(idrstrNombreCampoQueSeInsertaraDato) = "" Then
                     idrNewRow.Item(idrstrNombreCampoQueSeInsertaraDato.Trim) = idrDatosEnCampo
 
                 End If
@@ -320,9 +321,9 @@ Partial Friend Class ClassDataControles
                                             If Not idtstrTipoCampoLocal.Trim.ToLower = "sysname" Then
 
                                                 Try
-                                                    ' Only the eleven listed types are recognized. For
-                                                    ' any other type no parameter is added, yet the
-                                                    ' count still rises, and when a form value exists
+                                                    ' Only the eleven listed types are recognized. Any
+                                                    ' other type is bound by value without an explicit
+                                                    ' type, the count rises, and when a form value exists
                                                     ' idtHayCampos is still set.
                                                     Select Case idtstrTipoCampoLocal.ToLower.Trim
 
@@ -453,13 +454,16 @@ Partial Friend Class ClassDataControles
 
                                                             Case "char"
                                                                 idtprmParametroGeneric = idtcmdCommand.Parameters.Add(idtStoredProcParam, Odbc.OdbcType.Char)
-                                                                ' Converting a String to Char keeps only the first
-                                                                ' character, so "ABC" is sent as "A".
-                                                                idtprmParametroGeneric.Value = CType(idtDatosEnCampoObjet, Char)
+                                                                ' The value is sent as a String, so every
+                                                                ' character is kept.
+                                                                idtprmParametroGeneric.Value = CType(idtDatosEnCampoObjet, String)
 
                                                             Case "datetime"
                                                                 idtprmParametroGeneric = idtcmdCommand.Parameters.Add(idtStoredProcParam, Odbc.OdbcType.DateTime)
                                                                 idtprmParametroGeneric.Value = CType(idtDatosEnCampoObjet, Date)
+
+                                                            Case Else
+                                                                idtprmParametroGeneric = idtcmdCommand.Parameters.AddWithValue(idtStoredProcParam, idtDatosEnCampoObjet)
 
                                                         End Select
 
@@ -535,6 +539,10 @@ Partial Friend Class ClassDataControles
                                                                 idtprmParametroGeneric.Value = CType(idtdefault, Date)
                                                                 Exit Try
 
+                                                            Case Else
+                                                                idtprmParametroGeneric = idtcmdCommand.Parameters.AddWithValue(idtStoredProcParam, DBNull.Value)
+                                                                Exit Try
+
 
                                                         End Select
                                                     Catch ex As Exception
@@ -570,6 +578,7 @@ Partial Friend Class ClassDataControles
 
                 Catch ex As Exception
                     idtSqlConexion.Close()
+                    Throw
                 End Try
 
 
@@ -595,6 +604,7 @@ Partial Friend Class ClassDataControles
 
                     Catch ex As Exception
 
+                        sqlConncnConCallCenterDEx.Close()
                         ' idtCn in the message tells how far the parameter lookup got.
                         MsgBox("Updating/Inserting Error: " & Err.Description & ". Please contact your system manager. " & idtCn)
                         Modgrl.UpdateLog("Error " & "92118" & " " & ex.Message, CurDir.Trim & "\Logfile.txt")
