@@ -125,9 +125,10 @@ Partial Friend Class ClassDataControles
                 Console.WriteLine("An exception of type " + e.GetType().ToString() + "was encountered while inserting the data.")
                 Console.WriteLine("Neither record was written to database.")
             End Try
-            idtSqlConexion.Close()
         Catch exOledbError As Exception
             MsgBox("Error updating")
+        Finally
+            If idtSqlConexion IsNot Nothing Then idtSqlConexion.Close()
         End Try
 
     End Sub
@@ -291,7 +292,7 @@ Partial Friend Class ClassDataControles
                     ' A failed ExecuteNonQuery is rolled back, so the row is either fully inserted
                     ' or not at all.
                     sqlUpdateTran.Rollback()
-                Catch ex As SqlException
+                Catch ex As Exception
                     If sqlUpdateTran.Connection IsNot Nothing Then
                         Console.WriteLine("An exception of type " + ex.GetType().ToString() & " was encountered while attempting to roll back the transaction.")
                     End If
@@ -301,6 +302,7 @@ Partial Friend Class ClassDataControles
             End Try
             idtSqlConexion.Close()
         Catch exOledbError As Exception
+            MessageBox.Show(exOledbError.Message)
         End Try
 
     End Sub
@@ -426,7 +428,7 @@ Partial Friend Class ClassDataControles
             MessageBox.Show(ex.Message)
         End Try
 
-        ' Any failure in this block, including opening the connection, is caught with no message.
+        ' Any failure in this block, including opening the connection, is caught and shown in a message.
         ' The method returns normally whether or not the row was written.
         Try
             idtSqlConexion.Open()
@@ -436,8 +438,8 @@ Partial Friend Class ClassDataControles
             'Sets the command type to CommandType.Text 
             cmdOledbConnectionCommand.CommandType = CommandType.Text
 
-            ' Parameters are added only for filled columns, in DataSet column order. No separate
-            ' parameters are added for the WHERE keys.
+            ' Parameters are added only for filled columns, in DataSet column order. The WHERE key
+            ' parameters are added after them, in key order.
             For Each dcColumnDataType In idtdsDataSet.Tables(idtTabla).Columns
                 Try
                     strTableColumnName = dcColumnDataType.ToString()
@@ -477,8 +479,17 @@ Partial Friend Class ClassDataControles
                     End If
 
                 Catch ex As Exception
+                    Throw
                 End Try
             Next
+
+            If intKeyCount > 0 Then
+                For intKeyIndex As Integer = 0 To intKeyCount - 1
+                    cmdOledbConnectionCommand.Parameters.AddWithValue("@" & strTableKeyColumnValue(intKeyIndex), fnAssignDataControlRecursive(idtFormulario, idtTabla, "@" & strTableKeyColumnValue(intKeyIndex)))
+                Next
+            Else
+                cmdOledbConnectionCommand.Parameters.AddWithValue("@" & _key_field_assigned_data, fnAssignDataControlRecursive(idtFormulario, idtTabla, "@" & _key_field_assigned_data))
+            End If
 
             Try
                 intNumRowsAffected = cmdOledbConnectionCommand.ExecuteNonQuery
@@ -497,6 +508,9 @@ Partial Friend Class ClassDataControles
             End Try
             idtSqlConexion.Close()
         Catch exOledbError As Exception
+            MessageBox.Show(exOledbError.Message)
+        Finally
+            If idtSqlConexion IsNot Nothing Then idtSqlConexion.Close()
         End Try
 
     End Sub
