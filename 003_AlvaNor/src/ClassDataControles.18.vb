@@ -47,7 +47,8 @@ Partial Friend Class ClassDataControles
                    & "," _
                    & idtIndiceBusqueda.Trim() _
                    & " from " _
-                   & idtTabla
+                   & idtTabla _
+                   & " WITH (UPDLOCK)"
 
 
         ' Only the search value travels as parameter @p0. Table and column names are placed into
