@@ -45,11 +45,11 @@ Partial Friend Class ClassDataControles
             ' UPDATE. It needs at least one primary key or unique column in this result.
             Cadena = " select " & idtIndicePrimary.Trim _
                                & "," & idtNombreCampo.Trim _
-                               & "," & idtIndiceBusqueda.Trim _
+                               & "," & idtIndiceBusqueda.Trim.TrimEnd(","c) _
                                & " from " & idtTabla
         Else
             Cadena = " select " & idtNombreCampo.Trim _
-                               & "," & idtIndiceBusqueda.Trim _
+                               & "," & idtIndiceBusqueda.Trim.TrimEnd(","c) _
                                & " from " & idtTabla
         End If
         Try
@@ -463,7 +463,7 @@ Partial Friend Class ClassDataControles
 
         Catch ex As Exception
             MessageBox.Show(ex.Message + " Errores ")
-
+            idtSqlConexion.Close()
         End Try
 
     End Sub
@@ -596,6 +596,7 @@ Partial Friend Class ClassDataControles
             idtSqlConexion.Close() 'se cierra la conexion
         Catch ex As Exception
             MessageBox.Show(ex.Message + " Errores ")
+            idtSqlConexion.Close()
         End Try
 
     End Sub
@@ -684,7 +685,7 @@ Partial Friend Class ClassDataControles
 
                 For Each chr In idtIndiceBusqueda.ToString
                     If chr.ToString = "," Then
-                        starnArgumentos(Nombre) = StrCadenaDatos
+                        starnArgumentos(Nombre) = StrCadenaDatos.Trim
                         strCadena = strCadena & starnArgumentos(Nombre) & " = " & "@" & starnArgumentos(Nombre) & " and "
                         Nombre = Nombre + 1
                         StrCadenaDatos = ""
@@ -745,6 +746,7 @@ Partial Friend Class ClassDataControles
             idtSqlConexion.Close() 'se cierra la conexion
         Catch ex As Exception
             MessageBox.Show(ex.Message + " Error eliminando registros directo en sql. ")
+            idtSqlConexion.Close()
         End Try
 
     End Sub
@@ -819,6 +821,7 @@ Partial Friend Class ClassDataControles
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            rgStrConexion.Close()
         End Try
 
     End Sub
