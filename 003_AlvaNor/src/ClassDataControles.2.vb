@@ -12,12 +12,10 @@ Partial Friend Class ClassDataControles
         ' WriteEntry registers the ERPPop source on first use if it does not exist, which needs
         ' rights to create event sources.
         Dim eventlogCopyAccessToSQL As New System.Diagnostics.EventLog("ERPopLog", ".", "ERPPop")
-        Dim sr As New System.IO.StreamReader(varstrFilePath)
+        Dim sr As System.IO.StreamReader = Nothing
         Dim contador As Integer = 0
-        sr.Close()
         ' Retries the open up to 120 times with a one-second pause, about two minutes, while the
-        ' file is still held elsewhere. The first open above is outside this loop, so a failure
-        ' there propagates to the caller.
+        ' file is still held elsewhere.
         Do
             Try
                 sr = New IO.StreamReader(varstrFilePath)
@@ -33,8 +31,8 @@ Partial Friend Class ClassDataControles
             eventlogCopyAccessToSQL.WriteEntry(mvarUserIDAccion & "," & mvarNombreIDAccion & ",ClassDataControles.ProcesaItemChange FrmItemWatch", EventLogEntryType.Information, 2)
             Return -1
         End If
-        ' Cleared only at the end of the method. An exception that leaves the method, such as a
-        ' failed numeric conversion or Kill, leaves it True.
+        ' Cleared at the end of the method, or when reading a line throws. An exception from
+        ' Kill leaves it True.
         m_varProcesandoItems = True
 
         Dim dtaSQLMySQLPrdMstr As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter()
@@ -62,6 +60,7 @@ Partial Friend Class ClassDataControles
         Dim strlinea As String
         ' Peek returns -1 at end of file, so the loop reads every line unless the short item code
         ' check stops it first.
+        Try
         While sr.Peek <> -1
             Dim sTemp As String
             strlinea = sr.ReadLine()
@@ -523,11 +522,17 @@ Partial Friend Class ClassDataControles
                                 InsertarDataSetDirect(strCampos, vardatosUpdate, "dtgivtmstr44100", dsdtgivtmstr44100)
                             End If
                         Catch ex As Exception
+                            blnErrorEnLineaImp = True
                             MsgBox("Error, actualizando los precios y costos en las sucursales " & Err.Description, MsgBoxStyle.Critical)
                         End Try
 
                 End Select
             End While
+        Catch
+            sr.Close()
+            m_varProcesandoItems = False
+            Throw
+        End Try
             sr.Close()
         ' The adapters are rebuilt here with command builders. RefreshSchema makes each builder
         ' regenerate its commands from the current SELECT before they are read.
@@ -572,16 +577,17 @@ Partial Friend Class ClassDataControles
 
                 oblavoSqlConexion.Close()
             Catch exec As Exception
+                blnErrorEnLineaImp = True
                 MsgBox("2. Error. Funcion (Update de la clase ClassDataControles)  Descripcion :" & Err.Description & " SQL ", MsgBoxStyle.OkOnly)
                 MessageBox.Show(exec.Message & " Errores ")
                 oblavoSqlConexion.Close()
             End Try
         End If
         System.Threading.Thread.Sleep(500)
-        ' The file is deleted whenever reading finishes. This includes after a failed save, a
-        ' branch with no connection, or an early stop at a short item code, so those changes are
-        ' not left on disk for another pass.
-        Kill(varstrFilePath)
+        ' The file is deleted when reading finishes, unless a line update or the save failed. It
+        ' is still deleted after a branch with no connection, or an early stop at a short item
+        ' code, so those changes are not left on disk for another pass.
+        If Not blnErrorEnLineaImp Then Kill(varstrFilePath)
         m_varProcesandoItems = False
         If blnErrorEnLineaImp = True Then Return -1
         Return intRecordsAffected
