@@ -157,6 +157,7 @@ Partial Friend Class ClassDataControles
             ' Errors are shown and swallowed, so the caller cannot tell whether the fill
             ' succeeded. If the failure happens after binding, the grid stays bound with default
             ' columns.
+            rgStrConexion.Close()
             MessageBox.Show("Error: " & rgException.Message)
 
         End Try
@@ -590,6 +591,7 @@ Partial Friend Class ClassDataControles
             rgGrids.Show()
         Catch rgException As Exception
             MsgBox("error ")
+            rgStrConexion.Close()
             MessageBox.Show(rgException.Message)
         End Try
 
