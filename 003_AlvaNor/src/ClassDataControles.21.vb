@@ -465,6 +465,7 @@ Partial Friend Class ClassDataControles
             MsgBox("ERROR FORMANDO EL SQL " & Err.Description)
             rcvStrConexion.Close()
             MessageBox.Show(" En Rellenar vista Consulta  " + ex.Message)
+            Return
 
         End Try
 
