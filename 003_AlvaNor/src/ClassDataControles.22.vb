@@ -338,8 +338,8 @@ ByVal rcvStrConexion As OdbcConnection)
                         ' further limited by the date condition. One parameter is bound.
                         rvcDescripcion = "SELECT " & rvcStrCamposTablaSelect & " FROM " & rvcStrTabla & _
                         " where " & rvcStrIndiceArgumentoTabla & " >= ? and " & _
-                        rcvDateLastOrderField.Trim & " " & rcvDateCompare.Trim & " '" & _
-                        rcvDateLastOrderValue.ToString("dd/MM/yyyy") & "' order by " & rvcStrIndiceArgumentoTabla
+                        rcvDateLastOrderField.Trim & " " & rcvDateCompare.Trim & " #" & _
+                        rcvDateLastOrderValue.ToString("MM/dd/yyyy") & "# order by " & rvcStrIndiceArgumentoTabla
                         rvcValoresParametros.Add(rvcStrArgumentoBusquedaTabla.Trim)
                     Else
                         rvcDescripcion = "SELECT " & rvcStrCamposTablaSelect & " FROM " & rvcStrTabla & _
