@@ -148,6 +148,8 @@ Partial Friend Class ClassDataControles
                                 rvcStrSQLTransaction = rvcStrSQLTransaction & rvcStrTabla & "." & rvcStrIndiceArgumentoTabla & rvcStrComparacionBusquedaTabla & "0"
                             ElseIf rvcStrArgumentoBusquedaTabla.Trim.ToUpper = "1" Then
                                 rvcStrSQLTransaction = rvcStrSQLTransaction & rvcStrTabla & "." & rvcStrIndiceArgumentoTabla & rvcStrComparacionBusquedaTabla & "1"
+                            Else
+                                rvcStrSQLTransaction = Left(rvcStrSQLTransaction.Trim, Len(rvcStrSQLTransaction.Trim) - 5)
                             End If
                         Case "SYSTEM.DATETIME"
                             rvcStrSQLTransaction = rvcStrSQLTransaction & rvcStrTabla & "." & rvcStrIndiceArgumentoTabla & rvcStrComparacionBusquedaTabla & "'" & Format(Convert.ToDateTime(rvcStrArgumentoBusquedaTabla.Trim), "yyyy-MM-dd") & "'"
@@ -171,6 +173,7 @@ Partial Friend Class ClassDataControles
             MsgBox("ERROR FORMANDO EL SQL " & Err.Description)
             rcvStrConexion.Close()
             MessageBox.Show(" En Rellenar vista Consulta  " & ex.Message)
+            Exit Sub
         End Try
 
         ''Fin Try
