@@ -35,6 +35,7 @@ Partial Friend Class ClassDataControles
             vrSqlDataAaptador.Fill(ldsDataSets, ldsTabla.Trim)
             ldsSqlConexion.Close()
         Catch ex As Exception
+            If Not ldsSqlConexion Is Nothing Then ldsSqlConexion.Close()
             MessageBox.Show(" En rellenar datasets  " & ex.Message)
         End Try
 
@@ -52,7 +53,7 @@ Partial Friend Class ClassDataControles
         End If
 
         Try
-            ldsSqlConexion = New System.Data.OleDb.OleDbConnection(gStrConnectionStringDB1)
+            If ldsSqlConexion Is Nothing Then ldsSqlConexion = New System.Data.OleDb.OleDbConnection(gStrConnectionStringDB1)
         Catch ex As Exception
 
         End Try
@@ -66,7 +67,8 @@ Partial Friend Class ClassDataControles
 
 
         Catch ex As Exception
-
+            If Not ldsSqlConexion Is Nothing Then ldsSqlConexion.Close()
+            MessageBox.Show(" En rellenar datasets  " & ex.Message)
         End Try
 
     End Sub
@@ -88,6 +90,7 @@ Partial Friend Class ClassDataControles
             vrSqlDataAaptador.Fill(ldsDataSets, ldsTabla.Trim)
             ldsSqlConexion.Close()
         Catch ex As Exception
+            If Not ldsSqlConexion Is Nothing Then ldsSqlConexion.Close()
             MessageBox.Show(" En rellenar datasets  " & ex.Message)
         End Try
 
@@ -131,6 +134,7 @@ Partial Friend Class ClassDataControles
             Next
             ldsSqlConexion.Close()
         Catch ex As Exception
+            If Not ldsSqlConexion Is Nothing Then ldsSqlConexion.Close()
             MessageBox.Show(" En rellenar datasets  " & ex.Message)
         End Try
 
@@ -154,6 +158,7 @@ Partial Friend Class ClassDataControles
 
 
         Catch ex As Exception
+            If Not ldsSqlConexion Is Nothing Then ldsSqlConexion.Close()
             MsgBox(Err.Description)
             MessageBox.Show(" En rellenar datasets  " & ex.Message)
         End Try
