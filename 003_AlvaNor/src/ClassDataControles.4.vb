@@ -341,9 +341,11 @@ Partial Friend Class ClassDataControles
         End If
 
         Try
-            ' The connection argument is replaced here, so the query runs on
-            ' gStrConnectionStringDB1 rather than on the object the caller passed.
-            rgStrConexion = New System.Data.OleDb.OleDbConnection(gStrConnectionStringDB1)
+            ' When no connection object is passed, one is created here from
+            ' gStrConnectionStringDB1; otherwise the caller's connection is used.
+            If rgStrConexion Is Nothing Then
+                rgStrConexion = New System.Data.OleDb.OleDbConnection(gStrConnectionStringDB1)
+            End If
 
         Catch ex As System.Exception
             MessageBox.Show("Error al crear la conexión:" & vbCrLf & ex.Message)
@@ -795,10 +797,9 @@ Partial Friend Class ClassDataControles
                         sqlType = OdbcType.NVarChar
                 End Select
                 With sqlCmd.Parameters
-                    ' Trim is bound at run time on the Object value, so rcvValueParam needs a
-                    ' value that has Trim, such as a String. Otherwise the call raises, and the
-                    ' Catch leaves the method with only the initial entry in the list.
-                    .Add("@" & rcvFieldParam.Trim, sqlType, rcvParamSyze).Value = rcvValueParam.Trim
+                    ' A String value is trimmed; any other value, such as a number, date or
+                    ' boolean, is bound as given.
+                    .Add("@" & rcvFieldParam.Trim, sqlType, rcvParamSyze).Value = If(TypeOf rcvValueParam Is String, CObj(CStr(rcvValueParam).Trim), rcvValueParam)
                 End With
 
             Catch ex As Exception
