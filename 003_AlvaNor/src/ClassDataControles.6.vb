@@ -122,7 +122,7 @@ Partial Friend Class ClassDataControles
         Dim nadCmb As Integer, rcSqlError As String
 
         nadCmb = 0
-        For nadCmb = 0 To UBound(rcCombo) - 1
+        For nadCmb = 0 To UBound(rcCombo)
             rcCombo(nadCmb).Items.Clear()
             rcCombo(nadCmb).Text = ""
 
@@ -139,7 +139,7 @@ Partial Friend Class ClassDataControles
         Try
             rgStrConexion.Open()
             'Llenar Todos los combos
-            For nadCmb = 0 To UBound(rcCombo) - 1
+            For nadCmb = 0 To UBound(rcCombo)
 
                 ' All readers share the one connection opened above, and a SqlConnection serves
                 ' one open reader at a time by default, so each reader is closed before the next
@@ -694,7 +694,7 @@ Partial Friend Class ClassDataControles
             gCreaArchivo.WriteLine("<STX><ESC>E5<CAN><ETX>")
             gCreaArchivo.WriteLine("<STX><CR><ETX>")
             gCreaArchivo.WriteLine("<STX><CR><ETX>")
-            gCreaArchivo.WriteLine("<STX><US>',1,'<ETX>")
+            gCreaArchivo.WriteLine("<STX><US>1<ETX>")
             gCreaArchivo.WriteLine("<STX><ETB><ETX>")
         End If
 
