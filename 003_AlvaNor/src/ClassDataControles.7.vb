@@ -277,6 +277,7 @@ Partial Friend Class ClassDataControles
 
         '       dsMaestro es un dataset, solo se sacan los registros
 
+        Try
         For Each dtr As DataRow In dsMaestro.Tables("A").Rows
 
             ' Every row of table "A" must have CostoPromedio, CostoActual, contado,
@@ -299,9 +300,8 @@ Partial Friend Class ClassDataControles
                 FHC = DateTime.Parse(dtr("fechahasta")).ToShortDateString
 
                 ' yyyy/MM/dd strings sort like dates, so this is a date comparison. The special
-                ' price is flagged only when both start and end are today or later.
-                If Format(FDC, "yyyy/MM/dd") >= Format(Now.Date, "yyyy/MM/dd") And _
-                     Format(FHC, "yyyy/MM/dd") >= Format(Now.Date, "yyyy/MM/dd") Then
+                ' price is flagged when its end is today or later, whether it is running or upcoming.
+                If Format(FHC, "yyyy/MM/dd") >= Format(Now.Date, "yyyy/MM/dd") Then
 
                     PrecioEspecialSN = "S"
 
@@ -372,7 +372,9 @@ Partial Friend Class ClassDataControles
 
         Next
         sr.Flush()
+        Finally
         sr.Close()
+        End Try
         ' Shows the path of the written file and blocks until dismissed.
         MsgBox(ArchivoHistorico)
 
