@@ -396,9 +396,8 @@ Partial Friend Class ClassDataControles
         Try
             For Each rowTemp In idrdsDataSet.Tables(idrTabla).Rows
                 If rowTemp.RowState <> DataRowState.Deleted Then
-                    ' Trim on a DBNull cell throws, and the function then shows the message and
-                    ' returns False. Both sides are trimmed, so " 12" matches "12".
-                    If Trim(rowTemp.Item(idrNombreCampo.Trim)) = idrArgumentoBusqueda.Trim Then
+                    ' DBNull cells are skipped. Both sides are trimmed, so " 12" matches "12".
+                    If Not IsDBNull(rowTemp.Item(idrNombreCampo.Trim)) AndAlso Trim(rowTemp.Item(idrNombreCampo.Trim)) = idrArgumentoBusqueda.Trim Then
                         varBooleanTemp = True
                         Exit For
                     End If
@@ -466,8 +465,8 @@ Partial Friend Class ClassDataControles
         Try
             For Each rowTemp In idrdsDataSet.Tables(idrTabla).Rows
                 ' Only the first matching row counts. Returns Nothing when no row matches or a row
-                ' throws, and DBNull when the found cell is null.
-                If Trim(rowTemp.Item(idrCampoIndice.Trim)) = idrParametroCampo.Trim Then
+                ' throws, and DBNull when the found cell is null. Deleted rows and null keys are skipped.
+                If rowTemp.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(rowTemp.Item(idrCampoIndice.Trim)) AndAlso Trim(rowTemp.Item(idrCampoIndice.Trim)) = idrParametroCampo.Trim Then
                     objContenidoCampo = rowTemp.Item(idrNombreCampo.Trim)
                     Exit For
                 End If
@@ -642,9 +641,11 @@ Partial Friend Class ClassDataControles
 
         Try
             For Each rowTemp In idrdsDataSet.Tables(idrTabla).Rows
-                ' There is no null, numeric or Deleted check here. One DBNull cell or Deleted row
-                ' throws, and the function then returns 0 and drops the partial sum.
-                sumaCampo = sumaCampo + rowTemp.Item(idrNombreCampo.Trim)
+                ' Deleted rows and DBNull cells are skipped. There is no numeric check, so a
+                ' non-numeric value throws, and the function then returns 0 and drops the partial sum.
+                If rowTemp.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(rowTemp.Item(idrNombreCampo.Trim)) Then
+                    sumaCampo = sumaCampo + rowTemp.Item(idrNombreCampo.Trim)
+                End If
             Next
 
             ValorSuma = sumaCampo
