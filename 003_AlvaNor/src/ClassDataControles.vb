@@ -8,9 +8,9 @@ Partial Friend Class ClassDataControles
 
     Public Sub SetFileStream(ByVal vfilename As String, ByVal vFileMode As System.IO.FileMode, ByRef fs As FileStream)
         Try
-            ' The file is always opened with FileMode.Create, which overwrites an existing file.
+            ' The file is opened with the FileMode the caller passes.
             ' On failure, fs keeps the value it came in with.
-            fs = New FileStream(vfilename, System.IO.FileMode.Create)
+            fs = New FileStream(vfilename, vFileMode)
         Catch ex As Exception
         End Try
 
@@ -472,7 +472,7 @@ salir1:
 
             ' With a single field the argument is upper-cased and compared with >=, so the filter
             ' keeps every row from the search value onward, not only rows equal to it.
-            vlcStrArgumentosSelect = "" & bdvStrIndice.ToString.Trim + " >= '" & bdvArgumentoBusqueda.ToString.Trim.ToUpper & "'"
+            vlcStrArgumentosSelect = "" & bdvStrIndice.ToString.Trim + " >= '" & bdvArgumentoBusqueda.ToString.Trim.ToUpper.Replace("'", "''") & "'"
             vlcStrCampos = bdvStrIndice.ToString.Trim
             i = 0
 
@@ -493,11 +493,11 @@ salir1:
             If drows.Length > 0 Then
                 If ldrRowsTabla > 0 Then
                     For ldrFilold = 0 To ldrRowsTabla - 1
-                        vlocvalores(ldrFilold) = vlcCampos(ldrFilold)
+                        vlocvalores(ldrFilold) = vlcValores(ldrFilold)
                     Next
                 Else
 
-                    vlocvalores(0) = bdvStrIndice.Trim
+                    vlocvalores(0) = bdvArgumentoBusqueda.ToString.Trim
 
                 End If
 
@@ -548,11 +548,14 @@ salir1:
             If ccdSqlString <> "" Then
                 sdaOrigen = New SqlClient.SqlDataAdapter(ccdSqlString, ccdSqlConexion)
 
-                ' Errors here are outside the Try and reach the caller. The connection must be
+                ' Errors here reach the caller, after the connection is closed. The connection must be
                 ' closed on entry.
                 ccdSqlConexion.Open()
-                sdaOrigen.Fill(ccddsOrigen)
-                ccdSqlConexion.Close()
+                Try
+                    sdaOrigen.Fill(ccddsOrigen)
+                Finally
+                    ccdSqlConexion.Close()
+                End Try
 
             Else
                 Return ""
