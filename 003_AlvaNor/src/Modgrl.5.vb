@@ -188,6 +188,7 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     sqlConncnConCCDExStatus.Close()
+                    UpdateLog("Error 61110 " & ex.Message, CurDir().Trim & "\Logfile.txt")
 
                 End Try
 
@@ -355,7 +356,9 @@ Partial Module Modgrl
                     sqlreader.Close()
 
                 Catch ex As Exception
+                    If sqlreader IsNot Nothing Then sqlreader.Close()
                     OledbConnCCDEx4.Close()
+                    UpdateLog("Error 61110 " & ex.Message, CurDir().Trim & "\Logfile.txt")
 
                 End Try
 
