@@ -199,6 +199,7 @@ Partial Module Modgrl
                     sqlConncnConCCDExStatus.Close()
                     Dim strerror As String
                     strerror = ex.Message
+                    UpdateLog("Error 61110 " & strerror, CurDir.Trim & "\" & "Logfile.txt")
 
                 End Try
 
@@ -374,8 +375,8 @@ Partial Module Modgrl
                     OledbConnCCDEx4.Close()
                     OledbRdrCCDExCenter.Close()
                     Return boolPermitirLogin 'NoError
-                Catch
-
+                Catch ex As Exception
+                    UpdateLog("Error 61110 " & ex.Message, CurDir.Trim & "\" & "Logfile.txt")
                     OledbConnCCDEx4.Close()
 
                 End Try
@@ -468,6 +469,7 @@ Final0:
                     sqlConncnConCCDExStatus.Close()
                     Dim strerror As String
                     strerror = ex.Message
+                    UpdateLog("Error 61110 " & strerror, CurDir.Trim & "\" & "Logfile.txt")
 
                 End Try
 
