@@ -128,6 +128,7 @@ Partial Module Modgrl
                     End If
                     ModuloConexion.sqlConncnConCCDExStatus.Close()
                 Catch ex As Exception
+                    Call UpdateLog("Error 61110 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     ModuloConexion.sqlConncnConCCDExStatus.Close()
                 End Try
 
@@ -230,6 +231,7 @@ Partial Module Modgrl
                     ModuloConexion.OledbConnCCDEx4.Close()
                     vdrAccess.Close()
                 Catch ex As Exception
+                    Call UpdateLog("Error 61110 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     ModuloConexion.OledbConnCCDEx4.Close()
 
                 End Try
