@@ -186,6 +186,7 @@ Partial Module Modgrl
                     sqlConncnConCCDExStatus.Close()
                     GoTo EndSub2
                 Catch OdbcE As Exception
+                    UpdateLog("VerificaUsuarioDialer " + OdbcE.Message, CurDir.Trim + "\Logfile.txt")
                     sqlConncnConCCDExStatus.Close()
                     GoTo EndSub2
                 End Try
@@ -199,7 +200,8 @@ Partial Module Modgrl
             Try
                 OledbConnCCDEx4 = New OleDbConnection(gStrConnectionStringDB1)
             Catch adx As Exception
-
+                UpdateLog("VerificaUsuarioDialer " + adx.Message, CurDir.Trim + "\Logfile.txt")
+                GoTo EndSub2
             End Try
 
             Dim OleCmdViewGeneralData As New OleDbCommand(CCDStradoSentenciaSQL, OledbConnCCDEx4)
@@ -341,6 +343,7 @@ Partial Module Modgrl
                 OleDrTicketCollector.Close()
 
             Catch oleDbEexp As Exception
+                UpdateLog("VerificaUsuarioDialer " + oleDbEexp.Message, CurDir.Trim + "\Logfile.txt")
                 OledbConnCCDEx4.Close()
             End Try
 
@@ -426,6 +429,7 @@ EndSub2:
 
                     GoTo EndSub2
                 Catch OdbcE As Exception
+                    UpdateLog("VerificaUsuarioClaveAutoriza " + OdbcE.Message, CurDir.Trim + "\Logfile.txt")
                     sqlConncnConCCDExStatus.Close()
                     GoTo EndSub2
                 End Try
@@ -476,6 +480,7 @@ EndSub2:
                 OledbConnCCDEx4.Close()
                 OleDrTicketCollector.Close()
             Catch oleDbEexp As Exception
+                UpdateLog("VerificaUsuarioClaveAutoriza " + oleDbEexp.Message, CurDir.Trim + "\Logfile.txt")
                 OledbConnCCDEx4.Close()
             End Try
         Catch EXCgralToplevel As Exception
