@@ -43,7 +43,11 @@ Partial Module Modgrl
                             Else
                                 Levl = 0
                             End If
-                            If Levl >= boolVarLoginNivel Then
+                            If rdOdbc.Item("pass").ToString.Trim.ToUpper <> fbvPassword.Trim.ToUpper Then
+                                MsgBox("Invalid user name or password, try again!", MsgBoxStyle.OkOnly, "Login")
+                                boolLoginNivelAutorizado = False
+                                blStatus = False
+                            ElseIf Levl >= boolVarLoginNivel Then
                                 boolLoginNivelAutorizado = True
                                 blStatus = True
                             Else
@@ -88,7 +92,11 @@ Partial Module Modgrl
                         Else
                             Levl = 0
                         End If
-                        If Levl >= boolVarLoginNivel Then
+                        If rs.Item("pass").ToString.Trim.ToUpper <> fbvPassword.Trim.ToUpper Then
+                            MsgBox("Invalid user name or password, try again!", MsgBoxStyle.OkOnly, "Login")
+                            boolLoginNivelAutorizado = False
+                            blStatus = False
+                        ElseIf Levl >= boolVarLoginNivel Then
                             boolLoginNivelAutorizado = True
                             blStatus = True
                         Else
@@ -158,6 +166,7 @@ Finish_Now:
                     sqlConncnConCCDExStatus.Close()
                 Catch AppNotRunExcept As Exception
                     sqlConncnConCCDExStatus.Close()
+                    UpdateLog("Error 92116 " & AppNotRunExcept.Message, CurDir.Trim & "\Logfile.txt")
                 End Try
                 GoTo Finish_Now
             End If
@@ -213,13 +222,13 @@ Finish_Now:
         Try
             If (m_gvintWorkingStoreProc_SQLServer_Enabled = 1) And (m_gvintWorkingDatabaseType_SQLServer_Access = 1) Then
                 'sacar todos los datos de la campaña para inicilizar las variables de entorno
-                str = "{call spGetagntgrpspdtAcAGrp55106 (?)}"
+                str = "select * from dtAgScty25100 where SlsmId = ?"
                 Dim cmd As Odbc.OdbcCommand
                 Dim oParam As Odbc.OdbcParameter
                 cmd = New Odbc.OdbcCommand(str, sqlConncnConCCDExStatus)
-                cmd.CommandType = CommandType.StoredProcedure
+                cmd.CommandType = CommandType.Text
                 Try
-                    oParam = cmd.Parameters.Add("@GrpNm", Odbc.OdbcType.NVarChar, 80)
+                    oParam = cmd.Parameters.Add("@SlsmId", Odbc.OdbcType.NVarChar, 80)
                     oParam.Value = fsIdSalesman.Trim
                 Catch ex As Exception
                 End Try
@@ -240,6 +249,7 @@ Finish_Now:
                     sqlConncnConCCDExStatus.Close()
                 Catch AppNotRunExcept As Exception
                     sqlConncnConCCDExStatus.Close()
+                    UpdateLog("Error 92116 " & AppNotRunExcept.Message, CurDir.Trim & "\Logfile.txt")
                 End Try
                 GoTo Finish_Now
             End If
