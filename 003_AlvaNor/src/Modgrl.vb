@@ -151,7 +151,7 @@ Partial Module Modgrl
 
                     ' The shared connection is opened only for this call and closed on both the
                     ' success and the failure path, so it is left closed for the next caller.
-                    ' Exceptions from Open or ExecuteNonQuery stop here and never reach
+                    ' Exceptions from Open or ExecuteNonQuery stop here and are written to
                     ' Logfile.txt.
                     sqlConncnConCallCenterDEx.Open()
 
@@ -161,6 +161,7 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     sqlConncnConCallCenterDEx.Close()
+                    UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
                 End Try
 
 
@@ -298,6 +299,7 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     OledbConnCCDEx3.Close()
+                    UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
                 End Try
 
             End If
@@ -528,8 +530,7 @@ Partial Module Modgrl
                             If Not String.IsNullOrEmpty(drdrSqlr.Item(bpnCampo).ToString()) And drdrSqlr.Item(bpnCampo).ToString().Trim <> "" Then
 
                                 ' A non-numeric stored value throws here. The catch below closes
-                                ' the connection, and no update follows unless an earlier row
-                                ' already set vFoundId.
+                                ' the connection and returns "" without an update.
                                 vlngNumberLast = drdrSqlr.Item(bpnCampo)
 
                                 vlngNumberLast = vlngNumberLast + 1
@@ -550,6 +551,8 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     sqlConncnConCCDEx.Close()
+                    UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
+                    Return ""
                 End Try
 
 
@@ -594,6 +597,8 @@ Partial Module Modgrl
 
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
+                        Return ""
                     End Try
 
                 End If
@@ -688,6 +693,8 @@ Partial Module Modgrl
 
                     Catch ex As Exception
                         OledbConnCCDEx3.Close()
+                        UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
+                        Return ""
                     End Try
 
                 End If
@@ -880,6 +887,8 @@ Partial Module Modgrl
             End If
 
         Catch ex As Exception
+
+            UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
 
         End Try
 
