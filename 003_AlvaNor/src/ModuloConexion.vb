@@ -111,6 +111,7 @@ Module ModuloConexion
             sqlConnCCDExOdbcSrc3 = New OdbcConnection("DSN=" & pDSNName.Trim() & ";uid=" & pUserId.Trim() & ";pwd=" & pUserPwd.Trim() & ";")
             sqlConnCCDExOdbcSrc4 = New OdbcConnection("DSN=" & pDSNName.Trim() & ";uid=" & pUserId.Trim() & ";pwd=" & pUserPwd.Trim() & ";")
         Catch ex As Exception
+            UpdateLog("Error StartConCCDExOdbc " & ex.Message, CurDir().Trim & "\Logfile.txt")
         End Try
 
     End Sub
