@@ -32,7 +32,7 @@ Partial Module ModuloControl
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
                             ' Drops the first 10 characters. For example, a 22-character Tag
                             ' leaves 12, such as "VENTAS@TOTAL".
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             ' The scan stops at the first "@", so any later "@" stays in the
                             ' column name. With no "@" at all, the whole remainder becomes the
                             ' table name and the column stays empty, so only an empty column
