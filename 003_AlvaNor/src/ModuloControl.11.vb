@@ -1,8 +1,8 @@
 Partial Module ModuloControl
 
   ''' <summary>
-  ''' Returns the first non-Nothing result and stops the walk; returns Nothing when every control
-  ''' was emptied, there are no child controls or an exception occurs.
+  ''' Returns the first non-Nothing result and stops the walk; returns the exception when one occurs;
+  ''' returns Nothing when every control was emptied or there are no child controls.
   ''' </summary>
   Function fnClearControlsTableFieldsRecursive(ByRef lcwControlSel As Control, _
                                                ByVal bcStrNombreTabla As String, _
@@ -54,8 +54,8 @@ Partial Module ModuloControl
         Return Nothing
       End If
     Catch ex As Exception
-      ' The caller gets Nothing here, the same as when no control reports a problem.
-      Return Nothing
+      ' The caller gets the exception here, so it is not mistaken for a completed walk.
+      Return ex
     End Try
 
     Return Nothing
