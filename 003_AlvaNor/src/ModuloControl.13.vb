@@ -40,9 +40,9 @@ Partial Module ModuloControl
                         If Len(ctdControlSelected.Tag) > 10 And Mid(ctdControlSelected.Tag, 7, 1) = "S" Then
 
                             ' Everything after the first 10 characters is the table part. With Tag
-                            ' "D12345S789Orders@Lines" (22 characters), Right takes 22 - 10 = 12
-                            ' characters, giving "Orders@Lines".
-                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(ctdControlSelected.Tag) - 10)
+                            ' "D12345S789Orders@Lines" (22 characters), Mid takes the 12 characters
+                            ' from position 11, giving "Orders@Lines".
+                            ctdSQLValor = Mid(VB.Trim(ctdControlSelected.Tag), 11)
                             ' Collects characters up to the first "@" as the table name, which is
                             ' "Orders" in the example. Any later "@" stays in the detail part.
                             ' When there is no "@", the whole remainder is taken as the table
@@ -253,7 +253,7 @@ Partial Module ModuloControl
 
                         If Len(ctdControlSelected.Tag) > 10 And Mid(ctdControlSelected.Tag, 7, 1) = "S" Then
 
-                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(ctdControlSelected.Tag) - 10)
+                            ctdSQLValor = Mid(VB.Trim(ctdControlSelected.Tag), 11)
                             For Each i In ctdSQLValor
 
                                 If i = "@" Then
