@@ -386,13 +386,13 @@ Partial Module ModuloControl
             ' necessarily the control that failed. The indexes used on the XPANDER paths are not
             ' shown. An index never reached in this call stays at 0. For example, a failure at the
             ' third top-level control that is not in a group shows " indx 2 indgrp 0 tbc 0  tbp
-            ' 0". The exception text itself is not displayed.
+            ' 0". The exception text is displayed after the indexes.
             MsgBox(" indx " & bcIntForm & " indgrp " & bcIntControlesOFormulariosGrupos & " tbc " & bcIntControlesOFormulariosGruposTabs & _
-                   "  tbp " & bcIntControlesOFormulariosGruposTabsPag)
-            ' The exception is swallowed after the message box, so the caller cannot tell that
+                   "  tbp " & bcIntControlesOFormulariosGruposTabsPag & " " & bcExceptionForm.Message)
+            ' The exception is raised again after the message box, so the caller can tell that
             ' clearing stopped partway. Controls already handed to ClearControlsTableCtrlDetail
             ' stay cleared.
-            Exit Sub
+            Throw
 
         End Try
 
