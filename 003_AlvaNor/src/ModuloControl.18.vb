@@ -40,7 +40,7 @@ Partial Module ModuloControl
                         If Len(stdControlSelected.Tag) > 10 Then
                             ' Keeps all but the first 10 characters. For example, a 25-character
                             ' tag keeps its last 15.
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             ' Collects the characters before the first "@" into stdTagSenti.
                             ' Without an "@", the whole remainder becomes the table name. Any
@@ -88,7 +88,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -286,7 +286,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -318,7 +318,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -350,7 +350,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -382,7 +382,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -414,7 +414,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -446,7 +446,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -478,7 +478,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -510,7 +510,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -542,7 +542,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -574,7 +574,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -606,7 +606,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -638,7 +638,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -670,7 +670,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -702,7 +702,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -734,7 +734,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -766,7 +766,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -798,7 +798,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -830,7 +830,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -862,7 +862,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -894,7 +894,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -926,7 +926,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
@@ -960,7 +960,7 @@ Partial Module ModuloControl
                         Dim stdNameControl As String
 
                         If Len(stdControlSelected.Tag) > 10 Then
-                            stdTag = Microsoft.VisualBasic.Right$(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                            stdTag = Microsoft.VisualBasic.Mid$(Trim(stdControlSelected.Tag), 11)
 
                             For Each stdTagLetra In stdTag
                                 If stdTagLetra = "@" Then
