@@ -51,9 +51,9 @@ Partial Friend Module ModuloControl
                             ' The first 10 characters are skipped and the rest is the
                             ' "TABLE@FIELD" description. For example, a 25-character tag
                             ' "abSdefghijCLIENTES@NOMBRE" gives Len - 10 = 15 and the description
-                            ' "CLIENTES@NOMBRE". This case trims the tag first, but the count
-                            ' still comes from the untrimmed length.
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            ' "CLIENTES@NOMBRE". This case trims the description after the
+                            ' first 10 characters are skipped.
+                            lcStrDescripcion = Trim(Mid(abcControlSelected.Tag, 11))
                             ' Scans left to right, and only the first "@" splits. Any later "@"
                             ' stays in the field part.
                             For Each lcCharTemporal As Char In lcStrDescripcion
