@@ -250,7 +250,7 @@ Partial Module ModuloControl
             End If
         Catch ex As Exception
             ' Shown once per call, for the first failure only; ex.Message carries the detail.
-            MessageBox.Show("Error seteando los controles por tablas " & llcStrSqlParam & " control antes de error   " & ex.Message)
+            MessageBox.Show("Error seteando los controles por tablas " & lcStr & " control antes de error   " & ex.Message)
         End Try
     End Sub
 
