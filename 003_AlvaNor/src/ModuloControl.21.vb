@@ -611,23 +611,24 @@ Partial Module ModuloControl
 
         Catch EX As Exception
             ' Any exception from walking the controls or from SetDataControlsSPCtrlDetails is
-            ' shown here and swallowed. The search stops at that point, so later controls are not
-            ' tried. A Nothing lcwFormulario also ends here, through the Controls access. The text
+            ' shown here and then rethrown to the caller. The search stops at that point, so later
+            ' controls are not tried. A Nothing lcwFormulario also ends here, through the Controls
+            ' access. The text
             ' joins the uppercased field name and EX.Message with no separator between them. For
             ' example, field "codigo" with message "Timeout expired." shows "Error buscando el
             ' campo CODIGOTimeout expired.". If bcStrNombreCampo is Nothing, ToUpper throws inside
             ' this handler, and that NullReferenceException is not caught here and reaches the
             ' caller.
             MessageBox.Show("Error buscando el campo " & bcStrNombreCampo.ToUpper & EX.Message)
+            Throw
         Finally
 
         End Try
 
-        ' Reached when the walk ends with no control returning a value, and after the Catch block.
-        ' In both cases lobjReturn is Nothing here, because every non-Nothing result leaves
-        ' through Exit Function straight after being stored. The caller gets Nothing both for "no
-        ' control reported a result" and for a failure caught below. Only the message box tells
-        ' the two apart.
+        ' Reached only when the walk ends with no control returning a value.
+        ' lobjReturn is Nothing here, because every non-Nothing result leaves
+        ' through Exit Function straight after being stored. The caller gets Nothing only for "no
+        ' control reported a result"; a failure caught above is rethrown instead.
         AssignControlDataStoreProc = lobjReturn
     End Function
 
