@@ -171,7 +171,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "I"
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CDbl(sddControlSelected.Text)
+                                            SetDataControlsCtrlDetails = CInt(sddControlSelected.Text)
                                         End If
                                     Case "S"
                                         ' Empty text returns Nothing here, unlike the TextBox
