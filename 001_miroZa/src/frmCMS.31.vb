@@ -196,7 +196,6 @@ Partial Public Class frmCMS
         ' HH is the 24-hour hour, so exports made at 02:00 and 14:00 on the same day get different
         ' hour digits in the name.
         Dim vstrNewFileName As String = "rrpt" & DateAndTime.Now.ToString("yyyyMMddHHmmss") & ".xlsx"
-        Dim vobjAppExcel As New Excel.Application
         Dim obj As Object = System.Reflection.Missing.Value
         Dim i As Integer = 0
         Dim j As Integer = 0
@@ -223,6 +222,8 @@ Partial Public Class frmCMS
                         Dim root As Environment.SpecialFolder = FolderBrowserDialog1.RootFolder
 
                     ElseIf vdlgResult = DialogResult.Cancel Then
+                        vxlWorkBook.Close(False)
+                        xlApp.Quit()
                         Exit Sub
                     End If
 
@@ -374,8 +375,7 @@ Partial Public Class frmCMS
     Private Sub tstbtnCallQueueExportXls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstbtnCallQueueExportXls.Click
         Dim vxlWorkBook As Excel.Workbook
         Dim vxlWorkSheet As Excel.Worksheet
-        Dim vstrNewFileName As String = "qrpt" & DateAndTime.Now.ToString("yyyyMMddhhmmss") & ".xlsx"
-        Dim vobjAppExcel As New Excel.Application
+        Dim vstrNewFileName As String = "qrpt" & DateAndTime.Now.ToString("yyyyMMddHHmmss") & ".xlsx"
         Dim obj As Object = System.Reflection.Missing.Value
         Dim i As Integer = 0
         Dim j As Integer = 0
@@ -402,6 +402,8 @@ Partial Public Class frmCMS
                         Dim root As Environment.SpecialFolder = FolderBrowserDialog1.RootFolder
 
                     ElseIf vdlgResult = DialogResult.Cancel Then
+                        vxlWorkBook.Close(False)
+                        xlApp.Quit()
                         Exit Sub
                     End If
 
@@ -411,11 +413,11 @@ Partial Public Class frmCMS
 
             End Try
 
-            While vboolSearchRows
+            While vboolSearchRows And vintRowIndex < dgrdQueueCalls.BindingContext(dgrdQueueCalls.DataSource, dgrdQueueCalls.DataMember).Count
 
                 Try
                     For j = 0 To 15
-                        If Not String.IsNullOrEmpty(dgrdQueueCalls(vintRowIndex, j)) Then
+                        If Not String.IsNullOrEmpty(Convert.ToString(dgrdQueueCalls(vintRowIndex, j))) Then
                             vxlWorkSheet.Cells(vintRowIndex + 2, j + 1) = dgrdQueueCalls(vintRowIndex, j)
 
                             For i = 1 To 15
@@ -434,9 +436,13 @@ Partial Public Class frmCMS
                 vintRowIndex = vintRowIndex + 1
             End While
 
-            vxlWorkSheet.SaveAs(vstrNewPath & "\" & vstrNewFileName)
+            Try
+                vxlWorkSheet.SaveAs(vstrNewPath & "\" & vstrNewFileName)
+            Catch ex As Exception
+                MsgBox("Message: " & Err.Description)
+            End Try
 
-            vxlWorkBook.Close()
+            vxlWorkBook.Close(False)
             xlApp.Quit()
             System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
             System.Runtime.InteropServices.Marshal.ReleaseComObject(vxlWorkBook)

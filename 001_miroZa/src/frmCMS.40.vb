@@ -510,7 +510,6 @@ Partial Public Class frmCMS
         ' "HH" is the 24-hour clock, so a report made at 15:04:05 gets "150405" in its name and
         ' one made at 03:04:05 gets "030405".
         Dim varnewFileNameExcel As String = "srpt" & Now().ToString("yyyyMMddHHmmss") & ".xlsx"
-        Dim objApp_Module As New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim oBook As Microsoft.Office.Interop.Excel.Workbook
         Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim oApp As Microsoft.Office.Interop.Excel.Application
@@ -539,6 +538,8 @@ Partial Public Class frmCMS
                 vSpSlctFlder = vfldlgr.RootFolder
 
             ElseIf vDialogResult = System.Windows.Forms.DialogResult.Cancel Then
+                oBook.Close(False)
+                oApp.Quit()
                 Exit Sub
             End If
 
@@ -570,9 +571,13 @@ Partial Public Class frmCMS
                 j = j + 1
             End While
 
-            oSheet.SaveAs(vstrDestinationPath & "\" & varnewFileNameExcel, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value)
+            Try
+                oSheet.SaveAs(vstrDestinationPath & "\" & varnewFileNameExcel, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value)
+            Catch ex As Exception
+                MsgBox("Message: " & ex.Message)
+            End Try
 
-            oBook.Close(System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value)
+            oBook.Close(False, System.Reflection.Missing.Value, System.Reflection.Missing.Value)
 
 
             oApp.Quit()
