@@ -439,6 +439,7 @@ Partial Public Class frmCMS
 
                 Catch myerror As Exception
                     OledbConnCCDEx1.Close()
+                    UpdateLog("Error 640001 " & myerror.Message, CurDir.Trim & "\Logfile.txt")
                 End Try
             End If
 
@@ -573,9 +574,9 @@ Partial Public Class frmCMS
                             End If
 
                             If (Not String.IsNullOrEmpty(myReaderCCDEx("MnPort").ToString)) Then
-                                m_vstrAsteriskUserExtensionMon = CType(myReaderCCDEx("MnPort"), String)
+                                vstrPortToFillTxt = CType(myReaderCCDEx("MnPort"), String)
                             Else
-                                m_vstrAsteriskUserExtensionMon = ""
+                                vstrPortToFillTxt = ""
                             End If
                         End While
                     End If
@@ -584,6 +585,8 @@ Partial Public Class frmCMS
 
                 Catch myerror As Exception
                     OledbConnCCDEx4.Close()
+                    UpdateLog("Error 92116 " & myerror.Message, CurDir.Trim & "\Logfile.txt")
+                    SetMonitoringHostNameInfo = False
                 End Try
 
             End If
