@@ -128,7 +128,7 @@ Partial Public Class frmCMS
                             vTbSoundLevel = vTbSoundPercent * vTbSoundTotal / 100
                             tbSpeaker.Value = vTbSoundLevel
                         Else
-                            vboolSettingInitSoundH = True
+                            vboolSettingInitSoundH = False
                             vboolSettingInitSoundT = True
                             vHPSoundPercent = dev.AudioEndpointVolume.MasterVolumeLevelScalar * 100
                             vTbSoundPercent = vHPSoundPercent
@@ -152,7 +152,7 @@ Partial Public Class frmCMS
                             vTbMicSoundLevel = vTbMicSoundPercent * vTbMicSoundTotal / 100
                             tbMicphone.Value = vTbMicSoundLevel
                         Else
-                            vboolSettingInitSoundM = True
+                            vboolSettingInitSoundM = False
                             vboolSettingInitSoundMicT = True
                             vMCSoundPercent = dev.AudioEndpointVolume.MasterVolumeLevelScalar * 100
                             vTbMicSoundPercent = vMCSoundPercent
@@ -217,6 +217,10 @@ Partial Public Class frmCMS
     End Sub
     Private Sub AudioEndpointVolumeHdp_OnVolumeNotification(ByVal Data As AudioVolumeNotificationData)
         Try
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New Action(Of AudioVolumeNotificationData)(AddressOf AudioEndpointVolumeHdp_OnVolumeNotification), Data)
+                Return
+            End If
 
             If lblimgspk.Text = "x" Then
                 lblimgspk.Text = ""
@@ -242,7 +246,10 @@ Partial Public Class frmCMS
     End Sub
     Private Sub AudioEndpointVolumeMic_OnVolumeNotification(ByVal Data As AudioVolumeNotificationData)
         Try
-
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New Action(Of AudioVolumeNotificationData)(AddressOf AudioEndpointVolumeMic_OnVolumeNotification), Data)
+                Return
+            End If
 
             If lblimgspk.Text = "x" Then
                 lblimgspk.Text = ""
