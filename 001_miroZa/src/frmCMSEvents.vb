@@ -241,7 +241,7 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                If e.KeyCode = Keys.Enter Then fwd = True
                 Do
                     c = Me.GetNextControl(c, fwd) 'GetNextControl: Retrieves the next control forward or backward in the tab order of child controls. 
                 Loop Until c IsNot Nothing AndAlso c.CanFocus AndAlso c.TabStop
@@ -267,7 +267,7 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                If e.KeyCode = Keys.Enter Then fwd = True
                 Do
                     c = Me.GetNextControl(c, fwd) 'GetNextControl: Retrieves the next control forward or backward in the tab order of child controls. 
                 Loop Until c IsNot Nothing AndAlso c.CanFocus AndAlso c.TabStop
@@ -296,7 +296,7 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                If e.KeyCode = Keys.Enter Then fwd = True
                 Do
                     c = Me.GetNextControl(c, fwd) 'GetNextControl: Retrieves the next control forward or backward in the tab order of child controls. 
                 Loop Until c IsNot Nothing AndAlso c.CanFocus AndAlso c.TabStop
@@ -325,7 +325,7 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                If e.KeyCode = Keys.Enter Then fwd = True
                 Do
                     c = Me.GetNextControl(c, fwd) 'GetNextControl: Retrieves the next control forward or backward in the tab order of child controls. 
                 Loop Until c IsNot Nothing AndAlso c.CanFocus AndAlso c.TabStop
@@ -354,7 +354,7 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                If e.KeyCode = Keys.Enter Then fwd = True
                 Do
                     c = Me.GetNextControl(c, fwd) 'GetNextControl: Retrieves the next control forward or backward in the tab order of child controls. 
                 Loop Until c IsNot Nothing AndAlso c.CanFocus AndAlso c.TabStop
@@ -400,7 +400,7 @@ Partial Public Class frmCMS
                 Dim c As Control = Me.ActiveControl
 
                 Dim fwd As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then fwd = True
+                If e.KeyCode = Keys.Enter Then fwd = True
                 Do
                     c = Me.GetNextControl(c, fwd) 'GetNextControl: Retrieves the next control forward or backward in the tab order of child controls. 
                 Loop Until c IsNot Nothing AndAlso c.CanFocus AndAlso c.TabStop
