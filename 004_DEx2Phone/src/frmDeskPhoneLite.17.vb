@@ -103,9 +103,9 @@ Partial Public Class frmDeskPhoneLite
                                 ' year, no greeting is shown. In every other case, including an
                                 ' empty dne or yy, the greeting is shown. Because the flag is
                                 ' overwritten on each row, the last row read decides the result.
-                                If Not String.IsNullOrEmpty(dr.Item("dne").ToString) And dr.Item("dne") = 1 Then
+                                If Not String.IsNullOrEmpty(dr.Item("dne").ToString) AndAlso dr.Item("dne") = 1 Then
 
-                                    If Not String.IsNullOrEmpty(dr.Item("yy").ToString) And dr.Item("yy") = Year(Now) Then
+                                    If Not String.IsNullOrEmpty(dr.Item("yy").ToString) AndAlso dr.Item("yy") = Year(Now) Then
 
                                         flgBirdayToday = False
 
@@ -184,9 +184,9 @@ Partial Public Class frmDeskPhoneLite
                         While drB.Read()
                             flgClientFound = True
 
-                            If Not String.IsNullOrEmpty(drB.Item("dne").ToString) And drB.Item("dne") = 1 Then
+                            If Not String.IsNullOrEmpty(drB.Item("dne").ToString) AndAlso drB.Item("dne") = 1 Then
 
-                                If Not String.IsNullOrEmpty(drB.Item("yy").ToString) And drB.Item("yy") = Year(Now) Then
+                                If Not String.IsNullOrEmpty(drB.Item("yy").ToString) AndAlso drB.Item("yy") = Year(Now) Then
 
                                     flgBirdayToday = False
 
@@ -303,14 +303,14 @@ Partial Public Class frmDeskPhoneLite
 
         End If
 
-        ' The arrow and Enter keys move focus to the next control in tab order, the same as in the
-        ' other client fields.
+        ' Down and Enter move focus to the next control in tab order and Up to the previous one,
+        ' the same as in the other client fields.
         If Me.Controls.Count <> 0 Then
 
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -364,7 +364,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -393,7 +393,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -424,7 +424,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -457,7 +457,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -490,7 +490,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -517,7 +517,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -543,7 +543,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
@@ -579,7 +579,7 @@ Partial Public Class frmDeskPhoneLite
 
             ' Requests a 250x115 road map with a mid-size red marker at the joined location. The
             ' request is sent on every call, even when the panel was already showing.
-            WebBrowserMap.Navigate("http://maps.google.com/maps/api/staticmap?size=250x115&maptype=roadmap\&markers=size:mid|color:red|" & m_gvstrLocationAddressMappingOnlineWeb & "&sensor=false")
+            WebBrowserMap.Navigate("http://maps.google.com/maps/api/staticmap?size=250x115&maptype=roadmap&markers=size:mid|color:red|" & Uri.EscapeDataString(m_gvstrLocationAddressMappingOnlineWeb) & "&sensor=false")
 
         Catch ex As Exception
 
@@ -608,7 +608,7 @@ Partial Public Class frmDeskPhoneLite
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Dim ctrl As Control = Me.ActiveControl
                 Dim MoveDown As Boolean = (e.KeyCode = Keys.Down)
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then
+                If e.KeyCode = Keys.Enter Then
                     MoveDown = True
                 End If
                 While (True)
