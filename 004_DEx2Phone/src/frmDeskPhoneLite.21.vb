@@ -463,7 +463,7 @@ Partial Public Class frmDeskPhoneLite
                     varPDNameClientCallingInboundNow(vsuaoLineNo) = "NONAME"
                 End If
             End If
-            If ((varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "") Or (varPDPhoneClientCallingNow(vsuaoLineNo).Trim = "NOPHONE")) And (Not txtPhoneClient.Text.Trim = "") Then
+            If ((varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "") Or (varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "NOPHONE")) And (Not txtPhoneClient.Text.Trim = "") Then
                 varPDPhoneClientCallingInboundNow(vsuaoLineNo) = txtPhoneClient.Text.Trim
 
             ElseIf varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "" Then
@@ -531,6 +531,7 @@ Partial Public Class frmDeskPhoneLite
                 End If
 
             Catch ex As Exception
+                WriteLogFilesCallCenter("Error " & ex.Message)
             End Try
         End If
 
@@ -546,6 +547,9 @@ Partial Public Class frmDeskPhoneLite
                 Result = vsuao.StartRecording(vsuaoLineNo, 2, True)
                 If Result = False Then
                     Call ErrorMessages()
+                    vBoolOnRecordingCall(vsuaoLineNo) = False
+                    vstrVoIpSipFileNameBeingRecorded(vsuaoLineNo) = ""
+                    varPathFileNameRecordingCallNow(vsuaoLineNo) = ""
                     ' Leaving here on failure skips the closing log line.
                     Exit Sub
                 End If
@@ -593,9 +597,9 @@ Partial Public Class frmDeskPhoneLite
                         varPDNameClientCallingInboundNow(vsuaoLineNo) = "NONAME"
                     End If
                 End If
-                If (varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "" Or varPDPhoneClientCallingNow(vsuaoLineNo) = "NOPHONE") And Not txtPhoneClient.Text.Trim = "" Then
+                If (varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "" Or varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "NOPHONE") And Not txtPhoneClient.Text.Trim = "" Then
                     varPDPhoneClientCallingInboundNow(vsuaoLineNo) = txtPhoneClient.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim = "" Then
                     varPDPhoneClientCallingInboundNow(vsuaoLineNo) = "NOPHONE"
 
                 End If
@@ -605,7 +609,7 @@ Partial Public Class frmDeskPhoneLite
                 End If
                 If varPDPhoneClientCallingNow(vsuaoLineNo) = "" And Not cmbNumberToDial.Text.Trim = "" Then
                     varPDPhoneClientCallingNow(vsuaoLineNo) = cmbNumberToDial.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingNow(vsuaoLineNo).Trim = "" Then
                     varPDPhoneClientCallingNow(vsuaoLineNo) = "NOPHONE"
                 End If
             End If
@@ -893,10 +897,10 @@ Partial Public Class frmDeskPhoneLite
         End Try
 
         Try
-            ' FindString returns the first item that starts with the text, ignoring case.
+            ' FindStringExact returns the first item that matches the text exactly, ignoring case.
             ' ListIncomingCall and ListIncomingCallIds are parallel lists, so the same index is
             ' removed from both to keep them in step.
-            index = ListIncomingCallIds.FindString(CallId)
+            index = ListIncomingCallIds.FindStringExact(CallId)
             If index <> -1 Then
                 ListIncomingCall.Items.RemoveAt(index)
                 ListIncomingCallIds.Items.RemoveAt(index)

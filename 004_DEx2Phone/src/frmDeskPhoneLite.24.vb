@@ -332,7 +332,8 @@ Partial Public Class frmDeskPhoneLite
         Dim vCurListStatus As String = ""
         Dim pnItem As Integer = 0, nItem As Integer, vCallStatusTapex As String = ""
         Dim objItem As System.Windows.Forms.ListViewItem.ListViewSubItem, vboolListenerEnabled As Boolean = False
-        Dim vIdleStatus As String = "", vboolUpdateHasStarted As Boolean = False, vboolUpdateIdleHasStarted As Boolean = False
+        Dim vIdleStatus As String = "", vboolUpdateIdleHasStarted As Boolean = False
+        Static vboolUpdateHasStarted As Boolean = False
 
         ' The status list is built only while it is empty: one row per line, each with three
         ' sub-items set to "free". Sub-item 1 holds the line status.
@@ -458,7 +459,8 @@ Partial Public Class frmDeskPhoneLite
             End If
 
         Catch ex As Exception
-
+            UpdateLog(ex.Message, CurDir.Trim & "\Logfile.txt")
+            vboolUpdateStatusCallStationRunning = False
         End Try
     End Sub
 
