@@ -2665,7 +2665,7 @@ ExitSubroutine:
         If vstrVoIpSipLoginUserId = "" Then
             MsgBox("Please enter the SIP proxy Login Id.")
         Else
-            If vstrVoIpSIPDomainServer = "" Then
+            If vstrVoIpSIPProxyServer = "" Then
                 MsgBox("Please enter the SIP proxy address or URI.")
             Else
                 m_nTotalLine = vintVoIpSipTotalLine
