@@ -523,8 +523,8 @@ Final0:
                     OledbConnCCDEx4.Close()
                     OledbRdrCCDExCenter.Close()
                     Return boolPermitirLogin 'NoError
-                Catch
-
+                Catch ex As Exception
+                    UpdateLog("Error 61110 " & ex.Message, CurDir.Trim & "\" & "Logfile.txt")
                     OledbConnCCDEx4.Close()
 
                 End Try

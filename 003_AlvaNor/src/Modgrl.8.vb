@@ -441,7 +441,8 @@ EndSub2:
             Try
                 OledbConnCCDEx4 = New OleDbConnection(gStrConnectionStringDB1)
             Catch adx As Exception
-
+                UpdateLog("VerificaUsuarioClaveAutoriza " + adx.Message, CurDir.Trim + "\Logfile.txt")
+                GoTo EndSub2
             End Try
 
             Dim OleCmdViewGeneralData As New OleDbCommand(CCDStradoSentenciaSQL, OledbConnCCDEx4)

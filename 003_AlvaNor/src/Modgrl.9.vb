@@ -199,6 +199,7 @@ Finish_Now:
                 rs.Close()
             Catch AppNotRunExcept As Exception
                 OledbConnCCDEx4.Close()
+                UpdateLog("Error 92116 " & AppNotRunExcept.Message, CurDir.Trim & "\Logfile.txt")
             End Try
 Finish_Now:
         Catch excpt As Exception
@@ -282,6 +283,7 @@ Finish_Now:
                 rs.Close()
             Catch AppNotRunExcept As Exception
                 OledbConnCCDEx4.Close()
+                UpdateLog("Error 92116 " & AppNotRunExcept.Message, CurDir.Trim & "\Logfile.txt")
             End Try
 Finish_Now:
         Catch excpt As Exception

@@ -209,6 +209,7 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     OledbConnCCDEx3.Close()
+                    UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
                 End Try
 
             End If
@@ -265,6 +266,7 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     sqlConncnConCallCenterDEx.Close()
+                    UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
                 End Try
 
 
@@ -662,6 +664,8 @@ Partial Module Modgrl
 
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
+                    UpdateLog("Error 640001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
+                    Return ""
                 End Try
 
                 If vFoundId Then
