@@ -253,13 +253,13 @@ Partial Friend Class ClassDataControles
                             End If
                         Next
                     Catch ex
-                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         bdrCampoModificado = "@" & bdrCampoModificado
                         SaveDataChangePedidoCom.Parameters.Add(New SqlParameter(bdrCampoModificado, bdrTipoDato))
                     Catch ex
-                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         If bdrStrTipoDato.ToUpper = "SYSTEM.DATETIME" Then
@@ -472,19 +472,20 @@ Partial Friend Class ClassDataControles
                             End If
                         Next
                     Catch ex
-                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         bdrCampoModificado = "@" & bdrCampoModificado
                         ' As in the direct version, this constructor sets the parameter's value to
-                        ' the Type object. The value is replaced below, except for a blank date.
+                        ' the Type object. The value is replaced below; a blank date becomes NULL.
                         SaveDataChangePedidoCom.Parameters.Add(New SqlParameter(bdrCampoModificado, bdrTipoDato))
                     Catch ex
-                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         If bdrStrTipoDato.ToUpper = "SYSTEM.DATETIME" Then
                             If bdrArrDataValueToUpdate(intNumMaxDatosInserHistorial).Trim = "" Then
+                                SaveDataChangePedidoCom.Parameters(bdrCampoModificado).Value = DBNull.Value
                             Else
                                 SaveDataChangePedidoCom.Parameters(bdrCampoModificado).Value = CType(bdrArrDataValueToUpdate(intNumMaxDatosInserHistorial), Date)
                             End If
@@ -523,13 +524,13 @@ Partial Friend Class ClassDataControles
                             End If
                         Next
                     Catch ex
-                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         bdrCampoModificado = "@" & bdrCampoModificado
                         SaveDataChangePedidoCom.Parameters.Add(New SqlParameter(bdrCampoModificado, bdrTipoDato))
                     Catch ex
-                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrTipoDato)
+                        MsgBox("Creando Parametros. " & Err.Description & " " & bdrCampoModificado & " " & bdrStrTipoDato)
                     End Try
                     Try
                         If bdrStrTipoDato.ToUpper = "SYSTEM.DATETIME" Then
@@ -579,6 +580,7 @@ Partial Friend Class ClassDataControles
             bdrSqlConexion.Close()
         Catch ex
             bdrDatosUpdateModifiPedidoSql = False
+            bdrSqlConexion.Close()
             MsgBox("Creando Comando Insert. " & Err.Description & " " & bdrSqlComando)
         End Try
         'Return...
