@@ -140,7 +140,7 @@ Partial Friend Class ClassDataControles
                     ' the real value.
                     cmdToExecute.Parameters.Add(New SqlParameter(bdrParmsQuery, bdrDataTypeCampo))
                 Catch ex As Exception
-                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -194,7 +194,7 @@ Partial Friend Class ClassDataControles
                     bdrParmsQuery = "@" & bdrParmsQuery
                     cmdToExecute.Parameters.Add(New SqlParameter(bdrParmsQuery, bdrDataTypeCampo))
                 Catch ex As Exception
-                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -301,10 +301,12 @@ Partial Friend Class ClassDataControles
         ''Update tabla set CampoND = @CampoND; // CampoND es un parametro(@CampoND)
         ''sp_updateTransaction
         '' Le agregamos ahora los parametros , lo que creemos conveniente
+        Dim bdrConexionAbierta As Boolean = False
         Try
             bdrStrSQL = bdrStoreProcName
 
             bdrSqlConexion.Open()
+            bdrConexionAbierta = True
             Dim xtrans As SqlTransaction
             xtrans = bdrSqlConexion.BeginTransaction(Data.IsolationLevel.ReadCommitted)
             Dim cmdToExecute As SqlCommand = New SqlCommand(bdrStrSQL, bdrSqlConexion, xtrans)
@@ -330,7 +332,7 @@ Partial Friend Class ClassDataControles
                         End If
                     Next
                 Catch ex As Exception
-                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -338,7 +340,7 @@ Partial Friend Class ClassDataControles
                     bdrParmsQuery = "@" & bdrParmsQuery
                     cmdToExecute.Parameters.Add(New SqlParameter(bdrParmsQuery, bdrDataTypeCampo))
                 Catch ex As Exception
-                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -380,7 +382,7 @@ Partial Friend Class ClassDataControles
                         End If
                     Next
                 Catch ex As Exception
-                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Seteando Campos Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -388,7 +390,7 @@ Partial Friend Class ClassDataControles
                     bdrParmsQuery = "@" & bdrParmsQuery
                     cmdToExecute.Parameters.Add(New SqlParameter(bdrParmsQuery, bdrDataTypeCampo))
                 Catch ex As Exception
-                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo)
+                    MsgBox("Creando Parametros. " & Err.Description & " " & bdrParmsQuery & " " & bdrDataTypeCampo.ToString)
 
                 End Try
 
@@ -441,6 +443,7 @@ Partial Friend Class ClassDataControles
 
         Catch ex As Exception
             bdrBRetorno = False
+            If bdrConexionAbierta Then bdrSqlConexion.Close()
             MsgBox("Creando Comando Insert. " & Err.Description & " " & bdrStrSQL)
 
         End Try
