@@ -453,7 +453,7 @@ salir1:
                     ' Each pair becomes "field>='value' AND ". For index "COD,LIN," and argument
                     ' "A1,05," the filter reads "COD>='A1' AND LIN>='05'". Values are not
                     ' upper-cased here, unlike the single-field branch.
-                    vlcStrArgumentosSelect = vlcStrArgumentosSelect & vlcCampos(ldrRowsTabla) & ">='" & vlcValores(ldrRowsTabla) & "' AND "
+                    vlcStrArgumentosSelect = vlcStrArgumentosSelect & vlcCampos(ldrRowsTabla) & ">='" & vlcValores(ldrRowsTabla).Replace("'", "''") & "' AND "
 
                     ldrRowsTabla = ldrRowsTabla + 1
                     vlcSTRValor = ""
