@@ -144,7 +144,8 @@ Partial Friend Class ClassDataControles
                    & "," _
                    & idtIndiceBusqueda _
                    & " from " _
-                   & idtTabla
+                   & idtTabla _
+                   & " WITH (UPDLOCK)"
 
         Try
 
