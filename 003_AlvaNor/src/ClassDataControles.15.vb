@@ -89,7 +89,7 @@ Partial Friend Class ClassDataControles
                             ' Parameters typed sysname never get a value bound.
                             If lstrParamDataType.Trim().ToLower() <> "sysname" Then
                                 ' Default used when no supplied field matches this parameter. A
-                                ' type not listed here adds no parameter at all.
+                                ' type not listed here is bound untyped, as NULL when no value matches.
                                 Select Case lstrParamDataType.ToLower().Trim()
                                     Case "nvarchar"
                                         lParamType = System.Data.Odbc.OdbcType.NVarChar
@@ -176,12 +176,12 @@ Partial Friend Class ClassDataControles
                                             lParameter.Value = CShort(lValue)
                                         Case "char"
                                             lParameter = lCommand.Parameters.Add(lstrParamWork, System.Data.Odbc.OdbcType.Char)
-                                            ' CChar keeps only the first character of a string
-                                            ' value.
-                                            lParameter.Value = CChar(lValue)
+                                            lParameter.Value = CStr(lValue)
                                         Case "datetime"
                                             lParameter = lCommand.Parameters.Add(lstrParamWork, System.Data.Odbc.OdbcType.DateTime)
                                             lParameter.Value = CDate(lValue)
+                                        Case Else
+                                            lParameter = lCommand.Parameters.AddWithValue(lstrParamWork, lValue)
                                     End Select
                                     ' Only a supplied value sets this flag; if every parameter
                                     ' fell back to its default, the procedure is not run.
@@ -223,6 +223,8 @@ Partial Friend Class ClassDataControles
                                             lParameter = lCommand.Parameters.Add(lstrParamWork, System.Data.Odbc.OdbcType.DateTime)
                                             ' The default date is the time of this call.
                                             lParameter.Value = CDate(lDefaultValue)
+                                        Case Else
+                                            lParameter = lCommand.Parameters.AddWithValue(lstrParamWork, DBNull.Value)
                                     End Select
                                 End If
                             End If
