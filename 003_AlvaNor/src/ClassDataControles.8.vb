@@ -424,8 +424,8 @@ Partial Friend Class ClassDataControles
 
                                     ' This sets the default sent when no control supplies a value:
                                     ' "" for text types, 0 for numbers and bit, and the current
-                                    ' time for datetime. Types not listed here add no parameter in
-                                    ' the selects below.
+                                    ' time for datetime. Types not listed here are bound untyped in
+                                    ' the selects below, as NULL when no control has a value.
                                     Select Case vstrColumnandsqldatatype.ToLower.Trim
                                         Case "nvarchar"
                                             ' @PRM_PRT_CODE NVARCHAR(80),@PRM_CNSM_CODE NVARCHAR(3)=null
@@ -516,14 +516,14 @@ Partial Friend Class ClassDataControles
 
                                             Case "char"
                                                 lsparPrGCPartSubs = lspcmdStoredProc.Parameters.Add(vstrColumnName, OdbcType.Char)
-                                                ' Only the first character of the control value is
-                                                ' sent.
-                                                lsparPrGCPartSubs.Value = CType(lObjValorControl, Char)
+                                                lsparPrGCPartSubs.Value = CType(lObjValorControl, String)
 
 
                                             Case "datetime"
                                                 lsparPrGCPartSubs = lspcmdStoredProc.Parameters.Add(vstrColumnName, OdbcType.DateTime)
                                                 lsparPrGCPartSubs.Value = CType(lObjValorControl, Date)
+                                            Case Else
+                                                lsparPrGCPartSubs = lspcmdStoredProc.Parameters.AddWithValue(vstrColumnName, lObjValorControl)
                                         End Select
                                         ' Set only when some control supplied a value. If every
                                         ' parameter came from defaults, the procedure is not run
@@ -573,6 +573,8 @@ Partial Friend Class ClassDataControles
                                             Case "datetime"
                                                 lsparPrGCPartSubs = lspcmdStoredProc.Parameters.Add(vstrColumnName, OdbcType.DateTime)
                                                 lsparPrGCPartSubs.Value = CType(vobjOut_var, Date)
+                                            Case Else
+                                                lsparPrGCPartSubs = lspcmdStoredProc.Parameters.AddWithValue(vstrColumnName, DBNull.Value)
                                         End Select
 
                                     End If
