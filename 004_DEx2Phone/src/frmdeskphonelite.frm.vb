@@ -40,7 +40,7 @@ Partial Public Class frmDeskPhoneLite
             If vgBoolPredictiveDialerCampaignStarted Then
                 m_vdteIncomingCallAgentEndTime(e.lineNo) = Now()
                 vStrtxtCallDuration = ElapsedTimeMS(m_vdteIncomingCallAgentStartTime(e.lineNo), m_vdteIncomingCallAgentEndTime(e.lineNo))
-                UpdateDurationCallStation(vStrtxtCallDuration, m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentEndTime(cboLineSel.SelectedIndex))
+                UpdateDurationCallStation(vStrtxtCallDuration, m_vdteIncomingCallAgentStartTime(e.lineNo), m_vdteIncomingCallAgentEndTime(e.lineNo))
             End If
             ' The Asterisk-command flag suppresses one label update and is then cleared, so it
             ' affects only the next event.
@@ -65,7 +65,6 @@ Partial Public Class frmDeskPhoneLite
             gmboolvarDialerAnsweringCall = False
             gmboolvarDialerDialingCall = False
             gmboolvarDialerOnOutBoundCall = False
-            m_gvlngTotalLinesOpenNow = m_gvlngTotalLinesOpenNow - 1
             If m_gvlngTotalLinesOpenNow < 1 Then m_gvlngTotalLinesOpenNow = 0
             ClearVariableCallingNow()
 
