@@ -55,11 +55,15 @@ Namespace My
                 Dim myAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
 
                 assemblyStream = myAssembly.GetManifestResourceStream(AssemblyToLoad)
-                ReDim assemblyBytes(CInt(assemblyStream.Length))
-                assemblyStream.Read(assemblyBytes, 0, CInt(assemblyStream.Length))
+                Try
+                    ReDim assemblyBytes(CInt(assemblyStream.Length))
+                    assemblyStream.Read(assemblyBytes, 0, CInt(assemblyStream.Length))
 
 
-                Return Assembly.Load(assemblyBytes)
+                    Return Assembly.Load(assemblyBytes)
+                Finally
+                    If assemblyStream IsNot Nothing Then assemblyStream.Dispose()
+                End Try
             Catch ex As Exception
                 ' A missing resource also ends here, so the load fails normally.
                 Return Nothing
