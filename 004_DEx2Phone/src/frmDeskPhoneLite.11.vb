@@ -70,6 +70,7 @@ Partial Public Class frmDeskPhoneLite
                     intresult = 4
                     sqlConncnConCCDExStatus.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     sqlConncnConCCDExStatus.Close()
                 End Try
 
@@ -108,6 +109,7 @@ Partial Public Class frmDeskPhoneLite
                 intdummynumreg70102 = myOleDbCommand.ExecuteNonQuery
                 OledbConnCCDEx4.Close()
             Catch ex As Exception
+                UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                 OledbConnCCDEx4.Close()
             End Try
 
@@ -243,6 +245,7 @@ Partial Public Class frmDeskPhoneLite
                     intresult = 4
                     sqlConncnConCCDExStatusTick1.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     sqlConncnConCCDExStatusTick1.Close()
                 End Try
 
@@ -272,6 +275,7 @@ Partial Public Class frmDeskPhoneLite
                     intdummynumreg = myOleDbCommand.ExecuteNonQuery
                     OledbConnCCDEx4SttusTick1.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     OledbConnCCDEx4SttusTick1.Close()
                 End Try
 
@@ -374,6 +378,7 @@ Partial Public Class frmDeskPhoneLite
                     intresult = 4
                     sqlConncnConCCDExStatusTick2.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     sqlConncnConCCDExStatusTick2.Close()
                 End Try
             Else

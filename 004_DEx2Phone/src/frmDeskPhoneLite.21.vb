@@ -2871,6 +2871,7 @@ ExitSubroutine:
                     End If
                     sqlConncnConCCDExStatus.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     sqlConncnConCCDExStatus.Close()
                 End Try
                 FindStationHostName = varHostName.Trim
@@ -2911,6 +2912,7 @@ ExitSubroutine:
                     OledbConnCCDEx4.Close()
                     leeragntOle.Close()
                 Catch ex As Exception
+                    UpdateLog("Error 92116 " & ex.Message, CurDir.Trim & "\Logfile.txt")
                     OledbConnCCDEx4.Close()
                 End Try
 
