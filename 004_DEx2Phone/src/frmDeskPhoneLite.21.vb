@@ -200,6 +200,7 @@ Partial Public Class frmDeskPhoneLite
             ' This always brings the agent back online, unlike the toggle in BnForwardTo_Click.
             ' Its status rules are the same.
             Me.m_vboolAgentOffLineQueueTimeOn = False
+            CCDExVariables.vboolPDAgentPausedQueueWebBrowserLoadDialogBox = Me.m_vboolAgentOffLineQueueTimeOn
 
             Me.tlpQueueOffLine.Visible = False
 
