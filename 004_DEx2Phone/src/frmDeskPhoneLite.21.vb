@@ -2191,6 +2191,10 @@ ExitSubroutine:
             varCallStartTime = Now
 
         Catch ex As Exception
+            CCDExVariables.gmboolvarDialerDialingCall = False
+            CCDExVariables.gmboolvarDialerOnOutBoundCall = False
+            lblDisplayInfo.Text = "ERROR "
+            WriteLogFilesACD("logCall.log", "Direct dial error: " & ex.Message.ToString())
         End Try
     End Sub
 
