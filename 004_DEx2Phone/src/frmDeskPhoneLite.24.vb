@@ -55,6 +55,7 @@ Partial Public Class frmDeskPhoneLite
                 Me.cmbNumberToDial.Focus()
 
             ElseIf vboolCallConferenceDone = True Then
+                If Me.cmbNumberToDial.Text.Trim = "" Then Exit Sub
                 vboolEnabledDialTo = False
 
                 vDialString = vfullDialString(Me.cmbNumberToDial.Text.Trim)
