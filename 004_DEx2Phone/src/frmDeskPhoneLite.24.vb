@@ -294,10 +294,10 @@ Partial Public Class frmDeskPhoneLite
             End If
 
             If Me.m_vboolAgentOffLineQueueTimeOn = True Then
-                ' Both ends are cut to time of day before the subtraction, so the date and any
-                ' fractional seconds are dropped. A span that crosses midnight therefore ends
-                ' earlier than it starts.
-                m_vstrDurationForAgentOffLineQueueTimeStart = ElapsedTimeMS(CDate(m_vdteAgentOffLineQueueTimeStart.ToString("HH:mm:ss")), CDate(Now.ToString("HH:mm:ss")))
+                ' Both ends are cut to whole seconds before the subtraction, so any fractional
+                ' seconds are dropped while the date is kept.
+                Dim vdteNowOffLine As Date = Now
+                m_vstrDurationForAgentOffLineQueueTimeStart = ElapsedTimeMS(New Date(m_vdteAgentOffLineQueueTimeStart.Ticks - (m_vdteAgentOffLineQueueTimeStart.Ticks Mod TimeSpan.TicksPerSecond)), New Date(vdteNowOffLine.Ticks - (vdteNowOffLine.Ticks Mod TimeSpan.TicksPerSecond)))
 
                 ' The panel is placed and brought to the front only while it is hidden, which is
                 ' on the first tick after going offline.
