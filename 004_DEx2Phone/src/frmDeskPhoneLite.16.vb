@@ -41,10 +41,7 @@ Partial Public Class frmDeskPhoneLite
                         Param.Value = fcsField.Trim
 
                         Param = tmpCommand.Parameters.Add("@tblValueset1", Odbc.OdbcType.NVarChar, 200)
-                        ' fcsData is an Object, so Trim is bound at run time. Nothing, or a value
-                        ' with no Trim member, throws here; the catch below then drops the update
-                        ' without logging it.
-                        Param.Value = fcsData.Trim
+                        Param.Value = CStr(fcsData & "").Trim()
 
                         Param = tmpCommand.Parameters.Add("@tblFieldWhere", Odbc.OdbcType.NVarChar, 100)
                         Param.Value = fcsidxSearchField.Trim
