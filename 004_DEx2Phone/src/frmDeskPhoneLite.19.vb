@@ -24,21 +24,19 @@ Partial Public Class frmDeskPhoneLite
             ' Any exception stops the copy at that field. Fields already assigned keep their new
             ' values, and the rest keep the previous client's values, so a failure can leave a
             ' mixed record.
-            CCDExVariables.varNameClientCallingNow = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionNameClientList)))
+            CCDExVariables.varNameClientCallingNow = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionNameClientList)))
             ' Only the per-line name passes through ClearInvalidCharFromName. The shared name
             ' keeps the raw trimmed text, so the two copies can differ.
-            varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ClearInvalidCharFromName(Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionNameClientList))))
-            CCDExVariables.varStateClientCallingNow = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionStateClientList)))
-            varPDStateClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionStateClientList)))
-            CCDExVariables.varZipCodeClientCallingNow = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionZipCodeClientList)))
-            varPDZipCodeClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionZipCodeClientList)))
-            vstrtxtCallingZipCode = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionZipCodeClientList)))
-            CCDExVariables.varAddressClientCallingNow = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionAddressClientList)))
-            varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionAddressClientList)))
-            CCDExVariables.varCityClientCallingNow = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionCityClientList)))
-            varPDCityClientCallingNow(cboLineSel.SelectedIndex) = Trim(CStr(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionCityClientList)))
-            ' From here on, cells are read with ToString instead of CStr. A DBNull cell becomes an
-            ' empty string here, while CStr on DBNull in the lines above throws and ends the copy.
+            varPDNameClientCallingNow(cboLineSel.SelectedIndex) = ClearInvalidCharFromName(Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionNameClientList))))
+            CCDExVariables.varStateClientCallingNow = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionStateClientList)))
+            varPDStateClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionStateClientList)))
+            CCDExVariables.varZipCodeClientCallingNow = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionZipCodeClientList)))
+            varPDZipCodeClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionZipCodeClientList)))
+            vstrtxtCallingZipCode = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionZipCodeClientList)))
+            CCDExVariables.varAddressClientCallingNow = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionAddressClientList)))
+            varPDAddressClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionAddressClientList)))
+            CCDExVariables.varCityClientCallingNow = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionCityClientList)))
+            varPDCityClientCallingNow(cboLineSel.SelectedIndex) = Trim(Convert.ToString(dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionCityClientList)))
             CCDExVariables.varNextDateToCallClientCallingNow = dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionNextDateToCallClientList).ToString().Trim()
             varPDNextDateToCallClientCallingNow(cboLineSel.SelectedIndex) = dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionNextDateToCallClientList).ToString().Trim()
             CCDExVariables.varLastDateToCallClientCallingNow = dgrdCallList(CInt(sdfRowDialedNumbers), vIntPositionLastDateToCallClientList).ToString().Trim()
