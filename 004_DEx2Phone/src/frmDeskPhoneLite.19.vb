@@ -142,6 +142,7 @@ Partial Public Class frmDeskPhoneLite
                     ModuloConexion.sqlConncnConCCDExStatus.Close()
                 Catch ex As Exception
                     ModuloConexion.sqlConncnConCCDExStatus.Close()
+                    Throw
                 End Try
                 If blnExists Then
                     strSql = "{call spUpdateSQLLstNmbrDlddtDlLstD94001 (?,?,?,?,?,?,?,?,?,?,?,?)}"
@@ -188,6 +189,7 @@ Partial Public Class frmDeskPhoneLite
                         ModuloConexion.sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         ModuloConexion.sqlConncnConCallCenterDEx.Close()
+                        Throw
                     End Try
                 Else
                     strSql = "{call spInsertSQLLstNmbrDlddtDlLstD94001 (?,?,?,?,?,?,?,?,?,?,?,?)}"
@@ -229,6 +231,7 @@ Partial Public Class frmDeskPhoneLite
                         ModuloConexion.sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         ModuloConexion.sqlConncnConCallCenterDEx.Close()
+                        Throw
                     End Try
                 End If
             Else
@@ -261,6 +264,7 @@ Partial Public Class frmDeskPhoneLite
                     drOleDb.Close()
                 Catch ex As Exception
                     ModuloConexion.OledbConnCCDEx4.Close()
+                    Throw
                 End Try
                 If blnExists Then
                     strSetValues = ""
@@ -305,6 +309,7 @@ Partial Public Class frmDeskPhoneLite
                         ModuloConexion.OledbConnCCDEx3.Close()
                     Catch ex As Exception
                         ModuloConexion.OledbConnCCDEx3.Close()
+                        Throw
                     End Try
                 Else
                     ' Only the insert writes slsmn (agent name). The update never changes it, so
@@ -372,11 +377,12 @@ Partial Public Class frmDeskPhoneLite
                         ModuloConexion.OledbConnCCDEx3.Close()
                     Catch ex As Exception
                         ModuloConexion.OledbConnCCDEx3.Close()
+                        Throw
                     End Try
                 End If
             End If
-            ' This runs even when the inner update or insert failed and was swallowed. It does not
-            ' run after an early Return or an outer exception.
+            ' This does not run after an early Return, or after a failed lookup, update or insert,
+            ' which is passed to the outer handler.
             vstrtxtLastNumberDialed = CStr(sldNumberIndex)
         Catch ex As Exception
             ' The error is logged and not rethrown, just as in SetClientDataFields.
