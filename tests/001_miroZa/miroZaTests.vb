@@ -636,4 +636,26 @@ Public Class miroZaTests
         CloseDesk(desk)
     End Sub
 
+    <Fact>
+    Public Sub CountsTheLineStillOpenWhenTheCallerOfTheOtherHangsUp()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "open-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone()
+        SendSip("INVITE", callId, phone)
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+        desk.cmdHold.PerformClick()
+        desk.cmbNumberToDial.Text = NewPhone()
+        desk.DialDirect.PerformClick()
+        WaitFor(Function() desk.pictImgLine2.Visible)
+        Assert.Equal(2L, miroZa.ModuloVariables.m_gvlngTotalLinesOpenNow)
+
+        SendSip("BYE", callId, phone)
+        WaitFor(Function() miroZa.ModuloVariables.m_gvlngTotalLinesOpenNow < 2)
+        Assert.True(desk.vsuao.IsLineBusy(1))
+        Assert.Equal(1L, miroZa.ModuloVariables.m_gvlngTotalLinesOpenNow)
+        desk.cmdHangupCall.PerformClick()
+        CloseDesk(desk)
+    End Sub
+
 End Class
