@@ -472,26 +472,26 @@ Partial Public Class frmCMS
     ''' &amp;H7FFF7FFF, and &amp;H0000FFFF is full left with the right channel silent. A device
     ''' without separate channel control uses only the low word.
     ''' </summary>
-    Private Declare Function waveOutSetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Long) As Integer
+    Private Declare Function waveOutSetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Integer) As Integer
 
     ''' <summary>
     ''' The level for wDeviceID uses the same packed layout: left in the low word, right in the high
     ''' word, 0 to &amp;HFFFF each.
     ''' </summary>
-    Private Declare Function waveOutGetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Long) As Integer
+    Private Declare Function waveOutGetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByRef dwVolume As Integer) As Integer
 
     ''' <summary>
     ''' PlaySound plays one sound per process at a time, so a new call stops the sound already
     ''' playing unless SND_NOSTOP is set. Passing Nothing as lpszName stops the current sound.
     ''' hModule is only read with SND_RESOURCE and is 0 otherwise.
     ''' </summary>
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As IntPtr, ByVal dwFlags As Integer) As Integer
 
     ''' <summary>
     ''' Returns milliseconds since Windows started as an unsigned 32-bit counter. It wraps to 0
     ''' after 2^32 ms, about 49.7 days. An elapsed time that spans the wrap is only correct when the
     ''' difference is taken modulo 2^32.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
 
 End Class

@@ -1074,9 +1074,9 @@ As Integer
     End Function
 
     ' WINMM.DLL API FUNCTION DECLARATIONS
-    Private Declare Function waveOutSetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Long) As Integer
+    Private Declare Function waveOutSetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Integer) As Integer
 
-    Private Declare Function waveOutGetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByVal dwVolume As Long) As Integer
+    Private Declare Function waveOutGetVolume Lib "Winmm" (ByVal wDeviceID As Integer, ByRef dwVolume As Integer) As Integer
 
     'declare ldta constant unit for tmr counting.
     Private Const ONE_SECOND As Double = (1.1574E-05)
@@ -1345,14 +1345,14 @@ As Integer
     Private vol As Long
     ' Mixer Declarations and functions :: End
 
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As Long, ByVal dwFlags As Long) As Long
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As IntPtr, ByVal dwFlags As Integer) As Integer
 
     ''' <summary>
     ''' timeGetTime counts milliseconds since Windows started in a 32-bit value. It wraps to zero
     ''' after 2^32 ms, about 49.7 days. A difference taken across the wrap comes out negative unless
     ''' it is computed modulo 2^32.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
 
 #End Region
 
