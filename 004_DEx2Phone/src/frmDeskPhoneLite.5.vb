@@ -214,21 +214,25 @@ Partial Public Class frmDeskPhoneLite
                             vintError = 9
                             intCount = 0
                             Do While (voctrAcBberrD.Read())
-                                If Not String.IsNullOrEmpty(voctrAcBberrD("sttus")) Then
+                                If Not String.IsNullOrEmpty(voctrAcBberrD("sttus").ToString()) Then
                                     ' Write, not WriteLine, is used here, so statuses are appended
                                     ' with no line break between them.
                                     vStreamStatus.Write(voctrAcBberrD("sttus").ToString().Trim())
 
                                     'fill status color array
-                                    If Not String.IsNullOrEmpty(voctrAcBberrD("sttusClor")) Then
-                                        ' Grows the array by one slot per coloured status.
-                                        ' intCount counts those slots, not rows, so a status
-                                        ' without a colour leaves no gap.
+                                    If Not String.IsNullOrEmpty(voctrAcBberrD("sttusClor").ToString()) Then
+                                        ' Grows the array by one slot per status, holding 0
+                                        ' when the colour is empty, so colours keep in step
+                                        ' with the statuses.
                                         ReDim Preserve vlstStatusColorArray(0 To intCount)
                                         ' Val reads the leading number of the text. "255" gives
                                         ' 255, "12ab" gives 12, and text with no leading number
                                         ' gives 0.
                                         vlstStatusColorArray(intCount) = Val(voctrAcBberrD("sttusClor"))
+                                        intCount = intCount + 1
+                                    Else
+                                        ReDim Preserve vlstStatusColorArray(0 To intCount)
+                                        vlstStatusColorArray(intCount) = 0.0
                                         intCount = intCount + 1
                                     End If
                                 End If
@@ -270,13 +274,17 @@ Partial Public Class frmDeskPhoneLite
 
                             Do While (voletrAcBberrD.Read())
 
-                                If Not String.IsNullOrEmpty(voletrAcBberrD("sttus")) Then
+                                If Not String.IsNullOrEmpty(voletrAcBberrD("sttus").ToString()) Then
                                     vStreamStatus.Write(voletrAcBberrD("sttus").ToString().Trim())
 
                                     'fill status color array
-                                    If Not String.IsNullOrEmpty(voletrAcBberrD("sttusClor")) Then
+                                    If Not String.IsNullOrEmpty(voletrAcBberrD("sttusClor").ToString()) Then
                                         ReDim Preserve vlstStatusColorArray(0 To intCount)
                                         vlstStatusColorArray(intCount) = Val(voletrAcBberrD("sttusClor"))
+                                        intCount = intCount + 1
+                                    Else
+                                        ReDim Preserve vlstStatusColorArray(0 To intCount)
+                                        vlstStatusColorArray(intCount) = 0.0
                                         intCount = intCount + 1
                                     End If
                                 End If
