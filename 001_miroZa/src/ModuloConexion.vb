@@ -83,9 +83,9 @@ Partial Module ModuloConexion
     ''' </summary>
     Public Sub StartConEvviTixOdbc(ByVal pDSNName As String, ByVal pUserId As String, ByVal pUserPwd As String)
 
-        ' Any exception ends the remaining assignments silently, for example a Nothing argument
-        ' failing on Trim. Fields set before the failure hold new objects and the rest keep their
-        ' previous values, with no error reaching the caller.
+        ' Any exception ends the remaining assignments, for example a Nothing argument failing on
+        ' Trim. Fields set before the failure hold new objects and the rest keep their previous
+        ' values; the error is written to Logfile.txt and does not reach the caller.
         Try
 
             ' Trim strips surrounding spaces from each part, so " DSNX " and "usr " give
@@ -164,7 +164,7 @@ Partial Module ModuloConexion
 
 
         Catch ex As Exception
-
+            UpdateLog("Error StartConEvviTixOdbc " & ex.Message, CurDir().Trim & "\Logfile.txt")
         End Try
 
     End Sub
