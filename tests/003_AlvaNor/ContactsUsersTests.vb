@@ -230,6 +230,8 @@ Public Class ContactsUsersTests
             bmp.Save(picture, Imaging.ImageFormat.Png)
         End Using
         ct.tstbNew.PerformClick()
+        ' Mono's open-file dialog may start in the desktop folder and, where the home has none, stops on a message box.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         ' Types the file name in the open-file dialog and presses Open, as a user would.
         Dim t As New Timer With {.Interval = 300}
         timers.Add(t)

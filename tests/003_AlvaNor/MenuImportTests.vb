@@ -129,6 +129,8 @@ Public Class MenuImportTests
         IO.File.WriteAllLines(csv, {"5551501,Ann T15,Boston", "5551502,Bob T15,Denver", "5551500,Again T15,Reno", "55515X,Bad T15,Nowhere"})
         Dim il = Open(Of AlvaNor.frmImportList)("btnImportList")
         Pick(il.twCampaignList, "SALES")
+        ' Mono's open-file dialog may start in the desktop folder and, where the home has none, stops on a message box.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         ' Types the whole path in the file name box of the open-file dialog and presses Open.
         OnNextForm("DialogForm", Sub(f)
                                      f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = csv
