@@ -88,7 +88,7 @@ Partial Public Class frmCMS
                 End If
             End If
             'Following line to set file name for recording.
-            vStrEdFileNameRecordwaveOnInBoundCall(srpoiLine) = varPathDir(srpoiLine) & "\" & varClientToRecord(srpoiLine).Trim() & Now.ToString("hhmmss")
+            vStrEdFileNameRecordwaveOnInBoundCall(srpoiLine) = varPathDir(srpoiLine) & "\" & varClientToRecord(srpoiLine).Trim() & Now.ToString("HHmmss")
         Catch ex As Exception
             UpdateLog("Error 650001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
 
@@ -186,7 +186,7 @@ Partial Public Class frmCMS
 
             y = 7
             'Following line to set file name for recording.
-            vStrEdFileNameRecordwaveOnOutBoundCall(srpoOLine) = varPathDir(srpoOLine) & "\" & varClientToRecord(srpoOLine).Trim() & Now.ToString("hhmmss")
+            vStrEdFileNameRecordwaveOnOutBoundCall(srpoOLine) = varPathDir(srpoOLine) & "\" & varClientToRecord(srpoOLine).Trim() & Now.ToString("HHmmss")
         Catch ex As Exception
             UpdateLog("Error 650002 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
 

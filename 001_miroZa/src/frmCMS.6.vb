@@ -102,11 +102,11 @@ Partial Public Class frmCMS
                     System.IO.Directory.CreateDirectory(varPathDir(vsuaoLineNo))
                 End If
                 If varCallTypeRecordingCallNow(vsuaoLineNo).Trim.ToLower = "inbound" Then
-                    ' The file name is name, phone, ddMMyyyy and hhmmss joined with no separator.
-                    ' "hh" is the 12-hour hour, so 9 and 21 o'clock both render as 09.
-                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingInboundNow(vsuaoLineNo).Trim & varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("hhmmss")
+                    ' The file name is name, phone, ddMMyyyy and HHmmss joined with no separator.
+                    ' "HH" is the 24-hour hour, so calls at 9 and 21 o'clock on one day get different names.
+                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingInboundNow(vsuaoLineNo).Trim & varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("HHmmss")
                 Else
-                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingNow(vsuaoLineNo).Trim & varPDPhoneClientCallingNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("hhmmss")
+                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingNow(vsuaoLineNo).Trim & varPDPhoneClientCallingNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("HHmmss")
                 End If
 
             Catch ex As Exception

@@ -524,11 +524,11 @@ Partial Public Class frmDeskPhoneLite
                     System.IO.Directory.CreateDirectory(varPathDir(vsuaoLineNo))
                 End If
                 If varCallTypeRecordingCallNow(vsuaoLineNo).Trim.ToLower = "inbound" Then
-                    ' The file name is name, phone, ddMMyyyy and hhmmss joined with no separator.
-                    ' "hh" is the 12-hour hour, so 9 and 21 o'clock both render as 09.
-                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingInboundNow(vsuaoLineNo).Trim & varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("hhmmss")
+                    ' The file name is name, phone, ddMMyyyy and HHmmss joined with no separator.
+                    ' "HH" is the 24-hour hour, so calls at 9 and 21 o'clock on one day get different names.
+                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingInboundNow(vsuaoLineNo).Trim & varPDPhoneClientCallingInboundNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("HHmmss")
                 Else
-                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingNow(vsuaoLineNo).Trim & varPDPhoneClientCallingNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("hhmmss")
+                    trFileNameToRecord = varPathDir(vsuaoLineNo) & "\" & varPDNameClientCallingNow(vsuaoLineNo).Trim & varPDPhoneClientCallingNow(vsuaoLineNo).Trim & Now.ToString("ddMMyyyy") & Now.ToString("HHmmss")
                 End If
 
             Catch ex As Exception
@@ -1938,7 +1938,7 @@ Partial Public Class frmDeskPhoneLite
                 End If
             End If
             'Following line to set file name for recording.
-            vStrEdFileNameRecordwaveOnInBoundCall(srpoiLine) = varPathDir(srpoiLine) & "\" & varClientToRecord(srpoiLine).Trim() & Now.ToString("hhmmss")
+            vStrEdFileNameRecordwaveOnInBoundCall(srpoiLine) = varPathDir(srpoiLine) & "\" & varClientToRecord(srpoiLine).Trim() & Now.ToString("HHmmss")
         Catch ex As Exception
             UpdateLog("Error 650001 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
 
@@ -2504,7 +2504,7 @@ ExitSubroutine:
 
             y = 7
             'Following line to set file name for recording.
-            vStrEdFileNameRecordwaveOnOutBoundCall(srpoOLine) = varPathDir(srpoOLine) & "\" & varClientToRecord(srpoOLine).Trim() & Now.ToString("hhmmss")
+            vStrEdFileNameRecordwaveOnOutBoundCall(srpoOLine) = varPathDir(srpoOLine) & "\" & varClientToRecord(srpoOLine).Trim() & Now.ToString("HHmmss")
         Catch ex As Exception
             UpdateLog("Error 650002 " & ex.Message, CurDir().Trim() & "\Logfile.txt")
 
