@@ -43,7 +43,7 @@ Partial Module ModuloControl
                                 Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "AXMASKEDBOX", _
                                      "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                     A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna).Controls(y)) : ControlesReady = m_lvboolControlReady
-                                    If Not ControlesReady Then Exit For
+                                    If Not ControlesReady Then GoTo FinRevision
                                 Case "XPANDER"
                                     For i = 0 To wformulario.Controls(wcolumna).Controls(y).Controls.Count - 1
                                         Select Case wformulario.Controls(wcolumna).Controls(y).Controls(i).GetType.Name.ToUpper
@@ -51,7 +51,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(i)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                         End Select
                                     Next i
                                 ' Children of an XPANDERLIST are checked directly, or through one
@@ -64,7 +64,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario. _
                                                 Controls(wcolumna).Controls(y).Controls(h)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                             Case "XPANDER"
                                                 For p = 0 To wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(h).Controls.Count - 1
@@ -73,7 +73,7 @@ Partial Module ModuloControl
                                                              "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                             A = CheckIfControlReadyCtrlDetail(wformulario. _
                                                             Controls(wcolumna).Controls(y).Controls(h).Controls(p)) : ControlesReady = m_lvboolControlReady
-                                                            If Not ControlesReady Then Exit For
+                                                            If Not ControlesReady Then GoTo FinRevision
                                                     End Select
                                                 Next p
                                         End Select
@@ -92,7 +92,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(i)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                             ' A group box on a tab page is checked one level deep,
                                             ' with direct inputs only.
                                             Case "GROUPBOX"
@@ -105,7 +105,7 @@ Partial Module ModuloControl
                                                             A = CheckIfControlReadyCtrlDetail(wformulario. _
                                                                 Controls(wcolumna).Controls(y). _
                                                                 Controls(i).Controls(h)) : ControlesReady = m_lvboolControlReady
-                                                            If Not ControlesReady Then Exit For
+                                                            If Not ControlesReady Then GoTo FinRevision
                                                     End Select
                                                 Next h
                                         End Select
@@ -122,7 +122,7 @@ Partial Module ModuloControl
                                 Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "AXMASKEDBOX", _
                                      "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                     A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna).Controls(y)) : ControlesReady = m_lvboolControlReady
-                                    If Not ControlesReady Then Exit For
+                                    If Not ControlesReady Then GoTo FinRevision
                                 ' A tab control inside a group box reaches only inputs placed
                                 ' directly on its pages, not group boxes on those pages.
                                 Case "TABCONTROL"
@@ -135,7 +135,7 @@ Partial Module ModuloControl
                                                              "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                             A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                             Controls(y).Controls(i).Controls(h)) : ControlesReady = m_lvboolControlReady
-                                                            If Not ControlesReady Then Exit For
+                                                            If Not ControlesReady Then GoTo FinRevision
                                                     End Select
                                                 Next h
                                         End Select
@@ -147,7 +147,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(i)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                         End Select
                                     Next i
                                 Case "GROUPBOX"
@@ -157,7 +157,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(i)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                         End Select
                                     Next i
                             End Select
@@ -170,7 +170,7 @@ Partial Module ModuloControl
                                 Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "AXMASKEDBOX", _
                                      "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                     A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna).Controls(y)) : ControlesReady = m_lvboolControlReady
-                                    If Not ControlesReady Then Exit For
+                                    If Not ControlesReady Then GoTo FinRevision
                                 ' A tab control inside a panel reaches only inputs placed directly
                                 ' on its pages.
                                 Case "TABCONTROL"
@@ -183,7 +183,7 @@ Partial Module ModuloControl
                                                              "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                             A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                             Controls(y).Controls(i).Controls(h)) : ControlesReady = m_lvboolControlReady
-                                                            If Not ControlesReady Then Exit For
+                                                            If Not ControlesReady Then GoTo FinRevision
                                                     End Select
                                                 Next h
                                         End Select
@@ -195,7 +195,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(i)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                         End Select
                                     Next i
                                 Case "GROUPBOX"
@@ -205,7 +205,7 @@ Partial Module ModuloControl
                                                  "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON"
                                                 A = CheckIfControlReadyCtrlDetail(wformulario.Controls(wcolumna). _
                                                 Controls(y).Controls(i)) : ControlesReady = m_lvboolControlReady
-                                                If Not ControlesReady Then Exit For
+                                                If Not ControlesReady Then GoTo FinRevision
                                         End Select
                                     Next i
                             End Select
@@ -213,6 +213,7 @@ Partial Module ModuloControl
                 End Select
             Next wcolumna
         End If
+FinRevision:
         ' The result reflects the last verdict read, and A holds the text returned by the last
         ' check made.
         If Not ControlesReady Then
