@@ -349,9 +349,9 @@ Partial Module ModuloControl
             If CaracterValue.ToString = ";" Then
 
                 ' Each entry loses its first three characters after trimming, e.g. "01-SALES"
-                ' becomes "SALES". An entry shorter than three characters, including an empty one
-                ' from a trailing ";", makes Strings.Right throw ArgumentException.
-                MenuItemsName(vCountAllMenuitems) = Strings.Right(Caracterstring.Trim, Len(Caracterstring.Trim) - 3)
+                ' becomes "SALES". An entry of three characters or fewer, including an empty one
+                ' from a trailing ";", becomes an empty string.
+                MenuItemsName(vCountAllMenuitems) = Mid(Caracterstring.Trim, 4)
 
                 vCountAllMenuitems = vCountAllMenuitems + 1
 
@@ -493,11 +493,11 @@ Partial Module ModuloControl
 
         If fplIndex = -1 Then Exit Function
 
-        ' fplIndex is passed to GetUpperBound as a dimension number, so for this two-dimensional
-        ' array only 0 and 1 are accepted. Any other value throws IndexOutOfRangeException.
-        fplBounder = m_lArrayStoreProceduresLinkedFields.GetUpperBound(fplIndex)
+        ' fplIndex selects a row and the column bound is read from dimension 1. A row outside
+        ' the array throws IndexOutOfRangeException.
+        fplBounder = m_lArrayStoreProceduresLinkedFields.GetUpperBound(1)
 
-        For fplCountIndex = 0 To fplBounder - 1
+        For fplCountIndex = 0 To fplBounder
 
             If Not String.IsNullOrEmpty(m_lArrayStoreProceduresLinkedFields(fplIndex, fplCountIndex)) Then
 
@@ -542,7 +542,11 @@ Partial Module ModuloControl
 
         Dim validador As String = String.Empty, strFinal As String = String.Empty
 
-        Adp.Fill(getTables)
+        Try
+            Adp.Fill(getTables)
+        Finally
+            SqlConection.Dispose()
+        End Try
 
         If getTables.Rows.Count > 0 Then
 
