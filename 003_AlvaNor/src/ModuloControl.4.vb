@@ -20,10 +20,9 @@ Partial Module ModuloControl
                 Case "AXMASKEDBOX"
                     scdControlSelected.Enabled = scdBAccion
                 Case "DATAGRID"
-                    ' Under Option Strict Off this is a late-bound comparison. Any Tag other than
-                    ' "N" follows scdBAccion. If the comparison throws, the Catch skips the
-                    ' control silently.
-                    If scdControlSelected.Tag <> "N" Then
+                    ' The Tag is compared with Equals, so a Tag of any type is accepted. Any Tag
+                    ' other than the string "N" follows scdBAccion.
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
@@ -33,7 +32,7 @@ Partial Module ModuloControl
                         End If
                     End If
                 Case "GRIDGROUPINGCONTROL"
-                    If scdControlSelected.Tag <> "N" Then
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
@@ -43,7 +42,7 @@ Partial Module ModuloControl
                         End If
                     End If
                 Case "GRIDCONTROL"
-                    If scdControlSelected.Tag <> "N" Then
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
@@ -53,7 +52,7 @@ Partial Module ModuloControl
                         End If
                     End If
                 Case "GRIDLISTCONTROL"
-                    If scdControlSelected.Tag <> "N" Then
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
@@ -63,7 +62,7 @@ Partial Module ModuloControl
                         End If
                     End If
                 Case "GRIDDATABOUNDGRID"
-                    If scdControlSelected.Tag <> "N" Then
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
@@ -123,7 +122,7 @@ Partial Module ModuloControl
                 Case "BUTTON"
                     ' Same "N" inversion as the grids. It keeps a button usable while the rest of
                     ' the screen is locked.
-                    If scdControlSelected.Tag <> "N" Then
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
@@ -134,7 +133,7 @@ Partial Module ModuloControl
                     End If
 
                 Case "BUTTONADV"
-                    If scdControlSelected.Tag <> "N" Then
+                    If Not "N".Equals(scdControlSelected.Tag) Then
                         scdControlSelected.Enabled = scdBAccion
                     Else
                         If scdBAccion = True Then
