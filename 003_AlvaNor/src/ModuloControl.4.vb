@@ -13,7 +13,7 @@ Partial Module ModuloControl
             ' Only the exact class name is matched, case-insensitively and without namespace. A
             ' subclass with its own name matches no case and is left unchanged.
             Select Case scdControlSelected.GetType.Name.ToUpper
-                Case "TEXTBOX"
+                Case "TEXTBOX", "MASKEDTEXTBOX"
                     scdControlSelected.Enabled = scdBAccion
                 Case "COMBOBOX"
                     scdControlSelected.Enabled = scdBAccion
@@ -171,8 +171,7 @@ Partial Module ModuloControl
                     ' As with the helper, this matches exact class names only, not base classes.
                     Select Case lcwControlSel.Controls(i).GetType.Name.ToUpper.Trim
                         ' Only these types are handed to the helper. The helper has no case for
-                        ' LABEL or MASKEDTEXTBOX, so those are neither changed nor searched for
-                        ' children.
+                        ' LABEL, so a label is neither changed nor searched for children.
                         Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "AXMASKEDBOX", "DATAGRID", "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON", "LABEL"
                             lvResultValidacion = SetearControlesCtrlDetail(lcwControlSel.Controls(i), BAccion)
                             lvStrNameControl = m_lvStrNombreControlErrorCtrl

@@ -31,7 +31,7 @@ Partial Module ModuloControl
 
                     ' Leaf controls are handed over one at a time. Their own children are not
                     ' walked.
-                    Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                    Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                         SetearControlesCtrlDetail(wformulario.Controls(i), BAccion)
                     ' An expander list placed directly on the form matches here and does nothing,
                     ' so its children are not visited. Lists are only walked when they sit inside
@@ -43,7 +43,7 @@ Partial Module ModuloControl
                         For j = 0 To wformulario.Controls.Item(i).Controls.Count() - 1
                             Select Case wformulario.Controls.Item(i).Controls.Item(j).GetType.Name.ToUpper
 
-                                Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                     SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j), BAccion)
                                 ' For an expander inside an expander, only leaf controls of the
                                 ' inner one are reached.
@@ -51,7 +51,7 @@ Partial Module ModuloControl
                                     For m = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(m).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
 
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(m), BAccion)
                                         End Select
@@ -63,14 +63,14 @@ Partial Module ModuloControl
                                     For n = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(n).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
 
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(n), BAccion)
                                             Case "XPANDER"
                                                 For o = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(n).Controls.Count() - 1
                                                     Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(n).Controls.Item(o).GetType.Name.ToUpper
 
-                                                        Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                                        Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                             SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(n).Controls.Item(o), BAccion)
 
                                                     End Select
@@ -91,13 +91,13 @@ Partial Module ModuloControl
                                     For k = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k), BAccion)
                                             Case "GROUPBOX"
                                                 For l = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Count() - 1
                                                     Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Item(l).GetType.Name.ToUpper
 
-                                                        Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                                        Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                             SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Item(l), BAccion)
 
                                                     End Select
@@ -113,7 +113,7 @@ Partial Module ModuloControl
 
                             Select Case wformulario.Controls.Item(i).Controls.Item(j).GetType.Name.ToUpper
 
-                                Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                     SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j), BAccion)
                                 ' A tab control in a group box reaches leaves directly on its
                                 ' pages. Containers on those pages are not entered.
@@ -124,7 +124,7 @@ Partial Module ModuloControl
                                             Case "TABPAGE"
                                                 For l = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Count() - 1
                                                     Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Item(l).GetType.Name.ToUpper
-                                                        Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                                        Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                             SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Item(l), BAccion)
 
                                                     End Select
@@ -138,7 +138,7 @@ Partial Module ModuloControl
                                     For k = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k), BAccion)
 
                                         End Select
@@ -148,7 +148,7 @@ Partial Module ModuloControl
                                     For k = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k), BAccion)
 
                                         End Select
@@ -164,7 +164,7 @@ Partial Module ModuloControl
 
                             Select Case wformulario.Controls.Item(i).Controls.Item(j).GetType.Name.ToUpper
 
-                                Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                     SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j), BAccion)
                                 Case "TABCONTROL"
                                     For k = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
@@ -173,7 +173,7 @@ Partial Module ModuloControl
                                             Case "TABPAGE"
                                                 For l = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Count() - 1
                                                     Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Item(l).GetType.Name.ToUpper
-                                                        Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                                        Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                             SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).Controls.Item(l), BAccion)
                                                     End Select
                                                 Next
@@ -186,7 +186,7 @@ Partial Module ModuloControl
                                     For k = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k), BAccion)
                                         End Select
                                     Next
@@ -194,7 +194,7 @@ Partial Module ModuloControl
                                     For k = 0 To wformulario.Controls.Item(i).Controls.Item(j).Controls.Count() - 1
 
                                         Select Case wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k).GetType.Name.ToUpper
-                                            Case "TEXTBOX", "MASKEDTEXBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
+                                            Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "DATAGRID", "CHECKBOX", "DATETIMEPICKER", "RADIOBUTTON", "BUTTON", "AXMASKEDBOX"
                                                 SetearControlesCtrlDetail(wformulario.Controls.Item(i).Controls.Item(j).Controls.Item(k), BAccion)
                                         End Select
                                     Next
