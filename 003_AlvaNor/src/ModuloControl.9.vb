@@ -31,9 +31,8 @@ Partial Module ModuloControl
         Dim lstrNombreVarFecha As String = ""
         Dim lstrSQL As String = ""
 
-        ' Any exception from the walk or from the filling routine is caught and dropped here. The
-        ' first failing control ends the whole pass, so controls after it stay as they were and
-        ' the caller gets no sign of it.
+        ' Any exception from the walk or from the filling routine is passed on to the caller. The
+        ' first failing control ends the whole pass, so controls after it stay as they were.
         Try
 
             ' A form with no controls skips the loop and returns without touching anything.
@@ -344,7 +343,7 @@ Partial Module ModuloControl
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
