@@ -85,7 +85,7 @@ Partial Module ModuloControl
                 Case "MASKEDTEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each aLetra In iEsBD
                                 If aLetra = "@" Then
                                     iData = Right(iEsBD, Len(iEsBD) - (Len(aCharacterData) + 1))
@@ -242,7 +242,7 @@ Partial Module ModuloControl
                 Case "TEXTBOXEXT"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each aLetra In iEsBD
                                 If aLetra = "@" Then
                                     iData = Right(iEsBD, Len(iEsBD) - (Len(aCharacterData) + 1))
@@ -277,7 +277,7 @@ Partial Module ModuloControl
                 Case "CURRENCYTEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each aLetra In iEsBD
                                 If aLetra = "@" Then
                                     iData = Right(iEsBD, Len(iEsBD) - (Len(aCharacterData) + 1))
@@ -303,7 +303,7 @@ Partial Module ModuloControl
                 Case "PERCENTTEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each aLetra In iEsBD
                                 If aLetra = "@" Then
                                     iData = Right(iEsBD, Len(iEsBD) - (Len(aCharacterData) + 1))
@@ -329,7 +329,7 @@ Partial Module ModuloControl
                 Case "MASKEDEDITBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each aLetra In iEsBD
                                 If aLetra = "@" Then
                                     iData = Right(iEsBD, Len(iEsBD) - (Len(aCharacterData) + 1))
@@ -355,7 +355,7 @@ Partial Module ModuloControl
                 Case "CURRENCYEDIT"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            iEsBD = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each aLetra In iEsBD
                                 If aLetra = "@" Then
                                     iData = Right(iEsBD, Len(iEsBD) - (Len(aCharacterData) + 1))

@@ -297,7 +297,7 @@ Partial Module ModuloControl
 
                         If Len(ctdControlSelected.Tag) > 10 And Mid(ctdControlSelected.Tag, 7, 1) = "S" Then
 
-                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(ctdControlSelected.Tag) - 10)
+                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(VB.Trim(ctdControlSelected.Tag)) - 10)
                             For Each i In ctdSQLValor
 
                                 If i = "@" Then
@@ -330,7 +330,7 @@ Partial Module ModuloControl
 
                         If Len(ctdControlSelected.Tag) > 10 And Mid(ctdControlSelected.Tag, 7, 1) = "S" Then
 
-                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(ctdControlSelected.Tag) - 10)
+                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(VB.Trim(ctdControlSelected.Tag)) - 10)
                             For Each i In ctdSQLValor
 
                                 If i = "@" Then
@@ -363,7 +363,7 @@ Partial Module ModuloControl
 
                         If Len(ctdControlSelected.Tag) > 10 And Mid(ctdControlSelected.Tag, 7, 1) = "S" Then
 
-                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(ctdControlSelected.Tag) - 10)
+                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(VB.Trim(ctdControlSelected.Tag)) - 10)
                             For Each i In ctdSQLValor
 
                                 If i = "@" Then
@@ -396,7 +396,7 @@ Partial Module ModuloControl
 
                         If Len(ctdControlSelected.Tag) > 10 And Mid(ctdControlSelected.Tag, 7, 1) = "S" Then
 
-                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(ctdControlSelected.Tag) - 10)
+                            ctdSQLValor = VB.Right(VB.Trim(ctdControlSelected.Tag), Len(VB.Trim(ctdControlSelected.Tag)) - 10)
                             For Each i In ctdSQLValor
 
                                 If i = "@" Then

@@ -46,7 +46,7 @@ Partial Module ModuloControl
                             ' Removes the fixed 10-character prefix and keeps "table@column".
                             ' Example: a 20-character tag ending in "ORDERS@QTY" gives Len - 10 =
                             ' 10, so mloCampoView = "ORDERS@QTY".
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             ' Characters before the first "@" build the table name one at a time.
                             ' For "ORDERS@QTY", mloTabla is "ORDERS" when the "@" at index 6 is
                             ' reached. This relies on mloTabla starting empty.
@@ -86,7 +86,7 @@ Partial Module ModuloControl
                 Case "MASKEDTEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -221,7 +221,7 @@ Partial Module ModuloControl
                 Case "TEXTBOXEXT"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -243,7 +243,7 @@ Partial Module ModuloControl
                 Case "CURRENCYTEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -265,7 +265,7 @@ Partial Module ModuloControl
                 Case "PERCENTTEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -287,7 +287,7 @@ Partial Module ModuloControl
                 Case "MASKEDEDITBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -309,7 +309,7 @@ Partial Module ModuloControl
                 Case "CURRENCYEDIT"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -331,7 +331,7 @@ Partial Module ModuloControl
                 Case "COMBOBOXBASE"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -353,7 +353,7 @@ Partial Module ModuloControl
                 Case "COMBODROPDOWN"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -375,7 +375,7 @@ Partial Module ModuloControl
                 Case "COMBOBOXADV"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -397,7 +397,7 @@ Partial Module ModuloControl
                 Case "COMBOBOXAUTOCOMPLETE"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -419,7 +419,7 @@ Partial Module ModuloControl
                 Case "MULTICOLUMNCOMBOBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -441,7 +441,7 @@ Partial Module ModuloControl
                 Case "DATETIMEPICKERADV"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -463,7 +463,7 @@ Partial Module ModuloControl
                 Case "CHECKBOXADV"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -485,7 +485,7 @@ Partial Module ModuloControl
                 Case "RADIOBUTTONADV"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -507,7 +507,7 @@ Partial Module ModuloControl
                 Case "NAVIGATIONVIEW"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -529,7 +529,7 @@ Partial Module ModuloControl
                 Case "MONTHCALENDARADV"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -551,7 +551,7 @@ Partial Module ModuloControl
                 Case "FONTCOMBOBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -573,7 +573,7 @@ Partial Module ModuloControl
                 Case "FONTLISTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -595,7 +595,7 @@ Partial Module ModuloControl
                 Case "TRACKBAREX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -617,7 +617,7 @@ Partial Module ModuloControl
                 Case "DOMAINUPDOWNEXT"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -639,7 +639,7 @@ Partial Module ModuloControl
                 Case "COLORUICONTROL"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))
@@ -661,7 +661,7 @@ Partial Module ModuloControl
                 Case "GRIDAWARETEXTBOX"
                     Try
                         If Len(cfdControlSelected.Tag) > 10 And Mid(cfdControlSelected.Tag, 7, 1) = "S" Then
-                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(cfdControlSelected.Tag) - 10)
+                            mloCampoView = Right(Trim(cfdControlSelected.Tag), Len(Trim(cfdControlSelected.Tag)) - 10)
                             For Each i In mloCampoView
                                 If CStr(i) = "@" Then
                                     mloDato = Right(mloCampoView, Len(mloCampoView) - (Len(mloTabla) + 1))

@@ -136,7 +136,7 @@ Partial Friend Module ModuloControl
                     Try
 
                         If Len(abcControlSelected.Tag) > 10 And Mid(abcControlSelected.Tag, 3, 1) = "S" Then
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(Trim(abcControlSelected.Tag)) - 10)
                             For Each lcCharTemporal As Char In lcStrDescripcion
                                 If (lcCharTemporal = "@") Then
                                     lcStrCampoTxt = Right(lcStrDescripcion, Len(lcStrDescripcion) - Len(lcStrTablaTxt))
@@ -259,7 +259,7 @@ Partial Friend Module ModuloControl
                     Try
 
                         If Len(abcControlSelected.Tag) > 10 And Mid(abcControlSelected.Tag, 3, 1) = "S" Then
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(Trim(abcControlSelected.Tag)) - 10)
                             For Each lcCharTemporal As Char In lcStrDescripcion
                                 If (lcCharTemporal = "@") Then
                                     lcStrCampoTxt = Right(lcStrDescripcion, Len(lcStrDescripcion) - Len(lcStrTablaTxt))
@@ -290,7 +290,7 @@ Partial Friend Module ModuloControl
                     Try
 
                         If Len(abcControlSelected.Tag) > 10 And Mid(abcControlSelected.Tag, 3, 1) = "S" Then
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(Trim(abcControlSelected.Tag)) - 10)
                             For Each lcCharTemporal As Char In lcStrDescripcion
                                 If (lcCharTemporal = "@") Then
                                     lcStrCampoTxt = Right(lcStrDescripcion, Len(lcStrDescripcion) - Len(lcStrTablaTxt))
@@ -321,7 +321,7 @@ Partial Friend Module ModuloControl
                     Try
 
                         If Len(abcControlSelected.Tag) > 10 And Mid(abcControlSelected.Tag, 3, 1) = "S" Then
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(Trim(abcControlSelected.Tag)) - 10)
                             For Each lcCharTemporal As Char In lcStrDescripcion
                                 If (lcCharTemporal = "@") Then
                                     lcStrCampoTxt = Right(lcStrDescripcion, Len(lcStrDescripcion) - Len(lcStrTablaTxt))
@@ -352,7 +352,7 @@ Partial Friend Module ModuloControl
                     Try
 
                         If Len(abcControlSelected.Tag) > 10 And Mid(abcControlSelected.Tag, 3, 1) = "S" Then
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(Trim(abcControlSelected.Tag)) - 10)
                             For Each lcCharTemporal As Char In lcStrDescripcion
                                 If (lcCharTemporal = "@") Then
                                     lcStrCampoTxt = Right(lcStrDescripcion, Len(lcStrDescripcion) - Len(lcStrTablaTxt))
@@ -382,7 +382,7 @@ Partial Friend Module ModuloControl
                     Try
 
                         If Len(abcControlSelected.Tag) > 10 And Mid(abcControlSelected.Tag, 3, 1) = "S" Then
-                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(abcControlSelected.Tag) - 10)
+                            lcStrDescripcion = Right(Trim(abcControlSelected.Tag), Len(Trim(abcControlSelected.Tag)) - 10)
                             For Each lcCharTemporal As Char In lcStrDescripcion
                                 If (lcCharTemporal = "@") Then
                                     lcStrCampoTxt = Right(lcStrDescripcion, Len(lcStrDescripcion) - Len(lcStrTablaTxt))

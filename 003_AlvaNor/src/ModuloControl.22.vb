@@ -41,13 +41,13 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            ' The tail length comes from the untrimmed tag. When the tag has no
-                            ' surrounding blanks, the cut starts at character 11. For example, a
+                            ' The tail length comes from the trimmed tag, so the cut starts at
+                            ' its character 11. For example, a
                             ' 25-character tag whose last 15 characters are CLIENTES@NOMBRE gives
                             ' 25 - 10 = 15, so exactly CLIENTES@NOMBRE is kept. A tag of exactly
                             ' 10 characters never reaches this line. A tag of 11 characters leaves
                             ' a single character for the table part.
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -146,7 +146,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -369,7 +369,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -418,7 +418,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -469,7 +469,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -519,7 +519,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -568,7 +568,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -994,7 +994,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -1030,7 +1030,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 
@@ -1068,7 +1068,7 @@ Partial Module ModuloControl
                     Try
                         '**************** PRIMER FILTRO DE SELECCION *****************
                         If Len(sddControlSelected.Tag) > 10 And (Mid(sddControlSelected.Tag, 3, 1) = "S") Then
-                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(sddControlSelected.Tag) - 10)
+                            lvStrCampoEstractTemp = Right(Trim(sddControlSelected.Tag), Len(Trim(sddControlSelected.Tag)) - 10)
 
                             'EXTRAEMOS EL NOMBRE DE LA TABLA UTILIZADA EN LA RUTINA
 

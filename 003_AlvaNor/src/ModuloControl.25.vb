@@ -41,11 +41,10 @@ Partial Module ModuloControl
                         ' short tag fails the test instead of throwing.
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            ' The count comes from the untrimmed Tag while Right works on the
-                            ' trimmed one, so the cut falls after character 10 only when the Tag
-                            ' has no leading or trailing spaces. For "S_SK000000CLIENTES@CLAVE"
+                            ' The count and the cut both use the trimmed Tag, so the cut falls
+                            ' after character 10 of it. For "S_SK000000CLIENTES@CLAVE"
                             ' (24 characters) it keeps the last 14: "CLIENTES@CLAVE".
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 ' Everything before the first "@" becomes the table name. The
@@ -125,7 +124,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 If uc = "@" Then
@@ -336,7 +335,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 If uc = "@" Then
@@ -388,7 +387,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 If uc = "@" Then
@@ -440,7 +439,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 If uc = "@" Then
@@ -497,7 +496,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 If uc = "@" Then
@@ -548,7 +547,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             For Each uc As Char In pstrTextoOriginal
                                 If uc = "@" Then
@@ -598,7 +597,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -666,7 +665,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -719,7 +718,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -774,7 +773,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -830,7 +829,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -885,7 +884,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -921,7 +920,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -956,7 +955,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -991,7 +990,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -1032,7 +1031,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -1066,7 +1065,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -1100,7 +1099,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -1133,7 +1132,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -1166,7 +1165,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal
@@ -1200,7 +1199,7 @@ Partial Module ModuloControl
                     Try
                         If Len(scdControlSelected.Tag) > 10 And Mid(scdControlSelected.Tag, 3, 1) = "S" _
                          And (Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyCampos Or Mid(scdControlSelected.Tag, 4, 1) = scdTipoKeyTablas) Then
-                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(scdControlSelected.Tag) - 10)
+                            pstrTextoOriginal = Microsoft.VisualBasic.Right(Trim(scdControlSelected.Tag), Len(Trim(scdControlSelected.Tag)) - 10)
                             ' invertimos el tag quitando los paids de la variable y deja la tabla en pstrTextoOriginalInver al cicerrarse el tag
                             ' para encontrar el nombre del campo y el de la tabla
                             For Each uc As Char In pstrTextoOriginal

@@ -43,7 +43,7 @@ Partial Module ModuloControl
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey.Trim Then
                                 ' Dropping 10 characters removes the header. For the 18-character
                                 ' example tag, Right(..., 8) gives "NAME@COL".
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 ' Collects the characters before the first "@" into stdParty2,
                                 ' which is used only for its length. Only the first "@" splits the
                                 ' key, so "A@B@C" gives "B@C".
@@ -86,7 +86,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey.Trim Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         ' Key length minus prefix length keeps the "@" and what
@@ -227,9 +227,8 @@ Partial Module ModuloControl
                         Try
                             ' Only an exact single-character stdTipoKey can match character 4.
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                ' The count comes from the untrimmed Tag length, while the
-                                ' characters come from the trimmed Tag.
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                ' Both the count and the characters come from the trimmed Tag.
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -255,7 +254,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -279,7 +278,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -303,7 +302,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -327,7 +326,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -351,7 +350,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -375,7 +374,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -399,7 +398,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -423,7 +422,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -447,7 +446,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -472,7 +471,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -497,7 +496,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -522,7 +521,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -546,7 +545,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -570,7 +569,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -594,7 +593,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -618,7 +617,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -642,7 +641,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -666,7 +665,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))
@@ -691,7 +690,7 @@ Partial Module ModuloControl
                     With stdControlSelected
                         Try
                             If Len(stdControlSelected.Tag) > 10 And Mid(stdControlSelected.Tag, 4, 1) = stdTipoKey Then
-                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(stdControlSelected.Tag) - 10)
+                                stdKeyEsatta = VB.Right(Trim(stdControlSelected.Tag), Len(Trim(stdControlSelected.Tag)) - 10)
                                 For Each stdCharatterValue In stdKeyEsatta
                                     If stdCharatterValue = "@" Then
                                         stdParty1 = VB.Right(stdKeyEsatta, Len(stdKeyEsatta) - Len(stdParty2))

@@ -27,9 +27,9 @@ Partial Module ModuloControl
                         ' short tag, but the comparison then just fails.
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
                             ' Drops the 10-character header. The slice length comes from the
-                            ' untrimmed tag. For example, an 18-character tag keeps its last 8
+                            ' trimmed tag. For example, an 18-character tag keeps its last 8
                             ' characters.
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             ' Walks the detail one character at a time. Characters before the
                             ' first "@" collect in wskCodeKey, so Len(wskCodeKey) ends up equal to
                             ' the number of characters ahead of the "@".
@@ -71,7 +71,7 @@ Partial Module ModuloControl
                 Case "MASKEDTEXTBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -163,7 +163,7 @@ Partial Module ModuloControl
                 Case "TEXTBOXEXT"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -183,7 +183,7 @@ Partial Module ModuloControl
                 Case "CURRENCYTEXTBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -203,7 +203,7 @@ Partial Module ModuloControl
                 Case "PERCENTTEXTBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -223,7 +223,7 @@ Partial Module ModuloControl
                 Case "MASKEDEDITBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -243,7 +243,7 @@ Partial Module ModuloControl
                 Case "CURRENCYEDIT"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -263,7 +263,7 @@ Partial Module ModuloControl
                 Case "COMBOBOXBASE"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -283,7 +283,7 @@ Partial Module ModuloControl
                 Case "COMBODROPDOWN"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -303,7 +303,7 @@ Partial Module ModuloControl
                 Case "COMBOBOXADV"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -323,7 +323,7 @@ Partial Module ModuloControl
                 Case "COMBOBOXAUTOCOMPLETE"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -343,7 +343,7 @@ Partial Module ModuloControl
                 Case "MULTICOLUMNCOMBOBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -363,7 +363,7 @@ Partial Module ModuloControl
                 Case "DATETIMEPICKERADV"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -383,7 +383,7 @@ Partial Module ModuloControl
                 Case "CHECKBOXADV"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -403,7 +403,7 @@ Partial Module ModuloControl
                 Case "RADIOBUTTONADV"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -423,7 +423,7 @@ Partial Module ModuloControl
                 Case "MONTHCALENDARADV"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -443,7 +443,7 @@ Partial Module ModuloControl
                 Case "FONTCOMBOBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -463,7 +463,7 @@ Partial Module ModuloControl
                 Case "FONTLISTBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -483,7 +483,7 @@ Partial Module ModuloControl
                 Case "TRACKBAREX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -503,7 +503,7 @@ Partial Module ModuloControl
                 Case "DOMAINUPDOWNEXT"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -523,7 +523,7 @@ Partial Module ModuloControl
                 Case "COLORUICONTROL"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))
@@ -543,7 +543,7 @@ Partial Module ModuloControl
                 Case "GRIDAWARETEXTBOX"
                     Try
                         If Len(skdControlSelected.Tag) > 10 And Mid(skdControlSelected.Tag, 4, 1) = skdTipoKey Then
-                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(skdControlSelected.Tag) - 10))
+                            wskTagDetail = Right(Trim(skdControlSelected.Tag), (Len(Trim(skdControlSelected.Tag)) - 10))
                             For Each wskCharSearch In wskTagDetail
                                 If wskCharSearch = "@" Then
                                     wskValueField = Right(wskTagDetail, Len(wskTagDetail) - Len(wskCodeKey))

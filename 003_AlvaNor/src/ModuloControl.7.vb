@@ -37,7 +37,7 @@ Partial Module ModuloControl
                         ' untouched, and the call returns Nothing. And is not short-circuiting, so
                         ' Mid$ is evaluated even for a short tag.
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             ' Collects characters up to the first '@' into the table name. Both
                             ' name variables start as Nothing. Appending a Char to a Nothing
                             ' string yields that character alone as the string, so no initial
@@ -98,7 +98,7 @@ Partial Module ModuloControl
                 Case "LABEL"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -134,7 +134,7 @@ Partial Module ModuloControl
                 Case "MASKEDTEXTBOX"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -335,7 +335,7 @@ Partial Module ModuloControl
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
                             ' Handled like TextBox, including the 'D' formatting step.
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -367,7 +367,7 @@ Partial Module ModuloControl
                 Case "CURRENCYTEXTBOX"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -400,7 +400,7 @@ Partial Module ModuloControl
                 Case "PERCENTTEXTBOX"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -428,7 +428,7 @@ Partial Module ModuloControl
                 Case "MASKEDEDITBOX"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -456,7 +456,7 @@ Partial Module ModuloControl
                 Case "CURRENCYEDIT"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))
@@ -775,7 +775,7 @@ Partial Module ModuloControl
                 Case "DOMAINUPDOWNEXT"
                     Try
                         If Len(fcdControlSelected.Tag) > 10 And Mid$(fcdControlSelected.Tag, 5, 1) = "S" Then
-                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(fcdControlSelected.Tag) - 10) 'Elimina 10 caracteres
+                            fcdCadenaRetrieveData = Right(Trim(fcdControlSelected.Tag), Len(Trim(fcdControlSelected.Tag)) - 10) 'Elimina 10 caracteres
                             For Each caracter As Char In fcdCadenaRetrieveData
                                 If caracter = "@" Then
                                     fcdCadenaNombreCampo = Right(fcdCadenaRetrieveData, Len(fcdCadenaRetrieveData) - (Len(fcdCadenaNombreTabla) + 1))

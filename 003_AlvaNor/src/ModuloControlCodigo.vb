@@ -75,12 +75,12 @@ Partial Module ModuloControl
                             ' FindStoreProcFieldLink returned True for this position and
                             ' sddStoreProc. VB's And does not short-circuit, so
                             ' FindStoreProcFieldLink runs on every pass, including with -1 and
-                            ' with tags of 10 characters or fewer. Right counts Len(Tag) - 10 on
-                            ' the untrimmed tag but slices the trimmed one. The result is
-                            ' positions 11 onward only when the tag has no surrounding spaces. For
-                            ' a 20-character tag with 2 trailing spaces, the trimmed tag has 18
-                            ' characters and the 10 taken are positions 9 to 18.
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            ' with tags of 10 characters or fewer. Right counts Len(Trim(Tag)) -
+                            ' 10 and slices the trimmed tag, so the result is positions 11 onward
+                            ' of the trimmed tag. For a 20-character tag with 2 trailing spaces,
+                            ' the trimmed tag has 18 characters and the 8 taken are positions 11
+                            ' to 18.
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             ' Characters are appended to strTableName up to the first '@'.
                             ' strTableName has to be empty on entry, because the length of the
@@ -176,7 +176,7 @@ Partial Module ModuloControl
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
                             ' Same tag layout and checks as the TextBox branch.
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -497,7 +497,7 @@ Partial Module ModuloControl
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
                             ' Same tag layout and checks as the TextBox branch.
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -558,7 +558,7 @@ Partial Module ModuloControl
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
                             ' Same tag layout and checks as the TextBox branch.
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -620,7 +620,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -681,7 +681,7 @@ Partial Module ModuloControl
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
                             ' Same tag layout and checks as the TextBox branch.
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -741,7 +741,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -799,7 +799,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -860,7 +860,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -920,7 +920,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -988,7 +988,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -1051,7 +1051,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -1115,7 +1115,7 @@ Partial Module ModuloControl
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
                             ' Same tag layout and checks as the TextBox branch.
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -1272,7 +1272,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
 
@@ -1330,7 +1330,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -1384,7 +1384,7 @@ Partial Module ModuloControl
                         'Comprobamos si es un control lookup
                         If (Len((sddControlSelected.Tag)) > 10) And (Mid(sddControlSelected.Tag, 3, 1)) = "S" And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "N") And (Not (Mid(sddControlSelected.Tag, 8, 1)) = "X") And FindStoreProcFieldLink(intFieldSPNumPos, sddStoreProc) = True Then
 
-                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len((sddControlSelected.Tag)) - 10)))
+                            strTagContentNFields = (Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Trim(sddControlSelected.Tag), (Len(Microsoft.VisualBasic.Trim(sddControlSelected.Tag)) - 10)))
 
                             For Each character As Char In strTagContentNFields
                                 If (character = "@") Then
@@ -1456,7 +1456,7 @@ Partial Module ModuloControl
 
                                 m_lvStrNombreControlErrorCtrl = sddControlSelected.Name
 
-                                objchkCheck = CType(sddControlSelected, System.Windows.Forms.CheckBox)
+                                arrOutputFieldsValues = sddControlSelected.GetType().GetProperty("Value").GetValue(sddControlSelected, Nothing)
 
                                 Return arrOutputFieldsValues
 
