@@ -239,6 +239,7 @@ Partial Public Class frmCampaign
             End Try
 
         Catch ex2 As Exception
+            UpdateLog("Error 681001 " & ex2.Message, CurDir.Trim + "\Logfile.txt")
 
         Catch ex As Exception
             UpdateLog("Error 681001 " & ex.Message, CurDir.Trim + "\Logfile.txt")
@@ -425,7 +426,7 @@ Partial Public Class frmCampaign
                             Next
                             c = 32
                             If bStatus Then
-                                If dlvOpgr = "" Then
+                                If dlvOpgr.Trim = "" Then
                                 Else
                                     lstDisplay.Items.Add(dlvOpgr.Trim)
                                     lstKeyOptions.Items.Add((dlvOpgrProc.Trim))
@@ -494,7 +495,7 @@ Partial Public Class frmCampaign
                             ' case, or a number where any nonzero value is true. Any other text
                             ' throws, the catch closes the connection, and the tags gathered up to
                             ' that row are still returned.
-                            If Not String.IsNullOrEmpty(dr_SolPrfls_SQL("enbld").ToString()) And CType(dr_SolPrfls_SQL("enbld").ToString().Trim, Boolean) Then
+                            If Not String.IsNullOrEmpty(dr_SolPrfls_SQL("enbld").ToString()) AndAlso CType(dr_SolPrfls_SQL("enbld").ToString().Trim, Boolean) Then
                                 If Not String.IsNullOrEmpty(dr_SolPrfls_SQL("tagprfle").ToString()) Then
                                     ' Each tag is added with a trailing comma, so "SUP" then "AGT"
                                     ' gives "SUP,AGT," until the comma is removed at the end.
@@ -533,7 +534,7 @@ Partial Public Class frmCampaign
                 If dr_SolPrfls.HasRows Then
                     c = 9
                     Do While dr_SolPrfls.Read()
-                        If Not String.IsNullOrEmpty(dr_SolPrfls("enbld").ToString()) And CType(dr_SolPrfls("enbld").ToString().Trim, Boolean) Then
+                        If Not String.IsNullOrEmpty(dr_SolPrfls("enbld").ToString()) AndAlso CType(dr_SolPrfls("enbld").ToString().Trim, Boolean) Then
                             If Not String.IsNullOrEmpty(dr_SolPrfls("tagprfle").ToString()) Then
                                 SolProfileTag = SolProfileTag.Trim + dr_SolPrfls("tagprfle").ToString().Trim + ","
                             End If
@@ -563,9 +564,8 @@ TermineRutina:
     End Function
 
     ''' <summary>
-    ''' Compares trimmed, case-insensitive text, so " Name " matches "name". The selection moves as
-    ''' a side effect. It is left on the matching item, or on the last item when nothing matches,
-    ''' and each move raises the list's selection events.
+    ''' Compares trimmed, case-insensitive text, so " Name " matches "name". The list's selection is
+    ''' left as it is.
     ''' </summary>
     Public Function CheckIfFieldSelectedExist(ByVal cfsListFields As ListBox, ByVal cfsStgringSearch As String) As Boolean
         '********************************************************* 
@@ -577,16 +577,13 @@ TermineRutina:
         Dim cfs_i As Integer = 0
 
         ' Exiting here returns the Boolean default False for an empty list or empty search text.
-        ' The selection is not touched in that case.
         If cfsListFields.Items.Count <= 0 Or cfsStgringSearch = "" Then Exit Function
 
         Try
             CheckIfFieldSelectedExist = False
 
             For cfs_i = 0 To cfsListFields.Items.Count - 1
-                cfsListFields.SelectedIndex = cfs_i
-                ' Text is the text of the item just selected, so this compares item cfs_i.
-                If cfsListFields.Text.Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
+                If cfsListFields.GetItemText(cfsListFields.Items(cfs_i)).Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
                     'Found it
                     CheckIfFieldSelectedExist = True
                     Exit For
@@ -668,7 +665,7 @@ TermineRutina:
                 Exit Sub
             End If
             c = 7
-            sql_Select_Information = "select GrpNm,SpAccNm from dtAcaMnu55101 where GrpNm = ?"
+            sql_Select_Information = "select GrpNm,SpAccNm,lqueuDs,ExtNo,lqueuOn from dtAcaMnu55101 where GrpNm = ?"
             Try
                 ' A new connection is made on each call and kept in the shared field
                 ' OledbConnCCDEx4.

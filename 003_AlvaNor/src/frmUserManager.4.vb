@@ -223,7 +223,7 @@ Partial Public Class frmUserManager
                 Exit Sub
             End If
             lintCounter = 7
-            lstrSQL = "select GrpNm,SpAccNm from dtAcAGrp55106 where GrpNm = ?"
+            lstrSQL = "select * from dtAcAGrp55106 where GrpNm = ?"
             Try
                 OledbConnCCDEx4 = New OleDbConnection(gStrConnectionStringDB1)
             Catch lExeption10 As Exception
