@@ -301,6 +301,14 @@ Public Class ContactsUsersTests
     End Sub
 
     <Fact>
+    Public Sub CrmCallBackReminderShowsAfternoonHours()
+        Dim cb As AlvaNor.frmCrmCallBack = AlvaNorTests.OpenThroughForm1("btnCrmCallBack")
+        cb.dtpRemindDate.Value = New Date(2026, 3, 5, 15, 30, 0)
+        Assert.Equal("05/03/2026 15:30", cb.dtpRemindDate.Text)
+        cb.Close()
+    End Sub
+
+    <Fact>
     Public Sub QueueUsersShowsTheGroupsAndTheirUsers()
         Dim qu As AlvaNor.frmQueueUsers = AlvaNorTests.OpenThroughForm1("btnQueueUsers")
         Assert.Contains("SALES", qu.TreeViewQueue.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
