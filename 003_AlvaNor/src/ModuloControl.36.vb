@@ -29,13 +29,8 @@ Partial Module ModuloControl
 
             For location = 0 To cfsListFields.Items.Count - 1
 
-                ' Checking each row moves this list's SelectedIndex and raises its
-                ' SelectedIndexChanged. The list is left on the matching item, or on the last item
-                ' when nothing matches, so callers must not rely on the selection surviving this
-                ' call.
-                cfsListFields.SelectedIndex = location
-
-                If cfsListFields.Text.Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
+                ' Each row's display text is read; the list's selection is left as it is.
+                If cfsListFields.GetItemText(cfsListFields.Items(location)).Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
                     CheckIfFieldSelectedExist = True
                     Exit Function
                 End If

@@ -58,8 +58,8 @@ Partial Public Class frmCrmCallBack
 
         ' The caller's string must not be Nothing, because this Trim runs before the Try. Split
         ' turns an empty string into one empty entry. InStr finds an empty search string in any
-        ' non-empty text, so an empty entry lets through every row that has a tag profile.
-        dlvarrTagProfiles = Split(dlvGroupOptionsTag.Trim, ",")
+        ' non-empty text, so blank entries are dropped and an empty tag string matches no row.
+        dlvarrTagProfiles = Array.FindAll(Split(dlvGroupOptionsTag.Trim, ","), Function(t) t.Trim <> "")
 
 
         dlvStmSql = ""
@@ -310,7 +310,7 @@ Partial Public Class frmCrmCallBack
 
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         Catch ex As Exception
@@ -452,9 +452,9 @@ Partial Public Class frmCrmCallBack
                                 dlvRecordLocation = 32
                                 If dlvTagProfileFound = True Then
 
-                                    ' Unlike the menu version, this check does not trim the
+                                    ' Like the menu version, this check trims the
                                     ' description first.
-                                    If dlvCurrentDescription <> "" Then
+                                    If dlvCurrentDescription.Trim <> "" Then
                                         lstDisplay.Items.Add(dlvCurrentDescription.Trim)
                                         lstKeyOptions.Items.Add(dlvCurrentOption.Trim)
                                     End If
@@ -551,7 +551,7 @@ Partial Public Class frmCrmCallBack
                             dlvRecordLocation = 32
                             If dlvTagProfileFound = True Then
 
-                                If dlvCurrentDescription <> "" Then
+                                If dlvCurrentDescription.Trim <> "" Then
                                     lstDisplay.Items.Add(dlvCurrentDescription.Trim)
                                     lstKeyOptions.Items.Add(dlvCurrentOption.Trim)
                                 End If
@@ -753,13 +753,11 @@ Partial Public Class frmCrmCallBack
             CheckIfFieldSelectedExist = False
             For cfsCount = 0 To cfsListFields.Items.Count - 1
 
-                ' The search moves the list's selection through every item and raises selection
-                ' events on the way. The list ends up with the matching item selected, or with the
-                ' last item selected when there is no match.
-                cfsListFields.SelectedIndex = cfsCount
+                ' The search reads each item's display text and leaves the list's selection as it
+                ' is.
 
                 ' The comparison trims both sides and ignores case, so " Phone" matches "phone".
-                If cfsListFields.Text.Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
+                If cfsListFields.GetItemText(cfsListFields.Items(cfsCount)).Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
                     CheckIfFieldSelectedExist = True
                     Exit Function
                 End If
