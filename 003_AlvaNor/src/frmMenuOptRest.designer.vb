@@ -289,7 +289,7 @@ Partial Class frmMenuOptRest
         '
         'dtpRemindDate
         '
-        Me.dtpRemindDate.CustomFormat = "dd/MM/yyyy hh:mm"
+        Me.dtpRemindDate.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.dtpRemindDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpRemindDate.Location = New System.Drawing.Point(104, 26)
         Me.dtpRemindDate.Name = "dtpRemindDate"
