@@ -152,11 +152,9 @@ Partial Public Class frmMenuOptRest
 										' InStr with CompareMethod.Text is a case-insensitive
 										' substring test, not a whole-tag match. For example, tag
 										' "sale" is found in profile "Wholesale" at position 6, so
-										' that option shows. An empty tag returns 1 for any
-										' non-empty profile, so every option that has a profile
-										' shows. An empty tag comes from an empty argument or a
-										' trailing comma such as "Sales,". An empty profile never
-										' matches.
+										' that option shows. Blank tags were dropped above, so an
+										' empty argument or a trailing comma such as "Sales,"
+										' matches nothing. An empty profile never matches.
 										ilvTagprofileIndex = InStr(strTagprofile.Trim, tmpStringSearch.Trim, CompareMethod.Text)
 										If ilvTagprofileIndex > 0 Then
 											blnOptionsDisplayed = True
@@ -294,9 +292,7 @@ Partial Public Class frmMenuOptRest
 
 				Exit Sub
 			Catch ex As Exception
-				' Every failure inside this block ends the method here without writing to
-				' Logfile.txt. The lists keep whatever was added before the failure.
-				Exit Sub
+				Throw
 			End Try
 		Catch ex As Exception
 			UpdateLog("Error 681001 " & ex.Message, CurDir().Trim & "\Logfile.txt")
@@ -426,10 +422,7 @@ Partial Public Class frmMenuOptRest
 								ilvIndex = 32
 
 								If blnOptionsDisplayed = True Then
-									' This test does not trim, so a description of only spaces
-									' passes. It is added as an empty entry, with its key option
-									' beside it.
-									If strPreDsOption <> "" Then
+									If strPreDsOption.Trim <> "" Then
 										lstDisplay.Items.Add(strPreDsOption.Trim)
 										lstKeyOptions.Items.Add(strKeyOption.Trim)
 									End If
@@ -519,7 +512,7 @@ Partial Public Class frmMenuOptRest
 							ilvIndex = 32
 
 							If blnOptionsDisplayed = True Then
-								If strPreDsOption <> "" Then
+								If strPreDsOption.Trim <> "" Then
 									lstDisplay.Items.Add(strPreDsOption.Trim)
 									lstKeyOptions.Items.Add(strKeyOption.Trim)
 								End If
@@ -587,7 +580,7 @@ Partial Public Class frmMenuOptRest
 						'UPGRADE_WARNING: Couldn't resolve default property of object rcdSQLServer. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 						Do While rcdSQLServer.Read()
 							'UPGRADE_WARNING: Couldn't resolve default property of object rcdSQLServer(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-							If Not String.IsNullOrEmpty(rcdSQLServer("enbld").ToString) And rcdSQLServer("enbld").ToString.Trim = True Then
+							If Not String.IsNullOrEmpty(rcdSQLServer("enbld").ToString) AndAlso rcdSQLServer("enbld").ToString.Trim = True Then
 								'UPGRADE_WARNING: Couldn't resolve default property of object rcdSQLServer(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 								If Not String.IsNullOrEmpty(rcdSQLServer("tagprfle").ToString) Then
 									'UPGRADE_WARNING: Couldn't resolve default property of object rcdSQLServer(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -625,7 +618,7 @@ Partial Public Class frmMenuOptRest
 					Do While rcdClauAcc.Read()
 
 						'UPGRADE_WARNING: Couldn't resolve default property of object rcdClauAcc(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-						If Not String.IsNullOrEmpty(rcdClauAcc("enbld").ToString) And rcdClauAcc("enbld").ToString.Trim = True Then
+						If Not String.IsNullOrEmpty(rcdClauAcc("enbld").ToString) AndAlso rcdClauAcc("enbld").ToString.Trim = True Then
 							'UPGRADE_WARNING: Couldn't resolve default property of object rcdClauAcc(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 							If Not String.IsNullOrEmpty(rcdClauAcc("tagprfle").ToString) Then
 								'UPGRADE_WARNING: Couldn't resolve default property of object rcdClauAcc(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -666,8 +659,8 @@ Salir:
 
 		ilvIndex = 0
 
-		' An empty list, or an empty or Nothing search string, returns False without touching the
-		' selection. VB compares Nothing as equal to "".
+		' An empty list, or an empty or Nothing search string, returns False. VB compares Nothing as
+		' equal to "".
 		If cfsListFields.Items.Count <= 0 Or cfsStgringSearch = "" Then
 			Exit Function
 		End If
@@ -675,16 +668,11 @@ Salir:
 		Try
 			CheckIfFieldSelectedExist = False
 			For ilvIndex = 0 To cfsListFields.Items.Count - 1
-				' Text only returns the selected item, so each item is selected in turn.
-				' Selection-change handlers run for each one. The selection ends on the match, or
-				' on the last item when nothing matches. With SelectionMode None this throws; the
-				' error is logged and the function returns False.
-				cfsListFields.SelectedIndex = ilvIndex
-
+				' Each item's display text is read; the list's selection is left as it is.
 				' The comparison is trimmed and lower-cased, so " Queue1 " matches "queue1". A
 				' search of only spaces passes the check above and matches only an item that is
 				' blank after trimming.
-				If cfsListFields.Text.Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
+				If cfsListFields.GetItemText(cfsListFields.Items(ilvIndex)).Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
 					CheckIfFieldSelectedExist = True
 					Exit Function
 				End If
