@@ -268,7 +268,7 @@ Partial Public Class frmQueueSettings
 
             Catch ex As Exception
 
-                Exit Sub
+                Throw
 
             End Try
 
@@ -395,7 +395,7 @@ Partial Public Class frmQueueSettings
 
                                 vgintPosOption = 32
                                 If vgbolIsOk = True Then
-                                    If Not vgstrFldsDesc = "" Then
+                                    If Not vgstrFldsDesc.Trim = "" Then
                                         lstDisplay.Items.Add(CStr(vgstrFldsDesc.Trim))
                                         lstKeyOptions.Items.Add(CStr(vgstrKeyOptions.Trim))
                                     End If
@@ -480,7 +480,7 @@ Partial Public Class frmQueueSettings
 
                             vgintPosOption = 32
                             If vgbolIsOk = True Then
-                                If Not vgstrFldsDesc = "" Then
+                                If Not vgstrFldsDesc.Trim = "" Then
                                     lstDisplay.Items.Add(CStr(vgstrFldsDesc.Trim))
                                     lstKeyOptions.Items.Add(CStr(vgstrKeyOptions.Trim))
                                 End If
@@ -642,12 +642,9 @@ Partial Public Class frmQueueSettings
 
             CheckIfFieldSelectedExist = False
             For vgintItem = 0 To cfsListFields.Items.Count - 1
-                ' Matching is read from ListBox.Text, which follows the selected item, so each
-                ' item is selected in turn. The selection stays on the matching item, or on the
-                ' last item when nothing matches, and selection-change events fire for every step.
-                cfsListFields.SelectedIndex = vgintItem
+                ' Each item's display text is read; the list's selection is left as it is.
                 ' Both sides are trimmed and lowered, so " Name" equals "name ".
-                If cfsListFields.Text.Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
+                If cfsListFields.GetItemText(cfsListFields.Items(vgintItem)).Trim.ToLower = cfsStgringSearch.Trim.ToLower Then
                     CheckIfFieldSelectedExist = True
                     Exit For
                 End If
@@ -754,7 +751,7 @@ Partial Public Class frmQueueSettings
 
             vgintTechnical = 7
 
-            vgstrSQLStatement = "select GrpNm,SpAccNm from dtAcaMnu55101 where GrpNm = ?"
+            vgstrSQLStatement = "select * from dtAcaMnu55101 where GrpNm = ?"
 
             Try
                 ' The Access path builds a new connection in the shared OledbConnCCDEx4 field on
