@@ -42,7 +42,7 @@ Partial Public Class frmSipSettingslte
                     ' ODBC binds "?" placeholders by position, not by name, so this must stay the
                     ' first parameter added. The name "@AccNm" plays no part in the match.
                     parameter = edpOdbcCmd.Parameters.Add("@AccNm", OdbcType.NVarChar, 60)
-                    parameter.Value = txtSipAccount.Text.Trim()
+                    parameter.Value = Trim(edpSipAccount)
                 Catch ex As Exception
                     edpOdbcCmd.Dispose()
                 End Try
@@ -93,7 +93,7 @@ Partial Public Class frmSipSettingslte
                 EDPyncmd.CommandType = CommandType.Text
                 ' OLE DB also binds "?" by position. The name given here is ignored, and the order
                 ' of the Add calls must follow the order of the placeholders in the query.
-                EDPyncmd.Parameters.AddWithValue("@AccNm", txtSipAccount.Text.Trim())
+                EDPyncmd.Parameters.AddWithValue("@AccNm", Trim(edpSipAccount))
 
                 Try
                     OledbConnCCDEx1.Open()
