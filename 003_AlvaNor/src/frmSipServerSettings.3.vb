@@ -64,7 +64,11 @@ Partial Public Class frmSipServerSettings
                 Dim existFound As Boolean = False
                 Dim strFieldsArray As String() = {"AccNm"}
                 Dim strFieldsValuesArray As Object() = {vstrSipServerAccountSelectedDefault.Trim}
-                existFound = objCtrlData.FindIfExistFieldDataTableSp(strFieldsArray, strFieldsValuesArray, "spGetSQLTablesdtSpSrvr92101", sqlConncnConCCDEx)
+                If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
+                    existFound = objCtrlData.FindIfExistFieldDataTableSp(strFieldsArray, strFieldsValuesArray, "spGetSQLTablesdtSpSrvr92101", sqlConncnConCCDEx)
+                Else
+                    existFound = objCtrlData.GetIfUpdateOrInsertDataTableOledb("dtSpSrvr92101", "*", "accnm", vstrSipServerAccountSelectedDefault.Trim, OledbConnCCDEx3)
+                End If
                 If existFound = False Then
                     vstrSipServerAccountSelectedDefault = ""
                 End If
