@@ -76,7 +76,7 @@ Partial Public Class frmSipServerSettings
                 End Try
                 Dim tmpcmdCountOrderDet As New OleDbCommand(strSql, OledbConnCCDEx1)
                 tmpcmdCountOrderDet.CommandType = CommandType.Text
-                tmpcmdCountOrderDet.Parameters.AddWithValue("@AccNm", txtSipAccount.Text.Trim)
+                tmpcmdCountOrderDet.Parameters.AddWithValue("@AccNm", edpSipAccount.Trim)
                 Try
                     OledbConnCCDEx1.Open()
                     tmpdtrTempoary = tmpcmdCountOrderDet.ExecuteReader
