@@ -226,7 +226,7 @@ Partial Public Class frmUserManager
                 ' The user tree is reloaded only after an insert, so the new login appears. An
                 ' update leaves it as is.
                 Call clctrl.FillTreeveiewSql(twUsers, "usr", "spGetSQLAgentAgSctylst", 2, "Users", sqlConncnConCCDEx, 0)
-                Call clctrl.FillComboSqlSp(Me.cmbType, "AccNm", "spGetSQLSpAccNmSrvr92101AllFlds", 2, "", sqlConncnConCCDEx, 0)
+                Call clctrl.FillComboSqlSp(Me.cmbType, "Rle", "", 2, "dtAgRles25115", sqlConncnConCCDEx, 0)
 
             End If
         Else
@@ -259,7 +259,7 @@ Partial Public Class frmUserManager
 
     End Sub
     Private Sub twSipAccount_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles twUsers.AfterSelect
-        ' Any error is swallowed, so a failed load can leave the fields partly filled.
+        ' On any error the fields are cleared and only NEW and EXIT are offered.
         Try
 
             ' The root node "Users" and nodes with empty text load nothing.
@@ -288,7 +288,14 @@ Partial Public Class frmUserManager
                 Call SetearMenuStripItems(MenuStrip1, "USER MANAGEMENT", "NEW;EDIT;DELETE;EXIT")
             End If
         Catch ex As Exception
-
+            Call fnClearControlsTableRecursive(Me, "dtAgScty25100")
+            Me.lstSelectedDisplayMenuOptions.Items.Clear()
+            Me.lstSelectedKeyOptMenuOptions.Items.Clear()
+            Me.lstSelectedDisplayProgramOptions.Items.Clear()
+            Me.lstSelectedKeyOptProgramOptions.Items.Clear()
+            Call SetearToolBarPrincipal(Me.tstGeneral, "NEW;EXIT", 1)
+            Call SetearMenuStripItems(MenuStrip1, "USER MANAGEMENT", "NEW;EXIT")
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
@@ -513,7 +520,7 @@ Partial Public Class frmUserManager
                                         ' match: profile "Sup" matches a tag of
                                         ' "Supervisor,Admin".
                                         intPosprfleMn = InStr(ostrtagPrfleMn.Trim, vstrProfileName.Trim, vbTextCompare)
-                                        If intPosprfleMn > 0 Then
+                                        If intPosprfleMn > 0 And vstrProfileName.Trim <> "" Then
                                             blnTagExist = True
                                             Exit For
 
@@ -537,6 +544,7 @@ Partial Public Class frmUserManager
 
                     Catch ex As Exception
                         ModuloConexion.sqlConncnConCCDEx.Close()
+                        Call UpdateLog("Error 681001 " + ex.Message, CurDir().Trim + "\Logfile.txt")
 
                     End Try
                     intResult = 450
@@ -608,7 +616,7 @@ Partial Public Class frmUserManager
                                     vstrProfileName = strDelimitedTagProfileString(i)
 
                                     intPosprfleMn = InStr(ostrtagPrfleMn.Trim, vstrProfileName.Trim, vbTextCompare)
-                                    If intPosprfleMn > 0 Then
+                                    If intPosprfleMn > 0 And vstrProfileName.Trim <> "" Then
                                         blnTagExist = True
                                         Exit For
 
@@ -629,9 +637,11 @@ Partial Public Class frmUserManager
                     drConnFromDBoleDb.Close()
                 Catch ex As Exception
                     ModuloConexion.OledbConnCCDEx1.Close()
+                    Call UpdateLog("Error 681001 " + ex.Message, CurDir().Trim + "\Logfile.txt")
 
                 End Try
             Catch ex As Exception
+                Call UpdateLog("Error 681001 " + ex.Message, CurDir().Trim + "\Logfile.txt")
 
             End Try
         Catch ex As Exception
