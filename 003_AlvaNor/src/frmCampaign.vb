@@ -111,12 +111,12 @@ Partial Public Class frmCampaign
                                 Dim J As String
                                 For mh = 0 To UBound(firstWord)
                                     J = firstWord(mh)
-                                    ' Matching is a case-insensitive substring test, not a
-                                    ' whole-word test. A profile "SUP" also shows a row tagged
-                                    ' "SUPERVISOR,AGT". An empty entry in the profile list, such
+                                    ' A profile matches a whole tag of the row, without regard to
+                                    ' case. A profile "SUP" does not show a row tagged
+                                    ' "SUPERVISOR,AGT", and an empty entry in the profile list, such
                                     ' as the one a trailing comma in "SUP,AGT," leaves, matches
-                                    ' every row whose tag is not empty.
-                                    i = InStr(dlvPrfleTag.Trim, J.Trim, CompareMethod.Text)
+                                    ' nothing.
+                                    i = If(TagListContains(dlvPrfleTag, J), 1, 0)
                                     If i > 0 Then
                                         bStatus = True
                                         Exit For
@@ -210,7 +210,7 @@ Partial Public Class frmCampaign
                             Dim J As String
                             For mh = 0 To UBound(firstWord)
                                 J = firstWord(mh)
-                                i = InStr(dlvPrfleTag.Trim, J.Trim, CompareMethod.Text)
+                                i = If(TagListContains(dlvPrfleTag, J), 1, 0)
                                 If i > 0 Then
                                     bStatus = True
                                     Exit For
@@ -332,9 +332,9 @@ Partial Public Class frmCampaign
                                 Dim J As String
                                 For mh = 0 To UBound(firstWord)
                                     J = firstWord(mh)
-                                    ' Same case-insensitive substring rule as the menu options. An
-                                    ' empty profile entry matches every row with a non-empty tag.
-                                    c = InStr(dlvPrfleTag.Trim, J.Trim, CompareMethod.Text)
+                                    ' Same whole-tag rule as the menu options. An empty profile
+                                    ' entry matches nothing.
+                                    c = If(TagListContains(dlvPrfleTag, J), 1, 0)
                                     If c > 0 Then
                                         bStatus = True
                                         Exit For
@@ -418,7 +418,7 @@ Partial Public Class frmCampaign
                             Dim J As String
                             For mh = 0 To UBound(firstWord)
                                 J = firstWord(mh)
-                                c = InStr(dlvPrfleTag.Trim, J.Trim, CompareMethod.Text)
+                                c = If(TagListContains(dlvPrfleTag, J), 1, 0)
                                 If c > 0 Then
                                     bStatus = True
                                     Exit For

@@ -150,15 +150,15 @@ Partial Public Class frmCrmCallBack
                                     dlvTagProfileFound = False
 
 
-                                    ' A row is kept when its tag profile contains any one of the
-                                    ' comma-separated tags as a substring, compared without regard
-                                    ' to case. For example, the tag "sal" matches the profile
-                                    ' "Sales,Support". InStr returns 0 when the profile is empty,
-                                    ' so rows with no tag profile are never shown.
+                                    ' A row is kept when one of the comma-separated tags is a
+                                    ' whole tag of its tag profile, compared without regard to
+                                    ' case. For example, the tag "sales" matches the profile
+                                    ' "Sales,Support" and "sal" does not. Rows with no tag profile
+                                    ' are never shown.
                                     For dlvCount = 0 To UBound(dlvarrTagProfiles)
 
                                         dlvFieldValue = dlvarrTagProfiles(dlvCount)
-                                        dlvSearchTag = InStr(dlvCurrenTTagProfile.Trim, dlvFieldValue.Trim, CompareMethod.Text)
+                                        dlvSearchTag = If(TagListContains(dlvCurrenTTagProfile, dlvFieldValue), 1, 0)
                                         If dlvSearchTag > 0 Then
                                             dlvTagProfileFound = True
                                             Exit For
@@ -269,12 +269,12 @@ Partial Public Class frmCrmCallBack
                                 dlvTagProfileFound = False
 
 
-                                ' This uses the same substring, case-insensitive match as the SQL
+                                ' This uses the same whole-tag, case-insensitive match as the SQL
                                 ' Server branch above.
                                 For dlvCount = 0 To UBound(dlvarrTagProfiles)
 
                                     dlvFieldValue = dlvarrTagProfiles(dlvCount)
-                                    dlvSearchTag = InStr(dlvCurrenTTagProfile.Trim, dlvFieldValue.Trim, CompareMethod.Text)
+                                    dlvSearchTag = If(TagListContains(dlvCurrenTTagProfile, dlvFieldValue), 1, 0)
                                     If dlvSearchTag > 0 Then
                                         dlvTagProfileFound = True
                                         Exit For
@@ -441,7 +441,7 @@ Partial Public Class frmCrmCallBack
                                 For dlvCount = 0 To UBound(dlvarrTagProfiles)
 
                                     dlvFieldValue = dlvarrTagProfiles(dlvCount)
-                                    dlvSearchTag = InStr(dlvCurrenTTagProfile.Trim, dlvFieldValue.Trim, CompareMethod.Text)
+                                    dlvSearchTag = If(TagListContains(dlvCurrenTTagProfile, dlvFieldValue), 1, 0)
                                     If dlvSearchTag > 0 Then
                                         dlvTagProfileFound = True
                                         Exit For
@@ -540,7 +540,7 @@ Partial Public Class frmCrmCallBack
                             For dlvCount = 0 To UBound(dlvarrTagProfiles)
 
                                 dlvFieldValue = dlvarrTagProfiles(dlvCount)
-                                dlvSearchTag = InStr(dlvCurrenTTagProfile.Trim, dlvFieldValue.Trim, CompareMethod.Text)
+                                dlvSearchTag = If(TagListContains(dlvCurrenTTagProfile, dlvFieldValue), 1, 0)
                                 If dlvSearchTag > 0 Then
                                     dlvTagProfileFound = True
                                     Exit For

@@ -149,13 +149,12 @@ Partial Public Class frmMenuOptRest
 
 									For ilvlDsOptionIndex = 0 To UBound(GroupOptionsTag)
 										tmpStringSearch = GroupOptionsTag(ilvlDsOptionIndex)
-										' InStr with CompareMethod.Text is a case-insensitive
-										' substring test, not a whole-tag match. For example, tag
-										' "sale" is found in profile "Wholesale" at position 6, so
-										' that option shows. Blank tags were dropped above, so an
-										' empty argument or a trailing comma such as "Sales,"
-										' matches nothing. An empty profile never matches.
-										ilvTagprofileIndex = InStr(strTagprofile.Trim, tmpStringSearch.Trim, CompareMethod.Text)
+										' A whole-tag match without regard to case. For example,
+										' tag "sale" is not found in profile "Wholesale", so that
+										' option does not show. An empty argument or a trailing
+										' comma such as "Sales," matches nothing. An empty profile
+										' never matches.
+										ilvTagprofileIndex = If(TagListContains(strTagprofile, tmpStringSearch), 1, 0)
 										If ilvTagprofileIndex > 0 Then
 											blnOptionsDisplayed = True
 											Exit For
@@ -266,7 +265,7 @@ Partial Public Class frmMenuOptRest
 
 								For ilvlDsOptionIndex = 0 To UBound(GroupOptionsTag)
 									tmpStringSearch = GroupOptionsTag(ilvlDsOptionIndex)
-									ilvTagprofileIndex = InStr(strTagprofile.Trim, tmpStringSearch.Trim, CompareMethod.Text)
+									ilvTagprofileIndex = If(TagListContains(strTagprofile, tmpStringSearch), 1, 0)
 									If ilvTagprofileIndex > 0 Then
 										blnOptionsDisplayed = True
 										Exit For
@@ -412,7 +411,7 @@ Partial Public Class frmMenuOptRest
 
 								For ilvlDsOptionIndex = 0 To UBound(GroupOptionsTag)
 									tmpStringSearch = GroupOptionsTag(ilvlDsOptionIndex)
-									ilvTagprofileIndex = InStr(strTagprofile.Trim, tmpStringSearch.Trim, CompareMethod.Text)
+									ilvTagprofileIndex = If(TagListContains(strTagprofile, tmpStringSearch), 1, 0)
 									If ilvTagprofileIndex > 0 Then
 										blnOptionsDisplayed = True
 										Exit For
@@ -502,7 +501,7 @@ Partial Public Class frmMenuOptRest
 
 							For ilvlDsOptionIndex = 0 To UBound(GroupOptionsTag)
 								tmpStringSearch = GroupOptionsTag(ilvlDsOptionIndex)
-								ilvTagprofileIndex = InStr(strTagprofile.Trim, tmpStringSearch.Trim, CompareMethod.Text)
+								ilvTagprofileIndex = If(TagListContains(strTagprofile, tmpStringSearch), 1, 0)
 								If ilvTagprofileIndex > 0 Then
 									blnOptionsDisplayed = True
 									Exit For

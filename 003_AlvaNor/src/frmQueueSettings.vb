@@ -32,9 +32,7 @@ Partial Public Class frmQueueSettings
 
         Dim vadrESOptions As OleDb.OleDbDataReader
 
-        ' An empty or blank tag list splits into a single empty element. InStr returns 1 for an
-        ' empty search string, so that element matches every row with a non-empty tag profile. An
-        ' empty item from a trailing comma, as in "A,", does the same.
+        ' Blank elements, from an empty tag list or a trailing comma as in "A,", match no row.
         Dim vgvOptionTagDetailListArray() As String = Split(dlvGroupOptionsTag.Trim, ",")
 
         vgstrSQLStatement = ""
@@ -133,14 +131,14 @@ Partial Public Class frmQueueSettings
                                         vgstrTagProfile = ""
                                     End If
                                     vgbolIsOk = False
-                                    ' A row matches when any single tag occurs anywhere in its tag
+                                    ' A row matches when any single tag is a whole tag of its tag
                                     ' profile, compared without case. For example, tag "ab"
-                                    ' matches the profile "XABY", and tags "Q,AB" match on the
-                                    ' second tag. A row with an empty profile never matches a
-                                    ' non-empty tag.
+                                    ' matches the profile "XY,AB" but not "XABY", and tags "Q,AB"
+                                    ' match on the second tag. A row with an empty profile never
+                                    ' matches.
                                     For vgintTotConnectors As Integer = 0 To UBound(vgvOptionTagDetailListArray)
                                         vgstrFldsTagp = vgvOptionTagDetailListArray(vgintTotConnectors)
-                                        vgintCncr = InStr(vgstrTagProfile.Trim, vgstrFldsTagp.Trim, CompareMethod.Text)
+                                        vgintCncr = If(TagListContains(vgstrTagProfile, vgstrFldsTagp), 1, 0)
                                         If vgintCncr > 0 Then
                                             vgbolIsOk = True
                                             Exit For
@@ -237,7 +235,7 @@ Partial Public Class frmQueueSettings
                                 vgbolIsOk = False
                                 For vgintTotConnectors As Integer = 0 To UBound(vgvOptionTagDetailListArray)
                                     vgstrFldsTagp = vgvOptionTagDetailListArray(vgintTotConnectors)
-                                    vgintCncr = InStr(vgstrTagProfile.Trim, vgstrFldsTagp.Trim, CompareMethod.Text)
+                                    vgintCncr = If(TagListContains(vgstrTagProfile, vgstrFldsTagp), 1, 0)
                                     If vgintCncr > 0 Then
                                         vgbolIsOk = True
                                         Exit For
@@ -386,7 +384,7 @@ Partial Public Class frmQueueSettings
                                 vgbolIsOk = False
                                 For vgintTotConnectors As Integer = 0 To UBound(vgvOptionTagDetailListArray)
                                     vgstrFldsTagp = vgvOptionTagDetailListArray(vgintTotConnectors)
-                                    vgintCncr = InStr(vgstrTagProfile.Trim, vgstrFldsTagp.Trim, CompareMethod.Text)
+                                    vgintCncr = If(TagListContains(vgstrTagProfile, vgstrFldsTagp), 1, 0)
                                     If vgintCncr > 0 Then
                                         vgbolIsOk = True
                                         Exit For
@@ -471,7 +469,7 @@ Partial Public Class frmQueueSettings
                             vgbolIsOk = False
                             For vgintTotConnectors As Integer = 0 To UBound(vgvOptionTagDetailListArray)
                                 vgstrFldsTagp = vgvOptionTagDetailListArray(vgintTotConnectors)
-                                vgintCncr = InStr(vgstrTagProfile.Trim, vgstrFldsTagp.Trim, CompareMethod.Text)
+                                vgintCncr = If(TagListContains(vgstrTagProfile, vgstrFldsTagp), 1, 0)
                                 If vgintCncr > 0 Then
                                     vgbolIsOk = True
                                     Exit For

@@ -514,13 +514,11 @@ Partial Public Class frmUserManager
                                     For i = 0 To UBound(strDelimitedTagProfileString)
                                         vstrProfileName = strDelimitedTagProfileString(i)
 
-                                        ' InStr is 1-based and returns 0 when the text is not
-                                        ' found, so any positive result is a match. The test is a
-                                        ' case-insensitive substring test, not an exact list
-                                        ' match: profile "Sup" matches a tag of
-                                        ' "Supervisor,Admin".
-                                        intPosprfleMn = InStr(ostrtagPrfleMn.Trim, vstrProfileName.Trim, vbTextCompare)
-                                        If intPosprfleMn > 0 And vstrProfileName.Trim <> "" Then
+                                        ' The name must equal one of the row's comma-separated
+                                        ' tags, case aside: profile "Sup" does not match a tag
+                                        ' of "Supervisor,Admin", and an empty name matches none.
+                                        intPosprfleMn = If(TagListContains(ostrtagPrfleMn, vstrProfileName), 1, 0)
+                                        If intPosprfleMn > 0 Then
                                             blnTagExist = True
                                             Exit For
 
@@ -615,8 +613,8 @@ Partial Public Class frmUserManager
                                 For i = 0 To UBound(strDelimitedTagProfileString)
                                     vstrProfileName = strDelimitedTagProfileString(i)
 
-                                    intPosprfleMn = InStr(ostrtagPrfleMn.Trim, vstrProfileName.Trim, vbTextCompare)
-                                    If intPosprfleMn > 0 And vstrProfileName.Trim <> "" Then
+                                    intPosprfleMn = If(TagListContains(ostrtagPrfleMn, vstrProfileName), 1, 0)
+                                    If intPosprfleMn > 0 Then
                                         blnTagExist = True
                                         Exit For
 

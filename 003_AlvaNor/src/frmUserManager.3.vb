@@ -137,8 +137,8 @@ Partial Public Class frmUserManager
 
                                     vstrsearch = vstrTagProfile(vcontLen)
 
-                                    ' Get the position of this field in the string.
-                                    vposInStr = InStr(lblMessageTagProfileCriteria.Trim, vstrsearch.Trim, CompareMethod.Text)
+                                    ' Check whether this tag is one of the program's tags.
+                                    vposInStr = If(TagListContains(lblMessageTagProfileCriteria, vstrsearch), 1, 0)
 
                                     If vposInStr > 0 Then
                                         vflagfind = True
@@ -248,8 +248,8 @@ Partial Public Class frmUserManager
 
                                 vstrsearch = vstrTagProfile(vcontLen)
 
-                                ' Get the position of this field in the string.
-                                vposInStr = InStr(lblMessageTagProfileCriteria.Trim, vstrsearch.Trim, CompareMethod.Text)
+                                ' Check whether this tag is one of the program's tags.
+                                vposInStr = If(TagListContains(lblMessageTagProfileCriteria, vstrsearch), 1, 0)
 
                                 If vposInStr > 0 Then
                                     vflagfind = True
@@ -559,7 +559,7 @@ Saltaxegar:
 
         Try
 
-            If lstDisplayProgramOptions.SelectedIndex <= 0 Then Exit Sub
+            If lstDisplayProgramOptions.Items.Count <= 0 Then Exit Sub
 
             fnAddAllProgramOptions()
 

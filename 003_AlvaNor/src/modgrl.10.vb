@@ -627,4 +627,16 @@ Partial Module Modgrl
         End Try
     End Function
 
+    ''' <summary>
+    ''' True when tag is one of the comma-separated tags of tagList, compared without case. An
+    ''' empty tag is in no list.
+    ''' </summary>
+    Public Function TagListContains(ByVal tagList As String, ByVal tag As String) As Boolean
+        If Trim(tag) = "" Then Return False
+        For Each t As String In Split(tagList, ",")
+            If String.Compare(t.Trim, tag.Trim, True) = 0 Then Return True
+        Next
+        Return False
+    End Function
+
 End Module

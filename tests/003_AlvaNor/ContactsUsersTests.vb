@@ -111,6 +111,23 @@ Public Class ContactsUsersTests
     End Sub
 
     <Fact>
+    Public Sub UserManagerListsOnlyTheProfilesProgramsAndAddsThemAll()
+        Scalar("delete from dtMnOpls95002 where KeyOpt = ?", "T39")
+        Scalar("insert into dtMnOpls95002 (grp, dsc, KeyOpt, ImgIdx, tagPrfle) values ('A', 'Not mine', ?, 0, 'P10')", "T39")
+        Try
+            Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
+            Assert.Equal({"Users", "Queues"}, um.lstDisplayProgramOptions.Items.Cast(Of String)().ToArray())
+            um.tstbNew.PerformClick()
+            um.lstDisplayProgramOptions.SelectedIndex = 0
+            um.cmdAddAllProgramOptions.PerformClick()
+            Assert.Equal("A1,A2", um.txtSelectedKeyOptProgramOptions.Text)
+            um.Close()
+        Finally
+            Scalar("delete from dtMnOpls95002 where KeyOpt = ?", "T39")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UserManagerGroupingOptionsChooseTheGroupList()
         Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
         Assert.Contains("MENU1", um.cmbUserGroup.Items.Cast(Of String)())
