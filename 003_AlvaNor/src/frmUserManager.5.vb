@@ -508,7 +508,7 @@ Partial Public Class frmUserManager
     End Sub
 
     Private Sub txtIdEmployee_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIdEmployee.TextChanged
-        txtsalesmanname.Text = txtIdEmployee.Text
+        txtsalesmanname.Text = txtFullName.Text
     End Sub
 
     ''' <summary>

@@ -111,6 +111,21 @@ Public Class ContactsUsersTests
     End Sub
 
     <Fact>
+    Public Sub UserManagerSavesTheFullNameAsTheNameAndOffersTheRolesAgain()
+        Scalar("delete from dtAgScty25100 where usr = ?", "T39USR")
+        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
+        um.tstbNew.PerformClick()
+        um.txtUserId.Text = "T39USR"
+        um.txtPassword.Text = "PW39"
+        um.txtFullName.Text = "Test Thirtynine"
+        um.tstbSave.PerformClick()
+        Assert.Equal("Test Thirtynine", Scalar("select nm from dtAgScty25100 where usr = ?", "T39USR"))
+        Assert.Equal({"Agent", "Supervisor", "Administrator"}, um.cmbType.Items.Cast(Of String)().ToArray())
+        um.Close()
+        Scalar("delete from dtAgScty25100 where usr = ?", "T39USR")
+    End Sub
+
+    <Fact>
     Public Sub UserManagerListsOnlyTheProfilesProgramsAndAddsThemAll()
         Scalar("delete from dtMnOpls95002 where KeyOpt = ?", "T39")
         Scalar("insert into dtMnOpls95002 (grp, dsc, KeyOpt, ImgIdx, tagPrfle) values ('A', 'Not mine', ?, 0, 'P10')", "T39")
