@@ -26,10 +26,9 @@ Partial Module Modgrl
         If cfeUseComma Then
             cLineHeader = Split(cfeHeaderofText, ",")
         Else
-            cLineHeader = Split(cfeHeaderofText, ",")
+            cLineHeader = Split(cfeHeaderofText, ";")
         End If
 
-        sr = New StreamReader(cfeFileName)
         headerCount = 0
 
         Try
@@ -174,6 +173,7 @@ Partial Module Modgrl
                     ModuloConexion.sqlConncnConCCDEx.Close()
                 Catch ex As Exception
                     ModuloConexion.sqlConncnConCCDEx.Close()
+                    UpdateLog("Error 89216 " & ex.Message, (CurDir().Trim & "\Logfile.txt"))
 
                 End Try
 
@@ -208,6 +208,7 @@ Partial Module Modgrl
                     readerBD1.Close()
                 Catch ex As Exception
                     ModuloConexion.OledbConnCCDEx1.Close()
+                    UpdateLog("Error 89216 " & ex.Message, (CurDir().Trim & "\Logfile.txt"))
                 End Try
             End If
 
@@ -590,6 +591,7 @@ Partial Module Modgrl
             Next
             CCDExVariables.vBoolNoExecuteWhileSearchInCombo = False
         Catch ex As Exception
+            CCDExVariables.vBoolNoExecuteWhileSearchInCombo = False
 
             UpdateLog("Error 92116 " & ex.Message, (CurDir().Trim & "\Logfile.txt"))
 

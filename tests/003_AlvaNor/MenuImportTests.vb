@@ -152,6 +152,18 @@ Public Class MenuImportTests
         Db("delete from dtCtMstr10101 where ph like '55515%'")
     End Sub
 
+    ''' <summary>
+    ''' The import's format check of a list file leaves the file free, so a corrected list can be
+    ''' written over it at once.
+    ''' </summary>
+    <Fact>
+    Public Sub ListImportCheckLeavesTheFileFree()
+        Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), "check15.csv")
+        IO.File.WriteAllLines(csv, {"5551501,Ann T15,Boston"})
+        Assert.False(AlvaNor.Modgrl.CheckFileImportError(csv, "ph,nm,cty", "Phone,Name,City", True))
+        IO.File.WriteAllLines(csv, {"5551502,Bob T15,Denver"})
+    End Sub
+
     <Fact>
     Public Sub DncListSearchFiltersByState()
         Db("delete from dtCtMstr10101 where ph = '5551599'")
