@@ -319,9 +319,7 @@ Partial Public Class frmCMS
             WriteLogFilesCallCenter("Rejecting now. incoming call ")
 
             endingcall = Now()
-            ' The pDateStart passed in is replaced by the current time. The logged start and end
-            ' are therefore both taken at the moment of rejection.
-            pDateStart = Now()
+            ' The logged rejection spans from the pDateStart passed in to the current time.
             noidlestat = "BUSY REJECTED"
 
             Result = vsuao.RejectCall(CallId)
@@ -456,6 +454,8 @@ Partial Public Class frmCMS
                 vboolTransferedToQueue = False
                 varCaseNumber = 3
                 pCallId = dgrdGrdIncomingCall.Rows.Item(0).Cells(2).Value
+                varCallerId = dgrdGrdIncomingCall.Rows.Item(0).Cells(0).Value
+                varCallName = dgrdGrdIncomingCall.Rows.Item(0).Cells(1).Value
                 ' The queue start time is looked up by call id before the call is accepted and the
                 ' row removed.
                 varDateTimeStartCallQueue = FindCallIdTimeStarted(pCallId)
@@ -519,12 +519,11 @@ Partial Public Class frmCMS
                         gArrayCallerIdIncomingCallList(i) = ""
                         gArrayCallerNameIncomingCallList(i) = ""
                         gArrayRingingIncomingCallList(i) = ""
-                        Exit For
                     Else
-                        ReDim gArrayCallIdIncomingCallListBackup(varK)
-                        ReDim gArrayCallerIdIncomingCallListBackup(varK)
-                        ReDim gArrayCallerNameIncomingCallListBackup(varK)
-                        ReDim gArrayRingingIncomingCallListBackup(varK)
+                        ReDim Preserve gArrayCallIdIncomingCallListBackup(varK)
+                        ReDim Preserve gArrayCallerIdIncomingCallListBackup(varK)
+                        ReDim Preserve gArrayCallerNameIncomingCallListBackup(varK)
+                        ReDim Preserve gArrayRingingIncomingCallListBackup(varK)
 
                         gArrayCallIdIncomingCallListBackup(varK - 1) = gArrayCallIdIncomingCallList(i)
                         gArrayCallerIdIncomingCallListBackup(varK - 1) = gArrayCallerIdIncomingCallList(i)
@@ -537,10 +536,10 @@ Partial Public Class frmCMS
                 ' UBound above 0 means at least one entry was copied to the backup.
                 If UBound(gArrayCallIdIncomingCallListBackup) > 0 Then
                     For i = 0 To UBound(gArrayCallIdIncomingCallListBackup) - 1
-                        ReDim gArrayCallIdIncomingCallList(varK)
-                        ReDim gArrayCallerIdIncomingCallList(varK)
-                        ReDim gArrayCallerNameIncomingCallList(varK)
-                        ReDim gArrayRingingIncomingCallList(varK)
+                        ReDim Preserve gArrayCallIdIncomingCallList(varK)
+                        ReDim Preserve gArrayCallerIdIncomingCallList(varK)
+                        ReDim Preserve gArrayCallerNameIncomingCallList(varK)
+                        ReDim Preserve gArrayRingingIncomingCallList(varK)
 
                         gArrayCallIdIncomingCallList(varK - 1) = gArrayCallIdIncomingCallListBackup(i)
                         gArrayCallerIdIncomingCallList(varK - 1) = gArrayCallerIdIncomingCallListBackup(i)

@@ -403,9 +403,8 @@ Partial Public Class frmDeskPhoneLite
             varTimeCountForLogoffTimer = 0
             WriteLogFilesCallCenter("Rejecting now. incoming call ")
             pDateEnd = Now
-            ' The start and end are both set to the current time, so the logged busy rejection
-            ' spans no time whatever pDateStart was passed in.
-            pDateStart = Now
+            ' The end is set to the current time, so the logged busy rejection spans from the
+            ' pDateStart passed in to now.
             StrResult = "BUSY REJECTED"
             Result = vsuao.RejectCall(CallId)
 
@@ -585,6 +584,8 @@ Partial Public Class frmDeskPhoneLite
                 ' Column 2 of the grid holds the call id, the same value the reject and accept
                 ' paths pass to the phone control.
                 vstrCallIDTransfer = dgrdGrdIncomingCall.Rows(0).Cells(2).Value
+                vFirstCallerID = dgrdGrdIncomingCall.Rows(0).Cells(0).Value
+                vFirstCallerName = dgrdGrdIncomingCall.Rows(0).Cells(1).Value
 
                 vdateCallIDStartTimeTransfer = FindCallIdTimeStarted(vstrCallIDTransfer)
 
@@ -670,12 +671,11 @@ Partial Public Class frmDeskPhoneLite
                             gArrayCallerNameIncomingCallList(i) = ""
                             gArrayRingingIncomingCallList(i) = ""
 
-                            Exit For
                         Else
-                            ReDim gArrayCallIdIncomingCallListBackup(vIntCountForBackup)
-                            ReDim gArrayCallerIdIncomingCallListBackup(vIntCountForBackup)
-                            ReDim gArrayCallerNameIncomingCallListBackup(vIntCountForBackup)
-                            ReDim gArrayRingingIncomingCallListBackup(vIntCountForBackup)
+                            ReDim Preserve gArrayCallIdIncomingCallListBackup(vIntCountForBackup)
+                            ReDim Preserve gArrayCallerIdIncomingCallListBackup(vIntCountForBackup)
+                            ReDim Preserve gArrayCallerNameIncomingCallListBackup(vIntCountForBackup)
+                            ReDim Preserve gArrayRingingIncomingCallListBackup(vIntCountForBackup)
 
                             'backup list
                             gArrayCallIdIncomingCallListBackup(vIntCountForBackup - 1) = gArrayCallIdIncomingCallList(i)
@@ -697,10 +697,10 @@ Partial Public Class frmDeskPhoneLite
                     If UBound(gArrayCallIdIncomingCallListBackup) > 0 Then
 
                         For i = 0 To UBound(gArrayCallIdIncomingCallListBackup) - 1
-                            ReDim gArrayCallIdIncomingCallList(vIntCountForBackup)
-                            ReDim gArrayCallerIdIncomingCallList(vIntCountForBackup)
-                            ReDim gArrayCallerNameIncomingCallList(vIntCountForBackup)
-                            ReDim gArrayRingingIncomingCallList(vIntCountForBackup)
+                            ReDim Preserve gArrayCallIdIncomingCallList(vIntCountForBackup)
+                            ReDim Preserve gArrayCallerIdIncomingCallList(vIntCountForBackup)
+                            ReDim Preserve gArrayCallerNameIncomingCallList(vIntCountForBackup)
+                            ReDim Preserve gArrayRingingIncomingCallList(vIntCountForBackup)
 
                             gArrayCallIdIncomingCallList(vIntCountForBackup - 1) = gArrayCallIdIncomingCallListBackup(i)
                             gArrayCallerIdIncomingCallList(vIntCountForBackup - 1) = gArrayCallerIdIncomingCallListBackup(i)
