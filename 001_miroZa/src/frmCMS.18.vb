@@ -61,7 +61,7 @@ Partial Public Class frmCMS
                     parameter.Value = vstrVoIpSipLoginUserId.Trim
 
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 vstrParamStoredProcedureLocalDDBB2 = "{call SpUpdatedFieldExtLmInfo (?,?)}"
@@ -80,7 +80,7 @@ Partial Public Class frmCMS
                     parameter.Value = vstrVoIpSipLoginUserId.Trim
 
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 Try

@@ -40,7 +40,7 @@ Partial Public Class frmDeskPhoneLite
                     ParamStatus.Value = vstrVoIpSipLoginUserId.Trim
 
                 Catch ex As Exception
-
+                    Throw
                 End Try
                 Dim vstrProcStoreQuery2 As String
                 vstrProcStoreQuery2 = "{call SpUpdatedFieldExtLmInfo (?,?)}"
@@ -57,7 +57,7 @@ Partial Public Class frmDeskPhoneLite
                     ParamStatus2.Value = vstrVoIpSipLoginUserId.Trim
 
                 Catch ex As Exception
-
+                    Throw
                 End Try
                 ' Both procedures run on one open connection. If the first one throws, the second
                 ' is skipped. The connection is closed on either outcome.
