@@ -475,7 +475,8 @@ Partial Public Class frmCMS
                 Catch Exoledb As Exception
                     ' The connection is a shared field used on every tick, and opening one that is
                     ' already open throws. It is therefore closed on both paths. Execution errors
-                    ' are not logged.
+                    ' are logged.
+                    UpdateLog("Error 92116 " & Exoledb.Message, CurDir.Trim & "\Logfile.txt")
                     sqlConncnConCCDExStatusTick2.Close()
                 End Try
                 ' Only one database path writes per call.
@@ -506,6 +507,7 @@ Partial Public Class frmCMS
                 vintNumberOfRecordsAfcctedsqlConncnConCCDExStatusTick2008Version = cmdAddNewdtAgTmBk.ExecuteNonQuery()
                 OledbConnCCDEx4SttusTick2.Close()
             Catch Exoledb As Exception
+                UpdateLog("Error 92116 " & Exoledb.Message, CurDir.Trim & "\Logfile.txt")
                 OledbConnCCDEx4SttusTick2.Close()
             End Try
 

@@ -53,8 +53,7 @@ Partial Public Class frmDeskPhoneLite
 
                 End Try
 
-                ' Errors while opening or executing are handled here and do not reach the log
-                ' below.
+                ' Errors while opening or executing are handled and logged here.
                 Try
 
                     ModuloConexion.sqlConncnConCCDExStatusTick2.Open()
@@ -66,6 +65,7 @@ Partial Public Class frmDeskPhoneLite
 
                 Catch e11 As Exception
 
+                    Modgrl.UpdateLog("Error " + e11.Message, CurDir().Trim() & "\Logfile.txt")
                     ModuloConexion.sqlConncnConCCDExStatusTick2.Close()
 
                 End Try
@@ -101,6 +101,7 @@ Partial Public Class frmDeskPhoneLite
                     Dim rowsAffected17 As Integer = commandSmth.ExecuteNonQuery()
                     ModuloConexion.OledbConnCCDEx4SttusTick2.Close()
                 Catch eInsertcstHstr As Exception
+                    Modgrl.UpdateLog("Error " + eInsertcstHstr.Message, CurDir().Trim() & "\Logfile.txt")
                     ModuloConexion.OledbConnCCDEx4SttusTick2.Close()
 
                 End Try
