@@ -10,8 +10,8 @@ Partial Public Class frmCMS
     ''' </summary>
     Private Sub InsertCustomerCallForwarded(ByVal pCustomerPhone As String, ByVal pUserExtension As String, ByVal pQueue As String, ByVal pEnbled As Integer)
 
-        ' True means no matching row was found, so the write step inserts; False means update. It
-        ' starts False, so if the lookup fails the update path runs.
+        ' True means no matching row was found, so the write step inserts; False means update. If
+        ' the lookup fails, the error is logged and nothing is written.
         Dim blGetCustomer As Boolean
         Dim lintErrorLine As Integer = 0
 
@@ -81,7 +81,8 @@ Partial Public Class frmCMS
                     Catch ex As Exception
 
                         ModuloConexion.sqlConncnConCCDEx.Close()
-
+                        Modgrl.UpdateLog("Error " & lintErrorLine & " " & ex.Message, CurDir.Trim + "\Logfile.txt")
+                        Exit Sub
                     End Try
 
 
@@ -125,6 +126,8 @@ Partial Public Class frmCMS
                         rdFindCaller.Close()
                     Catch Exp As System.Exception
                         ModuloConexion.OledbConnCCDEx1.Close()
+                        Modgrl.UpdateLog("Error " & lintErrorLine & " " & Exp.Message, CurDir.Trim + "\Logfile.txt")
+                        Exit Sub
                     End Try
 
                 End If
@@ -166,14 +169,15 @@ Partial Public Class frmCMS
                         Exit Sub
                     End Try
 
-                    ' Execution errors are not logged; the connection is closed and the method
-                    ' returns normally.
+                    ' Execution errors are logged; the connection is closed and the method returns
+                    ' normally.
                     Try
                         ModuloConexion.sqlConncnConCallCenterDEx.Open()
                         CmdDBInsert.ExecuteNonQuery()
                         ModuloConexion.sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         ModuloConexion.sqlConncnConCallCenterDEx.Close()
+                        Modgrl.UpdateLog("Error " & lintErrorLine & " " & ex.Message, CurDir.Trim + "\Logfile.txt")
                     End Try
 
                     lintErrorLine = 450
@@ -206,6 +210,7 @@ Partial Public Class frmCMS
                         ModuloConexion.OledbConnCCDEx3.Close()
                     Catch Exp As System.Exception
                         ModuloConexion.OledbConnCCDEx3.Close()
+                        Modgrl.UpdateLog("Error " & lintErrorLine & " " & Exp.Message, CurDir.Trim + "\Logfile.txt")
                     End Try
                 End If
 

@@ -210,6 +210,8 @@ Partial Public Class frmDeskPhoneLite
                         sqlConncnConCCDEx.Close()
                     Catch vError As Exception
                         sqlConncnConCCDEx.Close()
+                        Call UpdateLog("Error " & vLintErrProccess & " " & vError.Message, CurDir.Trim & "\Logfile.txt")
+                        Exit Sub
                     End Try
                     vLintErrProccess = 450
                 Else
@@ -240,6 +242,8 @@ Partial Public Class frmDeskPhoneLite
                         vLoleDataReader.Close()
                     Catch vError As Exception
                         OledbConnCCDEx1.Close()
+                        Call UpdateLog("Error " & vLintErrProccess & " " & vError.Message, CurDir.Trim & "\Logfile.txt")
+                        Exit Sub
                     End Try
 
                 End If
@@ -253,9 +257,8 @@ Partial Public Class frmDeskPhoneLite
                     Dim vLprmParameter2 As Odbc.OdbcParameter
 
                     vLintErrProccess = 443
-                    ' If the lookup above threw, vLbljustCreated keeps the False set at the start.
-                    ' An update is then sent instead of an insert, and a missing row is not
-                    ' created.
+                    ' If the ODBC lookup above threw, the error was logged and the method has
+                    ' already left, so no update is sent in place of an insert.
                     If vLbljustCreated = False Then
                         vLstrsql = "{call SpUpdateCstmerCallForwarded (?,?,?,?)}"
                     Else
@@ -286,6 +289,7 @@ Partial Public Class frmDeskPhoneLite
                         sqlConncnConCallCenterDEx.Close()
                     Catch vError As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        Call UpdateLog("Error " & vLintErrProccess & " " & vError.Message, CurDir.Trim & "\Logfile.txt")
                     End Try
 
                     vLintErrProccess = 450
@@ -319,6 +323,7 @@ Partial Public Class frmDeskPhoneLite
                         OledbConnCCDEx3.Close()
                     Catch vError As Exception
                         OledbConnCCDEx3.Close()
+                        Call UpdateLog("Error " & vLintErrProccess & " " & vError.Message, CurDir.Trim & "\Logfile.txt")
                     End Try
 
                 End If
