@@ -358,8 +358,8 @@ Partial Public Class frmCMS
                 cmdHangupCallClick()
 
             Else
-                cmdHangupCallClick()
                 vintTempVarWhoHangupClick = 17  'Asterisk hangup, because disconnected
+                cmdHangupCallClick()
             End If
 
         Catch ex As Exception
@@ -429,12 +429,7 @@ Partial Public Class frmCMS
 
             vgboolPDIncomingcallDetectedTimerRemoteAttendedCall = False
 
-            'the setup time of the call is summed when the call is connected, dialer or inbound call
-            vAuxTsetupPromedioTiempoperCallConnectedSum += vAuxPromedioTiempoperCallConnected
             intAuxVarCodeGoTo = 19
-
-            vAnswersTotalDialedPred += 1
-            vNinprogressTotalNumberBeingDialedPred -= 1
 
             intAuxVarCodeGoTo = 20
 
@@ -757,7 +752,7 @@ Partial Public Class frmCMS
 
         Try
 
-            AddToStatusLog("Line-" & Str(e.lineNo + 1) & ": Key-pressed: " & e.digit)
+            If Not vgboolStartVisaIvr Then AddToStatusLog("Line-" & Str(e.lineNo + 1) & ": Key-pressed: " & e.digit)
 
             If vgboolStartVisaIvr Then
 

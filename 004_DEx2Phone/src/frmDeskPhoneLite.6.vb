@@ -289,10 +289,9 @@ Partial Public Class frmDeskPhoneLite
                 cmdHangupCallClick()
             Else
 
-                ' Here cmdHangupCallClick runs before the tag is set to 17, so the click handler
-                ' still sees the previous value.
-                cmdHangupCallClick()
+                ' This tag is set before cmdHangupCallClick runs, so the click handler sees 17.
                 vintTempVarWhoHangupClick = 17
+                cmdHangupCallClick()
             End If
 
         Catch ex As Exception
@@ -351,12 +350,7 @@ Partial Public Class frmDeskPhoneLite
 
             m_vdteOutboundCallAgentStartTime(e.lineNo) = Now()
 
-            vAuxTsetupPromedioTiempoperCallConnectedSum =
-                vAuxTsetupPromedioTiempoperCallConnectedSum + vAuxPromedioTiempoperCallConnected
             lngRecNum = 19
-
-            vAnswersTotalDialedPred = vAnswersTotalDialedPred + 1
-            vNinprogressTotalNumberBeingDialedPred = vNinprogressTotalNumberBeingDialedPred - 1
 
             lngRecNum = 20
             vCONNratioTotalDialedTransferedPred = vCONNratioTotalDialedTransferedPred + 1
@@ -636,7 +630,7 @@ Partial Public Class frmDeskPhoneLite
 
 
         Try
-            AddToStatusLog("Line-" & Str(e.lineNo + 1) & ": Key-pressed: " & e.digit)
+            If CCDExVariables.vgboolStartVisaIvr = False Then AddToStatusLog("Line-" & Str(e.lineNo + 1) & ": Key-pressed: " & e.digit)
 
             If CCDExVariables.vgboolStartVisaIvr = True Then
                 ' Every key press resets the IVR timeout counter. A prompt that is still playing

@@ -608,6 +608,7 @@ Public Class miroZaTests
             Next
             WaitFor(Function() miroZa.CCDExVariables.vgboolCreditCardNumberVisaIvrValidated)
             Assert.True(miroZa.CCDExVariables.vgboolCreditCardNumberVisaIvrValidated)
+            Assert.DoesNotContain("Key-pressed", desk.lblDisplayInfo.Text)
         Finally
             miroZa.CCDExVariables.vgboolStartVisaIvr = False
             miroZa.CCDExVariables.vgboolStartCreditCardNumberVisaIvr = False
