@@ -48,8 +48,8 @@ Partial Public Class frmCMS
                 UpdateStatusCallStationMon2("Hangup")
                 vintError = 10
 
-                ' LineNo is assigned only on this branch. The wrap-up check below indexes
-                ' m_vintAgentWrapupTimeCallTypeInbound with it.
+                ' LineNo is assigned only on this branch; the wrap-up check below reads the
+                ' selected line instead.
                 LineNo = cboLineSel.SelectedIndex
                 vresult = vsuao.Disconnect(LineNo)
                 vintError = 11
@@ -95,7 +95,7 @@ Partial Public Class frmCMS
                 Next
                 ' The line's call type must equal the campaign's configured type, or the campaign
                 ' type must be 2, which accepts any type.
-                If (m_vintAgentWrapupTimeCallTypeInbound(LineNo) = CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType Or CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2) And vboolIsAnotherLineBusy = False Then
+                If (m_vintAgentWrapupTimeCallTypeInbound(cboLineSel.SelectedIndex) = CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType Or CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2) And vboolIsAnotherLineBusy = False Then
                     ' The started flag keeps a second hangup from restarting the wrap-up clock. It
                     ' is not cleared here.
                     If m_vboolAgentWrapupTimeAllreadyStarted = False Then
@@ -321,6 +321,8 @@ Partial Public Class frmCMS
                 ' A new OLE DB connection is created from gStrConnectionStringDB1 on each call.
                 OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
             Catch ex As Exception
+                Call UpdateLog("Error 840010 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+                Return sboolDialNumberFound
             End Try
             sqlCmdOledb = New OleDbCommand(sqlString, OledbConnCCDEx1)
             sqlCmdOledb.CommandType = CommandType.Text
@@ -423,6 +425,8 @@ Partial Public Class frmCMS
             Try
                 OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
             Catch ex As Exception
+                Call UpdateLog("Error 85010 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+                Return sintDialPlanLen
             End Try
             sqlCmdOledb = New OleDbCommand(sqlString, OledbConnCCDEx1)
             sqlCmdOledb.CommandType = CommandType.Text

@@ -58,8 +58,8 @@ Partial Public Class frmDeskPhoneLite
                 valor = 10
 
                 ' LineNo is set only on the local hang-up path. After a remote hang-up it still
-                ' holds the line of the last local hang-up, or 0, and the wrap-up call-type check
-                ' below reads that value.
+                ' holds the line of the last local hang-up, or 0; the wrap-up call-type check
+                ' below reads the selected line instead.
                 LineNo = cboLineSel.SelectedIndex
                 Dim LinHangup As Object
                 LinHangup = vsuao.Disconnect(LineNo)
@@ -108,7 +108,7 @@ Partial Public Class frmDeskPhoneLite
                 ' that setting is 2 for any type. No other line may be busy, and wrap-up must not
                 ' have started already. The started flag is set before the checks inside, so an
                 ' empty parameter still marks wrap-up as started.
-                If (m_vintAgentWrapupTimeCallTypeInbound(LineNo) = CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType Or CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2) And (LinesOpenOffHook = False) And (m_vboolAgentWrapupTimeAllreadyStarted = False) Then
+                If (m_vintAgentWrapupTimeCallTypeInbound(cboLineSel.SelectedIndex) = CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType Or CCDExVariables.m_gvintCampaignAgentWrapupTimeForCallType = 2) And (LinesOpenOffHook = False) And (m_vboolAgentWrapupTimeAllreadyStarted = False) Then
                     m_vboolAgentWrapupTimeAllreadyStarted = True
                     If m_vboolAgentWrapupTimeEnabledParams = True Then
                         ' With parameter wrap-up on but an empty parameter value, no timer start,
@@ -333,6 +333,8 @@ Partial Public Class frmDeskPhoneLite
             Try
                 OledbConnCCDEx1 = New OleDbConnection(CCDExVariables.gStrConnectionStringDB1)
             Catch ex As Exception
+                Modgrl.UpdateLog("Error 840010 " & ex.Message, CurDir().Trim + "\Logfile.txt")
+                Return vboolOnDialPlanSap
             End Try
             varComando3 = New OleDbCommand(sqlString, OledbConnCCDEx1)
             varComando3.CommandType = CommandType.Text
@@ -440,6 +442,8 @@ ExitFunction:
             Try
                 OledbConnCCDEx1 = New OleDbConnection(CCDExVariables.gStrConnectionStringDB1)
             Catch ex As Exception
+                Modgrl.UpdateLog("Error 85010 " & ex.Message, CurDir().Trim + "\Logfile.txt")
+                Return vintOnDialPlanSap
             End Try
             varComando3 = New OleDbCommand(sqlString, OledbConnCCDEx1)
             varComando3.CommandType = CommandType.Text
