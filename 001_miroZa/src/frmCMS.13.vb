@@ -215,13 +215,15 @@ Partial Public Class frmCMS
             ' made in both.
             sqlString = "Select * from dtSpDpln92001 where AccNm = ?"
 
-            ' A failure here is swallowed, and the command below then uses whatever
-            ' OledbConnEvviTix1 already holds. If it cannot open, the error is logged as 86010.
+            ' A failure here is logged as 86010 and the sub exits. If the connection cannot open,
+            ' the error is logged as 86010 too.
             Try
                 'True AccessDB
                 OledbConnEvviTix1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
             Catch ex As Exception
                 'False AccessDB
+                UpdateLog("Error 86010 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+                Exit Sub
             End Try
 
             Dim OleDBCmdEvviTix1 As OleDb.OleDbCommand = New OleDb.OleDbCommand(sqlString, OledbConnEvviTix1)

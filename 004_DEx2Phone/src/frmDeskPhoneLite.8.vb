@@ -207,9 +207,11 @@ Partial Public Class frmDeskPhoneLite
             Me.sqlString = "Select * from dtSpDpln92001 where AccNm = ?"
             Try
                 ' A new connection object is built for every call. If construction fails, the
-                ' error is ignored and the previous OledbConnCCDEx1 is used.
+                ' error is logged and the sub exits.
                 OledbConnCCDEx1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
             Catch ex As Exception
+                UpdateLog("Error 86010 " & ex.Message, CurDir().Trim & "\Logfile.txt")
+                Exit Sub
             End Try
             Dim dbcommand As System.Data.OleDb.OleDbCommand = New OleDb.OleDbCommand(Me.sqlString, OledbConnCCDEx1)
             dbcommand.CommandType = CommandType.Text
