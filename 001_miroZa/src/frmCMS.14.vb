@@ -474,6 +474,7 @@ Partial Public Class frmCMS
                     With Me
                         cmdStored.Dispose()
                     End With
+                    Throw
                 End Try
                 lintStep = 6
                 Try
@@ -610,8 +611,8 @@ Partial Public Class frmCMS
             '--------------------------------------------------------------------
             WriteLogFilesCallCenter("------------[Saving Recorded Call. End. ]----------------")
         Catch ex As Exception
-            ' Any error outside the two inner Try blocks ends here, logged as 91011, and the end
-            ' marker line is not written.
+            ' Any error outside the two inner Try blocks, a failed parameter setup included, ends
+            ' here, logged as 91011, and the end marker line is not written.
             UpdateLog("Error 91011 " & ex.Message, CurDir.Trim & "\Logfile.txt")
         End Try
     End Sub

@@ -498,6 +498,7 @@ Partial Public Class frmDeskPhoneLite
 
                 Catch ex As Exception
                     ODdbCmd1.Dispose()
+                    Throw
                 End Try
                 m_intLocalVarStep = 6
                 Try
