@@ -30,8 +30,8 @@ Partial Public Class frmCMS
         'User decision has been not to update the Modstatus field.
 
         Try
-            ' This inner handler discards any error without logging, so the operator is not
-            ' interrupted.
+            ' This inner handler passes any error to the outer one, which logs it without
+            ' interrupting the operator.
             Try
 
 
@@ -82,7 +82,7 @@ Partial Public Class frmCMS
                         sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
-
+                        Throw
                     End Try
 
 
@@ -116,13 +116,14 @@ Partial Public Class frmCMS
                         OledbConnCCDEx3.Close()
                     Catch ex As Exception
                         OledbConnCCDEx3.Close()
-
+                        Throw
                     End Try
 
 
                 End If
 
             Catch ex As Exception
+                Throw
             End Try
         Catch ex As Exception
             Modgrl.UpdateLog("Error 340007 " & ex.Message, CurDir().Trim() & "\Logfile.txt")

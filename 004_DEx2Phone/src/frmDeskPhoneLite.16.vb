@@ -63,6 +63,7 @@ Partial Public Class frmDeskPhoneLite
                         ' Closing here lets the next call open the shared connection again,
                         ' because Open on an open connection throws.
                         sqlConncnConCallCenterDEx.Close()
+                        Throw
                     End Try
 
                     iError = 450
@@ -100,12 +101,13 @@ Partial Public Class frmDeskPhoneLite
                     Catch ErrSql
 
                         OledbConnCCDEx3.Close()
+                        Throw
                     End Try
 
                 End If
 
             Catch ErrSql
-
+                Throw
             End Try
 
         Catch ex As Exception
