@@ -3,6 +3,8 @@ Imports System.Windows
 Namespace My
 Partial Friend Class MyApplication
      
+    ' Each interop assembly is loaded once; later requests for it get the same copy.
+    Private ReadOnly LoadedAssemblies As New Dictionary(Of String, System.Reflection.Assembly)
 
     Private Sub MyApplication_Startup(sender As Object, _
         e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) _
@@ -48,11 +50,13 @@ Partial Friend Class MyApplication
                     Return Nothing
             End Select
 
+            If LoadedAssemblies.ContainsKey(myResource) Then Return LoadedAssemblies(myResource)
             resStm = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(myResource)
             Try
                 ReDim resbuf(CInt(resStm.Length))
                 resStm.Read(resbuf, 0, CInt(resStm.Length))
-                Return System.Reflection.Assembly.Load(resbuf)
+                LoadedAssemblies(myResource) = System.Reflection.Assembly.Load(resbuf)
+                Return LoadedAssemblies(myResource)
             Finally
                 If resStm IsNot Nothing Then resStm.Dispose()
             End Try

@@ -3,6 +3,9 @@ Imports System.Reflection
 Namespace My
     Partial Class MyApplication
 
+        ' Each interop assembly is loaded once; later requests for it get the same copy.
+        Private ReadOnly LoadedAssemblies As New Dictionary(Of String, Assembly)
+
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             ' Add a handler for our AssemblyResolve event. 
             Try
@@ -54,13 +57,15 @@ Namespace My
 
                 Dim myAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
 
+                If LoadedAssemblies.ContainsKey(AssemblyToLoad) Then Return LoadedAssemblies(AssemblyToLoad)
                 assemblyStream = myAssembly.GetManifestResourceStream(AssemblyToLoad)
                 Try
                     ReDim assemblyBytes(CInt(assemblyStream.Length))
                     assemblyStream.Read(assemblyBytes, 0, CInt(assemblyStream.Length))
 
 
-                    Return Assembly.Load(assemblyBytes)
+                    LoadedAssemblies(AssemblyToLoad) = Assembly.Load(assemblyBytes)
+                    Return LoadedAssemblies(AssemblyToLoad)
                 Finally
                     If assemblyStream IsNot Nothing Then assemblyStream.Dispose()
                 End Try
