@@ -335,7 +335,7 @@ Partial Public Class frmCMS
                 DropCallDirect(1)
 
                 ' The last-call date is stored as an eight-digit year, month, day string.
-                SetClientDataField("ph", xvcallingNumber.Trim, "lstdtcll", Now.ToString("yyyyMMdd"))
+                SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now.ToString("yyyyMMdd"))
 
                 varStrStatusUserAccionFromDialerAuto = ""
 

@@ -272,7 +272,7 @@ Partial Public Class frmDeskPhoneLite
                 DropCallDirect(1)
 
                 ' The last-call date is stored as yyyyMMdd, which is always eight digits.
-                SetClientDataField("ph", xvcallingNumber.Trim, "lstdtcll", Now().ToString("yyyyMMdd"))
+                SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now().ToString("yyyyMMdd"))
                 varStrStatusUserAccionFromDialerAuto = ""
                 ' This pauses the current thread for NCBRESET milliseconds before the dialer
                 ' restarts.
