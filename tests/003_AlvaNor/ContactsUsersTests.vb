@@ -80,6 +80,8 @@ Public Class ContactsUsersTests
         um.cmdAddMenuOptions.PerformClick()
         um.tstbSave.PerformClick()
         Assert.Equal("Administration", Scalar("select mnuOptDEnbld from dtAgScty25100 where usr = ?", "T14USR"))
+        Assert.Equal("Test Fourteen", Scalar("select nm from dtAgScty25100 where usr = ?", "T14USR"))
+        Assert.Equal({"Agent", "Supervisor", "Administrator"}, um.cmbType.Items.Cast(Of String)().ToArray())
 
         SelectNode(um.twUsers, "T14USR")
         Assert.Equal("Test Fourteen", um.txtFullName.Text)
@@ -108,21 +110,6 @@ Public Class ContactsUsersTests
         Assert.True(refused())
         Assert.Equal(users, CLng(Scalar("select count(*) from dtAgScty25100")))
         um.Close()
-    End Sub
-
-    <Fact>
-    Public Sub UserManagerSavesTheFullNameAsTheNameAndOffersTheRolesAgain()
-        Scalar("delete from dtAgScty25100 where usr = ?", "T39USR")
-        Dim um As AlvaNor.frmUserManager = AlvaNorTests.OpenThroughForm1("btnUserManager")
-        um.tstbNew.PerformClick()
-        um.txtUserId.Text = "T39USR"
-        um.txtPassword.Text = "PW39"
-        um.txtFullName.Text = "Test Thirtynine"
-        um.tstbSave.PerformClick()
-        Assert.Equal("Test Thirtynine", Scalar("select nm from dtAgScty25100 where usr = ?", "T39USR"))
-        Assert.Equal({"Agent", "Supervisor", "Administrator"}, um.cmbType.Items.Cast(Of String)().ToArray())
-        um.Close()
-        Scalar("delete from dtAgScty25100 where usr = ?", "T39USR")
     End Sub
 
     <Fact>
