@@ -351,7 +351,7 @@ create table dtSgstky98010 (
   rndKey varchar(150) not null default '', IdKey varchar(150) not null default ''
 );
 
--- Restaurant menu items (003 frmMenuCategory)
+-- Restaurant menu items (AlvaNor frmMenuCategory)
 create table dtRtCitm75109 (
   id int auto_increment primary key,
   itmcd varchar(30) not null default '', sze varchar(30) not null default '', Itmds varchar(120) not null default '',

@@ -29,7 +29,7 @@ insert into dtCfCfgn35001 (IdLngge, srvlse, SpAccntDef, idSlsmn, iddc, CltTblByC
 values ('01', '', 'LOCAL', '1', '1', 0, 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110', 'SALES', 0);
 insert into dtCfCfGr35002 (tpMon, aMonKy, dshurl, tmShwSttusUsr, tmUpdSttusUsr) values (0, '', '', 5, 5);
 -- The campaign carries its group's name: the desks write their campaign into their station row's GrpNm, which the
--- boards (002's of the menu's group, 001's of the agent's group) match with the group
+-- boards (zalvoVo's of the menu's group, miroZa's of the agent's group) match with the group
 insert into dtcfCmpg35100 (Cmpng, SpAccNm, iddblsnmclt, iddblsnmcltbk, iddblsnmcltDtil)
 values ('SALES', 'LOCAL', 'dtCtMstr10101', 'dtCtBckp10102', 'dtCtMstP10110');
 insert into dtCfCpny35100 (nm) values ('Call Center');
@@ -75,7 +75,7 @@ insert into dtCrAtty60100 (iddc, Sbjct, Nte, tpRlted, RltedNm, ph, nm, sttus, Nt
 values ('CB1', 'Call back', 'Call the customer back', 'Customer', 'Test Customer', '5550123', 'Test Customer', 'CALL BACK',
   'Call', 'Admin Agent');
 
--- Menu (003 menu categories, items and option groups)
+-- Menu (AlvaNor menu categories, items and option groups)
 insert into dtRtOpGr75103 (KeyOpt, GRP, dsc, ImgIdx, MnuGrVsbld) values ('M1', 'FOOD', 'Food', 0, 1);
 insert into dtRtMSze75104 (Dsc, grp, KeyOpt, Idsze) values ('Pizza', 'FOOD', 'M1', 'S1');
 insert into dtRtCitm75109 (itmcd, sze, Itmds, Prc, qty, Grp, KeyOpt, szeId)

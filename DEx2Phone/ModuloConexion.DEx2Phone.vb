@@ -1,7 +1,7 @@
 Imports System.Data.Odbc
 
 ''' <summary>
-''' The rest of ModuloConexion (003) that the desk phone uses: the connection to the TDE order
+''' The rest of ModuloConexion (AlvaNor) that the desk phone uses: the connection to the TDE order
 ''' database, opened at start-up when CCDExtde.ini is in the current directory.
 ''' </summary>
 Partial Module ModuloConexion

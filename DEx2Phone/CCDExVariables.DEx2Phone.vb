@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rest of CCDExVariables (003) that the desk phone uses: the remote-command flags that
+''' The rest of CCDExVariables (AlvaNor) that the desk phone uses: the remote-command flags that
 ''' TimerRefreshAux polls, the incoming-call flags of the web dialog and the SIP fail-over account.
 ''' </summary>
 Partial Module CCDExVariables

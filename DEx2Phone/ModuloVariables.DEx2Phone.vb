@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rest of ModuloVariables (003) that the desk phone uses: open-line count, line selection,
+''' The rest of ModuloVariables (AlvaNor) that the desk phone uses: open-line count, line selection,
 ''' registration state, auto re-register settings and the remote line selections.
 ''' </summary>
 Partial Module ModuloVariables

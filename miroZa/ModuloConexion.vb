@@ -135,7 +135,7 @@ Partial Module ModuloConexion
 
             sqlConnEvviTixOdbcUpdate = New Odbc.OdbcConnection("DSN=" & pDSNName.Trim & ";uid=" & pUserId.Trim & _
                                                                ";pwd=" & pUserPwd.Trim & ";")
-            ' The CCDEx-named update connection (003's part of this module) is used by the same code
+            ' The CCDEx-named update connection (AlvaNor's part of this module) is used by the same code
             ' and is made by no other start-up.
             sqlConnCCDExOdbcUpdate = New Odbc.OdbcConnection("DSN=" & pDSNName.Trim & ";uid=" & pUserId.Trim & _
                                                                ";pwd=" & pUserPwd.Trim & ";")

@@ -1,4 +1,4 @@
--- Stored procedures called by 001_miroZa (several are shared with 004_DEx2Phone).
+-- Stored procedures called by miroZa (several are shared with DEx2Phone).
 -- Parameters are in the order of the callers' "?" marks (ODBC binds by position).
 -- Procedures run with the sql_mode in force when they are created: not strict, so an empty
 -- or over-long value is converted or cut as the callers expect.

@@ -1,4 +1,4 @@
--- Stored procedures called only by 004_DEx2Phone (the others are in the 001 and 002 files).
+-- Stored procedures called only by DEx2Phone (the others are in the miroZa and zalvoVo files).
 set sql_mode = 'NO_ENGINE_SUBSTITUTION';
 delimiter //
 

@@ -2,7 +2,7 @@ Imports System.Data.Odbc
 Imports Xunit
 
 ''' <summary>
-''' The agent desktop (001) as the program runs it: frmCMS from the config folder, on the database
+''' The agent desktop (miroZa) as the program runs it: frmCMS from the config folder, on the database
 ''' and the SIP control stand-in; its login timer opens frmLoginCMS. Calls from outside ring it as
 ''' SIP datagrams on the port it listens on.
 ''' </summary>

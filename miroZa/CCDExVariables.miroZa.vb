@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rest of CCDExVariables (003) that only the agent desktop uses: settings read from
+''' The rest of CCDExVariables (AlvaNor) that only the agent desktop uses: settings read from
 ''' CCDEx.ini and ccdex.ini, the SIP fail-over account, and the remote-command flags that
 ''' TimerRefresh polls.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Data.Odbc
 Imports System.Data.OleDb
 
 ''' <summary>
-''' The rest of ClassDataControles (003) that the agent desktop calls: captions of the field
+''' The rest of ClassDataControles (AlvaNor) that the agent desktop calls: captions of the field
 ''' dictionary filtered by language, renaming a caption, and one key of ccdextde.ini.
 ''' </summary>
 Partial Friend Class ClassDataControles

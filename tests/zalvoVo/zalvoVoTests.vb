@@ -2,7 +2,7 @@ Imports System.Data.Odbc
 Imports Xunit
 
 ''' <summary>
-''' The call distributor (002) as the program runs it: frmSmartAcd shown from the config folder, on
+''' The call distributor (zalvoVo) as the program runs it: frmSmartAcd shown from the config folder, on
 ''' the database and the SIP control stand-in.
 ''' </summary>
 Public Class zalvoVoTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The two settings of CCDExVariables (003) that the call distributor reads and that no shared file
+''' The two settings of CCDExVariables (AlvaNor) that the call distributor reads and that no shared file
 ''' declares: the cap on free stations queued per refresh, and the transfer log flag.
 ''' </summary>
 Partial Module CCDExVariables

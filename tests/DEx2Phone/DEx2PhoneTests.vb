@@ -2,7 +2,7 @@ Imports System.Data.Odbc
 Imports Xunit
 
 ''' <summary>
-''' The desk phone (004) as the program runs it: frmDeskPhoneLite from the config folder, on the
+''' The desk phone (DEx2Phone) as the program runs it: frmDeskPhoneLite from the config folder, on the
 ''' database and the SIP control stand-in. Calls from outside ring it as SIP datagrams on the port
 ''' it listens on.
 ''' </summary>

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The rest of ConnModule (003): the time and date helpers and the station's status row that the
-''' agent desktop (and the desk phone, 004) call.
+''' The rest of ConnModule (AlvaNor): the time and date helpers and the station's status row that the
+''' agent desktop (and the desk phone, DEx2Phone) call.
 ''' </summary>
 Partial Module ConnModule
 

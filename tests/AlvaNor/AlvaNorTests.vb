@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' The admin program (003) as it runs: from the config folder, Form1 starts up (data folder,
+''' The admin program (AlvaNor) as it runs: from the config folder, Form1 starts up (data folder,
 ''' connection settings, ODBC connections) and each of its buttons opens an admin screen.
 ''' </summary>
 Public Class AlvaNorTests
@@ -57,7 +57,7 @@ Public Class AlvaNorTests
     End Sub
 
     ''' <summary>
-    ''' The activation dialog as 001 opens it for this machine's MAC address (no licence row in the
+    ''' The activation dialog as miroZa opens it for this machine's MAC address (no licence row in the
     ''' database): a made-up key does not verify, so it is refused and nothing is activated.
     ''' </summary>
     <Fact>

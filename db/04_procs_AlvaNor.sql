@@ -1,4 +1,4 @@
--- Stored procedures called by 003_AlvaNor and by its shared code (linked into 001, 002, 004).
+-- Stored procedures called by AlvaNor and by its shared code (linked into miroZa, zalvoVo, DEx2Phone).
 -- The generic ones take table and column names as parameters and build the statement; values
 -- always go in as parameters (execute immediate ... using).
 -- Procedures that the shared code calls through spGetStoredProcParams (UpdateInsertDataTableSp,

@@ -1,4 +1,4 @@
--- Stored procedures called by 002_zalvoVo (the ACD); 004_DEx2Phone calls the last three too.
+-- Stored procedures called by zalvoVo (the ACD); DEx2Phone calls the last three too.
 set sql_mode = 'NO_ENGINE_SUBSTITUTION';
 delimiter //
 
