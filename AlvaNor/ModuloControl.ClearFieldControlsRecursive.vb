@@ -17,7 +17,7 @@ Partial Module ModuloControl
     Dim lvLngIndice As Integer
     Dim lvStrNombreControl As String = ""
     Dim lvBooErrorControl As Boolean = False
-    Dim lvLite As Object
+    Dim lvResultado As Object
 
     Try
       lvLngCantControles = lcwControlSel.Controls.Count
@@ -31,21 +31,21 @@ Partial Module ModuloControl
             ' Case Else and is walked as a container.
             Case "TEXTBOX", "MASKEDTEXTBOX", "COMBOBOX", "AXMASKEDBOX", "DATAGRID", _
                  "DATETIMEPICKER", "CHECKBOX", "RADIOBUTTON", "BUTTON", "LABEL"
-              lvLite = ClearControlsFieldsCtrlDetail(lcwControlSel.Controls(lvLngIndice), _
+              lvResultado = ClearControlsFieldsCtrlDetail(lcwControlSel.Controls(lvLngIndice), _
                                                      bcStrNombreTabla, bcStrNombreCampo)
               lvStrNombreControl = m_lvStrNombreControlErrorCtrl
-              If lvLite IsNot Nothing Then
+              If lvResultado IsNot Nothing Then
                 lvBooErrorControl = True
-                Return lvLite
+                Return lvResultado
               End If
             Case Else
               ' Any other control counts as a container; one without children returns Nothing and
               ' the loop continues.
-              lvLite = fnClearControlsTableFieldsRecursive(lcwControlSel.Controls(lvLngIndice), _
+              lvResultado = fnClearControlsTableFieldsRecursive(lcwControlSel.Controls(lvLngIndice), _
                                                            bcStrNombreTabla, bcStrNombreCampo)
-              If lvLite IsNot Nothing Then
+              If lvResultado IsNot Nothing Then
                 lvBooErrorControl = True
-                Return lvLite
+                Return lvResultado
               End If
           End Select
         Next

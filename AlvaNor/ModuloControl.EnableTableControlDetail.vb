@@ -173,15 +173,15 @@ Partial Module ModuloControl
                                 End If
                             Next
                             If stdTagSenti.ToUpper = stdNombreTabla.ToUpper Then
-                                Dim carcar As DateTimePicker
+                                Dim stdDateTimePicker As DateTimePicker
                                 ' The conversion to the Windows Forms DateTimePicker is
                                 ' late-bound. A different class that is also named DateTimePicker
                                 ' throws InvalidCastException here, which is caught below, and
                                 ' Enabled is not set.
-                                carcar = stdControlSelected
-                                ' carcar and stdControlSelected refer to the same object, so this
+                                stdDateTimePicker = stdControlSelected
+                                ' stdDateTimePicker and stdControlSelected refer to the same object, so this
                                 ' sets the control's own Enabled.
-                                carcar.Enabled = stdBAccion
+                                stdDateTimePicker.Enabled = stdBAccion
                             End If
 
                         End If
@@ -216,11 +216,11 @@ Partial Module ModuloControl
                                 End If
                             Next
                             If stdTagSenti.ToUpper = stdNombreTabla.ToUpper Then
-                                Dim carcar As CheckBox
+                                Dim stdCheckBox As CheckBox
                                 ' A class that only shares the name CheckBox throws
                                 ' InvalidCastException here, so the Enabled line below is not
                                 ' reached.
-                                carcar = stdControlSelected
+                                stdCheckBox = stdControlSelected
                                 stdControlSelected.Enabled = stdBAccion
                             End If
 
@@ -257,11 +257,11 @@ Partial Module ModuloControl
                                 End If
                             Next
                             If stdTagSenti.ToUpper = stdNombreTabla.ToUpper Then
-                                Dim carcar As RadioButton
+                                Dim stdRadioButton As RadioButton
                                 ' A class that only shares the name RadioButton throws
                                 ' InvalidCastException here, so the Enabled line below is not
                                 ' reached.
-                                carcar = stdControlSelected
+                                stdRadioButton = stdControlSelected
                                 stdControlSelected.Enabled = stdBAccion
                             End If
 
