@@ -15,7 +15,7 @@ Partial Module ModuloControl
     ByVal lcwFormulario As Form, _
     ByVal bcStrNombreTabla As String, ByVal bcStrNombreCampo As String)
 
-        Dim a_Not_Used_at_moment, _
+        Dim bcIntCantidadControles, _
         bcIntSinUso As Integer
         ' Within one nesting chain every loop has its own counter. bcIntFor2, bcIntFor3 and
         ' bcIntFor5 are reused only across Case branches that cannot run for the same control.
@@ -51,12 +51,12 @@ Partial Module ModuloControl
 
             ' Only the form's direct children are counted here. Deeper controls are reached only
             ' through the container cases below, never by recursion.
-            a_Not_Used_at_moment = lcwFormulario.Controls.Count
-            If a_Not_Used_at_moment > 0 Then
+            bcIntCantidadControles = lcwFormulario.Controls.Count
+            If bcIntCantidadControles > 0 Then
                 ' The upper bound is read once, when the loop starts. If the collection shrinks
                 ' during the walk, Item throws ArgumentOutOfRangeException and the Catch stops
                 ' everything.
-                For bcIntFor1 = 0 To a_Not_Used_at_moment - 1
+                For bcIntFor1 = 0 To bcIntCantidadControles - 1
                     ' Matching is on the short type name in upper case, so the namespace is
                     ' ignored and derived types do not match. For example, a DataGridView yields
                     ' "DATAGRIDVIEW", not "DATAGRID". A class MyTextBox derived from TextBox
