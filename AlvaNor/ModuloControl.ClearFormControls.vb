@@ -32,7 +32,7 @@ Partial Module ModuloControl
                     ' Types are matched by their exact class name in upper case, not by
                     ' inheritance. A class derived from TextBox under another name is skipped, and
                     ' a DataGridView (type name DATAGRIDVIEW) does not match the DATAGRID case.
-                    Select Case wformulario.Controls(i).GetType.Name.ToString.ToUpper
+                    Select Case wformulario.Controls(i).GetType.Name.ToUpper
                         ' This list of leaf types is repeated at every nesting level. A type added
                         ' here must be added to every copy, or it is cleared only where it was
                         ' added.

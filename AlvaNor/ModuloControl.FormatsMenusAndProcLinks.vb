@@ -160,7 +160,7 @@ Partial Module ModuloControl
         ' The appended ";" closes the last entry, so "NEW;EDIT" yields "NEW" and "EDIT".
         String0 = smiMenuItemsTobeSet + ";"
 
-        For Each CaracterValue In String0.ToString.Trim
+        For Each CaracterValue In String0.Trim
 
             If CaracterValue.ToString = ";" Then
 
@@ -245,7 +245,7 @@ Partial Module ModuloControl
 
         String0 = smiMenuItemsTobeSet + ";"
 
-        For Each CaracterValue In String0.ToString.Trim
+        For Each CaracterValue In String0.Trim
 
             If CaracterValue.ToString = ";" Then
 
@@ -344,7 +344,7 @@ Partial Module ModuloControl
         vCountAllMenuitems = 0
         Caracterstring = ""
 
-        For Each CaracterValue In (smiMenuItems + ";").ToString.Trim
+        For Each CaracterValue In (smiMenuItems + ";").Trim
 
             If CaracterValue.ToString = ";" Then
 

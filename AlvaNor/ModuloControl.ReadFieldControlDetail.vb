@@ -113,7 +113,7 @@ Partial Module ModuloControl
                                         ' There is no empty check here, unlike most other
                                         ' branches. Empty or blank-only text returns an empty
                                         ' String instead of Nothing.
-                                        SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                        SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                     Case "B"
                                         ' Text that is empty or only blanks returns Nothing.
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -177,7 +177,7 @@ Partial Module ModuloControl
                                         ' Empty text returns Nothing here, unlike the TextBox
                                         ' branch, which returns an empty String.
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                            SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                         End If
                                     Case "B"
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -233,7 +233,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S"
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                            SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                         End If
                                     Case "B"
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -396,7 +396,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S"
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                            SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                         End If
                                     Case "B"
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -448,7 +448,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S"
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                            SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                         End If
                                     Case "B"
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -496,7 +496,7 @@ Partial Module ModuloControl
                                             End If
                                         Case "S"
                                             If sddControlSelected.Text <> "" Then
-                                                SetDataControlsCtrlDetails = .Text.ToString.Trim
+                                                SetDataControlsCtrlDetails = .Text.Trim
                                             End If
                                         Case "B"
                                             If sddControlSelected.Text.Trim <> "" Then
@@ -546,7 +546,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S"
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                            SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                         End If
                                     Case "B"
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -595,7 +595,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S"
                                         If sddControlSelected.Text <> "" Then
-                                            SetDataControlsCtrlDetails = CStr(sddControlSelected.Text).ToString.Trim
+                                            SetDataControlsCtrlDetails = sddControlSelected.Text.Trim
                                         End If
                                     Case "B"
                                         If sddControlSelected.Text.Trim <> "" Then
@@ -655,7 +655,7 @@ Partial Module ModuloControl
                                             End If
                                         Case "S"
                                             If sddControlSelected.Text <> "" Then
-                                                SetDataControlsCtrlDetails = .Text.ToString.Trim
+                                                SetDataControlsCtrlDetails = .Text.Trim
                                             End If
                                         Case "B"
                                             If sddControlSelected.Text.Trim <> "" Then
@@ -756,7 +756,7 @@ Partial Module ModuloControl
                                             End If
                                         Case "S"
                                             If sddControlSelected.Text <> "" Then
-                                                SetDataControlsCtrlDetails = .Text.ToString.Trim
+                                                SetDataControlsCtrlDetails = .Text.Trim
                                             End If
                                         Case "B"
                                             If sddControlSelected.Text.Trim <> "" Then
@@ -810,7 +810,7 @@ Partial Module ModuloControl
                                             End If
                                         Case "S"
                                             If sddControlSelected.Text <> "" Then
-                                                SetDataControlsCtrlDetails = .Text.ToString.Trim
+                                                SetDataControlsCtrlDetails = .Text.Trim
                                             End If
                                         Case "B"
                                             If sddControlSelected.Text.Trim <> "" Then
@@ -864,7 +864,7 @@ Partial Module ModuloControl
                                             End If
                                         Case "S"
                                             If sddControlSelected.Text <> "" Then
-                                                SetDataControlsCtrlDetails = .Text.ToString.Trim
+                                                SetDataControlsCtrlDetails = .Text.Trim
                                             End If
                                         Case "B"
                                             If sddControlSelected.Text.Trim <> "" Then

@@ -154,7 +154,7 @@ Partial Module ModuloControl
                                     Case "B" ' si es boolean
                                         ' The raw text comes back as a String, not a Boolean, and
                                         ' empty text returns "" instead of Nothing.
-                                        pdtbObjPadre = CStr(scdControlSelected.Text)
+                                        pdtbObjPadre = scdControlSelected.Text
                                 End Select
                                 Return pdtbObjPadre()
                             End If
@@ -200,12 +200,12 @@ Partial Module ModuloControl
                                     Case "S" ' si es string
                                         If scdControlSelected.Text <> "" Then
                                             ' Trimmed, so " ABC " is returned as "ABC".
-                                            pdtbObjPadre = scdControlSelected.Text.ToString().Trim()
+                                            pdtbObjPadre = scdControlSelected.Text.Trim()
                                         End If
                                     Case "B" ' si es boolean
                                         ' As in MASKEDTEXTBOX, the text comes back as a String and
                                         ' empty text gives "".
-                                        pdtbObjPadre = CStr(scdControlSelected.Text)
+                                        pdtbObjPadre = scdControlSelected.Text
                                 End Select
                                 Return pdtbObjPadre()
                             End If
@@ -468,7 +468,7 @@ Partial Module ModuloControl
                                         If scdControlSelected.Text <> "" Then
                                             ' Trimmed before returning, unlike the TEXTBOX string
                                             ' branch.
-                                            pdtbObjPadre = txtMasked.Text.ToString.Trim
+                                            pdtbObjPadre = txtMasked.Text.Trim
                                         End If
                                     Case "B" ' si es boolean
                                         ' Blank text, spaces included, gives Nothing here because
@@ -639,7 +639,7 @@ Partial Module ModuloControl
                                     Case "S" ' si es string
                                         If scdControlSelected.Text <> "" Then
                                             ' Trimmed, like the COMBOBOX string branch.
-                                            pdtbObjPadre = cboBox.Text.ToString.Trim
+                                            pdtbObjPadre = cboBox.Text.Trim
                                         End If
                                     Case "B" ' si es boolean
                                         ' Blank text made only of spaces gives Nothing, because
@@ -749,7 +749,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S" ' si es string
                                         If scdControlSelected.Text <> "" Then
-                                            pdtbObjPadre = cboBox.Text.ToString.Trim
+                                            pdtbObjPadre = cboBox.Text.Trim
                                         End If
                                     Case "B" ' si es boolean
                                         If scdControlSelected.Text.Trim() <> "" Then
@@ -804,7 +804,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S" ' si es string
                                         If scdControlSelected.Text <> "" Then
-                                            pdtbObjPadre = cboBox.Text.ToString.Trim
+                                            pdtbObjPadre = cboBox.Text.Trim
                                         End If
                                     Case "B" ' si es boolean
                                         If scdControlSelected.Text.Trim() <> "" Then
@@ -860,7 +860,7 @@ Partial Module ModuloControl
                                         End If
                                     Case "S" ' si es string
                                         If scdControlSelected.Text <> "" Then
-                                            pdtbObjPadre = cboBox.Text.ToString.Trim
+                                            pdtbObjPadre = cboBox.Text.Trim
                                         End If
                                     Case "B" ' si es boolean
                                         If scdControlSelected.Text.Trim() <> "" Then

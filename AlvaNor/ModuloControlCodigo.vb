@@ -130,7 +130,7 @@ Partial Module ModuloControl
                                     Case "S"
                                         ' Emptiness is checked before trimming, so a text of only
                                         ' spaces returns an empty String rather than Nothing.
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         ' A text of only spaces returns Nothing. CBool accepts
                                         ' "True" or "False" and numeric text, where any nonzero
@@ -203,7 +203,7 @@ Partial Module ModuloControl
                                         ' here; it returns 0.0.
                                         If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CDbl(sddControlSelected.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(sddControlSelected.Text)
                                 End Select
@@ -266,7 +266,7 @@ Partial Module ModuloControl
                                         ' goes through CDbl, so "12.7" gives 12.7.
                                         If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CDbl(sddControlSelected.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(sddControlSelected.Text)
                                 End Select
@@ -520,7 +520,7 @@ Partial Module ModuloControl
                                     Case "I"
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CDbl(sddControlSelected.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(sddControlSelected.Text)
                                 End Select
@@ -584,7 +584,7 @@ Partial Module ModuloControl
                                         ' beyond the Integer range throws OverflowException.
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CInt(sddControlSelected.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(sddControlSelected.Text)
                                 End Select
@@ -707,7 +707,7 @@ Partial Module ModuloControl
                                         ' keeps the fraction.
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CInt(sddControlSelected.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(sddControlSelected.Text)
                                 End Select
@@ -766,7 +766,7 @@ Partial Module ModuloControl
                                         ' gives 13, and values beyond the Integer range throw.
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CInt(sddControlSelected.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = sddControlSelected.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(sddControlSelected.Text)
                                 End Select
@@ -953,7 +953,7 @@ Partial Module ModuloControl
                                         ' the even one: "12.7" gives 13.
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CInt(objcboCombo.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = objcboCombo.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = objcboCombo.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(objcboCombo.Text)
                                 End Select
@@ -1016,7 +1016,7 @@ Partial Module ModuloControl
                                         ' CInt rounding applies as in the COMBOBOXADV branch.
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CInt(objcboCombo.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = objcboCombo.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = objcboCombo.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(objcboCombo.Text)
                                 End Select
@@ -1079,7 +1079,7 @@ Partial Module ModuloControl
                                         ' CInt rounding applies as in the COMBOBOXADV branch.
                                         If Not sddControlSelected.Text = "0" And Not sddControlSelected.Text = "" Then arrOutputFieldsValues = CInt(objcboCombo.Text)
                                     Case "S"
-                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = objcboCombo.Text.ToString().Trim()
+                                        If Not sddControlSelected.Text = "" Then arrOutputFieldsValues = objcboCombo.Text.Trim()
                                     Case "B"
                                         If Not sddControlSelected.Text.Trim = "" Then arrOutputFieldsValues = CBool(objcboCombo.Text)
                                 End Select
