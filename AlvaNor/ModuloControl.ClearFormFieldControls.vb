@@ -43,8 +43,6 @@ Partial Module ModuloControl
         bcStrDescripCampo = ""
         bcStrTipoControlSeleccionado = ""
 
-        Dim _ntyp_coutner As String = ""
-
         ' Any exception ends the whole walk, and controls after the failing one are left as they
         ' were. A Nothing form also ends up in the Catch, at the first Controls access.
         Try
