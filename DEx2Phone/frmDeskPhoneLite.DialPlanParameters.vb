@@ -143,8 +143,8 @@ Partial Public Class frmDeskPhoneLite
                                     ' with lngrtng 0 and an empty rtng therefore matches every
                                     ' number. A negative lngrtng raises an error, which is caught
                                     ' and logged below.
-                                    Dim s_x_x_subPhoneNumber As String = Strings.Left(sppNumberDialed.Trim, vintPhoneLenghtSub)
-                                    If vstrProviderToRoute.Trim = s_x_x_subPhoneNumber.Trim Then
+                                    Dim dialedPrefix As String = Strings.Left(sppNumberDialed.Trim, vintPhoneLenghtSub)
+                                    If vstrProviderToRoute.Trim = dialedPrefix.Trim Then
                                         vintIteratePhoneLenght = vintPhoneLengthduringSearch
                                         If String.IsNullOrEmpty(ccdexDataReader.Item("pre").ToString) = False Then
                                             vstrSumOfVstrPrfxAll = ccdexDataReader.Item("pre")
@@ -261,8 +261,8 @@ Partial Public Class frmDeskPhoneLite
                                         vstrProviderToRoute = ""
                                     End If
                                     vintLocalcurrentstep = 10
-                                    Dim s_x_x_subPhoneNumber As String = Strings.Left(sppNumberDialed.Trim, vintPhoneLenghtSub)
-                                    If vstrProviderToRoute.Trim = s_x_x_subPhoneNumber.Trim Then
+                                    Dim dialedPrefix As String = Strings.Left(sppNumberDialed.Trim, vintPhoneLenghtSub)
+                                    If vstrProviderToRoute.Trim = dialedPrefix.Trim Then
                                         vintIteratePhoneLenght = vintPhoneLengthduringSearch
                                         If String.IsNullOrEmpty(dbDataReader.Item("pre").ToString) = False Then
                                             vstrSumOfVstrPrfxAll = dbDataReader.Item("pre")

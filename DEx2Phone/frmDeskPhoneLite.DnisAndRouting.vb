@@ -30,8 +30,8 @@ Partial Public Class frmDeskPhoneLite
         Dim vintError As Integer = 0
         Dim vstrSQL As String = ""
 
-        Dim voctrAcBberrD As Odbc.OdbcDataReader
-        Dim voletrAcBberrD As OleDb.OleDbDataReader
+        Dim odbcReader As Odbc.OdbcDataReader
+        Dim oledbReader As OleDb.OleDbDataReader
 
         Dim vCommand1stStColor As String = ""
         Dim intCount As Integer = 0
@@ -41,8 +41,8 @@ Partial Public Class frmDeskPhoneLite
             If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
                 ' ODBC call escape syntax, which the driver maps to the stored procedure.
                 vstrSQL = "{call spGetSQLLstdtAcDnis55115 }"
-                Dim armTreatment As New Odbc.OdbcCommand(vstrSQL, sqlConncnConCCDEx)
-                armTreatment.CommandType = CommandType.StoredProcedure
+                Dim odbcCmd As New Odbc.OdbcCommand(vstrSQL, sqlConncnConCCDEx)
+                odbcCmd.CommandType = CommandType.StoredProcedure
 
                 Try
                     ' The other loaders share sqlConncnConCCDEx, so it is closed on both the
@@ -50,24 +50,24 @@ Partial Public Class frmDeskPhoneLite
                     ' throws.
                     sqlConncnConCCDEx.Open()
 
-                    voctrAcBberrD = armTreatment.ExecuteReader()
+                    odbcReader = odbcCmd.ExecuteReader()
 
                     ' vintError marks progress: 4 once the reader is open, 9 once rows are being
                     ' read.
                     vintError = 4
 
-                    If voctrAcBberrD.HasRows Then
+                    If odbcReader.HasRows Then
 
                         vintError = 9 ' Expression problem 
 
-                        Do While (voctrAcBberrD.Read())
+                        Do While (odbcReader.Read())
                             ' Validation for empty data in tables 
-                            If Not String.IsNullOrEmpty(voctrAcBberrD("PH").ToString()) Then
-                                vstrArraySkillSetDNISPhones(intCount) = voctrAcBberrD("PH").ToString().Trim
+                            If Not String.IsNullOrEmpty(odbcReader("PH").ToString()) Then
+                                vstrArraySkillSetDNISPhones(intCount) = odbcReader("PH").ToString().Trim
                             End If
 
-                            If Not String.IsNullOrEmpty(voctrAcBberrD("RtnId").ToString()) Then
-                                vstrArraySkillSetDNISMenus(intCount) = voctrAcBberrD("RtnId").ToString().Trim
+                            If Not String.IsNullOrEmpty(odbcReader("RtnId").ToString()) Then
+                                vstrArraySkillSetDNISMenus(intCount) = odbcReader("RtnId").ToString().Trim
                             End If
 
                             ' The index moves on even when PH or RtnId is empty. This keeps the
@@ -93,27 +93,27 @@ Partial Public Class frmDeskPhoneLite
                     WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString)
                 End Try
 
-                Dim voletrAcBberr As New OleDb.OleDbCommand(vstrSQL, OledbConnCCDEx1)
-                voletrAcBberr.CommandType = CommandType.Text
+                Dim oledbCmd As New OleDb.OleDbCommand(vstrSQL, OledbConnCCDEx1)
+                oledbCmd.CommandType = CommandType.Text
 
                 Try
                     OledbConnCCDEx1.Open()
 
-                    voletrAcBberrD = voletrAcBberr.ExecuteReader()
+                    oledbReader = oledbCmd.ExecuteReader()
 
                     vintError = 4
 
-                    If voletrAcBberrD.HasRows Then
+                    If oledbReader.HasRows Then
 
                         vintError = 9 ' Expression problem 
 
                         ' For a SELECT, RecordsAffected is -1, so both arrays start empty. The
                         ' check below grows them one slot per row. With 3 rows, both end with
                         ' upper bound 2.
-                        ReDim vstrArraySkillSetDNISPhones(0 To voletrAcBberrD.RecordsAffected)
-                        ReDim vstrArraySkillSetDNISMenus(0 To voletrAcBberrD.RecordsAffected)
+                        ReDim vstrArraySkillSetDNISPhones(0 To oledbReader.RecordsAffected)
+                        ReDim vstrArraySkillSetDNISMenus(0 To oledbReader.RecordsAffected)
 
-                        Do While (voletrAcBberrD.Read())
+                        Do While (oledbReader.Read())
                             ' Both arrays grow together, so they always keep the same length.
                             If intCount > UBound(vstrArraySkillSetDNISPhones) Then
                                 ReDim Preserve vstrArraySkillSetDNISPhones(intCount)
@@ -121,12 +121,12 @@ Partial Public Class frmDeskPhoneLite
                             End If
 
                             ' Validation for empty data in tables 
-                            If Not String.IsNullOrEmpty(voletrAcBberrD("PH").ToString()) Then
-                                vstrArraySkillSetDNISPhones(intCount) = voletrAcBberrD("PH").ToString().Trim
+                            If Not String.IsNullOrEmpty(oledbReader("PH").ToString()) Then
+                                vstrArraySkillSetDNISPhones(intCount) = oledbReader("PH").ToString().Trim
                             End If
 
-                            If Not String.IsNullOrEmpty(voletrAcBberrD("RtnId").ToString()) Then
-                                vstrArraySkillSetDNISMenus(intCount) = voletrAcBberrD("RtnId").ToString().Trim
+                            If Not String.IsNullOrEmpty(oledbReader("RtnId").ToString()) Then
+                                vstrArraySkillSetDNISMenus(intCount) = oledbReader("RtnId").ToString().Trim
                             End If
 
                             intCount = intCount + 1
@@ -166,8 +166,8 @@ Partial Public Class frmDeskPhoneLite
 
         Dim vCommand1stStColor As String = ""
 
-        Dim voctrAcBberrD As Odbc.OdbcDataReader
-        Dim voletrAcBberrD As OleDb.OleDbDataReader
+        Dim odbcReader As Odbc.OdbcDataReader
+        Dim oledbReader As OleDb.OleDbDataReader
 
         Dim vstrSQL As String = ""
         vintError = 0
@@ -187,17 +187,17 @@ Partial Public Class frmDeskPhoneLite
                 If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
 
                     vCommand1stStColor = "{call spGetSQLlstdtCfstts35108 (?)}"
-                    Dim armTreatment As New Odbc.OdbcCommand(vCommand1stStColor, sqlConncnConCCDEx)
-                    armTreatment.CommandType = CommandType.StoredProcedure
+                    Dim odbcCmd As New Odbc.OdbcCommand(vCommand1stStColor, sqlConncnConCCDEx)
+                    odbcCmd.CommandType = CommandType.StoredProcedure
 
                     Try
                         ' campaign 
-                        Dim parID As Odbc.OdbcParameter = armTreatment.Parameters.Add("@prfle", Odbc.OdbcType.NVarChar, 60)
+                        Dim parID As Odbc.OdbcParameter = odbcCmd.Parameters.Add("@prfle", Odbc.OdbcType.NVarChar, 60)
                         ' The ? placeholder is positional and the parameter name is only a label.
                         ' Parameters must be added in the same order as their placeholders.
                         parID.Value = vboolProfileCampaign.Trim
                     Catch ex As Exception
-                        armTreatment.Dispose()
+                        odbcCmd.Dispose()
                         ' Exit Sub still runs the outer Finally, so the status file is closed.
                         Exit Sub
                     End Try
@@ -205,22 +205,22 @@ Partial Public Class frmDeskPhoneLite
                     Try
                         sqlConncnConCCDEx.Open()
 
-                        voctrAcBberrD = armTreatment.ExecuteReader()
+                        odbcReader = odbcCmd.ExecuteReader()
 
                         vintError = 4
 
-                        If voctrAcBberrD.HasRows Then
+                        If odbcReader.HasRows Then
 
                             vintError = 9
                             intCount = 0
-                            Do While (voctrAcBberrD.Read())
-                                If Not String.IsNullOrEmpty(voctrAcBberrD("sttus").ToString()) Then
+                            Do While (odbcReader.Read())
+                                If Not String.IsNullOrEmpty(odbcReader("sttus").ToString()) Then
                                     ' Write, not WriteLine, is used here, so statuses are appended
                                     ' with no line break between them.
-                                    vStreamStatus.Write(voctrAcBberrD("sttus").ToString().Trim())
+                                    vStreamStatus.Write(odbcReader("sttus").ToString().Trim())
 
                                     'fill status color array
-                                    If Not String.IsNullOrEmpty(voctrAcBberrD("sttusClor").ToString()) Then
+                                    If Not String.IsNullOrEmpty(odbcReader("sttusClor").ToString()) Then
                                         ' Grows the array by one slot per status, holding 0
                                         ' when the colour is empty, so colours keep in step
                                         ' with the statuses.
@@ -228,7 +228,7 @@ Partial Public Class frmDeskPhoneLite
                                         ' Val reads the leading number of the text. "255" gives
                                         ' 255, "12ab" gives 12, and text with no leading number
                                         ' gives 0.
-                                        vlstStatusColorArray(intCount) = Val(voctrAcBberrD("sttusClor"))
+                                        vlstStatusColorArray(intCount) = Val(odbcReader("sttusClor"))
                                         intCount = intCount + 1
                                     Else
                                         ReDim Preserve vlstStatusColorArray(0 To intCount)
@@ -255,32 +255,32 @@ Partial Public Class frmDeskPhoneLite
                         WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                     End Try
 
-                    Dim voletrAcBberr As New OleDb.OleDbCommand(vstrSQL, OledbConnCCDEx1)
-                    voletrAcBberr.CommandType = CommandType.Text
+                    Dim oledbCmd As New OleDb.OleDbCommand(vstrSQL, OledbConnCCDEx1)
+                    oledbCmd.CommandType = CommandType.Text
                     ' OLE DB text commands bind ? placeholders by position, and the name "@prfle"
                     ' is not matched.
-                    voletrAcBberr.Parameters.AddWithValue("@prfle", vboolProfileCampaign.Trim)
+                    oledbCmd.Parameters.AddWithValue("@prfle", vboolProfileCampaign.Trim)
 
                     Try
                         OledbConnCCDEx1.Open()
 
-                        voletrAcBberrD = voletrAcBberr.ExecuteReader()
+                        oledbReader = oledbCmd.ExecuteReader()
 
                         vintError = 4
 
-                        If voletrAcBberrD.HasRows Then
+                        If oledbReader.HasRows Then
 
                             vintError = 9 ' Expression problem 
 
-                            Do While (voletrAcBberrD.Read())
+                            Do While (oledbReader.Read())
 
-                                If Not String.IsNullOrEmpty(voletrAcBberrD("sttus").ToString()) Then
-                                    vStreamStatus.Write(voletrAcBberrD("sttus").ToString().Trim())
+                                If Not String.IsNullOrEmpty(oledbReader("sttus").ToString()) Then
+                                    vStreamStatus.Write(oledbReader("sttus").ToString().Trim())
 
                                     'fill status color array
-                                    If Not String.IsNullOrEmpty(voletrAcBberrD("sttusClor").ToString()) Then
+                                    If Not String.IsNullOrEmpty(oledbReader("sttusClor").ToString()) Then
                                         ReDim Preserve vlstStatusColorArray(0 To intCount)
-                                        vlstStatusColorArray(intCount) = Val(voletrAcBberrD("sttusClor"))
+                                        vlstStatusColorArray(intCount) = Val(oledbReader("sttusClor"))
                                         intCount = intCount + 1
                                     Else
                                         ReDim Preserve vlstStatusColorArray(0 To intCount)
@@ -320,8 +320,8 @@ Partial Public Class frmDeskPhoneLite
         Dim vintError As Integer
         Dim vstrSQL As String = ""
 
-        Dim voctrAcBberrD As Odbc.OdbcDataReader
-        Dim voletrAcBberrD As OleDb.OleDbDataReader
+        Dim odbcReader As Odbc.OdbcDataReader
+        Dim oledbReader As OleDb.OleDbDataReader
 
         Dim vCommand1stStColor As String = ""
         Dim intCount As Integer = 0
@@ -330,32 +330,32 @@ Partial Public Class frmDeskPhoneLite
             If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
 
                 vCommand1stStColor = "{call spGetSQLSpAcRatv55102 (?)}"
-                Dim armTreatment As New Odbc.OdbcCommand(vCommand1stStColor, sqlConncnConCCDEx)
-                armTreatment.CommandType = CommandType.StoredProcedure
+                Dim odbcCmd As New Odbc.OdbcCommand(vCommand1stStColor, sqlConncnConCCDEx)
+                odbcCmd.CommandType = CommandType.StoredProcedure
 
                 Try
-                    Dim paramObject As Odbc.OdbcParameter = armTreatment.Parameters.Add("@IdRtnKyPd", Odbc.OdbcType.NVarChar, 15)
+                    Dim paramObject As Odbc.OdbcParameter = odbcCmd.Parameters.Add("@IdRtnKyPd", Odbc.OdbcType.NVarChar, 15)
                     paramObject.Value = frpSrcKey.Trim
                 Catch ex As Exception
-                    armTreatment.Dispose()
+                    odbcCmd.Dispose()
                 End Try
 
                 Try
 
                     sqlConncnConCCDEx.Open()
 
-                    voctrAcBberrD = armTreatment.ExecuteReader()
+                    odbcReader = odbcCmd.ExecuteReader()
 
                     vintError = 4
 
-                    If voctrAcBberrD.HasRows Then
+                    If odbcReader.HasRows Then
 
                         vintError = 9 ' Expression problem 
                         intCount = 0
 
-                        Do While (voctrAcBberrD.Read())
+                        Do While (odbcReader.Read())
                             ' Validation for empty data in tables 
-                            If Not String.IsNullOrEmpty(voctrAcBberrD("rtnOptDs").ToString()) Then
+                            If Not String.IsNullOrEmpty(odbcReader("rtnOptDs").ToString()) Then
 
                                 ' Each row with a non-empty rtnOptDs adds 5, so three such rows
                                 ' give 15.
@@ -382,27 +382,27 @@ Partial Public Class frmDeskPhoneLite
                     WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
 
-                Dim voletrAcBberr As New OleDb.OleDbCommand(vstrSQL, OledbConnCCDEx1)
-                voletrAcBberr.CommandType = CommandType.Text
+                Dim oledbCmd As New OleDb.OleDbCommand(vstrSQL, OledbConnCCDEx1)
+                oledbCmd.CommandType = CommandType.Text
                 ' The ? placeholder is bound by position, not by the "@IdRtnKyPd" name.
-                voletrAcBberr.Parameters.AddWithValue("@IdRtnKyPd", frpSrcKey.Trim)
+                oledbCmd.Parameters.AddWithValue("@IdRtnKyPd", frpSrcKey.Trim)
 
                 Try
                     OledbConnCCDEx1.Open()
 
-                    voletrAcBberrD = voletrAcBberr.ExecuteReader()
+                    oledbReader = oledbCmd.ExecuteReader()
 
                     vintError = 4
 
-                    If voletrAcBberrD.HasRows Then
+                    If oledbReader.HasRows Then
 
                         vintError = 9 ' Expression problem 
                         intCount = 0
 
-                        Do While (voletrAcBberrD.Read())
+                        Do While (oledbReader.Read())
                             ' Validation for empty data in tables 
 
-                            If Not String.IsNullOrEmpty(voletrAcBberrD("rtnOptDs").ToString()) Then
+                            If Not String.IsNullOrEmpty(oledbReader("rtnOptDs").ToString()) Then
 
                                 intCount = intCount + 5
 
@@ -442,8 +442,8 @@ Partial Public Class frmDeskPhoneLite
         vstrcaller_client = ""
         vstrPHNamePhoneDNIS = ""
 
-        Dim voctrAcBberrD As Odbc.OdbcDataReader
-        Dim voletrAcBberrD As OleDb.OleDbDataReader
+        Dim odbcReader As Odbc.OdbcDataReader
+        Dim oledbReader As OleDb.OleDbDataReader
 
         Dim stSettingAccessKey As String = ""
 
@@ -455,40 +455,40 @@ Partial Public Class frmDeskPhoneLite
                 If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
 
                     vstrCommand = "{call spGetSQLSpDnis55115 (?)}"
-                    Dim armTreatment As New Odbc.OdbcCommand(vstrCommand, sqlConncnConCCDEx)
-                    armTreatment.CommandType = CommandType.StoredProcedure
+                    Dim odbcCmd As New Odbc.OdbcCommand(vstrCommand, sqlConncnConCCDEx)
+                    odbcCmd.CommandType = CommandType.StoredProcedure
 
                     Try
-                        Dim paramObject As Odbc.OdbcParameter = armTreatment.Parameters.Add("@RtnId", Odbc.OdbcType.NVarChar, 60)
+                        Dim paramObject As Odbc.OdbcParameter = odbcCmd.Parameters.Add("@RtnId", Odbc.OdbcType.NVarChar, 60)
                         paramObject.Value = uagRtngId.Trim
                     Catch ex As Exception
-                        armTreatment.Dispose()
+                        odbcCmd.Dispose()
                         Exit Sub
                     End Try
 
                     Try
                         sqlConncnConCCDEx.Open()
 
-                        voctrAcBberrD = armTreatment.ExecuteReader()
+                        odbcReader = odbcCmd.ExecuteReader()
 
                         vintError = 4
 
-                        If voctrAcBberrD.HasRows Then
+                        If odbcReader.HasRows Then
 
                             vintError = 9
                             vlngGotItDest = 0
                             ' loop for all records in dtAcDnis55115
 
-                            Do While (voctrAcBberrD.Read())
+                            Do While (odbcReader.Read())
                                 ' Validation for empty data in tables 
-                                If Not String.IsNullOrEmpty(voctrAcBberrD("PH").ToString()) Then
-                                    vstrPhoneResult = voctrAcBberrD("PH").ToString().Trim
+                                If Not String.IsNullOrEmpty(odbcReader("PH").ToString()) Then
+                                    vstrPhoneResult = odbcReader("PH").ToString().Trim
                                 Else
                                     vstrPhoneResult = ""
                                 End If
 
-                                If Not String.IsNullOrEmpty(voctrAcBberrD("RtnId").ToString()) Then
-                                    vstrMenuDNIS = voctrAcBberrD("RtnId").ToString().Trim
+                                If Not String.IsNullOrEmpty(odbcReader("RtnId").ToString()) Then
+                                    vstrMenuDNIS = odbcReader("RtnId").ToString().Trim
                                 Else
                                     vstrMenuDNIS = ""
                                 End If
@@ -518,33 +518,33 @@ Partial Public Class frmDeskPhoneLite
                         WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                     End Try
 
-                    Dim voletrAcBberr As New OleDb.OleDbCommand(vstrcaller_client, OledbConnCCDEx1)
-                    voletrAcBberr.CommandType = CommandType.Text
-                    voletrAcBberr.Parameters.AddWithValue("@RtnId", uagRtngId.Trim)
+                    Dim oledbCmd As New OleDb.OleDbCommand(vstrcaller_client, OledbConnCCDEx1)
+                    oledbCmd.CommandType = CommandType.Text
+                    oledbCmd.Parameters.AddWithValue("@RtnId", uagRtngId.Trim)
 
                     ' If Open fails here, the catch below logs the exception with code 1002.
                     OledbConnCCDEx1.Open()
 
-                    voletrAcBberrD = voletrAcBberr.ExecuteReader()
+                    oledbReader = oledbCmd.ExecuteReader()
 
                     vintError = 4
 
-                    If voletrAcBberrD.HasRows Then
+                    If oledbReader.HasRows Then
 
                         vintError = 9
                         vlngGotItDest = 0
                         ' loop for all records in dtAcDnis55115
 
-                        Do While (voletrAcBberrD.Read())
+                        Do While (oledbReader.Read())
                             'Validation for empty data in tables 
-                            If Not String.IsNullOrEmpty(voletrAcBberrD("PH").ToString()) Then
-                                vstrPhoneResult = voletrAcBberrD("PH").ToString().Trim
+                            If Not String.IsNullOrEmpty(oledbReader("PH").ToString()) Then
+                                vstrPhoneResult = oledbReader("PH").ToString().Trim
                             Else
                                 vstrPhoneResult = ""
                             End If
 
-                            If Not String.IsNullOrEmpty(voletrAcBberrD("RtnId").ToString()) Then
-                                vstrMenuDNIS = voletrAcBberrD("RtnId").ToString().Trim
+                            If Not String.IsNullOrEmpty(oledbReader("RtnId").ToString()) Then
+                                vstrMenuDNIS = oledbReader("RtnId").ToString().Trim
                             Else
                                 vstrMenuDNIS = ""
                             End If
