@@ -495,7 +495,7 @@ Partial Public Class frmDeskPhoneLite
 
                                 ' The match ignores case and surrounding spaces, so "menu1 "
                                 ' equals "MENU1".
-                                If vstrMenuDNIS.Trim.ToUpper = uagRtngId.ToString().Trim.ToUpper Then
+                                If vstrMenuDNIS.Trim.ToUpper = uagRtngId.Trim.ToUpper Then
                                 End If
 
                             Loop
@@ -549,7 +549,7 @@ Partial Public Class frmDeskPhoneLite
                                 vstrMenuDNIS = ""
                             End If
 
-                            If vstrMenuDNIS.Trim.ToUpper = uagRtngId.ToString().Trim.ToUpper Then
+                            If vstrMenuDNIS.Trim.ToUpper = uagRtngId.Trim.ToUpper Then
                             End If
                         Loop
 

@@ -572,7 +572,7 @@ Partial Public Class frmDeskPhoneLite
                     ' Devices are matched by their exact friendly name, "speakers" or
                     ' "headphones", ignoring case and spaces. Every other endpoint is left alone,
                     ' and only active ones get a new volume.
-                    If dev.FriendlyName.ToString().ToLower().Trim() = "speakers" Then
+                    If dev.FriendlyName.ToLower().Trim() = "speakers" Then
                         ' The "x" mark is cleared whenever a matching device is found, whether or
                         ' not it is active.
                         If lblimgspk.Text = "x" Then
@@ -587,7 +587,7 @@ Partial Public Class frmDeskPhoneLite
                             ' as 0.5.
                             dev.AudioEndpointVolume.MasterVolumeLevelScalar = vSnSoundPercent / 100
                         End If
-                    ElseIf dev.FriendlyName.ToString().ToLower().Trim() = "headphones" Then
+                    ElseIf dev.FriendlyName.ToLower().Trim() = "headphones" Then
                         If lblimgspk.Text = "x" Then
                             lblimgspk.Text = ""
                         End If

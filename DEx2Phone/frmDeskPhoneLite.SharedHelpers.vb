@@ -311,7 +311,7 @@ Partial Public Class frmDeskPhoneLite
     ''' </summary>
     Private Sub RemoveCallIdFromListFailed(ByVal pCallId As String)
         For lIndex As Integer = 0 To UBound(gArrayCallIdIncomingCallList)
-            If CStr(gArrayCallIdIncomingCallList(lIndex)) = pCallId Then
+            If gArrayCallIdIncomingCallList(lIndex) = pCallId Then
                 gArrayCallIdIncomingCallList(lIndex) = ""
             End If
         Next
@@ -322,7 +322,7 @@ Partial Public Class frmDeskPhoneLite
     ''' </summary>
     Public Function FindCallIdTimeStarted(ByVal pCallId As String) As Date
         For lIndex As Integer = 0 To UBound(gArrayCallIdIncomingCallList)
-            If CStr(gArrayCallIdIncomingCallList(lIndex)) = pCallId And lIndex <= UBound(gArrayRingingStartIncomingCallList) Then
+            If gArrayCallIdIncomingCallList(lIndex) = pCallId And lIndex <= UBound(gArrayRingingStartIncomingCallList) Then
                 If IsDate(gArrayRingingStartIncomingCallList(lIndex)) Then Return CDate(gArrayRingingStartIncomingCallList(lIndex))
             End If
         Next
