@@ -3,8 +3,7 @@ Imports System.Data.OleDb
 Imports System.IO
 
 ''' <summary>
-''' Members the form's handlers call that the first commit holds nowhere, as the agent desktop
-''' (frmCMS) has them written.
+''' Members the form's handlers call, written as the agent desktop (frmCMS) has them.
 ''' </summary>
 Partial Public Class frmDeskPhoneLite
 
