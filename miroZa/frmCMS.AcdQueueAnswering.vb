@@ -337,14 +337,14 @@ Partial Public Class frmCMS
                 vlngLineAcdNo = FindLine()
                 ' The step counter holds 50 here and 51 below only as markers. The catch block
                 ' writes them to the log to show how far the sub got.
-                vintRespnseStep = NCBRESET
+                vintRespnseStep = 50
                 If vlngLineAcdNo = -1 Then
                     vStrComments = "NO LINE IS FREE"
                     vboolTransferingCallToStationOnStart = False
                     Exit Sub
                 End If
             End If
-            vintRespnseStep = NCBASTAT
+            vintRespnseStep = 51
             ' The per-line arrays are indexed by the line number from FindLine, so each one must
             ' be sized to cover every line it can return. These values are set before AcceptCall.
             vArrayStartDialAttempt(vlngLineAcdNo) = Now

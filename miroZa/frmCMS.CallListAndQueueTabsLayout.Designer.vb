@@ -78,7 +78,7 @@ Partial Class frmCMS
         Me.tstbtnStopWave.Image = CType(resources.GetObject("tstbtnStopWave.Image"), System.Drawing.Image)
         Me.tstbtnStopWave.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tstbtnStopWave.Name = "tstbtnStopWave"
-        Me.tstbtnStopWave.Size = New System.Drawing.Size(NCBASTAT, 22)
+        Me.tstbtnStopWave.Size = New System.Drawing.Size(51, 22)
         Me.tstbtnStopWave.Text = "Stop"
         Me.tstbtnStopWave.ToolTipText = "Stop"
         Me.ToolStripLabel8.Name = "ToolStripLabel8"
@@ -337,7 +337,7 @@ Partial Class frmCMS
         Me.btnFindQ.Size = New System.Drawing.Size(32, 57)
         Me.btnFindQ.TabIndex = 372
         Me.btnFindQ.UseVisualStyleBackColor = True
-        Me.Label56.Location = New System.Drawing.Point(6, NCBASTAT)
+        Me.Label56.Location = New System.Drawing.Point(6, 51)
         Me.Label56.Name = "Label56"
         Me.Label56.Size = New System.Drawing.Size(84, 16)
         Me.Label56.TabIndex = 22
@@ -596,7 +596,7 @@ Partial Class frmCMS
         Me.btnFindQV.Size = New System.Drawing.Size(32, 57)
         Me.btnFindQV.TabIndex = 372
         Me.btnFindQV.UseVisualStyleBackColor = True
-        Me.Label85.Location = New System.Drawing.Point(6, NCBASTAT)
+        Me.Label85.Location = New System.Drawing.Point(6, 51)
         Me.Label85.Name = "Label85"
         Me.Label85.Size = New System.Drawing.Size(84, 16)
         Me.Label85.TabIndex = 22
@@ -766,7 +766,7 @@ Partial Class frmCMS
         Me.Button3.Size = New System.Drawing.Size(32, 57)
         Me.Button3.TabIndex = 372
         Me.Button3.UseVisualStyleBackColor = True
-        Me.Label82.Location = New System.Drawing.Point(6, NCBASTAT)
+        Me.Label82.Location = New System.Drawing.Point(6, 51)
         Me.Label82.Name = "Label82"
         Me.Label82.Size = New System.Drawing.Size(84, 16)
         Me.Label82.TabIndex = 22

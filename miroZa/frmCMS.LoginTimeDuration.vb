@@ -858,7 +858,7 @@ ExCalc:
                         prm1 = Cmd1.Parameters.Add("@tmfin", OdbcType.DateTime)
                         prm1.Value = varLoginDialerEndTime
 
-                        prm1 = Cmd1.Parameters.Add("@tmDur", OdbcType.NVarChar, NCBRESET)
+                        prm1 = Cmd1.Parameters.Add("@tmDur", OdbcType.NVarChar, 50)
                         prm1.Value = varElapsedTime.Trim()
 
                         prm1 = Cmd1.Parameters.Add("@hh", OdbcType.NVarChar, 2)
@@ -873,7 +873,7 @@ ExCalc:
                         prm1 = Cmd1.Parameters.Add("@ss", OdbcType.NVarChar, 2)
                         prm1.Value = Strings.Right(varElapsedTime, 2)
 
-                        prm1 = Cmd1.Parameters.Add("@tmeDur", OdbcType.NVarChar, NCBRESET)
+                        prm1 = Cmd1.Parameters.Add("@tmeDur", OdbcType.NVarChar, 50)
                         prm1.Value = varElapsedETime.Trim()
 
                         prm1 = Cmd1.Parameters.Add("@ehh", OdbcType.NVarChar, 2)
@@ -885,7 +885,7 @@ ExCalc:
                         prm1 = Cmd1.Parameters.Add("@ess", OdbcType.NVarChar, 2)
                         prm1.Value = Strings.Right(varElapsedETime, 2)
 
-                        prm1 = Cmd1.Parameters.Add("@tmtDur", OdbcType.NVarChar, NCBRESET)
+                        prm1 = Cmd1.Parameters.Add("@tmtDur", OdbcType.NVarChar, 50)
                         prm1.Value = varTotalDurnTime.Trim()
 
                         prm1 = Cmd1.Parameters.Add("@thh", OdbcType.NVarChar, 2)

@@ -339,9 +339,9 @@ Partial Public Class frmCMS
 
                 varStrStatusUserAccionFromDialerAuto = ""
 
-                ' Pauses the UI thread for NCBRESET milliseconds between dropping the call and
+                ' Pauses the UI thread for 50 milliseconds between dropping the call and
                 ' starting the next dial.
-                Sleep(NCBRESET)
+                Sleep(50)
 
                 If vboolStopDialerButtonPressed = True Then
                     'the agent pressed the button stop dialer while the system was 

@@ -127,7 +127,7 @@ Partial Public Class frmCMS
 
                             vstrNumberToTransfer = vfullDialString(Me.cmbNumberToDial.Text.Trim)
 
-                            System.Threading.Thread.Sleep(NCBRESET)
+                            System.Threading.Thread.Sleep(50)
 
                             If Me.cmbNumberToDial.Text.Trim = "" Then
                                 Exit Sub
@@ -173,7 +173,7 @@ Partial Public Class frmCMS
 
                             vstrNumberToTransfer = vfullDialString(Me.cmbNumberToDial.Text.Trim)
 
-                            System.Threading.Thread.Sleep(NCBRESET)
+                            System.Threading.Thread.Sleep(50)
 
                             vSipAddress = "sip:" + vstrNumberToTransfer + "@" + vstrVoIpSIPProxyServer
 
@@ -196,7 +196,7 @@ Partial Public Class frmCMS
                                                             Me.ListAudioOut.SelectedIndex - 1)
                             If vResult = False Then ErrorMessages()
 
-                            System.Threading.Thread.Sleep(NCBRESET)
+                            System.Threading.Thread.Sleep(50)
 
                         End If
                     End If
@@ -305,7 +305,7 @@ Partial Public Class frmCMS
 
                 vDialString = vfullDialString(Me.cmbNumberToDial.Text.Trim)
 
-                System.Threading.Thread.Sleep(NCBRESET)
+                System.Threading.Thread.Sleep(50)
 
                 oHoldValue = "sip:" + vDialString + "@" + vstrVoIpSIPProxyServer
 
