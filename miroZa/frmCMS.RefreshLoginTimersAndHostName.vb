@@ -346,7 +346,7 @@ Partial Public Class frmCMS
         NotifyIcon1.Visible = False  'Hide the notifyicon
     End Sub
 
-    Private Sub frmDeskPhoneLite_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmCMS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Minimising sends the program to the tray. The form is hidden and leaves the taskbar
         ' until the tray icon is double-clicked.
         If WindowState = FormWindowState.Minimized Then  'If the window was minimized
