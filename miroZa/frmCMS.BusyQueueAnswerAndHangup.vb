@@ -238,7 +238,7 @@ Partial Public Class frmCMS
     ''' </summary>
     Public Sub fmTAPIExHangupRejecting()
         Dim CallId As String
-        Dim varCasYUZ As Integer
+        Dim vintStep As Integer
         Try
 
 
@@ -254,10 +254,10 @@ Partial Public Class frmCMS
             End If
             Dim boolLineRejected As Boolean = False
             If vBoolOnRecordingCall(cboLineSel.SelectedIndex) = True Then
-                varCasYUZ = 3
+                vintStep = 3
                 boolLineRejected = True
                 fmTAPIExStopRecord(vstrVoIpSipFileNameBeingRecorded(cboLineSel.SelectedIndex), cboLineSel.SelectedIndex)
-                varCasYUZ = 4
+                vintStep = 4
             End If
             ' When the agent already hung up remotely, no RejectCall is sent. The flag is
             ' consumed, so the next rejection takes the normal path.
@@ -283,12 +283,12 @@ Partial Public Class frmCMS
                 CCDExVariables.vboolRemoteHangUpPhoneByAgent = False
             End If
             State = 2
-            varCasYUZ = 2
+            vintStep = 2
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineRejectNoIdle = False
             CCDExVariables.vboolOnCallRingingDoubleLineDescartedOnOfferingMsg = False
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineToMsg = False
             Call ClearVariableCallingNow()
-            varCasYUZ = 5
+            vintStep = 5
             If boolLineRejected = False Then
                 varCallTypeRecordingCallNow(cboLineSel.SelectedIndex) = "InBound"
                 varPDGroupClientCallingNow(cboLineSel.SelectedIndex) = varGroupClientCallingNow.Trim
@@ -305,7 +305,7 @@ Partial Public Class frmCMS
     ''' REJECTED.
     ''' </summary>
     Public Sub fmTAPIExHangupRejectingBusyQueue(ByVal CallId As String, ByVal pcallerid As String, ByVal pDateStart As DateTime)
-        Dim varCasYUZ As Integer
+        Dim vintStep As Integer
         Dim boolLineRejected As Boolean
         Dim endingcall, startingcall As DateTime
 
@@ -330,7 +330,7 @@ Partial Public Class frmCMS
             UpdateCallQueueDuration(0, pcallerid.Trim, vstrVoIpSipLoginUserId.Trim, varSalesmanId.Trim, "REJECTED BUSY", "REJECTED BUSY", CallId, gvstrGralUserLoggedInEnployeeGroup.Trim, pDateStart, endingcall, 1)
             CCDExVariables.vgboolPDIncomingcallDetectedTimerRemoteAttendedCall = False
             State = 2
-            varCasYUZ = 2
+            vintStep = 2
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineRejectNoIdle = False
             CCDExVariables.vboolOnCallRingingDoubleLineDescartedOnOfferingMsg = False
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineToMsg = False

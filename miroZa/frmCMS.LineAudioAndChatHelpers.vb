@@ -191,12 +191,12 @@ Partial Public Class frmCMS
         End If
         'set sound speaker control
 
-        Dim vgb As Long
+        Dim vlngWaveOutVolume As Long
         cadena = ""
-        ret = waveOutGetVolume(0, vgb)
+        ret = waveOutGetVolume(0, vlngWaveOutVolume)
         ' waveOutGetVolume keeps the left channel in the low word, and the last four hex digits
         ' are that word. Example: &H40002000 gives "&h2000", which CLng turns into 8192.
-        cadena = "&h" + Strings.Right(Hex(vgb), 4)
+        cadena = "&h" + Strings.Right(Hex(vlngWaveOutVolume), 4)
         If vlongVolumenSpeakerDefaul = 0 Then
             SliderSpkVol.Value = CLng(cadena)
         Else

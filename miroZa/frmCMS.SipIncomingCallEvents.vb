@@ -133,8 +133,8 @@ Partial Public Class frmCMS
     Private Sub vsuao_OnIncomingCall(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent) Handles vsuao.OnIncomingCall
         Dim vintVarCalllerIdType As Integer
         Dim mvblnExtensionFound As Boolean
-        Dim varWarningThing As Integer
-        Dim varbrianTextLine As String
+        Dim vintStep As Integer
+        Dim varQueueCallerLabel As String
         Dim rwDataGrid As DataGridViewRow
         Dim intX As Integer
 
@@ -142,39 +142,39 @@ Partial Public Class frmCMS
         UpdateStatusCallStationMon2("Incoming Call")
         PhoneNumberOnCllerIdMissed = ""
         varClientNameIncomingCall = ""
-        ' varWarningThing is a progress marker only: it is appended to the 40005 log entry in the
+        ' vintStep is a progress marker only: it is appended to the 40005 log entry in the
         ' Catch at the end, so a logged number points at the last step reached before the
         ' exception. Numbers repeat and skip, so search for the value rather than assume an order.
-        varWarningThing = 0
+        vintStep = 0
         intX = 0
-        varWarningThing = 1
+        vintStep = 1
         lblDisplayInfo.Text = "Incoming call"
         ' While another line is busy, the new call is answered and sent to the busy queue instead
         ' of ringing here. mvboolRejectingCallDonotRecord is set before that hand-off. The rest of
         ' the handler still runs and lists the call.
         If FindAnyLineBusy() = True Then
             StopTone()
-            varbrianTextLine = "NOPHONE"
+            varQueueCallerLabel = "NOPHONE"
             ' The queue label prefers userName, then displayName, and stays "NOPHONE" when both
             ' are blank.
             If e.userName.Trim <> "" Then
-                varbrianTextLine = e.userName.Trim
+                varQueueCallerLabel = e.userName.Trim
             Else
-                If e.displayName.Trim <> "" Then varbrianTextLine = e.displayName.Trim
+                If e.displayName.Trim <> "" Then varQueueCallerLabel = e.displayName.Trim
             End If
             mvboolRejectingCallDonotRecord = True
 
-            fmTAPIExAnswerAndTransferOnBusyQueue(e.callId, varbrianTextLine, Now)
+            fmTAPIExAnswerAndTransferOnBusyQueue(e.callId, varQueueCallerLabel, Now)
         Else
             StartTone()
             ClearVariableCallingNow()
         End If
         m_vstrToURIDNISacdRoutingQueue = e.toURI.Trim
         If IsNumeric(e.toURI) Then
-            varWarningThing = 100
+            vintStep = 100
             m_vstrToURIDNISacdRoutingQueue = e.toURI.Trim
         Else
-            varWarningThing = 101
+            vintStep = 101
             ' InStr gives the 1-based position of "@", and Left keeps up to and including it. For
             ' example, "1234@host" gives "1234@". With no "@", InStr returns 0 and the result is
             ' an empty string.
@@ -182,10 +182,10 @@ Partial Public Class frmCMS
         End If
 
         m_vstrToURIDNISacdRoutingQueue = ClearCallerPhoneNumber(m_vstrToURIDNISacdRoutingQueue)
-        varWarningThing = 2
+        vintStep = 2
         vboolErrorOnOfferingbyloadformAnswering = False
-        varWarningThing = 6
-        varWarningThing = 7
+        vintStep = 6
+        vintStep = 7
         RingCount2 = (RingCount2 + 1)
         WriteLogFilesCallCenter("Skill:" & m_vstrToURIDNISCallStation.Trim)
         Try
@@ -193,13 +193,13 @@ Partial Public Class frmCMS
             ' Caller-ID parsing, the grid row and the list entry are built only for call IDs that
             ' FindCallIdFromList does not report.
             If Not FindCallIdFromList(e.callId) Then
-                varWarningThing = 8
-                varWarningThing = 9
+                vintStep = 8
+                vintStep = 9
 
-                varWarningThing = 10
+                vintStep = 10
                 If vboolPDDialerRunningOnPBx = True Then
 
-                    varWarningThing = 11
+                    vintStep = 11
 
                     ' On the PBX, a numeric name is checked against the inbound dial plan. A
                     ' non-numeric name counts as an extension when it is shorter than
@@ -222,9 +222,9 @@ Partial Public Class frmCMS
                     End If
                     If mvblnExtensionFound = True Then
 
-                        varWarningThing = 12
+                        vintStep = 12
                         vboolInternalIncomingCallPBX = True
-                        varWarningThing = 13
+                        vintStep = 13
                         ' Internal calls take userName first. External calls below take
                         ' displayName first.
                         If e.userName.Length <> 0 Then
@@ -234,9 +234,9 @@ Partial Public Class frmCMS
                         End If
 
                     Else
-                        varWarningThing = 15
+                        vintStep = 15
                         vboolInternalIncomingCallPBX = False
-                        varWarningThing = 16
+                        vintStep = 16
 
                         If e.displayName.Length <> 0 Then
                             vCallerName = e.displayName.Trim
@@ -244,22 +244,22 @@ Partial Public Class frmCMS
                             vCallerName = e.userName
                         End If
                     End If
-                    varWarningThing = 17
+                    vintStep = 17
                 Else
-                    varWarningThing = 18
+                    vintStep = 18
                     ' Type 0 prefers displayName and type 1 prefers userName. Any other value
                     ' leaves vCallerName from the previous call unchanged.
                     If vlngOnInboundCallerIdType = 0 Then
-                        varWarningThing = 19
+                        vintStep = 19
                         If e.displayName.Length <> 0 Then
                             vCallerName = e.displayName
                         Else
                             vCallerName = e.userName
                         End If
                     Else
-                        varWarningThing = 20
+                        vintStep = 20
                         If vlngOnInboundCallerIdType = 1 Then
-                            varWarningThing = 21
+                            vintStep = 21
                             If e.userName.Length <> 0 Then
                                 vCallerName = e.userName
                             Else
@@ -268,85 +268,85 @@ Partial Public Class frmCMS
                         End If
                     End If
 
-                    varWarningThing = 24
+                    vintStep = 24
                 End If
-                varWarningThing = 25
+                vintStep = 25
                 ' A non-numeric caller name is not used as the number. The user part of fromURI up
                 ' to "@" is used instead.
                 If IsNumeric(vCallerName) Then
-                    varWarningThing = 25
+                    vintStep = 25
                     phonenumberOnCallerId = vCallerName
                 Else
-                    varWarningThing = 26
+                    vintStep = 26
                     phonenumberOnCallerId = Strings.Left(e.fromURI.Trim, InStr(1, e.fromURI.Trim, "@", CompareMethod.Text))
 
                 End If
-                varWarningThing = 27
+                vintStep = 27
                 vstrLastphonenumberOnIncomingCall = ClearCallerPhoneNumber(phonenumberOnCallerId)
                 phonenumberOnCallerId = ClearCallerPhoneNumber(phonenumberOnCallerId)
                 PhoneNumberOnCllerIdMissed = phonenumberOnCallerId.Trim
-                varWarningThing = 29
+                vintStep = 29
                 lblDisplayInfo.Text = "Caller " & vCallerName & " " & phonenumberOnCallerId
 
                 lblCallerInfo.Text = "Name " & vCallerName & " Phone " & phonenumberOnCallerId
-                varWarningThing = 31
+                vintStep = 31
                 WriteLogFilesCallerId("icaller.dat", phonenumberOnCallerId.Trim)
                 vboolPDIncomingcallWebBrowserLoadDialogBox = True
                 vstrPDIncomingcallCallerIdWebBrowserLoadDialogBox = vCallerName & " " & phonenumberOnCallerId
-                varWarningThing = 32
+                vintStep = 32
                 ' "NOPHONE" is the marker for an unknown caller. Rows and lists then store
                 ' "NOPHONE" with placeholder texts.
                 If phonenumberOnCallerId.Trim <> "" And phonenumberOnCallerId.Trim <> "NOPHONE" Then
-                    varWarningThing = 34
+                    vintStep = 34
                     ' Client fields and the lookup are filled only when no line is busy, so the
                     ' data of a call in progress is not overwritten.
                     If FindAnyLineBusy() = False Then
                         txtPhoneClient.Text = phonenumberOnCallerId.Trim
                         varClientNameIncomingCall = FindIncomingCallerName(phonenumberOnCallerId.Trim)
                         cmbNumberToDial.Text = phonenumberOnCallerId
-                        varWarningThing = 33
+                        vintStep = 33
                         FindClientDataFields(cmbNumberToDial.Text.Trim)
                         varPDPhoneClientCallingInboundNow(cboLineSel.SelectedIndex) = phonenumberOnCallerId
                     End If
-                    varWarningThing = 34
+                    vintStep = 34
                     varClientPhoneIncomingCall = txtPhoneClient.Text
                     ' The name is read from the per-line array of the selected line even when the
                     ' lookup above was skipped.
                     varClientNameIncomingCall = varPDNameClientCallingInboundNow(cboLineSel.SelectedIndex)
                 Else
-                    varWarningThing = 35
+                    vintStep = 35
                     phonenumberOnCallerId = "NOPHONE"
                     varClientPhoneIncomingCall = "Can not get caller id"
                     varClientNameIncomingCall = "Can not get Caller Name"
 
                 End If
 
-                varWarningThing = 36
+                vintStep = 36
                 ' The name falls back to the raw caller name so that the grid row and the list
                 ' never get an empty name.
                 If varClientNameIncomingCall = "" Then varClientNameIncomingCall = vCallerName
-                varWarningThing = 37
+                vintStep = 37
                 rwDataGrid = New DataGridViewRow
                 rwDataGrid.CreateCells(Me.dgrdGrdIncomingCall, phonenumberOnCallerId.Trim, varClientNameIncomingCall.Trim, e.callId.ToString.Trim)
                 nCount = Me.dgrdGrdIncomingCall.Rows.Add(rwDataGrid)
                 Me.dgrdGrdIncomingCall.Refresh()
-                varWarningThing = 39
+                vintStep = 39
                 ptFound = False
                 idxElement = 0
-                varWarningThing = 40
+                vintStep = 40
                 ' Entries are written at index gIdx - 1 after a ReDim to gIdx, so the top slot
                 ' UBound is never filled and the scan stops at UBound - 1. For example, after
                 ' three calls the array has slots 0..3, with calls in 0..2.
                 If UBound(gArrayCallIdIncomingCallList) > 0 Then
-                    varWarningThing = 41
+                    vintStep = 41
 
                     Try
                         For intX = 0 To UBound(gArrayCallIdIncomingCallList) - 1
-                            varWarningThing = 42
+                            vintStep = 42
                             ' Call IDs are compared trimmed and case-insensitively. A repeat of a
                             ' known ID only refreshes its ring count instead of adding an entry.
                             If gArrayCallIdIncomingCallList(intX).Trim.ToUpper = e.callId.Trim.ToUpper Then
-                                varWarningThing = 43
+                                vintStep = 43
                                 ptFound = True
                                 idxElement = intX
                                 Exit For
@@ -358,16 +358,16 @@ Partial Public Class frmCMS
 
                 End If
 
-                varWarningThing = 45
+                vintStep = 45
                 If ptFound = False Then
-                    varWarningThing = 46
+                    vintStep = 46
                     Try
                         gIdxCallIdICall = gIdxCallIdICall + 1
                         gIdxCallerIdICall = gIdxCallerIdICall + 1
                         gIdxCallerNameICall = gIdxCallerNameICall + 1
                         gIdxRingCountICall = gIdxRingCountICall + 1
 
-                        varWarningThing = 47
+                        vintStep = 47
                         'ACTUALIZANDO CONTADORES DE AGENTES
                         m_vcntCountForTotalOfferedCallsInbound = m_vcntCountForTotalOfferedCallsInbound + 1
                         ' Every newly listed call is counted as offered and also as abandoned up
@@ -376,24 +376,24 @@ Partial Public Class frmCMS
                         ' abandoned.
                         m_vcntCountForTotalAdbandoneCallsInbound = m_vcntCountForTotalAdbandoneCallsInbound + 1
                         ReDim Preserve gArrayCallIdIncomingCallList(gIdxCallerIdICall)
-                        varWarningThing = 48
+                        vintStep = 48
                         ReDim Preserve gArrayCallerIdIncomingCallList(gIdxCallerIdICall)
 
-                        varWarningThing = 49
+                        vintStep = 49
                         ReDim Preserve gArrayCallerNameIncomingCallList(gIdxCallerNameICall)
-                        varWarningThing = 50
+                        vintStep = 50
                         ReDim Preserve gArrayRingingIncomingCallList(gIdxRingCountICall)
                         ReDim Preserve gArrayRingingStartIncomingCallList(gIdxCallerIdICall)
-                        varWarningThing = 51
+                        vintStep = 51
                         ' All four lists are written at the same index gIdx - 1. A later read at
                         ' gIdxCallerIdICall - 1 therefore refers to the most recently appended
                         ' call.
                         gArrayCallIdIncomingCallList(gIdxCallerIdICall - 1) = e.callId
-                        varWarningThing = 52
+                        vintStep = 52
                         gArrayCallerIdIncomingCallList(gIdxCallerIdICall - 1) = phonenumberOnCallerId
-                        varWarningThing = 53
+                        vintStep = 53
                         gArrayCallerNameIncomingCallList(gIdxCallerNameICall - 1) = varClientNameIncomingCall.Trim
-                        varWarningThing = 54
+                        vintStep = 54
                         gArrayRingingIncomingCallList(gIdxRingCountICall - 1) = varRingingIncomingCall
 
                         gArrayRingingStartIncomingCallList(gIdxCallerIdICall - 1) = Now
@@ -402,15 +402,15 @@ Partial Public Class frmCMS
                     End Try
 
                 Else
-                    varWarningThing = 55
+                    vintStep = 55
                     gArrayRingingIncomingCallList(idxElement) = varRingingIncomingCall
                 End If
 
-                varWarningThing = 56
+                vintStep = 56
             End If
-            varWarningThing = 57
+            vintStep = 57
             If Me.dgrdGrdIncomingCall.RowCount > 0 Then Me.dgrdGrdIncomingCall.Rows(0).Selected = True
-            varWarningThing = 58
+            vintStep = 58
             If vboolInternalIncomingCallPBX = True Then
                 vintVarCalllerIdType = 1
             Else
@@ -464,38 +464,38 @@ Partial Public Class frmCMS
             Else
 
 
-                varWarningThing = 62
+                vintStep = 62
                 ' While a predictive campaign runs, the dialer answers. The agent-alert timer
                 ' flags below are left untouched.
                 If vgBoolPredictiveDialerCampaignStarted = True Then
-                    varWarningThing = 63
-                    varWarningThing = 65
+                    vintStep = 63
+                    vintStep = 65
                     fmTAPIExAnswerPredictive()
                 Else
-                    varWarningThing = 66
+                    vintStep = 66
                     varDialerIncomingCallDetected = True
-                    varWarningThing = 67
+                    vintStep = 67
                     If FindAnyLineBusy() = False Then
-                        varWarningThing = 68
+                        vintStep = 68
                         ' The Local flag is True only when this form is the dialer's active form,
                         ' and the shared flag is set either way. Once the dialog box is loaded,
                         ' the flags change only if no timer has started and the incoming call pad
                         ' is not running.
                         If vboolPDIncomingcallDetectedDialogBoxLoaded = False Then
-                            varWarningThing = 69
+                            vintStep = 69
                             If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
-                                varWarningThing = 71
+                                vintStep = 71
                                 vgboolPDIncomingcallDetectedTimerStartedLocal = True
                                 vgboolPDIncomingcallDetectedTimerStarted = True
                             Else
-                                varWarningThing = 74
+                                vintStep = 74
                                 vgboolPDIncomingcallDetectedTimerStartedLocal = False
                                 vgboolPDIncomingcallDetectedTimerStarted = True
                             End If
                         Else
-                            varWarningThing = 75
+                            vintStep = 75
                             If vboolRunningIncomingCallPad = False Then
-                                varWarningThing = 76
+                                vintStep = 76
                                 If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
                                     If vgboolPDIncomingcallDetectedTimerStarted = False Then
                                         vgboolPDIncomingcallDetectedTimerStartedLocal = True
@@ -507,35 +507,35 @@ Partial Public Class frmCMS
                                         vgboolPDIncomingcallDetectedTimerStarted = True
                                     End If
                                 End If
-                                varWarningThing = 77
+                                vintStep = 77
                             End If
                         End If
                     Else
-                        varWarningThing = 78
+                        vintStep = 78
                         If vboolPDDisallowAgentsManageMultipleCallsCampaign = True Then
-                            varWarningThing = 79
+                            vintStep = 79
                             If vboolPDDialerRunningOnPBx = True Then
                                 ' Each of these actions only records a progress marker. No call is
                                 ' answered or rejected here.
                                 Select Case vintActionOnDisallowAgentsManageMultipleCalls
                                     Case 0
-                                        varWarningThing = 82
+                                        vintStep = 82
 
                                     Case 1
-                                        varWarningThing = 80
+                                        vintStep = 80
                                     Case 2
                                     Case Else
                                 End Select
                             Else
-                                varWarningThing = 81
-                                varWarningThing = 82
+                                vintStep = 81
+                                vintStep = 82
 
                             End If
 
                         Else
-                            varWarningThing = 84
+                            vintStep = 84
                             If vboolPDIncomingcallDetectedDialogBoxLoaded = False Then
-                                varWarningThing = 85
+                                vintStep = 85
                                 If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
                                     vgboolPDIncomingcallDetectedTimerStartedLocal = True
                                     vgboolPDIncomingcallDetectedTimerStarted = True
@@ -545,17 +545,17 @@ Partial Public Class frmCMS
                                 End If
 
                             Else
-                                varWarningThing = 87
+                                vintStep = 87
                                 If vboolRunningIncomingCallPad = False Then
-                                    varWarningThing = 88
+                                    vintStep = 88
                                     If UCase(vstrActiveFormOnDialer) = UCase(Me.Name) Then
-                                        varWarningThing = 89
+                                        vintStep = 89
                                         If vgboolPDIncomingcallDetectedTimerStarted = False Then
                                             vgboolPDIncomingcallDetectedTimerStartedLocal = True
                                             vgboolPDIncomingcallDetectedTimerStarted = True
                                         End If
                                     Else
-                                        varWarningThing = 90
+                                        vintStep = 90
                                         If vgboolPDIncomingcallDetectedTimerStarted = False Then
                                             vgboolPDIncomingcallDetectedTimerStartedLocal = False
                                             vgboolPDIncomingcallDetectedTimerStarted = True
@@ -565,7 +565,7 @@ Partial Public Class frmCMS
                             End If
 
                         End If
-                        varWarningThing = 94
+                        vintStep = 94
 
                     End If
                 End If
@@ -573,12 +573,12 @@ Partial Public Class frmCMS
             End If
             WriteLogFilesCallCenter("------------[OnIncomingCall. Ending. ]----------------")
         Catch errorIncoming As Exception
-            UpdateLog("Error 40005 " & errorIncoming.Message & " " & varWarningThing, CurDir().Trim & "\Logfile.txt")
+            UpdateLog("Error 40005 " & errorIncoming.Message & " " & vintStep, CurDir().Trim & "\Logfile.txt")
         End Try
     End Sub
 
     Private Sub vsuao_OnIncomingCallRingingStart(ByVal sender As System.Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStartEvent) Handles vsuao.OnIncomingCallRingingStart
-        Dim varWarningThing As Long
+        Dim vintStep As Long
         UpdateStatusCallStationMon2("Ringing")
 
         ' Ring handling and counting happen only while no line is busy. Busy-line calls are queued
@@ -587,7 +587,7 @@ Partial Public Class frmCMS
             If vboolVoIpSipCheckPlayRingTone = True Then
                 StartTone()
             End If
-            varWarningThing = 0
+            vintStep = 0
             RingCount = RingCount + 1
             ' The ring count is what OnIncomingCall stores into gArrayRingingIncomingCallList for
             ' this call.
