@@ -485,7 +485,7 @@ Partial Public Class frmCMS
 
 
             vintPos = 7
-            varFormatDateInUse = FormatDateInUse(CDate(Now))
+            varFormatDateInUse = FormatDateInUse(Now)
             vstrSqlStatement2012 = "Update dtAgTmBk25120 set tmlft = ? where dt = ? and slsmid = ?"
             Try
                 ' A new connection replaces the shared field on each call.

@@ -96,7 +96,7 @@ Partial Public Class frmCMS
                 ' On a holiday the whole span is charged at twice the normal hourly price and
                 ' recorded as extra-rate time, while hlstHour and varmlstmto stay 0. With hPrc 10,
                 ' hlstePrc becomes 20, and a 2 hour session earns 7200 × 20 / 3600 = 40.
-                hlstePrc = CDbl(hlstePrc * 2)
+                hlstePrc = hlstePrc * 2
                 WriteLogFilesCallCenter("On Hollyday. Calculating elapsed time")
                 intStep = 6
                 varDurnTime = varLoginDialerStartTime
@@ -138,7 +138,7 @@ Partial Public Class frmCMS
                     ' seconds. With a price of 36 per hour the rate is 0.01, so 5415 seconds earn
                     ' 54.15.
                     varCalculatedHlstmto = (hlstePrc / 3600)
-                    varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                    varminlstemtoperHour = varCalculatedHlstmto * rDuration
                 Else
                     varElapsedTime = ""
                     varmlstmto = 0
@@ -237,7 +237,7 @@ Partial Public Class frmCMS
                                                                  String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                                  String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                                 varCalculatedHlstmto = (hlstHour / 3600)
-                                                varmlstmto = CDbl(varCalculatedHlstmto * rDuration)
+                                                varmlstmto = varCalculatedHlstmto * rDuration
                                             Else
                                                 varElapsedETime = ""
                                                 varminlstemtoperHour = 0
@@ -281,7 +281,7 @@ Partial Public Class frmCMS
                                                                   String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                                   String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                                 varCalculatedHlstmto = (hlstePrc / 3600)
-                                                varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                                varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                             Else
                                                 varElapsedTime = ""
                                                 varmlstmto = 0
@@ -330,7 +330,7 @@ Partial Public Class frmCMS
                                                              String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                              String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstHour / 3600)
-                                            varmlstmto = CDbl(varCalculatedHlstmto * rDuration)
+                                            varmlstmto = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedTime = ElapsedTimeMS(varLoginDialerStartTime, lstHoursDur)
                                             varmlstmto = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, lstHoursDur, hlstHour)
@@ -354,7 +354,7 @@ Partial Public Class frmCMS
                                                               String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                               String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstePrc / 3600)
-                                            varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                            varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedETime = ElapsedTimeMS(lstHoursDur, varLoginDialerEndTime)
                                             varminlstemtoperHour = ElapsedTimeInSecondsAmount(lstHoursDur, varLoginDialerEndTime, hlstePrc)
@@ -400,7 +400,7 @@ Partial Public Class frmCMS
                                                              String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                              String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstHour / 3600)
-                                            varmlstmto = CDbl(varCalculatedHlstmto * rDuration)
+                                            varmlstmto = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedTime = ElapsedTimeMS(lstHoursDur, varLoginDialerEndTime)
                                             varmlstmto = ElapsedTimeInSecondsAmount(lstHoursDur, varLoginDialerEndTime, hlstHour)
@@ -424,7 +424,7 @@ Partial Public Class frmCMS
                                                               String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                               String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstePrc / 3600)
-                                            varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                            varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedETime = ElapsedTimeMS(varLoginDialerStartTime, lstHoursDur)
                                             varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, lstHoursDur, hlstePrc)
@@ -466,7 +466,7 @@ Partial Public Class frmCMS
                                                               String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                               String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstePrc / 3600)
-                                            varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                            varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedTime = ""
                                             varmlstmto = 0
@@ -549,7 +549,7 @@ Partial Public Class frmCMS
                                                              String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                              String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstHour / 3600)
-                                            varmlstmto = CDbl(varCalculatedHlstmto * rDuration)
+                                            varmlstmto = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedETime = ""
                                             varminlstemtoperHour = 0
@@ -587,7 +587,7 @@ Partial Public Class frmCMS
                                                               String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                               String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                             varCalculatedHlstmto = (hlstePrc / 3600)
-                                            varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                            varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                         Else
                                             varElapsedTime = ""
                                             varmlstmto = 0
@@ -632,7 +632,7 @@ Partial Public Class frmCMS
                                                          String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                          String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                         varCalculatedHlstmto = (hlstHour / 3600)
-                                        varmlstmto = CDbl(varCalculatedHlstmto * rDuration)
+                                        varmlstmto = varCalculatedHlstmto * rDuration
                                     Else
                                         varElapsedTime = ElapsedTimeMS(varLoginDialerStartTime, lstHoursDur)
                                         varmlstmto = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, lstHoursDur, hlstHour)
@@ -654,7 +654,7 @@ Partial Public Class frmCMS
                                                           String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                           String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                         varCalculatedHlstmto = (hlstePrc / 3600)
-                                        varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                        varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                     Else
                                         varElapsedETime = ElapsedTimeMS(lstHoursDur, varLoginDialerEndTime)
                                         varminlstemtoperHour = ElapsedTimeInSecondsAmount(lstHoursDur, varLoginDialerEndTime, hlstePrc)
@@ -696,7 +696,7 @@ Partial Public Class frmCMS
                                                          String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                          String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                         varCalculatedHlstmto = (hlstHour / 3600)
-                                        varmlstmto = CDbl(varCalculatedHlstmto * rDuration)
+                                        varmlstmto = varCalculatedHlstmto * rDuration
                                     Else
                                         varElapsedTime = ElapsedTimeMS(lstHoursDur, varLoginDialerEndTime)
                                         varmlstmto = ElapsedTimeInSecondsAmount(lstHoursDur, varLoginDialerEndTime, hlstHour)
@@ -718,7 +718,7 @@ Partial Public Class frmCMS
                                                           String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                           String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                         varCalculatedHlstmto = (hlstePrc / 3600)
-                                        varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                        varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                     Else
                                         varElapsedETime = ElapsedTimeMS(varLoginDialerStartTime, lstHoursDur)
                                         varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, lstHoursDur, hlstePrc)
@@ -758,7 +758,7 @@ Partial Public Class frmCMS
                                                           String.Format(Str(Int(Int(rDuration / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                                                           String.Format(Str(Int(rDuration Mod 60)), "00").Trim.PadLeft(2, "0")
                                         varCalculatedHlstmto = (hlstePrc / 3600)
-                                        varminlstemtoperHour = CDbl(varCalculatedHlstmto * rDuration)
+                                        varminlstemtoperHour = varCalculatedHlstmto * rDuration
                                     Else
                                         varElapsedTime = ""
                                         varmlstmto = 0
