@@ -282,7 +282,7 @@ Partial Public Class frmCMS
             Else
                 CCDExVariables.vboolRemoteHangUpPhoneByAgent = False
             End If
-            State = 2
+            State = STATE_HANGINGUP
             vintStep = 2
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineRejectNoIdle = False
             CCDExVariables.vboolOnCallRingingDoubleLineDescartedOnOfferingMsg = False
@@ -329,7 +329,7 @@ Partial Public Class frmCMS
             End If
             UpdateCallQueueDuration(0, pcallerid.Trim, vstrVoIpSipLoginUserId.Trim, varSalesmanId.Trim, "REJECTED BUSY", "REJECTED BUSY", CallId, gvstrGralUserLoggedInEnployeeGroup.Trim, pDateStart, endingcall, 1)
             CCDExVariables.vgboolPDIncomingcallDetectedTimerRemoteAttendedCall = False
-            State = 2
+            State = STATE_HANGINGUP
             vintStep = 2
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineRejectNoIdle = False
             CCDExVariables.vboolOnCallRingingDoubleLineDescartedOnOfferingMsg = False

@@ -116,8 +116,8 @@ Partial Public Class frmCMS
                                            vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
             End Select
 
-            State = 1
-            AnswerType = 0
+            State = STATE_DIALING
+            AnswerType = ANSWERTYPE_NONE
 
             ' Both branches set the same dialing flags. Only vboolPDDialerDialingManual depends on
             ' whether a preview campaign is running.
@@ -268,8 +268,8 @@ Partial Public Class frmCMS
             End If
 
 
-            State = 1
-            AnswerType = 0
+            State = STATE_DIALING
+            AnswerType = ANSWERTYPE_NONE
 
             ' If the Try above threw before assigning, newphonenumbertodial is Nothing. VB treats
             ' Nothing = "" as True, so that case also stops here.

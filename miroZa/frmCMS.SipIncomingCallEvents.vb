@@ -56,7 +56,7 @@ Partial Public Class frmCMS
             If tlpCallDispositions.Visible = True Then
                 tlpCallDispositions.Visible = False
             End If
-            State = 2
+            State = STATE_HANGINGUP
             vBoolchkStatusDialer = False
             varCallConnectedTalking = False
             vBoolOnAutoAnsweringCall = False
@@ -105,7 +105,7 @@ Partial Public Class frmCMS
             vboolOnCallRingingDoubleLineMsgDisplayed = False
             varDialerIncomingCallCanceled = False
             vboolRemoteAnswerOnIncomingCall = False
-            State = 0
+            State = STATE_IDLE
             If m_vboolExcecutePropietaryAsteriskCommand = False Then
                 lblDisplayInfo.Text = "Idle"
                 varStatusPhoneLine = "Idle"

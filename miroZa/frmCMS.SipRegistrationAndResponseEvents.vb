@@ -234,7 +234,7 @@ Partial Public Class frmCMS
                 tlpCallDispositions.Visible = False
             End If
 
-            State = 2
+            State = STATE_HANGINGUP
 
             ' For dialer calls, manual dialing hangs up the held call and drops the line with no
             ' redial. Otherwise Timer2 dials the next number unless the agent pressed Stop Dialer.
@@ -323,7 +323,7 @@ Partial Public Class frmCMS
             vBoolchkStatusDialer = False
             varCallConnectedTalking = False
 
-            State = 2
+            State = STATE_HANGINGUP
 
             If tlpCallDispositions.Visible = True Then
                 tlpCallDispositions.Visible = False
@@ -461,7 +461,7 @@ Partial Public Class frmCMS
             m_gvlngTotalLinesOpenNow += 1
 
             If gmboolvarDialerOnOutBoundCall Then 'open line
-                State = 3
+                State = STATE_CONNECTING
                 m_vintAgentWrapupTimeCallTypeInbound(e.lineNo) = 0
                 m_vStrIncomingCallAgentCallId(e.lineNo) = ""
                 intAuxVarCodeGoTo = 18
