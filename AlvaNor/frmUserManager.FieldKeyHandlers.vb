@@ -95,13 +95,13 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub cmbPayment_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
-            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
             If e.KeyCode = Keys.Enter Then
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -124,10 +124,10 @@ Partial Public Class frmUserManager
         ' With no child controls, GetNextControl could never return a focusable control and the Do
         ' loop below would never exit. This check keeps the loop from starting in that case.
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
@@ -136,7 +136,7 @@ Partial Public Class frmUserManager
                     ' TabStop set, so hidden, disabled and non-tab-stop controls are passed over.
                     ' A Nothing result is never focused; the next pass asks again starting from
                     ' Nothing.
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -164,14 +164,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtUserId_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUserId.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -191,14 +191,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtPassword_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPassword.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -218,14 +218,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub cmbType_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbType.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -245,14 +245,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub OptGroupingType1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles OptGroupingType1.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -268,14 +268,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub OptGroupingType2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles OptGroupingType2.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -297,13 +297,13 @@ Partial Public Class frmUserManager
 
                 ' Inside the Enter branch this flag always ends up True, so focus always moves
                 ' forward.
-                Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                Dim goForward As Boolean = e.KeyCode = Keys.Down
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -324,14 +324,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub chkUseQueueAgentId_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chkUseQueueAgentId.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -348,14 +348,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub chkUseQueueUserPin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chkUseQueueUserPin.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -371,14 +371,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtQueueAgentId_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQueueAgentId.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -398,14 +398,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtQueueUserPin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQueueUserPin.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -429,14 +429,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtNivel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -457,14 +457,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtFullName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFullName.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -489,14 +489,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtIdEmployee_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIdEmployee.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -516,13 +516,13 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtAddress_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtAddress.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
-            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
             If e.KeyCode = Keys.Enter Then
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -544,14 +544,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtPhone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPhone.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -588,14 +588,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtMobilephone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMobilephone.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -628,14 +628,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtContactPhone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtContactPhone.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -667,14 +667,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtEmail_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEmail.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -694,14 +694,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtIdentification_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIdentification.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -722,14 +722,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub cmbCabinas_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbCabinas.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -750,14 +750,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub cmbStatus_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbStatus.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -773,14 +773,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtOvertimeprice_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -800,13 +800,13 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub optAmountPayment_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
-            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
             If e.KeyCode = Keys.Enter Then
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -822,13 +822,13 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub optPercentPayment_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
-            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
             If e.KeyCode = Keys.Enter Then
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -844,14 +844,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtCommissionbyPercent_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -872,14 +872,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub chkEnabledDisposition_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -896,14 +896,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub cmbCallStatus_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -924,14 +924,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub lstSelectedDisplayProgramOptions_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstSelectedDisplayProgramOptions.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -951,14 +951,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtNivel_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNivel.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
@@ -986,14 +986,14 @@ Partial Public Class frmUserManager
     ''' </summary>
     Private Sub txtDescripcion_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDescripcion.KeyDown
         If Me.Controls.Count <> 0 Then
-            Dim WithContinuationHacked As Boolean = e.KeyCode = Keys.Down
+            Dim goForward As Boolean = e.KeyCode = Keys.Down
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
 
-                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then WithContinuationHacked = True
+                If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Then goForward = True
 
                 Dim NextControl As Control = Me.ActiveControl
                 Do
-                    NextControl = Me.GetNextControl(NextControl, WithContinuationHacked)
+                    NextControl = Me.GetNextControl(NextControl, goForward)
                     If NextControl IsNot Nothing AndAlso NextControl.CanFocus AndAlso NextControl.TabStop Then
                         NextControl.Focus()
                         Exit Do
