@@ -27,7 +27,7 @@ Partial Public Class frmImportList
     ''' </summary>
     Public Sub InsertingRecords()
         Try
-            Dim [CInt] As Integer
+            Dim lintStep As Integer
             Dim susql As Long
             Dim susqlfields As Long
             Dim leadimported As Long
@@ -44,7 +44,7 @@ Partial Public Class frmImportList
             Dim vobjInsertValues As New List(Of Object)
 
             fscItemExist = False
-            [CInt] = 0
+            lintStep = 0
 
             fscsql = ""
             fscsqlfields = ""
@@ -83,7 +83,7 @@ Partial Public Class frmImportList
             strCustomerTableFields = GenerateTableStructure(CCDExVariables.gStrConnectionStringDB1, vstrCampaignCustomerTableNameImporting.Trim, "fldnm", CCDExVariables.vgstrLanguageIdDefault)
             strCustomerTableFieldsVarType = GenerateTableStructure(CCDExVariables.gStrConnectionStringDB1, vstrCampaignCustomerTableNameImporting.Trim, "fldnm", CCDExVariables.vgstrLanguageIdDefault)
 
-            [CInt] = 510
+            lintStep = 510
 
             Dim vstrCustomerTablefieldsArray() As String
             Dim vstrCustomerTableVartypeArray() As String
@@ -110,7 +110,7 @@ Partial Public Class frmImportList
                     Dim vstrCustomerDefinedFieldType As String
                     Dim vstrCustomerDefinedFieldContent As String
 
-                    [CInt] = 443
+                    lintStep = 443
                     ' The stored procedure takes no parameters; it alone decides which staging
                     ' rows are imported.
                     vstrCommandtextDialerManageMail = "{call spGetCstmerImprtTmpdtCtMsTm10101 }"
@@ -123,10 +123,10 @@ Partial Public Class frmImportList
                     Try
                         sqlConncnConCCDEx.Open()
                         odbcDialerMailReaderDlManage = odbcDialerMailComandDlManage.ExecuteReader
-                        [CInt] = 4
+                        lintStep = 4
 
                         If odbcDialerMailReaderDlManage.HasRows Then
-                            [CInt] = 9
+                            lintStep = 9
 
                             'This part of the code will insert new customer if cust is not in campaign
                             While odbcDialerMailReaderDlManage.Read()
@@ -162,34 +162,34 @@ Partial Public Class frmImportList
                                 ' empty phone. FindCustomerTableDetails returns False for an empty
                                 ' phone, and the emptiness test here then rejects the row.
                                 If bolCustomerExist = False And fscPhone.Trim <> "" And IsNumeric(fscPhone) Then
-                                    [CInt] = 3
+                                    lintStep = 3
                                     ' The loop stops one short of UBound, so the last
                                     ' comma-separated customer table field is never mapped.
                                     For varField = 0 To UBound(vstrCustomerTablefieldsArray) - 1
                                         Dim varFieldNumber As Long
 
-                                        [CInt] = 4
+                                        lintStep = 4
                                         vstrCustomerFieldName = vstrCustomerTablefieldsArray(varField).Trim
-                                        [CInt] = 599
+                                        lintStep = 599
                                         'For customer in Database
                                         If vstrCustomerFieldName.Trim.ToLower <> "id" And InStr(1, vstrSqlStringInsertFields.Trim, vstrCustomerFieldName.Trim, CompareMethod.Text) = 0 Then
                                             susql = susql + 1
-                                            [CInt] = 6
+                                            lintStep = 6
                                             vstrCustomerDefinedFieldType_SingleField = ""
                                             Dim varCustomerSingleField As Long
                                             ' This also stops one short of UBound, so the last
                                             ' configured field can never match.
                                             For varCustomerSingleField = 0 To UBound(vstrListImportedFields) - 1
 
-                                                [CInt] = 7
+                                                lintStep = 7
                                                 ' Names match without regard to case or surrounding
                                                 ' spaces. The first match wins.
                                                 If vstrListImportedFields(varCustomerSingleField).Trim.ToLower = vstrCustomerFieldName.Trim.ToLower Then
-                                                    [CInt] = 8
+                                                    lintStep = 8
                                                     vstrCustomerDefinedFieldType_SingleField = vstrCustomerAdditionFieldsType(varCustomerSingleField)
-                                                    [CInt] = 9
+                                                    lintStep = 9
                                                     If vstrListImportedSizeValues(varCustomerSingleField) <> "" Then
-                                                        [CInt] = 10
+                                                        lintStep = 10
                                                         ' The size text is converted to Long here. This line
                                                         ' sits outside the per-field Try, so text that does
                                                         ' not convert ends the whole read loop through the
@@ -201,11 +201,11 @@ Partial Public Class frmImportList
                                                         ' a size is inserted as "".
                                                         varNumFieldLenght = 0
                                                     End If
-                                                    [CInt] = 11
+                                                    lintStep = 11
                                                     Exit For
                                                 End If
                                             Next
-                                            [CInt] = 12
+                                            lintStep = 12
                                             Try
                                                 ' If no configured field matched, the type is still
                                                 ' "" and no case applies, so the column is left out
@@ -262,28 +262,28 @@ Partial Public Class frmImportList
                                             Catch ex As Exception
                                                 MsgBox("Error here " & Err.Description)
                                             End Try
-                                            [CInt] = 12
+                                            lintStep = 12
 
                                         End If
                                     Next
 
-                                    [CInt] = 15
+                                    lintStep = 15
                                     ' Every field was added with a leading comma; this drops the
                                     ' first one. If no field qualified, the column list stays
                                     ' empty.
                                     If Microsoft.VisualBasic.Left(vstrSqlStringInsertFields.Trim, 1) = "," Then _
                                         vstrSqlStringInsertFields = Microsoft.VisualBasic.Right(vstrSqlStringInsertFields.Trim, vstrSqlStringInsertFields.Trim.Length - 1)
 
-                                    [CInt] = 16
+                                    lintStep = 16
                                     If Microsoft.VisualBasic.Left(vstrSqlStringInsertValues.Trim, 1) = "," Then _
                                         vstrSqlStringInsertValues = Microsoft.VisualBasic.Right(vstrSqlStringInsertValues.Trim, vstrSqlStringInsertValues.Trim.Length - 1)
 
-                                    [CInt] = 17
+                                    lintStep = 17
                                     ' The count grows before the insert runs, so rows whose insert
                                     ' fails are still counted.
                                     leadimported = leadimported + 1
 
-                                    [CInt] = 18
+                                    lintStep = 18
                                     fscsql = "Insert into " & vstrCampaignCustomerTableNameImporting.Trim & " ( " & vstrSqlStringInsertFields & " )  values (" & vstrSqlStringInsertValues & ")"
                                     Dim odbcCustomerTableCommand As OdbcCommand
 
@@ -316,7 +316,7 @@ Partial Public Class frmImportList
                         sqlConncnConCCDEx.Close()
                         MsgBox(Err.Description)
                     End Try
-                    [CInt] = 450 'end
+                    lintStep = 450 'end
                 Else
                     ' The staging table name is placed straight into the statement text.
                     fscsql = "Select * from " & varNewdblistItmClientImport
@@ -333,10 +333,10 @@ Partial Public Class frmImportList
                         OledbConnCCDEx1.Open()
                         rscListClientImport = oledbDialerMailCommand.ExecuteReader()
 
-                        [CInt] = 4
+                        lintStep = 4
 
                         If rscListClientImport.HasRows Then
-                            [CInt] = 9
+                            lintStep = 9
                             'OLE reader HASN'T a MoveFirst method, and do not forget to Dispose it.
                             'what i do with it, to simulate a recordset, is take the first record(Read) and then loop Read until EOF(Nothing Else)
                             While rscListClientImport.Read()
@@ -365,37 +365,37 @@ Partial Public Class frmImportList
                                 ' Same rule as the ODBC branch: only a non-empty numeric phone
                                 ' that is not yet in the campaign table is inserted.
                                 If bolCustomerExist = False And fscPhone.Trim <> "" And IsNumeric(fscPhone) Then
-                                    [CInt] = 3
+                                    lintStep = 3
                                     For varField = 0 To UBound(vstrCustomerTablefieldsArray) - 1
                                         Dim varFieldNumber As Long
 
-                                        [CInt] = 4
+                                        lintStep = 4
                                         vstrCustomerFieldName = vstrCustomerTablefieldsArray(varField).Trim
-                                        [CInt] = 599
+                                        lintStep = 599
                                         'For customer in Database
                                         If vstrCustomerFieldName.Trim.ToLower <> "id" And InStr(1, vstrSqlStringInsertFields, vstrCustomerFieldName, CompareMethod.Text) = 0 Then
                                             susql = susql + 1
-                                            [CInt] = 6
+                                            lintStep = 6
                                             vstrCustomerDefinedFieldType_SingleField = ""
                                             Dim varCustomerSingleField As Long
                                             For varCustomerSingleField = 0 To UBound(vstrListImportedFields) - 1
 
-                                                [CInt] = 7
+                                                lintStep = 7
                                                 If vstrListImportedFields(varCustomerSingleField).Trim.ToLower = vstrCustomerFieldName.Trim.ToLower Then
-                                                    [CInt] = 8
+                                                    lintStep = 8
                                                     vstrCustomerDefinedFieldType_SingleField = vstrCustomerAdditionFieldsType(varCustomerSingleField)
-                                                    [CInt] = 9
+                                                    lintStep = 9
                                                     If vstrListImportedSizeValues(varCustomerSingleField) <> "" Then
-                                                        [CInt] = 10
+                                                        lintStep = 10
                                                         varNumFieldLenght = vstrListImportedSizeValues(varCustomerSingleField)
                                                     Else
                                                         varNumFieldLenght = 0
                                                     End If
-                                                    [CInt] = 11
+                                                    lintStep = 11
                                                     Exit For
                                                 End If
                                             Next
-                                            [CInt] = 12
+                                            lintStep = 12
                                             ' This branch has no per-field Try. A value that fails
                                             ' to convert to Double or Boolean ends the whole read
                                             ' loop silently through the Catch around it.
@@ -431,19 +431,19 @@ Partial Public Class frmImportList
                                                         vstrSqlStringInsertFields = vstrSqlStringInsertFields & "," & vstrCustomerFieldName
                                                     End If
                                             End Select
-                                            [CInt] = 12
+                                            lintStep = 12
                                         End If
                                     Next
-                                    [CInt] = 15
+                                    lintStep = 15
                                     If Microsoft.VisualBasic.Left(vstrSqlStringInsertFields.Trim, 1) = "," Then _
                                         vstrSqlStringInsertFields = Microsoft.VisualBasic.Right(vstrSqlStringInsertFields.Trim, vstrSqlStringInsertFields.Trim.Length - 1)
-                                    [CInt] = 16
+                                    lintStep = 16
                                     If Microsoft.VisualBasic.Left(vstrSqlStringInsertValues.Trim, 1) = "," Then _
                                         vstrSqlStringInsertValues = Microsoft.VisualBasic.Right(vstrSqlStringInsertValues.Trim, vstrSqlStringInsertValues.Trim.Length - 1)
 
-                                    [CInt] = 17
+                                    lintStep = 17
                                     leadimported = leadimported + 1
-                                    [CInt] = 18
+                                    lintStep = 18
 
                                     fscsql = "Insert into " & vstrCampaignCustomerTableNameImporting.Trim & " ( " & vstrSqlStringInsertFields & " )  values (" & vstrSqlStringInsertValues & ")"
 
@@ -510,11 +510,11 @@ Partial Public Class frmImportList
         Dim rscClientImport As OdbcDataReader
         Dim rscListClientImport As OleDbDataReader
         Dim fsccampaigncustomertable As String
-        Dim [CInt] As Integer
+        Dim lintStep As Integer
         Dim bolCustTableFound As Boolean
 
         fsccampaigncustomertable = ""
-        [CInt] = 0
+        lintStep = 0
 
         fscsql = "" : bolCustTableFound = False
 
@@ -529,7 +529,7 @@ Partial Public Class frmImportList
                 Dim odbcCustomerCommand As OdbcCommand
                 Dim odbcParamter As OdbcParameter
 
-                [CInt] = 443
+                lintStep = 443
 
                 strStoredProcedureName = "{call spGetCstmrInfPHdtCtGrCt10107 (?)}"
 
@@ -548,7 +548,7 @@ Partial Public Class frmImportList
                 Try
                     sqlConncnConCCDEx3.Open()
                     rscClientImport = odbcCustomerCommand.ExecuteReader
-                    [CInt] = 4
+                    lintStep = 4
                     ' Only whether a row exists is checked; no row data is read.
                     If rscClientImport.HasRows Then
 
@@ -562,7 +562,7 @@ Partial Public Class frmImportList
                     sqlConncnConCCDEx3.Close()
                     MsgBox(Err.Description)
                 End Try
-                [CInt] = 450 'end
+                lintStep = 450 'end
             Else
                 fscsql = "" : fsccampaigncustomertable = ""
                 ' OLE DB binds the "?" marker by position; the name "@ph" added below is not
@@ -583,10 +583,10 @@ Partial Public Class frmImportList
 
                     OledbConnCCDEx8.Open()
                     rscListClientImport = oledbCustomerCommand.ExecuteReader
-                    [CInt] = 4
+                    lintStep = 4
 
                     If rscListClientImport.HasRows Then
-                        [CInt] = 9
+                        lintStep = 9
 
                         bolCustTableFound = True
 

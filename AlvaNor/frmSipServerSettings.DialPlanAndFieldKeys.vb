@@ -15,7 +15,7 @@ Partial Public Class frmSipServerSettings
         Dim dtrTempoary As OdbcDataReader
         Dim tmpdtrTempoary As OleDbDataReader
         Dim strSql As String = ""
-        Dim longobjtype As Integer = 0
+        Dim lintStep As Integer = 0
         Dim strtempdialplan1 As String = ""
         Dim strTempDialPlan As String = ""
 
@@ -45,7 +45,7 @@ Partial Public Class frmSipServerSettings
                     sqlConncnConCCDEx.Open()
                     dtrTempoary = cmd.ExecuteReader
                     If dtrTempoary.HasRows Then
-                        longobjtype = 9
+                        lintStep = 9
                         While dtrTempoary.Read()
                             If Not String.IsNullOrEmpty(dtrTempoary("dpln").ToString) Then
                                 ' Each value is trimmed before the pipe is added, so spaces around
@@ -80,9 +80,9 @@ Partial Public Class frmSipServerSettings
                 Try
                     OledbConnCCDEx1.Open()
                     tmpdtrTempoary = tmpcmdCountOrderDet.ExecuteReader
-                    longobjtype = 4
+                    lintStep = 4
                     If tmpdtrTempoary.HasRows Then
-                        longobjtype = 9
+                        lintStep = 9
                         While tmpdtrTempoary.Read()
                             If Not String.IsNullOrEmpty(tmpdtrTempoary("dpln").ToString) Then
                                 strTempDialPlan = Trim(strTempDialPlan) & tmpdtrTempoary("dpln").ToString.Trim & "|"
@@ -105,10 +105,10 @@ Final1:
         ' and "200" the text grows to "100|200|" and returns "100|200". With no rows, or after a
         ' logged error, the text is empty, Right gives "", and the method returns an empty string.
         If Strings.Right(Trim(strTempDialPlan), 1) = "|" Then
-            longobjtype = 7
+            lintStep = 7
             strtempdialplan1 = Strings.Left(strTempDialPlan.Trim, strTempDialPlan.Trim.Length - 1)
         Else
-            longobjtype = 8
+            lintStep = 8
             strtempdialplan1 = strTempDialPlan.Trim
         End If
         EditDialPlan = strtempdialplan1
