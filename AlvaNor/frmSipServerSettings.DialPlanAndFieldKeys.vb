@@ -29,12 +29,12 @@ Partial Public Class frmSipServerSettings
                 sSql = "{call spGetSQLdtSpDpln92001 (?)}"
                 Dim cmd As New OdbcCommand(sSql, sqlConncnConCCDEx)
                 cmd.CommandType = CommandType.StoredProcedure
-                Dim ozdescr1 As OdbcParameter
+                Dim parAccNm As OdbcParameter
                 Try
                     ' The name is only a label. ODBC binds by position, and the value is trimmed
                     ' and sent as NVarChar of size 60.
-                    ozdescr1 = cmd.Parameters.Add("@AccNm", OdbcType.NVarChar, 60)
-                    ozdescr1.Value = edpSipAccount.Trim
+                    parAccNm = cmd.Parameters.Add("@AccNm", OdbcType.NVarChar, 60)
+                    parAccNm.Value = edpSipAccount.Trim
                 Catch ex As Exception
                     cmd.Dispose()
                 End Try
@@ -74,12 +74,12 @@ Partial Public Class frmSipServerSettings
                     OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                 Catch ex As Exception
                 End Try
-                Dim tmpcmdCountOrderDet As New OleDbCommand(strSql, OledbConnCCDEx1)
-                tmpcmdCountOrderDet.CommandType = CommandType.Text
-                tmpcmdCountOrderDet.Parameters.AddWithValue("@AccNm", edpSipAccount.Trim)
+                Dim tmpcmdDialPlan As New OleDbCommand(strSql, OledbConnCCDEx1)
+                tmpcmdDialPlan.CommandType = CommandType.Text
+                tmpcmdDialPlan.Parameters.AddWithValue("@AccNm", edpSipAccount.Trim)
                 Try
                     OledbConnCCDEx1.Open()
-                    tmpdtrTempoary = tmpcmdCountOrderDet.ExecuteReader
+                    tmpdtrTempoary = tmpcmdDialPlan.ExecuteReader
                     lintStep = 4
                     If tmpdtrTempoary.HasRows Then
                         lintStep = 9

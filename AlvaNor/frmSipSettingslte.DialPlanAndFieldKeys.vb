@@ -89,15 +89,15 @@ Partial Public Class frmSipSettingslte
                 Catch ex As Exception
                 End Try
 
-                Dim EDPyncmd As New OleDbCommand(edpSQLcmd, OledbConnCCDEx1)
-                EDPyncmd.CommandType = CommandType.Text
+                Dim edpOleDbCmd As New OleDbCommand(edpSQLcmd, OledbConnCCDEx1)
+                edpOleDbCmd.CommandType = CommandType.Text
                 ' OLE DB also binds "?" by position. The name given here is ignored, and the order
                 ' of the Add calls must follow the order of the placeholders in the query.
-                EDPyncmd.Parameters.AddWithValue("@AccNm", Trim(edpSipAccount))
+                edpOleDbCmd.Parameters.AddWithValue("@AccNm", Trim(edpSipAccount))
 
                 Try
                     OledbConnCCDEx1.Open()
-                    edpMyOLEDBReader = EDPyncmd.ExecuteReader()
+                    edpMyOLEDBReader = edpOleDbCmd.ExecuteReader()
 
                     edpintStatusCode = 4
 
