@@ -176,9 +176,9 @@ Partial Public Class frmSipSettingslte
         End If
     End Sub
     Private Sub txtEditSIPProxy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEditSIPProxy.KeyPress
-        Dim bIsNotLetter As Boolean
+        Dim bIsLetterOrSymbol As Boolean
 
-        bIsNotLetter = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
+        bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
 
         If Not Char.IsDigit(e.KeyChar) And Not (e.KeyChar = ".") And (InStrRev(Me.txtEditSIPProxy.Text, ".") > 9) And Not (Char.IsControl(e.KeyChar)) Then
             e.Handled = True
@@ -207,9 +207,9 @@ Partial Public Class frmSipSettingslte
         End If
     End Sub
     Private Sub txtEditOutBoundProxy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEditOutBoundProxy.KeyPress
-        Dim bIsNotLetter As Boolean
+        Dim bIsLetterOrSymbol As Boolean
 
-        bIsNotLetter = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
+        bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
 
         ' Only digits, dots and control keys such as Backspace get through, and every other
         ' character is dropped by setting Handled. Unlike the SIP proxy box, this filter applies
@@ -276,9 +276,9 @@ Partial Public Class frmSipSettingslte
         End If
     End Sub
     Private Sub txtTotalLines_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTotalLines.KeyPress
-        Dim bIsNotLetter As Boolean
+        Dim bIsLetterOrSymbol As Boolean
 
-        bIsNotLetter = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
+        bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
 
         ' Digits, dots and control keys only. A dot is accepted here too, so text such as "2.5"
         ' can be typed into the line count.
@@ -309,9 +309,9 @@ Partial Public Class frmSipSettingslte
         End If
     End Sub
     Private Sub txtTotalRingsToHangupOutb_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTotalRingsToHangupOutb.KeyPress
-        Dim bIsNotLetter As Boolean
+        Dim bIsLetterOrSymbol As Boolean
 
-        bIsNotLetter = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
+        bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not (Char.IsControl(e.KeyChar))
 
         ' Same filter as the line count: digits, dots and control keys only, so a value such as
         ' "3.5" can be typed.

@@ -54,9 +54,9 @@ Partial Public Class frmUserManager
    ''' characters are kept, and everything else is dropped.
    ''' </summary>
    Private Sub txtRegulaPrice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRegulaPrice.KeyPress
-       Dim RadixFug As Boolean = True
+       Dim bIsLetterOrSymbol As Boolean = True
 
-       RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
+       bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
        ' Control characters such as Backspace are let through so the user can still edit. Setting
        ' Handled stops the character before it reaches the text box.
        If Not Char.IsDigit(e.KeyChar) And Not (e.KeyChar) = "." And Not Char.IsControl(e.KeyChar) Then
@@ -102,9 +102,9 @@ Partial Public Class frmUserManager
    ''' Uses the same digit, point and control-key filter as the regular price box.
    ''' </summary>
    Private Sub txtOvertimeprice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOvertimeprice.KeyPress
-       Dim RadixFug As Boolean = True
+       Dim bIsLetterOrSymbol As Boolean = True
 
-       RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
+       bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
        If Not Char.IsDigit(e.KeyChar) And Not (e.KeyChar) = "." And Not Char.IsControl(e.KeyChar) Then
            e.Handled = True
        End If
@@ -284,9 +284,9 @@ Partial Public Class frmUserManager
    ''' but letters and signs are rejected.
    ''' </summary>
    Private Sub txtCommisionByAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCommisionByAmount.KeyPress
-       Dim RadixFug As Boolean = True
+       Dim bIsLetterOrSymbol As Boolean = True
 
-       RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
+       bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
        If Not Char.IsDigit(e.KeyChar) And Not (e.KeyChar) = "." And Not Char.IsControl(e.KeyChar) Then
            e.Handled = True
        End If
@@ -331,9 +331,9 @@ Partial Public Class frmUserManager
    ''' check the range, so a value such as 150 is accepted as typed.
    ''' </summary>
    Private Sub txtCommissionbyPercent_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCommissionbyPercent.KeyPress
-       Dim RadixFug As Boolean = True
+       Dim bIsLetterOrSymbol As Boolean = True
 
-       RadixFug = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
+       bIsLetterOrSymbol = (Char.IsLetter(e.KeyChar) Or Char.IsSymbol(e.KeyChar)) And Not Char.IsControl(e.KeyChar)
        If Not Char.IsDigit(e.KeyChar) And Not (e.KeyChar) = "." And Not Char.IsControl(e.KeyChar) Then
            e.Handled = True
        End If
