@@ -88,7 +88,7 @@ Partial Public Class frmCampaign
                                 Else
                                     ' A missing key is stored as the text "0", so the key list
                                     ' never gets an empty entry for a shown option.
-                                    dlvOpgrProc = CType(0, String)
+                                    dlvOpgrProc = "0"
                                 End If
                                 If Not String.IsNullOrEmpty(dr_ListViewOptions_SQL("idopt").ToString()) Then
                                     mh = dr_ListViewOptions_SQL("idopt")
@@ -187,7 +187,7 @@ Partial Public Class frmCampaign
                             If Not String.IsNullOrEmpty(dr_ListViewOptions("KeyOpt").ToString()) Then
                                 dlvOpgrProc = CType(dr_ListViewOptions("KeyOpt"), String)
                             Else
-                                dlvOpgrProc = CType(0, String)
+                                dlvOpgrProc = "0"
                             End If
                             If Not String.IsNullOrEmpty(dr_ListViewOptions("idopt").ToString()) Then
                                 mh = dr_ListViewOptions("idopt")
@@ -319,7 +319,7 @@ Partial Public Class frmCampaign
                                 If Not String.IsNullOrEmpty(dr_ListViewOptions_SQL("KeyOpt").ToString()) Then
                                     dlvOpgrProc = CType(dr_ListViewOptions_SQL("KeyOpt"), String)
                                 Else
-                                    dlvOpgrProc = CType(0, String)
+                                    dlvOpgrProc = "0"
                                 End If
                                 If Not String.IsNullOrEmpty(dr_ListViewOptions_SQL("tagPrfle").ToString()) Then
                                     dlvPrfleTag = CType(dr_ListViewOptions_SQL("tagPrfle"), String)
@@ -405,7 +405,7 @@ Partial Public Class frmCampaign
                             If Not String.IsNullOrEmpty(dr_ListViewOptions("KeyOpt").ToString()) Then
                                 dlvOpgrProc = CType(dr_ListViewOptions("KeyOpt"), String)
                             Else
-                                dlvOpgrProc = CType(0, String)
+                                dlvOpgrProc = "0"
                             End If
                             If Not String.IsNullOrEmpty(dr_ListViewOptions("tagPrfle").ToString()) Then
                                 dlvPrfleTag = CType(dr_ListViewOptions("tagPrfle"), String)

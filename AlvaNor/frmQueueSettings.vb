@@ -148,8 +148,8 @@ Partial Public Class frmQueueSettings
                                         ' Blank descriptions are not shown. The key is added in
                                         ' the same step so both lists stay the same length.
                                         If Not vgstrFldsDesc.Trim = "" Then
-                                            lstDisplay.Items.Add(CStr(vgstrFldsDesc.Trim))
-                                            lstKeyOptions.Items.Add(CStr(vgstrKeyOptions.Trim))
+                                            lstDisplay.Items.Add(vgstrFldsDesc.Trim)
+                                            lstKeyOptions.Items.Add(vgstrKeyOptions.Trim)
                                         End If
                                     End If
                                 End If
@@ -244,8 +244,8 @@ Partial Public Class frmQueueSettings
 
                                 If vgbolIsOk = True Then
                                     If Not vgstrFldsDesc.Trim = "" Then
-                                        lstDisplay.Items.Add(CStr(vgstrFldsDesc.Trim))
-                                        lstKeyOptions.Items.Add(CStr(vgstrKeyOptions.Trim))
+                                        lstDisplay.Items.Add(vgstrFldsDesc.Trim)
+                                        lstKeyOptions.Items.Add(vgstrKeyOptions.Trim)
                                     End If
                                 End If
 
@@ -394,8 +394,8 @@ Partial Public Class frmQueueSettings
                                 vgintPosOption = 32
                                 If vgbolIsOk = True Then
                                     If Not vgstrFldsDesc.Trim = "" Then
-                                        lstDisplay.Items.Add(CStr(vgstrFldsDesc.Trim))
-                                        lstKeyOptions.Items.Add(CStr(vgstrKeyOptions.Trim))
+                                        lstDisplay.Items.Add(vgstrFldsDesc.Trim)
+                                        lstKeyOptions.Items.Add(vgstrKeyOptions.Trim)
                                     End If
                                 End If
                             End If
@@ -479,8 +479,8 @@ Partial Public Class frmQueueSettings
                             vgintPosOption = 32
                             If vgbolIsOk = True Then
                                 If Not vgstrFldsDesc.Trim = "" Then
-                                    lstDisplay.Items.Add(CStr(vgstrFldsDesc.Trim))
-                                    lstKeyOptions.Items.Add(CStr(vgstrKeyOptions.Trim))
+                                    lstDisplay.Items.Add(vgstrFldsDesc.Trim)
+                                    lstKeyOptions.Items.Add(vgstrKeyOptions.Trim)
                                 End If
                             End If
 

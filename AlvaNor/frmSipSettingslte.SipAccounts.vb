@@ -185,9 +185,9 @@ Module SipAccounts
                                     ' Access stores a true flag as -1 and SQL Server stores it as
                                     ' 1. A value of 0 selects Access.
                                     If m_gvintWorkingDatabaseType_SQLServer_Access = 0 Then
-                                        ValuesStr = ValuesStr & ", rdy = " & CType(-1, Integer)
+                                        ValuesStr = ValuesStr & ", rdy = " & -1
                                     Else    'sql server
-                                        ValuesStr = ValuesStr & ", rdy = " & CType(1, Integer)
+                                        ValuesStr = ValuesStr & ", rdy = " & 1
                                     End If
 
                                     ' Drops the comma that the concatenation puts first: ", result

@@ -488,7 +488,7 @@ Partial Public Class frmUserManager
                                     Else
                                         ' A missing KeyOpt is stored as the text "0", never as an
                                         ' empty item.
-                                        strKeyOpt = CType(0, String)
+                                        strKeyOpt = "0"
                                     End If
 
                                     If Not String.IsNullOrEmpty(drConnFromDB("idopt").ToString()) Then
@@ -589,7 +589,7 @@ Partial Public Class frmUserManager
                                 If Not String.IsNullOrEmpty(drConnFromDBoleDb("KeyOpt").ToString()) Then
                                     strKeyOpt = CType(drConnFromDBoleDb("KeyOpt"), String)
                                 Else
-                                    strKeyOpt = CType(0, String)
+                                    strKeyOpt = "0"
                                 End If
 
                                 If Not String.IsNullOrEmpty(drConnFromDBoleDb("idopt").ToString()) Then

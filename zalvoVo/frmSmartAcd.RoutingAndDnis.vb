@@ -334,7 +334,7 @@ Partial Public Class frmSmartAcd
                                 'se registra solo si tiene configurado usuario y password
                                 If Not vstrVoIpSipLoginUserId.Trim = "" And Not vstrVoIpSipPassword.Trim = "" Then
                                     fnInitialize()
-                                    If vstrKyDrctRtngPth.ToString.Trim <> "" Then
+                                    If vstrKyDrctRtngPth.Trim <> "" Then
                                         FillRoutingPathKey(vstrKyDrctRtngPth.Trim)
                                     End If
                                     DisplayDNIS(txtMenuName.Text)
@@ -479,7 +479,7 @@ Partial Public Class frmSmartAcd
                                 ' The same credential rule as the SQL Server path applies: both
                                 ' the extension and the password must be non-blank.
                                 fnInitialize()
-                                If vstrKyDrctRtngPth.ToString.Trim <> "" Then
+                                If vstrKyDrctRtngPth.Trim <> "" Then
                                     FillRoutingPathKey(vstrKyDrctRtngPth.Trim)
                                 End If
                                 DisplayDNIS(txtMenuName.Text)
