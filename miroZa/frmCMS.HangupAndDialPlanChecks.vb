@@ -223,7 +223,7 @@ Partial Public Class frmCMS
         Dim vintError As Integer
         Dim vstrGetVar As String
         Dim vstrGetAnsiVar As String
-        Dim ClBbNmP As String = ""
+        Dim cicRealName As String = ""
         vintError = 0
         Dim vstrResult As String = ""
         vstrGetVar = cicName.Trim()
@@ -232,11 +232,11 @@ Partial Public Class frmCMS
             ' And binds tighter than Or, so this tests for A-Z (65-90) or a-z (97-122). Spaces,
             ' digits and accented letters are dropped.
             If Asc(vstrGetAnsiVar) > 64 And Asc(vstrGetAnsiVar) < 91 Or Asc(vstrGetAnsiVar) > 96 And Asc(vstrGetAnsiVar) < 123 Then
-                ClBbNmP += vstrGetAnsiVar
+                cicRealName += vstrGetAnsiVar
             End If
         Next
-        If ClBbNmP.ToString <> "" Then
-            vstrResult = ClBbNmP.Trim()
+        If cicRealName.ToString <> "" Then
+            vstrResult = cicRealName.Trim()
         Else
             vstrResult = "NONAME"
         End If

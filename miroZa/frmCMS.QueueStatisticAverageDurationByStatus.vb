@@ -41,12 +41,12 @@ Partial Public Class frmCMS
         Dim vStrDTini As Date
         Dim vstrDTFin As Date
         Dim vuinttmAverageMD As Long
-        Dim vintWfIV As Integer
+        Dim vintStep As Integer
         Dim vintrows As Long
         Dim vstrQuerya1 As String
         Dim vstringWhere2 As String
         Dim vinttimeEnable As Integer
-        vintWfIV = 1
+        vintStep = 1
         vstrQuery2 = ""
         vstrQuery1 = ""
         vstrColsSELC = ""
@@ -64,7 +64,7 @@ Partial Public Class frmCMS
         vdateDt1 = pDateStart
         vdateDT2 = pdateEnd
         vdateDT3 = ""
-        vintWfIV = 20
+        vintStep = 20
         ' The stored procedure runs only when both the stored-procedure flag and the SQL Server
         ' flag are 1. Any other combination reads from Access through OLE DB.
         If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
@@ -103,7 +103,7 @@ Partial Public Class frmCMS
                     Exit Function
                 End Try
                 sqlConnEvviTixOdbcUpdate.Open()
-                vintWfIV = 4
+                vintStep = 4
                 vodbcdtast = cmda1.ExecuteReader()
 
                 If vodbcdtast.HasRows Then
@@ -116,14 +116,14 @@ Partial Public Class frmCMS
                             ' Both values are reduced to time-of-day text before subtracting, so
                             ' the date parts of the two columns play no role.
                             vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
-                            vintWfIV = 7
+                            vintStep = 7
 
-                            vintWfIV = 8
+                            vintStep = 8
 
 
                             vuinttmSum1 = vuinttmSum1 + vtm1
 
-                            vintWfIV = 9
+                            vintStep = 9
                             vintCountrows = vintCountrows + 1
 
                         Else
@@ -132,7 +132,7 @@ Partial Public Class frmCMS
 
                     End While
                 End If
-                vintWfIV = 40
+                vintStep = 40
                 vodbcdtast.Close()
                 sqlConnEvviTixOdbcUpdate.Close()
             Else
@@ -174,10 +174,10 @@ Partial Public Class frmCMS
                 If pQueueSelected.Trim <> "" Then
                     vstrQuery1 = vstrQuery1 & " and grp = ?"
                 End If
-                vintWfIV = 3
+                vintStep = 3
 
                 vstrQuery3 = " Order by dt desc "
-                vintWfIV = 4
+                vintStep = 4
 
                 vstrQuerya1 = "select * from dtLmCRQu70112 " & vstrQuery1
                 vintrows = 0
@@ -217,14 +217,14 @@ Partial Public Class frmCMS
                                 vStrDTini = CDate(vodbcdtast.Item("InctmIni"))
                                 vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
                                 vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
-                                vintWfIV = 7
+                                vintStep = 7
 
-                                vintWfIV = 8
+                                vintStep = 8
 
 
                                 vuinttmSum1 = vuinttmSum1 + vtm1
 
-                                vintWfIV = 9
+                                vintStep = 9
                                 vintCountrows = vintCountrows + 1
 
                             Else
@@ -233,13 +233,13 @@ Partial Public Class frmCMS
 
                         End While
                     End If
-                    vintWfIV = 40
+                    vintStep = 40
                     vodbcdtast.Close()
                     sqlConnEvviTixOdbcUpdate6.Close()
                 Catch exc2 As Exception
-                    ' vintWfIV records the last step reached, so the message shows where the read
+                    ' vintStep records the last step reached, so the message shows where the read
                     ' stopped.
-                    stbStatus.Text = "Error 22002, Trying to read orders to send. Please Contact your system manager." & exc2.Message.ToString & vintWfIV
+                    stbStatus.Text = "Error 22002, Trying to read orders to send. Please Contact your system manager." & exc2.Message.ToString & vintStep
                     sqlConnEvviTixOdbcUpdate6.Close()
                 End Try
             End If
@@ -276,10 +276,10 @@ Partial Public Class frmCMS
             If pQueueSelected.Trim <> "" Then
                 vstrQuery1 = vstrQuery1 & " and grp = ?"
             End If
-            vintWfIV = 3
+            vintStep = 3
 
             vstrQuery3 = " Order by dt desc "
-            vintWfIV = 4
+            vintStep = 4
 
             vstrQuerya1 = "select * from dtLmCRQu70112 " & vstrQuery1
             vintrows = 0
@@ -310,7 +310,7 @@ Partial Public Class frmCMS
                 OledbConnEvviTix1.Open()
                 voledtast = cmda1.ExecuteReader()
 
-                vintWfIV = 4
+                vintStep = 4
 
                 If voledtast.HasRows Then
                     While voledtast.Read()
@@ -318,14 +318,14 @@ Partial Public Class frmCMS
                             vStrDTini = CDate(voledtast.Item("InctmIni"))
                             vstrDTFin = CDate(voledtast.Item("InctmFin"))
                             vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
-                            vintWfIV = 7
+                            vintStep = 7
 
-                            vintWfIV = 8
+                            vintStep = 8
 
 
                             vuinttmSum1 = vuinttmSum1 + vtm1
 
-                            vintWfIV = 9
+                            vintStep = 9
                             vintCountrows = vintCountrows + 1
 
                         Else

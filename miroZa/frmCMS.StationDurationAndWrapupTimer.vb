@@ -378,20 +378,20 @@ Partial Public Class frmCMS
         End Try
     End Sub
     Public Function AssignSelectedIncomingCallRemote(ByVal ascSelectedIndex As Integer) As Boolean
-        Dim vintHerramienta As Integer
+        Dim vintRowIndex As Integer
         Dim vboolRowSelected As Boolean
-        vintHerramienta = 0
+        vintRowIndex = 0
         Try
             vboolRowSelected = False
             If Me.dgrdGrdIncomingCall.Rows.Count > 0 Then
                 'Selection row command in datagrid
-                For vintHerramienta = 0 To Me.dgrdGrdIncomingCall.Rows.Count - 1
+                For vintRowIndex = 0 To Me.dgrdGrdIncomingCall.Rows.Count - 1
                     ' ascSelectedIndex is the call's index in the incoming-call lists, not its grid
                     ' row: the row is the one holding that call id (cell 2).
-                    If CStr(Me.dgrdGrdIncomingCall.Rows(vintHerramienta).Cells(2).Value) = gArrayCallIdIncomingCallList(ascSelectedIndex).Trim Then
+                    If CStr(Me.dgrdGrdIncomingCall.Rows(vintRowIndex).Cells(2).Value) = gArrayCallIdIncomingCallList(ascSelectedIndex).Trim Then
                         'flag that contact Found and Selected
-                        Me.dgrdGrdIncomingCall.Rows(vintHerramienta).Selected = True
-                        Me.dgrdGrdIncomingCall.CurrentCell = Me.dgrdGrdIncomingCall.Rows(vintHerramienta).Cells(0)
+                        Me.dgrdGrdIncomingCall.Rows(vintRowIndex).Selected = True
+                        Me.dgrdGrdIncomingCall.CurrentCell = Me.dgrdGrdIncomingCall.Rows(vintRowIndex).Cells(0)
                         vboolRowSelected = True
                         Exit For
                     End If
