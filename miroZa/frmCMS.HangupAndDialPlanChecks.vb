@@ -189,11 +189,11 @@ Partial Public Class frmCMS
     ''' at Trim.
     ''' </summary>
     Public Function ClearCallerPhoneNumber(ByVal ccpPhone As String) As String
-        Dim vintError As Integer
+        Dim vintPosition As Integer
         Dim vstrGetVar As String
         Dim vstrGetAnsiVar As String
         Dim ccpRealPhone As String = ""
-        vintError = 0
+        vintPosition = 0
         Dim vstrResult As String = ""
         'preguntamos si existe un numero uno(1) de mas para borrarlo
         If Strings.Left(ccpPhone.Trim(), 1) = "1" And ccpPhone.Trim().Length > CCDExVariables.vglobalPhoneLenghtToDial And CCDExVariables.vglobalPhoneLenghtToDial > 0 Then
@@ -201,8 +201,8 @@ Partial Public Class frmCMS
         End If
         vstrGetVar = ccpPhone.Trim()
         ' Keeps only characters with codes 48 to 57, the digits 0 to 9.
-        For vintError = 1 To vstrGetVar.Length
-            vstrGetAnsiVar = Mid(vstrGetVar, vintError, 1)
+        For vintPosition = 1 To vstrGetVar.Length
+            vstrGetAnsiVar = Mid(vstrGetVar, vintPosition, 1)
             If Asc(vstrGetAnsiVar) > 47 And Asc(vstrGetAnsiVar) < 58 Then
                 ccpRealPhone += vstrGetAnsiVar
             End If
@@ -220,15 +220,15 @@ Partial Public Class frmCMS
     ''' O'Neil" becomes "MaryAnnONeil".
     ''' </summary>
     Public Function ClearInvalidCharFromName(ByVal cicName As String) As String
-        Dim vintError As Integer
+        Dim vintPosition As Integer
         Dim vstrGetVar As String
         Dim vstrGetAnsiVar As String
         Dim cicRealName As String = ""
-        vintError = 0
+        vintPosition = 0
         Dim vstrResult As String = ""
         vstrGetVar = cicName.Trim()
-        For vintError = 1 To vstrGetVar.Length
-            vstrGetAnsiVar = Mid(vstrGetVar, vintError, 1)
+        For vintPosition = 1 To vstrGetVar.Length
+            vstrGetAnsiVar = Mid(vstrGetVar, vintPosition, 1)
             ' And binds tighter than Or, so this tests for A-Z (65-90) or a-z (97-122). Spaces,
             ' digits and accented letters are dropped.
             If Asc(vstrGetAnsiVar) > 64 And Asc(vstrGetAnsiVar) < 91 Or Asc(vstrGetAnsiVar) > 96 And Asc(vstrGetAnsiVar) < 123 Then

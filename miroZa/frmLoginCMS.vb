@@ -460,16 +460,16 @@ Public Class frmLoginCMS
         If e.KeyCode = Keys.Enter Then
 
             Dim control As Control = Me.ActiveControl
-            Dim reverse As Boolean = e.KeyCode = Keys.Down
+            Dim forward As Boolean = e.KeyCode = Keys.Down
             ' GetNextControl's second argument means forward, so True moves to the next control in
             ' tab order. Enter therefore moves focus forward.
             If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Up) Then
-                reverse = True
+                forward = True
             End If
             ' The search skips controls that cannot take focus or have TabStop off, such as the
             ' hidden cmdCodStations and the picture boxes.
             Do
-                control = Me.GetNextControl(control, reverse)
+                control = Me.GetNextControl(control, forward)
                 If control IsNot Nothing AndAlso control.CanFocus AndAlso control.TabStop Then
                     control.Focus()
                     Exit Do
@@ -487,12 +487,12 @@ Public Class frmLoginCMS
         If e.KeyCode = Keys.Enter Then
 
             Dim control As Control = Me.ActiveControl
-            Dim reverse As Boolean = e.KeyCode = Keys.Down
+            Dim forward As Boolean = e.KeyCode = Keys.Down
             If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Up) Then
-                reverse = True
+                forward = True
             End If
             Do
-                control = Me.GetNextControl(control, reverse)
+                control = Me.GetNextControl(control, forward)
                 If control IsNot Nothing AndAlso control.CanFocus AndAlso control.TabStop Then
                     control.Focus()
                     Exit Do
@@ -510,12 +510,12 @@ Public Class frmLoginCMS
         ' Up, Down and Enter all set the flag to True, so all three move focus forward, not back.
         If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Enter) Then
             Dim control As Control = Me.ActiveControl
-            Dim reverse As Boolean = e.KeyCode = Keys.Down
+            Dim forward As Boolean = e.KeyCode = Keys.Down
             If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Up) Then
-                reverse = True
+                forward = True
             End If
             Do
-                control = Me.GetNextControl(control, reverse)
+                control = Me.GetNextControl(control, forward)
                 If control IsNot Nothing AndAlso control.CanFocus AndAlso control.TabStop Then
                     control.Focus()
                     Exit Do
