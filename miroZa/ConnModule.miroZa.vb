@@ -79,7 +79,7 @@ Partial Module ConnModule
                 Dim myparam1 As Odbc.OdbcParameter = sqlComm.Parameters.Add("@hstnm", Odbc.OdbcType.NVarChar, 80)
                 myparam1.Value = CCDExVariables.varStrStationHostNameMonitoring.Trim
             Catch ex As Exception
-                WriteLogFilesACD("logsec.log", "Error 3001, Creating parameter verify licensed. Please Contact your system manager." + ex.Message.ToString)
+                WriteLogFilesACD("logsec.log", "Error 3001, Creating parameter verify licensed. Please Contact your system manager." + ex.Message)
                 sqlConnCCDExOdbc.Close()
                 Exit Sub
             End Try
@@ -98,7 +98,7 @@ Partial Module ConnModule
                     writeTableDb = False
                 End If
             Catch ex As Exception
-                WriteLogFilesACD("logsec.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." & ex.Message.ToString)
+                WriteLogFilesACD("logsec.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." & ex.Message)
                 sqlConnCCDExOdbc.Close()
                 sqlComm.Dispose()
                 Exit Sub
@@ -156,7 +156,7 @@ Partial Module ConnModule
                 sqlComm1.Parameters("@usrtp").Value = CCDExVariables.m_varStrUserTypeLoginccd.Trim
 
             Catch ex As Exception
-                WriteLogFilesACD("logsec.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." + ex.Message.ToString)
+                WriteLogFilesACD("logsec.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." + ex.Message)
 
 
             End Try
@@ -167,7 +167,7 @@ Partial Module ConnModule
                 Dim updateReader As Integer = sqlComm1.ExecuteNonQuery()
                 sqlConnCCDExOdbc.Close()
             Catch ex As Exception
-                WriteLogFilesACD("logsec.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+                WriteLogFilesACD("logsec.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
             End Try
 
         Else
@@ -191,7 +191,7 @@ Partial Module ConnModule
                     writeTableDb = False
                 End If
             Catch ex As Exception
-                WriteLogFilesACD("logerr2.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." + ex.Message.ToString)
+                WriteLogFilesACD("logerr2.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." + ex.Message)
                 OledbConnCCDEx1.Close()
                 cmdOledb.Dispose()
                 Exit Sub
@@ -241,7 +241,7 @@ Partial Module ConnModule
                 Dim iupdatedReaderA As Integer = cmdOledbA.ExecuteNonQuery()
                 OledbConnCCDEx1.Close()
             Catch ex2 As Exception
-                WriteLogFilesACD("logerr2.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." + ex2.Message.ToString)
+                WriteLogFilesACD("logerr2.log", "Error 1002, Trying to read licensed key. Please Contact your system manager." + ex2.Message)
                 OledbConnCCDEx1.Close()
                 cmdOledbA.Dispose()
             End Try

@@ -187,7 +187,7 @@ Partial Public Class frmCMS
                     pcmdTransaction.CommandType = CommandType.Text
                     Try
                     Catch exc As Exception
-                        Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & exc.Message.ToString()
+                        Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & exc.Message
                         pcmdTransaction.Dispose()
                         sqlConnEvviTixOdbcUpdate7.Close()
                         Exit Function
@@ -219,7 +219,7 @@ Partial Public Class frmCMS
                         vrdrTransaction.Close()
                         sqlConnEvviTixOdbcUpdate7.Close()
                     Catch ex As Exception
-                        Me.stbStatus.Text = "Error 23002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString() & vintStep
+                        Me.stbStatus.Text = "Error 23002, Trying to read orders to send. Please Contact your system manager." & ex.Message & vintStep
                         sqlConnEvviTixOdbcUpdate7.Close()
                     End Try
 
@@ -462,7 +462,7 @@ final:
                 pcmdTransaction.CommandType = CommandType.Text
                 Try
                 Catch exc As Exception
-                    Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & exc.Message.ToString()
+                    Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & exc.Message
                     pcmdTransaction.Dispose()
                     sqlConnEvviTixOdbcUpdate.Close()
                     Exit Function
@@ -487,7 +487,7 @@ final:
                     vrdrTransaction.Close()
                     sqlConnEvviTixOdbcUpdate.Close()
                 Catch ex As Exception
-                    Me.stbStatus.Text = "Error 12002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString() & vintStep
+                    Me.stbStatus.Text = "Error 12002, Trying to read orders to send. Please Contact your system manager." & ex.Message & vintStep
                     sqlConnEvviTixOdbcUpdate.Close()
                 End Try
 

@@ -90,7 +90,7 @@ Partial Public Class frmCMS
         Catch ex As System.Exception
             ' The same fixed message is logged whatever failed, with the exception text appended
             ' directly after it.
-            WriteLogFilesACD("logcall.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesACD("logcall.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
     End Sub
 
@@ -498,7 +498,7 @@ Partial Public Class frmCMS
         Catch ex As Exception
             ' Errors that reach this block are logged with the same fixed message as
             ' SetClientDataFields.
-            WriteLogFilesACD("logcall.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesACD("logcall.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
     End Sub

@@ -766,7 +766,7 @@ Partial Class frmCMS
                         vAvgTalkTimeRow = vAvgTalkTimeRow + vAVGLogonTimeQueue
                         vLogColDestinyIndex = 127
                         vSumAVGTotalTalkTimeQueue = vSumAVGTotalTalkTimeQueue & ";" & vAvgTalkTimeQueue
-                        vListViewItemAvg.SubItems.Add(vAvgTalkTimeQueue.ToString.Trim)
+                        vListViewItemAvg.SubItems.Add(vAvgTalkTimeQueue.Trim)
                         vLogColDestinyIndex = 16
                     Next
                 Else

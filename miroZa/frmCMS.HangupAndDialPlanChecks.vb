@@ -207,7 +207,7 @@ Partial Public Class frmCMS
                 ccpRealPhone += vstrGetAnsiVar
             End If
         Next
-        If ccpRealPhone.ToString <> "" Then
+        If ccpRealPhone <> "" Then
             vstrResult = ccpRealPhone.Trim()
         Else
             vstrResult = "NOPHONE"
@@ -235,7 +235,7 @@ Partial Public Class frmCMS
                 cicRealName += vstrGetAnsiVar
             End If
         Next
-        If cicRealName.ToString <> "" Then
+        If cicRealName <> "" Then
             vstrResult = cicRealName.Trim()
         Else
             vstrResult = "NONAME"

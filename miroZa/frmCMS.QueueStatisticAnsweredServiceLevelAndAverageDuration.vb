@@ -167,7 +167,7 @@ Partial Public Class frmCMS
                         OdbcCmd1.Parameters.AddWithValue("@Grp", pQueueSelected.Trim)
                     End If
                 Catch ex As Exception
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message
                     OdbcCmd1.Dispose()
                     ModuloConexion.sqlConnEvviTixOdbcUpdate4.Close()
                     Exit Function
@@ -190,7 +190,7 @@ Partial Public Class frmCMS
                 Catch ex As Exception
                     ' intStatus is appended to show how far the read got: 4 while reading, 40 once
                     ' the reader finished.
-                    stbStatus.Text = "Error 19002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & intStatus
+                    stbStatus.Text = "Error 19002, Trying to read orders to send. Please Contact your system manager." & ex.Message & intStatus
                     ModuloConexion.sqlConnEvviTixOdbcUpdate4.Close()
                 End Try
             End If
@@ -440,7 +440,7 @@ Partial Public Class frmCMS
                         OdbcCmd1.Parameters.AddWithValue("@Grp", pQueueSelected.Trim)
                     End If
                 Catch ex As Exception
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message
                     OdbcCmd1.Dispose()
                     ModuloConexion.sqlConnEvviTixOdbcUpdate5.Close()
                     Exit Function
@@ -473,7 +473,7 @@ Partial Public Class frmCMS
                     OdbcreaderStatisticValue.Close()
                     ModuloConexion.sqlConnEvviTixOdbcUpdate5.Close()
                 Catch ex As Exception
-                    stbStatus.Text = "Error 21002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & intStatus
+                    stbStatus.Text = "Error 21002, Trying to read orders to send. Please Contact your system manager." & ex.Message & intStatus
                     ModuloConexion.sqlConnEvviTixOdbcUpdate5.Close()
                 End Try
             End If

@@ -199,7 +199,7 @@ Partial Public Class frmCMS
                     End If
                 Catch ex As Exception
                     ' The status bar reports the failure, and the function returns 0.
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message
                     cmda1.Dispose()
                     sqlConnEvviTixOdbcUpdate6.Close()
                     Exit Function
@@ -239,7 +239,7 @@ Partial Public Class frmCMS
                 Catch exc2 As Exception
                     ' vintStep records the last step reached, so the message shows where the read
                     ' stopped.
-                    stbStatus.Text = "Error 22002, Trying to read orders to send. Please Contact your system manager." & exc2.Message.ToString & vintStep
+                    stbStatus.Text = "Error 22002, Trying to read orders to send. Please Contact your system manager." & exc2.Message & vintStep
                     sqlConnEvviTixOdbcUpdate6.Close()
                 End Try
             End If

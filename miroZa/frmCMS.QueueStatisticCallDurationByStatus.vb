@@ -206,7 +206,7 @@ Partial Public Class frmCMS
                         m_cmdGetOdbcStoreConf.Parameters.AddWithValue("@Grp", pQueueSelected.Trim)
                     End If
                 Catch ex As Exception
-                    Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
+                    Me.stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message
                     ' Exiting here leaves the return value unassigned, so the caller gets 0.
                     m_cmdGetOdbcStoreConf.Dispose()
                     sqlConnEvviTixOdbcUpdate7.Close()
@@ -242,7 +242,7 @@ Partial Public Class frmCMS
                     dtrQueue.Close()
                     sqlConnEvviTixOdbcUpdate7.Close()
                 Catch ex As Exception
-                    Me.stbStatus.Text = "Error 23002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & lngIntOperative
+                    Me.stbStatus.Text = "Error 23002, Trying to read orders to send. Please Contact your system manager." & ex.Message & lngIntOperative
                     sqlConnEvviTixOdbcUpdate7.Close()
                 End Try
             End If

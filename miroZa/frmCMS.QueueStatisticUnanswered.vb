@@ -235,7 +235,7 @@ Partial Public Class frmCMS
 
                     ' The command is disposed and the connection closed before returning, so
                     ' nothing is left open. The function returns 0.
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & Exc.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & Exc.Message
 
                     objCmdSelectOdbc.Dispose()
 
@@ -282,7 +282,7 @@ Partial Public Class frmCMS
 
                     ' vintSQLMode is appended as a progress marker showing how far the call got: 4
                     ' means the query was built, 40 means reading finished.
-                    stbStatus.Text = "Error 15002, Trying to read orders to send." & " Please Contact your system manager." & ex.Message.ToString & vintSQLMode
+                    stbStatus.Text = "Error 15002, Trying to read orders to send." & " Please Contact your system manager." & ex.Message & vintSQLMode
 
                     sqlConnEvviTixOdbcUpdate2.Close()
                 End Try
@@ -622,7 +622,7 @@ Partial Public Class frmCMS
 
                 Catch Exc As Exception
 
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & Exc.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & Exc.Message
 
                     objCmdSelectOdbc.Dispose()
 
@@ -669,7 +669,7 @@ Partial Public Class frmCMS
 
                     ' This adds the same progress marker as the plain count, under a separate
                     ' error number so the two counts can be told apart.
-                    stbStatus.Text = "Error 16002, Trying to read orders to send." & " Please Contact your system manager." & ex.Message.ToString & vintSQLMode
+                    stbStatus.Text = "Error 16002, Trying to read orders to send." & " Please Contact your system manager." & ex.Message & vintSQLMode
 
                     sqlConnEvviTixOdbcUpdate3.Close()
                 End Try

@@ -187,7 +187,7 @@ Partial Public Class frmCMS
                 Catch ex As Exception
                     ' The error goes to the status bar, and the function returns 0 without
                     ' querying.
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message
                     cmdSimpleSQL.Dispose()
                     sqlConnCCDExOdbcUpdate.Close()
                     Exit Function
@@ -210,7 +210,7 @@ Partial Public Class frmCMS
 
                 Catch ex As Exception
                     ' Linea is appended to show the last step reached before the failure.
-                    stbStatus.Text = "Error 12002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & Linea
+                    stbStatus.Text = "Error 12002, Trying to read orders to send. Please Contact your system manager." & ex.Message & Linea
                     sqlConnCCDExOdbcUpdate.Close()
                 End Try
             End If
@@ -475,7 +475,7 @@ Partial Public Class frmCMS
                     End If
 
                 Catch ex As Exception
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & ex.Message
                     cmdSimpleSQL.Dispose()
                     sqlConnCCDExOdbcUpdate.Close()
                     Exit Function
@@ -499,7 +499,7 @@ Partial Public Class frmCMS
                 Catch ex As Exception
                     ' This code, 13002, tells a failure here apart from the single-status version,
                     ' which reports 12002.
-                    stbStatus.Text = "Error 13002, Trying to read orders to send. Please Contact your system manager." & ex.Message.ToString & Linea
+                    stbStatus.Text = "Error 13002, Trying to read orders to send. Please Contact your system manager." & ex.Message & Linea
                     sqlConnCCDExOdbcUpdate.Close()
                 End Try
 

@@ -196,7 +196,7 @@ Partial Public Class frmCMS
                         objParam.Value = strParamValue
                     Next
                 Catch exp As Exception
-                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & exp.Message.ToString
+                    stbStatus.Text = "Error 1001, Creating parameter to send orders. Please Contact your system manager." & exp.Message
                     objCommand9.Dispose()
                     ModuloConexion.sqlConnEvviTixOdbcUpdate9.Close()
                     Exit Function
@@ -218,7 +218,7 @@ Partial Public Class frmCMS
                     objRdrOdbc.Close()
                     ModuloConexion.sqlConnEvviTixOdbcUpdate9.Close()
                 Catch exp As Exception
-                    stbStatus.Text = "Error 14002, Trying to read orders to send. Please Contact your system manager." & exp.Message.ToString & intPart
+                    stbStatus.Text = "Error 14002, Trying to read orders to send. Please Contact your system manager." & exp.Message & intPart
                     ModuloConexion.sqlConnEvviTixOdbcUpdate9.Close()
 
                 End Try

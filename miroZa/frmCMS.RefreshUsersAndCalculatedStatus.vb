@@ -788,7 +788,7 @@ foundinchannel2:
                     OledbConnEvviTix1.Close()
                 Catch ex As Exception
                     OledbConnEvviTix1.Close()
-                    WriteLogFilesACD("logAcd.log", "Error 1001004, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1001004, Setting activation key. Please Contact your system manager." & ex.Message)
                     ' A failure on either path is logged and shows a message box.
                     MsgBox("Error, " & Err.Description)
                 Finally
@@ -800,7 +800,7 @@ foundinchannel2:
             End If
 
         Catch ex As Exception
-            WriteLogFilesACD("logAcd.log", "Error 1001005, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 1001005, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
 

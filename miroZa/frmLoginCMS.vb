@@ -124,7 +124,7 @@ Public Class frmLoginCMS
 
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+                    WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
             End If
 
@@ -136,7 +136,7 @@ Public Class frmLoginCMS
             End If
 
         Catch ex As Exception
-            WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -228,7 +228,7 @@ Public Class frmLoginCMS
 
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+                    WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
             End If
 
@@ -237,7 +237,7 @@ Public Class frmLoginCMS
             End If
 
         Catch ex As Exception
-            WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -335,7 +335,7 @@ Public Class frmLoginCMS
 
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+                    WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
             End If
 
@@ -346,7 +346,7 @@ Public Class frmLoginCMS
             End If
 
         Catch ex As Exception
-            WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesAcd("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
     End Sub
 
@@ -376,7 +376,7 @@ Public Class frmLoginCMS
                 vgstrClientDetailsTableNameCampaign = CStr(FindIdFieldValueVariant("CltDtilTblDef", 0))
             End If
         Catch ex As Exception
-            WriteLogFilesAcd("logAcd.log", "Error 401002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesAcd("logAcd.log", "Error 401002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
     End Sub
     Private Sub cmdStations_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

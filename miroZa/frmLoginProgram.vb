@@ -29,7 +29,7 @@ Public Class frmLoginProgram
             End If
         Catch ex As Exception
             ' On failure the table-name variables keep whatever values they had before.
-            WriteLogFilesACD("logAcd.log", "Error 401002, Setting activation key. Please Contact your system manager." & ex.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 401002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
     End Sub
 
