@@ -526,7 +526,7 @@ Partial Public Class frmCMS
 
         ' A press followed by a release of the mute key toggles mute, so calling this twice
         ' restores the previous state.
-        keybd_event(VK_VOLUME_MUTE, 0, 0, 0)
+        keybd_event(VK_VOLUME_MUTE, 0, KEYEVENTF_KEYDOWN, 0)
 
         keybd_event(VK_VOLUME_MUTE, 0, KEYEVENTF_KEYUP, 0)
 
@@ -545,7 +545,7 @@ Partial Public Class frmCMS
 
     Private Sub volumenUp()
 
-        keybd_event(VK_VOLUME_UP, 10, 0, 0)
+        keybd_event(VK_VOLUME_UP, 10, KEYEVENTF_KEYDOWN, 0)
 
         keybd_event(VK_VOLUME_UP, 10, KEYEVENTF_KEYUP, 0)
 
@@ -553,7 +553,7 @@ Partial Public Class frmCMS
 
     Private Sub volumendown()
 
-        keybd_event(VK_VOLUME_DOWN, 0, 0, 0)
+        keybd_event(VK_VOLUME_DOWN, 0, KEYEVENTF_KEYDOWN, 0)
 
         keybd_event(VK_VOLUME_DOWN, 0, KEYEVENTF_KEYUP, 0)
 
