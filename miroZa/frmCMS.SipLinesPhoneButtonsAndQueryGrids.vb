@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Imports System.IO
 
 ''' <summary>
-''' Members of frmCMS that its other parts call and that stood nowhere: SIP account settings,
+''' Members of frmCMS that its other parts call: SIP account settings,
 ''' the line pictures, the phone buttons, the call bookkeeping, the station statistics and the
 ''' query grids.
 ''' </summary>
