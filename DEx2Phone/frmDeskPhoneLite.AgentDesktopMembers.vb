@@ -2135,8 +2135,8 @@ ExitSubroutine:
             End If
 
 
-            State = 1
-            AnswerType = 0
+            State = STATE_DIALING
+            AnswerType = ANSWERTYPE_NONE
 
             ' If the Try above threw before assigning, newphonenumbertodial is Nothing. VB treats
             ' Nothing = "" as True, so that case also stops here.
@@ -3071,8 +3071,8 @@ ExitSubroutine:
                                            vstrtxtPendingNumbers.Trim(), CCDExVariables.varSalesmanName.Trim(), vdblTotalPaginationNumbersUploaded)
             End Select
 
-            State = 1
-            AnswerType = 0
+            State = STATE_DIALING
+            AnswerType = ANSWERTYPE_NONE
 
             ' Both branches set the same dialing flags. Only vboolPDDialerDialingManual depends on
             ' whether a preview campaign is running.

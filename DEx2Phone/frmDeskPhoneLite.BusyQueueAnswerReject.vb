@@ -358,7 +358,7 @@ Partial Public Class frmDeskPhoneLite
                 vboolRemoteHangUpPhoneByAgent = False
             End If
 
-            State = 2
+            State = STATE_HANGINGUP
 
             varIndex = 2
 
@@ -417,7 +417,7 @@ Partial Public Class frmDeskPhoneLite
 
             vgboolPDIncomingcallDetectedTimerRemoteAttendedCall = False
 
-            State = 2
+            State = STATE_HANGINGUP
 
             varIndex = 2
 

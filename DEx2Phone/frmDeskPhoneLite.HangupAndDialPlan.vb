@@ -83,7 +83,7 @@ Partial Public Class frmDeskPhoneLite
             End If
 
             valor = 13
-            State = 2
+            State = STATE_HANGINGUP
             valor = 14
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineRejectNoIdle = False
 

@@ -434,7 +434,7 @@ Partial Public Class frmDeskPhoneLite
 
             vBoolchkStatusDialer = False
             varCallConnectedTalking = False
-            State = 2
+            State = STATE_HANGINGUP
 
             ' The two branches store different letter case, "Busy Detected" and "BUSY DETECTED".
             ' Anything that matches the saved action text has to accept both.

@@ -55,7 +55,7 @@ Partial Public Class frmDeskPhoneLite
             If tlpCallDispositions.Visible = True Then
                 tlpCallDispositions.Visible = False
             End If
-            State = 2
+            State = STATE_HANGINGUP
 
             vBoolchkStatusDialer = False
             varCallConnectedTalking = False
@@ -109,7 +109,7 @@ Partial Public Class frmDeskPhoneLite
             vboolOnCallRingingDoubleLineMsgDisplayed = False
             varDialerIncomingCallCanceled = False
             vboolRemoteAnswerOnIncomingCall = False
-            State = 0
+            State = STATE_IDLE
             ' The flag suppresses only the label change; the line status becomes "Idle"
             ' regardless.
             If m_vboolExcecutePropietaryAsteriskCommand = False Then

@@ -198,7 +198,7 @@ Partial Public Class frmDeskPhoneLite
                 tlpCallDispositions.Visible = False
             End If
 
-            State = 2
+            State = STATE_HANGINGUP
 
             ' A directly dialed call ends through the hangup click. Dialer calls continue below.
             If CCDExVariables.CallingPhoneDialedDirect = False Then
@@ -261,7 +261,7 @@ Partial Public Class frmDeskPhoneLite
 
             varCallConnectedTalking = False
 
-            State = 2
+            State = STATE_HANGINGUP
 
             If tlpCallDispositions.Visible = True Then
                 tlpCallDispositions.Visible = False
@@ -369,7 +369,7 @@ Partial Public Class frmDeskPhoneLite
             '-----------------------------
             If gmboolvarDialerOnOutBoundCall = True Then ' It is outbound Calls
 
-                State = 3
+                State = STATE_CONNECTING
 
                 m_vintAgentWrapupTimeCallTypeInbound(e.lineNo) = 0
                 m_vStrIncomingCallAgentCallId(CInt(LineNo)) = ""

@@ -74,7 +74,7 @@ Partial Public Class frmCMS
             End If
             vintError = 13
 
-            State = 2
+            State = STATE_HANGINGUP
             vintError = 14
             CCDExVariables.vboolOnAnotherCallRingingDoubleLineRejectNoIdle = False
             vintError = 15

@@ -507,7 +507,7 @@ Partial Public Class frmCMS
             vBoolchkStatusDialer = False
             varCallConnectedTalking = False
 
-            State = 2
+            State = STATE_HANGINGUP
 
             ' The status text differs in letter case between the automatic and the direct-dial
             ' route.
