@@ -2322,7 +2322,7 @@ ExitSubroutine:
 
                             vstrNumberToTransfer = vfullDialString(Me.cmbNumberToDial.Text.Trim)
 
-                            System.Threading.Thread.Sleep(NCBRESET)
+                            System.Threading.Thread.Sleep(50)
 
                             If Me.cmbNumberToDial.Text.Trim = "" Then
                                 Exit Sub
@@ -2368,7 +2368,7 @@ ExitSubroutine:
 
                             vstrNumberToTransfer = vfullDialString(Me.cmbNumberToDial.Text.Trim)
 
-                            System.Threading.Thread.Sleep(NCBRESET)
+                            System.Threading.Thread.Sleep(50)
 
                             vSipAddress = "sip:" + vstrNumberToTransfer + "@" + vstrVoIpSIPProxyServer
 
@@ -2391,7 +2391,7 @@ ExitSubroutine:
                                                             Me.ListAudioOut.SelectedIndex - 1)
                             If vResult = False Then ErrorMessages()
 
-                            System.Threading.Thread.Sleep(NCBRESET)
+                            System.Threading.Thread.Sleep(50)
 
                         End If
                     End If

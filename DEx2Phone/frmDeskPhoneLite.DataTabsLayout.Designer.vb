@@ -848,7 +848,7 @@ Partial Class frmDeskPhoneLite
         Me.CheckEchoCancel.Name = "CheckEchoCancel"
         Me.CheckEchoCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.CheckEchoCancel.Size = New System.Drawing.Size(163, 17)
-        Me.CheckEchoCancel.TabIndex = NCBASTAT
+        Me.CheckEchoCancel.TabIndex = 51
         Me.CheckEchoCancel.Text = "Echo/Noise Cancellation"
         Me.CheckEchoCancel.UseVisualStyleBackColor = False
         '
@@ -880,7 +880,7 @@ Partial Class frmDeskPhoneLite
         Me.CheckG729.Name = "CheckG729"
         Me.CheckG729.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.CheckG729.Size = New System.Drawing.Size(57, 17)
-        Me.CheckG729.TabIndex = NCBASTAT
+        Me.CheckG729.TabIndex = 51
         Me.CheckG729.Text = "G729"
         Me.CheckG729.UseVisualStyleBackColor = False
         '
@@ -894,7 +894,7 @@ Partial Class frmDeskPhoneLite
         Me.CheckG711U.Name = "CheckG711U"
         Me.CheckG711U.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.CheckG711U.Size = New System.Drawing.Size(98, 17)
-        Me.CheckG711U.TabIndex = NCBRESET
+        Me.CheckG711U.TabIndex = 50
         Me.CheckG711U.Text = "G711 U-LAW"
         Me.CheckG711U.UseVisualStyleBackColor = False
         '

@@ -1052,7 +1052,7 @@ Partial Public Class frmDeskPhoneLite
                         partmIni.Value = varLoginDialerStartTime
                         Dim partmFin As Odbc.OdbcParameter = command.Parameters.Add("@tmfin", Odbc.OdbcType.DateTime)
                         partmFin.Value = varLoginDialerEndTime
-                        Dim partmDur As Odbc.OdbcParameter = command.Parameters.Add("@tmDur", Odbc.OdbcType.NVarChar, NCBRESET)
+                        Dim partmDur As Odbc.OdbcParameter = command.Parameters.Add("@tmDur", Odbc.OdbcType.NVarChar, 50)
                         partmDur.Value = varHollydayDuration.Trim
                         Dim parhh As Odbc.OdbcParameter = command.Parameters.Add("@hh", Odbc.OdbcType.NVarChar, 2)
                         ' Splits "HH:mm:ss" into hours, minutes and seconds: "08:20:00" gives
@@ -1063,7 +1063,7 @@ Partial Public Class frmDeskPhoneLite
                         parmm.Value = Mid(varHollydayDuration, 4, 2)
                         Dim parss As Odbc.OdbcParameter = command.Parameters.Add("@ss", Odbc.OdbcType.NVarChar, 2)
                         parss.Value = Strings.Right(varHollydayDuration, 2)
-                        Dim parteDur As Odbc.OdbcParameter = command.Parameters.Add("@tmeDur", Odbc.OdbcType.NVarChar, NCBRESET)
+                        Dim parteDur As Odbc.OdbcParameter = command.Parameters.Add("@tmeDur", Odbc.OdbcType.NVarChar, 50)
                         parteDur.Value = varNotHollyDayDuration.Trim
                         Dim parehh As Odbc.OdbcParameter = command.Parameters.Add("@ehh", Odbc.OdbcType.NVarChar, 2)
                         parehh.Value = Strings.Left(varNotHollyDayDuration, 2)
@@ -1071,7 +1071,7 @@ Partial Public Class frmDeskPhoneLite
                         paremm.Value = Mid(varNotHollyDayDuration, 4, 2)
                         Dim paress As Odbc.OdbcParameter = command.Parameters.Add("@ess", Odbc.OdbcType.NVarChar, 2)
                         paress.Value = Strings.Right(varNotHollyDayDuration, 2)
-                        Dim parlogiDur As Odbc.OdbcParameter = command.Parameters.Add("@tmtDur", Odbc.OdbcType.NVarChar, NCBRESET)
+                        Dim parlogiDur As Odbc.OdbcParameter = command.Parameters.Add("@tmtDur", Odbc.OdbcType.NVarChar, 50)
                         parlogiDur.Value = varLoginDurationTime.Trim
                         Dim parthh As Odbc.OdbcParameter = command.Parameters.Add("@thh", Odbc.OdbcType.NVarChar, 2)
                         parthh.Value = Strings.Left(varLoginDurationTime, 2)

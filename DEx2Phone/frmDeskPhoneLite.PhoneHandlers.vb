@@ -60,7 +60,7 @@ Partial Public Class frmDeskPhoneLite
 
                 vDialString = vfullDialString(Me.cmbNumberToDial.Text.Trim)
 
-                System.Threading.Thread.Sleep(NCBRESET)
+                System.Threading.Thread.Sleep(50)
 
                 oHoldValue = "sip:" + vDialString + "@" + vstrVoIpSIPProxyServer
 

@@ -562,7 +562,7 @@ Partial Public Class frmDeskPhoneLite
         '
         Me.DataGridViewTextBoxColumn8.HeaderText = "Type"
         Me.DataGridViewTextBoxColumn8.Name = "DataGridViewTextBoxColumn8"
-        Me.DataGridViewTextBoxColumn8.Width = NCBRESET
+        Me.DataGridViewTextBoxColumn8.Width = 50
         '
         'DataGridViewTextBoxColumn9
         '
@@ -725,7 +725,7 @@ Partial Public Class frmDeskPhoneLite
         Me.btnSaveNewLabel.Font = New System.Drawing.Font("Tahoma", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnSaveNewLabel.Location = New System.Drawing.Point(23, 158)
         Me.btnSaveNewLabel.Name = "btnSaveNewLabel"
-        Me.btnSaveNewLabel.Size = New System.Drawing.Size(NCBRESET, 28)
+        Me.btnSaveNewLabel.Size = New System.Drawing.Size(50, 28)
         Me.btnSaveNewLabel.TabIndex = 232
         Me.btnSaveNewLabel.Text = "Save"
         Me.btnSaveNewLabel.UseVisualStyleBackColor = True
@@ -735,7 +735,7 @@ Partial Public Class frmDeskPhoneLite
         Me.btnCancelNewLabel.Font = New System.Drawing.Font("Tahoma", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnCancelNewLabel.Location = New System.Drawing.Point(75, 158)
         Me.btnCancelNewLabel.Name = "btnCancelNewLabel"
-        Me.btnCancelNewLabel.Size = New System.Drawing.Size(NCBRESET, 28)
+        Me.btnCancelNewLabel.Size = New System.Drawing.Size(50, 28)
         Me.btnCancelNewLabel.TabIndex = 231
         Me.btnCancelNewLabel.Text = "Cancel"
         Me.btnCancelNewLabel.UseVisualStyleBackColor = True
@@ -804,7 +804,7 @@ Partial Public Class frmDeskPhoneLite
         '
         'TimerRefreshAux
         '
-        Me.TimerRefreshAux.Interval = NCBRESET
+        Me.TimerRefreshAux.Interval = 50
         '
         'frmDeskPhoneLite
         '

@@ -274,9 +274,9 @@ Partial Public Class frmDeskPhoneLite
                 ' The last-call date is stored as yyyyMMdd, which is always eight digits.
                 SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now().ToString("yyyyMMdd"))
                 varStrStatusUserAccionFromDialerAuto = ""
-                ' This pauses the current thread for NCBRESET milliseconds before the dialer
+                ' This pauses the current thread for 50 milliseconds before the dialer
                 ' restarts.
-                Threading.Thread.Sleep(NCBRESET)
+                Threading.Thread.Sleep(50)
 
                 ' The dialer restarts only if Stop was not pressed. The hangup click below runs in
                 ' both cases.

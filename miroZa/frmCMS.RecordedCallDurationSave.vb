@@ -256,9 +256,8 @@ Partial Public Class frmCMS
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@InctmFin", OdbcType.NVarChar, 8)
                         vodRvcParameter.Value = varNowDateConnect
 
-                        ' NCBRESET is &H32, which is 50, so this parameter has the same size as
-                        ' @tmdur.
-                        vodRvcParameter = cmdAgenAssig.Parameters.Add("@InctmDur", OdbcType.NVarChar, NCBRESET)
+                        ' This parameter has the same size as @tmdur.
+                        vodRvcParameter = cmdAgenAssig.Parameters.Add("@InctmDur", OdbcType.NVarChar, 50)
                         vodRvcParameter.Value = m_vstrRecordingPreIncomingCallDuration(srcdLineNo)
 
                         vodRvcParameter = cmdAgenAssig.Parameters.Add("@incsttus", OdbcType.NVarChar, 60)

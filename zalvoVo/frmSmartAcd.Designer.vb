@@ -549,7 +549,7 @@ Partial Class frmSmartAcd
         Me.txtMenuName.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.txtMenuName.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMenuName.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.txtMenuName.Location = New System.Drawing.Point(4, NCBRESET)
+        Me.txtMenuName.Location = New System.Drawing.Point(4, 50)
         Me.txtMenuName.MaxLength = 0
         Me.txtMenuName.Name = "txtMenuName"
         Me.txtMenuName.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -789,7 +789,7 @@ Partial Class frmSmartAcd
         Me.CheckEchoCancel.Name = "CheckEchoCancel"
         Me.CheckEchoCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.CheckEchoCancel.Size = New System.Drawing.Size(163, 17)
-        Me.CheckEchoCancel.TabIndex = NCBASTAT
+        Me.CheckEchoCancel.TabIndex = 51
         Me.CheckEchoCancel.Text = "Echo/Noise Cancellation"
         Me.CheckEchoCancel.UseVisualStyleBackColor = False
         '
@@ -821,7 +821,7 @@ Partial Class frmSmartAcd
         Me.CheckG729.Name = "CheckG729"
         Me.CheckG729.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.CheckG729.Size = New System.Drawing.Size(57, 17)
-        Me.CheckG729.TabIndex = NCBASTAT
+        Me.CheckG729.TabIndex = 51
         Me.CheckG729.Text = "G729"
         Me.CheckG729.UseVisualStyleBackColor = False
         '
@@ -835,7 +835,7 @@ Partial Class frmSmartAcd
         Me.CheckG711U.Name = "CheckG711U"
         Me.CheckG711U.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.CheckG711U.Size = New System.Drawing.Size(98, 17)
-        Me.CheckG711U.TabIndex = NCBRESET
+        Me.CheckG711U.TabIndex = 50
         Me.CheckG711U.Text = "G711 U-LAW"
         Me.CheckG711U.UseVisualStyleBackColor = False
         '
@@ -1067,7 +1067,7 @@ Partial Class frmSmartAcd
         Me.lstNoFreeStationList.Name = "lstNoFreeStationList"
         Me.lstNoFreeStationList.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lstNoFreeStationList.Size = New System.Drawing.Size(220, 82)
-        Me.lstNoFreeStationList.TabIndex = NCBASTAT
+        Me.lstNoFreeStationList.TabIndex = 51
         Me.lstNoFreeStationList.Visible = False
         '
         'lstFreeStationHostNameDialedList
@@ -1080,7 +1080,7 @@ Partial Class frmSmartAcd
         Me.lstFreeStationHostNameDialedList.Name = "lstFreeStationHostNameDialedList"
         Me.lstFreeStationHostNameDialedList.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lstFreeStationHostNameDialedList.Size = New System.Drawing.Size(220, 82)
-        Me.lstFreeStationHostNameDialedList.TabIndex = NCBRESET
+        Me.lstFreeStationHostNameDialedList.TabIndex = 50
         Me.lstFreeStationHostNameDialedList.Visible = False
         '
         'lstFreeStationAgentNameDialedList
