@@ -256,10 +256,10 @@ ReIntentoArchivos:
                     '' agregada actualizacion en matriz
                 Case 1     '' crear registros en casa matriz
                     Try
-                        Dim Lvw66503 As New DataView
-                        Lvw66503.Table = dsdtgprdmstr44101.Tables(0)
+                        Dim dvPrdMstr As New DataView
+                        dvPrdMstr.Table = dsdtgprdmstr44101.Tables(0)
                         Dim intRowFound As Integer
-                        intRowFound = BuscarRowsDsExacto("itm", Trim(m_Itm), Lvw66503, dsdtgprdmstr44101.Tables(0))
+                        intRowFound = BuscarRowsDsExacto("itm", Trim(m_Itm), dvPrdMstr, dsdtgprdmstr44101.Tables(0))
                         ' A result of 0 takes the insert path.
                         If intRowFound <> 0 Then
                             Dim mvarRowx As DataRow
