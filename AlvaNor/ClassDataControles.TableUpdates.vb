@@ -46,7 +46,7 @@ Partial Friend Class ClassDataControles
         wstrKeyTablaLine = ""
         wchrFill = Chr(0)
         wstrKeyFormat = ""
-        Dim mintEnviroment As Integer = 0
+        Dim mintBooleanAsInteger As Integer = 0
 
         CCDExVariables.m_gvintWorkingDatabaseType_SQLServer_Access = 0
 
@@ -195,12 +195,12 @@ Partial Friend Class ClassDataControles
                                 Case "system.boolean"
 
                                     If wobjParameterValue = True Then
-                                        mintEnviroment = 1
+                                        mintBooleanAsInteger = 1
                                     Else
-                                        mintEnviroment = -1
+                                        mintBooleanAsInteger = -1
                                     End If
                                     mSqlComando.Parameters.Add(New OleDb.OleDbParameter(wstrFieldName, gtype))
-                                    mSqlComando.Parameters(wstrFieldName).Value = mintEnviroment
+                                    mSqlComando.Parameters(wstrFieldName).Value = mintBooleanAsInteger
 
                                 Case "system.integer", "system.int32", "system.int64"
 
