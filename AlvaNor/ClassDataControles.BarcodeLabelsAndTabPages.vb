@@ -388,7 +388,7 @@ Partial Friend Class ClassDataControles
     , ByVal rcSTRTabla As String _
     , ByVal rcstrNombreCampo As String _
     , ByVal rcStrConexion As SqlConnection _
-    , ByVal rcstrTipoTabControl As Integer _
+    , ByVal rcintTipoTabControl As Integer _
     ) As String
 
         'Agrega TabPages al TabControlque se le pasa por la primera ves cargue con los datos almacenado en la 
@@ -429,7 +429,7 @@ Partial Friend Class ClassDataControles
                 rctbpDetalle.Width = atpTabControl.Width - 10
 
 
-                Select Case rcstrTipoTabControl
+                Select Case rcintTipoTabControl
 
                     Case 1
                         'Crear tbpCantidad  sys,cant

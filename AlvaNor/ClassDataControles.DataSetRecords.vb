@@ -48,14 +48,14 @@ Partial Friend Class ClassDataControles
 
     Public Sub LimpiarTablaControles(ByVal ddformulario As Form, _
                                      ByVal ddStrTabla As String, _
-                                     ByVal ddStrDataSet As DataSet)
+                                     ByVal ddDataSet As DataSet)
         Dim StrNombreCampo As String
         Dim columna As DataColumn
 
         Try
 
             ' Runs once per column, even when the table has no rows.
-            For Each columna In ddStrDataSet.Tables(ddStrTabla).Columns
+            For Each columna In ddDataSet.Tables(ddStrTabla).Columns
                 StrNombreCampo = columna.ToString
 
                 LimpiarControlesCampo(ddformulario, ddStrTabla, StrNombreCampo)
@@ -137,7 +137,7 @@ Partial Friend Class ClassDataControles
     Public Sub ActualizarDatosRecordSet(ByVal idrFormulario As Form, _
                                         ByVal idrTabla As String, _
                                         ByVal idrStrIndiceTabla As String, _
-                                        ByVal idrStrNumeroRenglon As Integer, _
+                                        ByVal idrIntNumeroRenglon As Integer, _
                                         ByVal idrKeyTabla As String, _
                                         ByVal idrdsDataSet As DataSet, _
                                         ByVal idrDv As DataView, _
@@ -197,7 +197,7 @@ Partial Friend Class ClassDataControles
 
             ' Rows(n) counts Deleted rows too. Writing to a Deleted row throws, and the outer
             ' Catch then ends the whole update.
-            row = idrdsDataSet.Tables(idrTabla).Rows(idrStrNumeroRenglon)
+            row = idrdsDataSet.Tables(idrTabla).Rows(idrIntNumeroRenglon)
 
             For Each columna In idrdsDataSet.Tables(idrTabla).Columns
                 Try
@@ -233,7 +233,7 @@ Partial Friend Class ClassDataControles
 
     Public Sub DesplegarDatosRecordSet(ByVal idrFormulario As Form, _
                                        ByVal idrTabla As String, _
-                                       ByVal idrStrNumeroRenglon As Integer, _
+                                       ByVal idrIntNumeroRenglon As Integer, _
                                        ByVal idrdsDataSet As DataSet)
         Dim StrNombreCampo As String
         Try
@@ -244,7 +244,7 @@ Partial Friend Class ClassDataControles
             Dim StrParametro As String = ""
             Dim StrCatenar As String
 
-            row = idrdsDataSet.Tables(idrTabla).Rows(idrStrNumeroRenglon)
+            row = idrdsDataSet.Tables(idrTabla).Rows(idrIntNumeroRenglon)
 
             For Each columna In idrdsDataSet.Tables(idrTabla).Columns
                 StrNombreCampo = columna.ToString
@@ -265,7 +265,7 @@ Partial Friend Class ClassDataControles
 
     Public Sub DesplegarDatosRecordSetTodos(ByVal idrFormulario As Form, _
                                             ByVal idrTabla As String, _
-                                            ByVal idrStrNumeroRenglon As Integer, _
+                                            ByVal idrIntNumeroRenglon As Integer, _
                                             ByVal idrdsDataSet As DataSet)
 
         Dim StrNombreCampo As String
@@ -279,7 +279,7 @@ Partial Friend Class ClassDataControles
 
             ' This row is only checked for a valid index. The loop below replaces it and visits
             ' every row, as in DesplegarDatosDataset.
-            row = idrdsDataSet.Tables(idrTabla).Rows(idrStrNumeroRenglon)
+            row = idrdsDataSet.Tables(idrTabla).Rows(idrIntNumeroRenglon)
 
             For Each columna In idrdsDataSet.Tables(idrTabla).Columns
                 StrNombreCampo = columna.ToString
@@ -300,7 +300,7 @@ Partial Friend Class ClassDataControles
     'Eliminar el registro por el numero de fila
     Public Sub EliminarDatosRecordSet(ByVal idrNombreCampo As String, _
                                       ByVal idrTabla As String, _
-                                      ByVal idrStrNumeroRenglon As Integer, _
+                                      ByVal idrIntNumeroRenglon As Integer, _
                                       ByVal idrdsDataSet As DataSet, _
                                       ByVal idrdsDataSetBorrados As DataSet, _
                                       ByVal dgrdGrid As DataGrid, _
@@ -322,7 +322,7 @@ Partial Friend Class ClassDataControles
 
         Try
 
-            rowTemp = idrdsDataSet.Tables(idrTabla).Rows(idrStrNumeroRenglon)
+            rowTemp = idrdsDataSet.Tables(idrTabla).Rows(idrIntNumeroRenglon)
 
             ' The copy into idrdsDataSetBorrados is taken before Remove, while the row still
             ' belongs to the table. AgregarDataRows also renumbers idrNombreCampo in that dataset.

@@ -4,14 +4,14 @@ Partial Friend Class ClassDataControles
 
     ''' <summary>
     ''' Fills rgGrids with a fresh query of rgSTRTabla, sorted by rgstrIndiceParametro. When
-    ''' rgStrEstilo is True, it also builds a read-only table style from the field, header, width
+    ''' rgBoolEstilo is True, it also builds a read-only table style from the field, header, width
     ''' and format lists. Those four lists are matched by position: the Nth field gets the Nth
     ''' header, width and format.
     ''' </summary>
     Public Sub RellenarGrids(ByVal rgGrids As System.Windows.Forms.DataGrid, _
     ByVal rgSTRTabla As String, ByVal rgStrCampos As String, ByVal rgStrTituloCampos As String, _
     ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, _
-    ByVal rgstrIndiceParametro As String, ByVal rgStrEstilo As Boolean, _
+    ByVal rgstrIndiceParametro As String, ByVal rgBoolEstilo As Boolean, _
     ByVal rgStrConexion As System.Data.SqlClient.SqlConnection)
 
         ' Each array has 101 slots (0 to 100). A list with more than 101 entries throws
@@ -48,9 +48,9 @@ Partial Friend Class ClassDataControles
             rgGrids.DataSource = rgDSTablas
             rgGrids.DataMember = rgSTRTabla
 
-            ' With rgStrEstilo False, the grid keeps its default columns and headers, and the four
+            ' With rgBoolEstilo False, the grid keeps its default columns and headers, and the four
             ' lists are ignored.
-            If rgStrEstilo = True Then
+            If rgBoolEstilo = True Then
                 Dim tablaGrid As New DataGridTableStyle()
                 tablaGrid.MappingName = rgSTRTabla
                 Dim rgstrCaracter As Char
@@ -174,7 +174,7 @@ Partial Friend Class ClassDataControles
     ByVal rgStrTituloCampos As String, _
     ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, _
     ByVal rgstrIndiceParametro As String, ByVal rgstrParametro As String, _
-    ByVal rgStrEstilo As Boolean)
+    ByVal rgBoolEstilo As Boolean)
 
         Dim rgStrCampo(100) As String
         Dim rgStrSize(100) As String
@@ -214,7 +214,7 @@ Partial Friend Class ClassDataControles
             rgGrids.DataSource = rgDataSet
             rgGrids.DataMember = rgSTRTabla
 
-            If rgStrEstilo = True Then
+            If rgBoolEstilo = True Then
                 Dim tablaGrid As New DataGridTableStyle()
                 tablaGrid.MappingName = rgSTRTabla
                 rgstrCaracter = Chr(0)
@@ -311,7 +311,7 @@ Partial Friend Class ClassDataControles
     ByVal rgStrTituloCampos As String, _
     ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, _
     ByVal rgstrIndiceParametro As String, ByVal rgstrParametro As String, _
-    ByVal rgStrEstilo As Boolean)
+    ByVal rgBoolEstilo As Boolean)
 
         Dim rgStrCampo(100) As String
         Dim rgStrSize(100) As String
@@ -353,7 +353,7 @@ Partial Friend Class ClassDataControles
             rgGrids.DataSource = rgDataSet
             rgGrids.DataMember = rgSTRTabla
 
-            If rgStrEstilo = True Then
+            If rgBoolEstilo = True Then
                 Dim tablaGrid As New DataGridTableStyle()
                 tablaGrid.MappingName = rgSTRTabla
                 rgstrCaracter = Chr(0)
@@ -450,7 +450,7 @@ Partial Friend Class ClassDataControles
     ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, _
     ByVal rgstrIndiceParametro As String, _
     ByVal rgstrParametro As String, _
-    ByVal rgStrEstilo As Boolean, _
+    ByVal rgBoolEstilo As Boolean, _
     ByVal rgStrConexion As System.Data.SqlClient.SqlConnection)
         Dim rgStrCampo(100) As String
         Dim rgStrSize(100) As String
@@ -504,7 +504,7 @@ Partial Friend Class ClassDataControles
             rgGrids.DataSource = rgDSTablas
             rgGrids.DataMember = rgSTRTabla
 
-            If rgStrEstilo = True Then
+            If rgBoolEstilo = True Then
                 Dim tablaGrid As New DataGridTableStyle()
                 tablaGrid.MappingName = rgSTRTabla
                 rgstrCaracter = Chr(0)
@@ -608,7 +608,7 @@ Partial Friend Class ClassDataControles
     ByVal rgStrTituloCampos As String, _
     ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, _
     ByVal rgstrIndiceParametro As String, _
-    ByVal rgvStrEstilo As Boolean)
+    ByVal rgvBoolEstilo As Boolean)
 
         Dim rgStrCampo(100) As String
         Dim rgStrSize(100) As String
@@ -625,7 +625,7 @@ Partial Friend Class ClassDataControles
             ' The style is built only when none with this mapping name exists yet. Later calls for
             ' the same name keep the first style and ignore new field, header, width and format
             ' lists.
-            If rgvStrEstilo = True AndAlso rgvGrids.TableStyles.Contains(rgvSTRTabla) = False Then
+            If rgvBoolEstilo = True AndAlso rgvGrids.TableStyles.Contains(rgvSTRTabla) = False Then
                 Dim tablaGrid As New DataGridTableStyle()
                 tablaGrid.MappingName = rgvSTRTabla
 

@@ -6,14 +6,14 @@ Imports Microsoft.Win32
 Partial Friend Class ClassDataControles
 
     ''' <summary>
-    ''' Binds the grid to one member of the data set. When rgvStrEstilo is True, it also replaces
+    ''' Binds the grid to one member of the data set. When rgvBoolEstilo is True, it also replaces
     ''' the grid's table styles with one built from the lists. Titles, sizes and fields are split on
     ''' commas, formats on semicolons, and the i-th entry of each list belongs to the i-th field. An
     ''' entry counts only when a separator follows it, so every list must end with its separator:
     ''' "Id,Nombre," gives two fields, "Id,Nombre" gives one.
     ''' </summary>
     Public Sub RellenarGridsVistaRelation(ByVal rgvGrids As DataGrid, ByVal rgvDataSet As DataSet, ByVal rgvDataMember As String, ByVal rgvSTRTabla As String, ByVal rgStrCampos As String, ByVal rgStrTituloCampos As String, ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, _
-     ByVal rgstrIndiceParametro As String, ByVal rgvStrEstilo As Boolean)
+     ByVal rgstrIndiceParametro As String, ByVal rgvBoolEstilo As Boolean)
 
         Dim resp As String
         'Variable para guardar el numero de campos
@@ -39,7 +39,7 @@ Partial Friend Class ClassDataControles
             ' grid stays bound and keeps its earlier table styles.
             rgvGrids.DataSource = rgvDataSet
             rgvGrids.DataMember = rgvDataMember
-            If rgvStrEstilo = True Then
+            If rgvBoolEstilo = True Then
 
                 'Se crea un nuevo estilo
                 gridStyle = New DataGridTableStyle
@@ -146,7 +146,7 @@ Partial Friend Class ClassDataControles
     ''' Same steps as RellenarGridsVistaRelation, but the style's mapping name is fixed as "A". The
     ''' style is therefore applied only when the bound list has that name.
     ''' </summary>
-    Public Sub RellenarGridsVistaRelationGP(ByVal rgvGrids As DataGrid, ByVal rgvDataSet As DataSet, ByVal rgvDataMember As String, ByVal rgStrCampos As String, ByVal rgStrTituloCampos As String, ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, ByVal rgvStrEstilo As Boolean)
+    Public Sub RellenarGridsVistaRelationGP(ByVal rgvGrids As DataGrid, ByVal rgvDataSet As DataSet, ByVal rgvDataMember As String, ByVal rgStrCampos As String, ByVal rgStrTituloCampos As String, ByVal rgStrSizeCampos As String, ByVal rgStrFormatoCampos As String, ByVal rgvBoolEstilo As Boolean)
 
 
         Dim resp As String
@@ -169,7 +169,7 @@ Partial Friend Class ClassDataControles
         Try
             rgvGrids.DataSource = rgvDataSet
             rgvGrids.DataMember = rgvDataMember
-            If rgvStrEstilo = True Then
+            If rgvBoolEstilo = True Then
 
                 'Se crea un nuevo estilo
                 gridStyle = New DataGridTableStyle

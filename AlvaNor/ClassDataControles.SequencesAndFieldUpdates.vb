@@ -455,7 +455,7 @@ Partial Friend Class ClassDataControles
         Dim varVector As Char
         Dim varIntNumeroComas As Integer
         Dim varStrNombreCampo As String
-        Dim varStrValorSumadoraNueva As Double
+        Dim varDblValorSumadoraNueva As Double
         Dim varStrIndiceBusqueda As String
         Dim varIntValorCampo As Double = 0.0
         Dim varParametros As New List(Of String)
@@ -550,7 +550,7 @@ Partial Friend Class ClassDataControles
                 varDRFila = idtdsDataSet.Tables(idtTabla).Rows(0)
 
                 If Not String.IsNullOrEmpty(varDRFila(idtNombreCampo.Trim()).ToString()) Then
-                    varStrValorSumadoraNueva = varDRFila(idtNombreCampo.Trim())
+                    varDblValorSumadoraNueva = varDRFila(idtNombreCampo.Trim())
                 Else
                 End If
 
@@ -558,9 +558,9 @@ Partial Friend Class ClassDataControles
                 ' with varValorCampo 25 gives 125, while the unlocked branch below stores 25 as
                 ' given. An empty or null stored value counts as zero, and a value that is not
                 ' numeric raises an error the silent Catch absorbs.
-                varStrValorSumadoraNueva = varStrValorSumadoraNueva + varValorCampo
+                varDblValorSumadoraNueva = varDblValorSumadoraNueva + varValorCampo
 
-                idtdsDataSet.Tables(idtTabla).Rows(0).Item(idtNombreCampo.Trim()) = varStrValorSumadoraNueva
+                idtdsDataSet.Tables(idtTabla).Rows(0).Item(idtNombreCampo.Trim()) = varDblValorSumadoraNueva
 
                 varSqlCommandBuilder = New SqlClient.SqlCommandBuilder(varSqlDataAdapter)
 
@@ -619,7 +619,7 @@ Partial Friend Class ClassDataControles
         Dim varVector As Char
         Dim varIntNumeroComas As Integer
         Dim varStrNombreCampo As String
-        Dim varStrValorSumadoraNueva As Double
+        Dim varDblValorSumadoraNueva As Double
         Dim varStrIndiceBusqueda As String
         Dim varIntValorCampo As Double = 0.0
         Dim varDSDataset As DataSet

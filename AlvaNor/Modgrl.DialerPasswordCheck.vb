@@ -20,13 +20,13 @@ Partial Module Modgrl
         Dim locStrUsrMstrGrp As String = ""
         Dim locStrUsrMstrGrpxtn As String = ""
         Dim locStrUsr As String = ""
-        Dim locStrLevl As Integer
+        Dim locIntLevl As Integer
         Dim BoolLocValida As Boolean
 
         BoolLocValida = False
         vlocalInt = 0
         locSql = ""
-        locStrLevl = 0
+        locIntLevl = 0
         LocBoolAccess = False
 
         Try
@@ -58,11 +58,11 @@ Partial Module Modgrl
                         vlocalInt = 9
                         While (vdr.Read())
                             If Not String.IsNullOrEmpty(vdr.Item("Levl").ToString) Then
-                                locStrLevl = vdr.Item("Levl")
+                                locIntLevl = vdr.Item("Levl")
                             Else
-                                locStrLevl = 0
+                                locIntLevl = 0
                             End If
-                            If locStrLevl >= boolVarLoginNivel Then
+                            If locIntLevl >= boolVarLoginNivel Then
                                 If vdr.Item("Levl") >= 15 Then
                                     boolvarAdministradorGeneral = True
                                 End If
@@ -158,11 +158,11 @@ Partial Module Modgrl
                         vlocalInt = 9
                         While (vdrAccess.Read())
                             If Not String.IsNullOrEmpty(vdrAccess.Item("Levl").ToString) Then
-                                locStrLevl = vdrAccess.Item("Levl")
+                                locIntLevl = vdrAccess.Item("Levl")
                             Else
-                                locStrLevl = 0
+                                locIntLevl = 0
                             End If
-                            If locStrLevl >= boolVarLoginNivel Then
+                            If locIntLevl >= boolVarLoginNivel Then
                                 If vdrAccess.Item("Levl") >= 15 Then
                                     boolvarAdministradorGeneral = True
                                 End If
