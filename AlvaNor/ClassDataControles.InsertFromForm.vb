@@ -367,7 +367,7 @@ Partial Friend Class ClassDataControles
         Try
             'NO EMPEZAMOS CON EL PROCESO DE IMPORTACION
         Catch exc As Exception
-            MsgBox(exc.Message.ToString)
+            MsgBox(exc.Message)
         End Try
         '-----------
         bdrLinea = "Insert into " & bdrNombreTabla.Trim & " ("

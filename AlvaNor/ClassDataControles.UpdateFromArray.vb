@@ -32,7 +32,7 @@ Partial Friend Class ClassDataControles
         Try
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
         ''Update tabla set CampoND = @CampoND; // CampoND es un parametro(@CampoND)
@@ -295,7 +295,7 @@ Partial Friend Class ClassDataControles
         Try
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
         ''Update tabla set CampoND = @CampoND; // CampoND es un parametro(@CampoND)

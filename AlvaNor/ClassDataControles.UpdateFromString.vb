@@ -55,7 +55,7 @@ Partial Friend Class ClassDataControles
         Dim ex As Exception
         Try
         Catch ex
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
         'Desmembrando Cadenas
@@ -373,7 +373,7 @@ Partial Friend Class ClassDataControles
         Dim ex As Exception
         Try
         Catch ex
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Try
             intNumMaxDatosInserHistorial = 0

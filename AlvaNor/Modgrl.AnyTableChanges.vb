@@ -95,7 +95,7 @@ Partial Module Modgrl
                     ' A new connection replaces the module-level one on every call.
                     OledbConnCCDEx1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
                 Catch exc As Exception
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
                 Dim cmdOledb As OleDb.OleDbCommand
                 cmdOledb = New OleDb.OleDbCommand(strSQL, OledbConnCCDEx1)
@@ -124,13 +124,13 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch exc As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
                 End Try
             End If
         Catch exc As Exception
             ' Errors that escape the inner handlers are logged here, and the default value
             ' prepared above is still returned.
-            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
         End Try
         Return Fldrta
     End Function
@@ -186,7 +186,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
                 Catch exc As Exception
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
                 Dim cmdOledb As OleDb.OleDbCommand
                 cmdOledb = New OleDb.OleDbCommand(strSQL, OledbConnCCDEx1)
@@ -202,11 +202,11 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch exc As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
                 End Try
             End If
         Catch exc As Exception
-            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
         End Try
 
     End Sub
@@ -258,7 +258,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
                 Catch exc As Exception
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
                 Dim cmdOledb As OleDb.OleDbCommand
                 cmdOledb = New OleDb.OleDbCommand(strSQL, OledbConnCCDEx1)
@@ -271,11 +271,11 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch exc As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
                 End Try
             End If
         Catch exc As Exception
-            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
         End Try
 
     End Sub
@@ -333,7 +333,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
                 Catch exc As Exception
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
                 Dim cmdOledb As OleDb.OleDbCommand
                 cmdOledb = New OleDb.OleDbCommand(strSQL, OledbConnCCDEx1)
@@ -358,11 +358,11 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch exc As Exception
                     OledbConnCCDEx1.Close()
-                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+                    WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
                 End Try
             End If
         Catch exc As Exception
-            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & exc.Message)
         End Try
         Return Fldrta
     End Function

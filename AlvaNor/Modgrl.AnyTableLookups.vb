@@ -90,7 +90,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                 Catch ex As Exception
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
 
                 Dim cmdoleDbExpacd As New OleDbCommand(strSQLSelectAccess, OledbConnCCDEx1)
@@ -118,14 +118,14 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
 
 
             End If
 
         Catch ex As Exception
-            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
         If retValue.ToString().Trim() = "" Then
@@ -220,7 +220,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                 Catch ex As Exception
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
 
                 Dim cmdoleDbExpacd As New OleDbCommand(strSQLSelectAccess, OledbConnCCDEx1)
@@ -244,14 +244,14 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
 
 
             End If
 
         Catch ex As Exception
-            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
         FindIdFieldValueVariantAnyTableIfExist = retValue
@@ -347,7 +347,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                 Catch ex As Exception
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
 
                 Dim cmdoleDbExpacd As New OleDbCommand(strSQLSelectAccess, OledbConnCCDEx1)
@@ -376,14 +376,14 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
 
 
             End If
 
         Catch ex As Exception
-            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
         FindIdFieldValueVariantAnyTable = retValue
@@ -449,7 +449,7 @@ Partial Module Modgrl
                 Try
                     OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                 Catch ex As Exception
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                 End Try
 
                 Dim cmdoleDbExpacd As New OleDbCommand(strSQLSelectAccess, OledbConnCCDEx1)
@@ -464,14 +464,14 @@ Partial Module Modgrl
                     OledbConnCCDEx1.Close()
                 Catch ex As Exception
                     OledbConnCCDEx1.Close()
-                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+                    Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                 End Try
 
 
             End If
 
         Catch ex As Exception
-            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
 
@@ -547,7 +547,7 @@ Partial Module Modgrl
                     Try
                         OledbConnCCDEx1 = New OleDbConnection(gStrConnectionStringDB1)
                     Catch ex As Exception
-                        Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString())
+                        Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
                     End Try
 
                     Dim cmdoleDbExpacd As New OleDbCommand(strSQLSelectAccess, OledbConnCCDEx1)
@@ -576,19 +576,19 @@ Partial Module Modgrl
                         OledbConnCCDEx1.Close()
                     Catch ex As Exception
                         OledbConnCCDEx1.Close()
-                        Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+                        Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
                     End Try
 
 
                 End If
 
             Catch ex As Exception
-                Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+                Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
             End Try
 
             FindSalesmanPrices = retValue
         Catch ex As Exception
-            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message.ToString())
+            Call WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & ex.Message)
         End Try
 
     End Function

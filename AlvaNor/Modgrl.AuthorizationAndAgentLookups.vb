@@ -440,7 +440,7 @@ Finish_Now:
             Try
                 OledbConnCCDEx1 = New OleDb.OleDbConnection(gStrConnectionStringDB1)
             Catch ex As Exception
-                WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description.ToString())
+                WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & Err.Description)
             End Try
 
             Dim cmnd As OleDb.OleDbCommand = New OleDb.OleDbCommand(strcontact, OledbConnCCDEx1)
@@ -462,11 +462,11 @@ Finish_Now:
                 OledbConnCCDEx1.Close()
             Catch AppNotRunExcept As Exception
                 OledbConnCCDEx1.Close()
-                WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & AppNotRunExcept.Message.ToString)
+                WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & AppNotRunExcept.Message)
             End Try
 Finish_Now:
         Catch excpt As Exception
-            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & excpt.Message.ToString)
+            WriteLogFilesACD("logAcd.log", "Error 1002, Setting activation key. Please Contact your system manager." & excpt.Message)
         End Try
         If strvalor.ToString.Trim = "" Then
             Select Case bpnType
