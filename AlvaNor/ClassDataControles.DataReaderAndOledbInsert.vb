@@ -419,7 +419,7 @@ Partial Friend Class ClassDataControles
                 lintRowsInserted = lCommand.ExecuteNonQuery()
                 ''/*Attempt to commit the trans changes.
                 lTransaction.Commit()
-                MsgBox("UPD " & CStr(lintRowsInserted))
+                MsgBox("UPD " & lintRowsInserted)
 
             Catch ex As Exception
                 '/* Attempt to roll back the transaction.

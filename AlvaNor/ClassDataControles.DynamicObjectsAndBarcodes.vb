@@ -371,7 +371,7 @@ Partial Friend Class ClassDataControles
         ' characters of the department code. Example: 1234567890 and "0512" give "12345678.05". A
         ' number below 10000000 gives a shorter name, and an empty department code gives a name
         ' ending in ".".
-        rcStrTickerName = CStr((Strings.Left(Ticketnumber.ToString.Trim, 8)) + "." + Strings.Left(gcbCodigoDepto.Trim, 2))
+        rcStrTickerName = Strings.Left(Ticketnumber.ToString.Trim, 8) + "." + Strings.Left(gcbCodigoDepto.Trim, 2)
 
         ' There is no Try here, so if the folder F:\MOSTRAD\IMPTICKE\ cannot be written, the
         ' exception goes to the caller.
@@ -457,7 +457,7 @@ Partial Friend Class ClassDataControles
         ' department characters, appended to if the file already exists.
         Ticketnumber = rcRandom.Next()
 
-        rcStrTickerName = CStr((Strings.Left(Ticketnumber.ToString.Trim, 8)) + "." + Strings.Left(gcbCodigoDepto.Trim, 2))
+        rcStrTickerName = Strings.Left(Ticketnumber.ToString.Trim, 8) + "." + Strings.Left(gcbCodigoDepto.Trim, 2)
 
         rcStrTtNomFile = "F:\MOSTRAD\IMPTICKE\"
         rcStrTickerName = rcStrTtNomFile + rcStrTickerName.Trim
@@ -550,7 +550,7 @@ Partial Friend Class ClassDataControles
 
         Ticketnumber = rcRandom.Next()
 
-        rcStrTickerName = CStr((Strings.Left(Ticketnumber.ToString.Trim, 8)) + "." + Strings.Left(gcbCodigoDepto.Trim, 2))
+        rcStrTickerName = Strings.Left(Ticketnumber.ToString.Trim, 8) + "." + Strings.Left(gcbCodigoDepto.Trim, 2)
 
         rcStrTtNomFile = "F:\MOSTRAD\IMPTICKE\"
         rcStrTickerName = rcStrTtNomFile + rcStrTickerName.Trim
@@ -653,7 +653,7 @@ Partial Friend Class ClassDataControles
 
         Ticketnumber = rcRandom.Next()
 
-        rcStrTickerName = CStr((Strings.Left(Ticketnumber.ToString.Trim, 8)) + "." + Strings.Left(gcbCodigoDepto.Trim, 2))
+        rcStrTickerName = Strings.Left(Ticketnumber.ToString.Trim, 8) + "." + Strings.Left(gcbCodigoDepto.Trim, 2)
 
 
         rcStrTtNomFile = "F:\MOSTRAD\IMPTICKE\"

@@ -211,7 +211,7 @@ ReIntentoArchivos:
                             ' The lookup key pairs each column name with a value by position, so
                             ' for branch "07" it is "CONEXION,07,1,1,". A result of 0 means no
                             ' match.
-                            intIndiceConexion = BuscarDataRows("nomControl,Localid,Tp,Conected,", "CONEXION," + mvarCodigoSuc.Trim + "," + CStr(1) + "," + CStr(1) + ",", "Indice", dtConexionesDinamicas, 1)
+                            intIndiceConexion = BuscarDataRows("nomControl,Localid,Tp,Conected,", "CONEXION," + mvarCodigoSuc.Trim + "," + "1" + "," + "1" + ",", "Indice", dtConexionesDinamicas, 1)
                             If intIndiceConexion = 0 Then
                                 ' The message box blocks until dismissed and appears again for the
                                 ' same branch on every following line. That branch is skipped.

@@ -285,7 +285,7 @@ Partial Friend Class ClassDataControles
                                 ' Localid is the trimmed branch code, and Tp and Conected are both
                                 ' 1. The value list follows the order of the column list, and both
                                 ' end with a comma.
-                                intIndiceConexion = BuscarDataRows("nomControl,Localid,Tp,Conected,", "CONEXION," & CStr(varlocalidadfilliald.Trim) & "," & 1 & "," & 1 & ",", "Indice", dtConexionesDinamicas, 1)
+                                intIndiceConexion = BuscarDataRows("nomControl,Localid,Tp,Conected,", "CONEXION," & varlocalidadfilliald.Trim & "," & 1 & "," & 1 & ",", "Indice", dtConexionesDinamicas, 1)
                                 ' An index of 0 is treated as not found. The branch is reported
                                 ' and skipped, and the loop goes on to the next branch.
                                 If intIndiceConexion = 0 Then
