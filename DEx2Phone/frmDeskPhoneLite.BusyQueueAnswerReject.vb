@@ -103,12 +103,12 @@ Partial Public Class frmDeskPhoneLite
                 ' time writes the answer-duration entry. The flag is set before the update and
                 ' cleared right after it.
                 Dim vintTotalCycleStationLog As Integer = 0
-                vbool = True
-                Do While vbool = True
+                vboolWaitingForUpdateFlag = True
+                Do While vboolWaitingForUpdateFlag = True
                     vintTotalCycleStationLog = vintTotalCycleStationLog + 1
                     If vboolUpdateStatusCallStationRunning = False Then
                         vboolUpdateStatusCallStationRunning = True
-                        vbool = False
+                        vboolWaitingForUpdateFlag = False
                         varIndex = 17
 
                         ' The duration is taken from the ringing start and end copied above, so it

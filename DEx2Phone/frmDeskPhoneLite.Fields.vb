@@ -385,7 +385,7 @@ Partial Public Class frmDeskPhoneLite
     Dim vstrAgentStatus As String = ""
     Dim vboolIdle As Boolean = False
     Dim vboolTalking As Boolean = False '****28-6-12
-    Dim vbool As Boolean = False
+    Dim vboolWaitingForUpdateFlag As Boolean = False
     'varible of filters
     Friend sqlString As String = ""
     Dim vstrFontSizeSelected As String = ""

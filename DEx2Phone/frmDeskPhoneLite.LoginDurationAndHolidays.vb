@@ -580,17 +580,17 @@ Partial Public Class frmDeskPhoneLite
 
 
                         If m_gvintUpdateAnswerDurationCallStation = 1 Then
-                            vbool = True
+                            vboolWaitingForUpdateFlag = True
                             Dim vcntFail As Integer
                             ' This loop spins, with no sleep, on the busy flag shared with
                             ' UpdateLoginDurationCallStationMon. After 1000 failed passes the flag
                             ' is forced False, so the update runs on the 1001st pass at the
                             ' latest. vcntFail starts at zero on each tick.
-                            While vbool = True
+                            While vboolWaitingForUpdateFlag = True
                                 vcntFail = vcntFail + 1
                                 If vboolUpdateStatusCallStationRunning = False Then
                                     vboolUpdateStatusCallStationRunning = True
-                                    vbool = False
+                                    vboolWaitingForUpdateFlag = False
                                     m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex) = ElapsedTimeMS(m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentEndTime(cboLineSel.SelectedIndex))
                                     UpdateAnswerDurationCallStationMon(m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentEndTime(cboLineSel.SelectedIndex), "TtCllOffrd", m_vcntCountForTotalOfferedCallsInbound, "ttClladbdn", m_vcntCountForTotalAdbandoneCallsInbound, 2)
                                     vboolUpdateStatusCallStationRunning = False

@@ -516,16 +516,16 @@ Partial Public Class frmCMS
             vboolRemoteAnswerOnIncomingCall = True
             gmboolvarDialerAnsweringCall = True
             If m_gvintUpdateAnswerDurationCallStation = 1 Then
-                vbool = True
+                vboolWaitingForUpdateFlag = True
                 Dim Cnt As Integer = 0
                 ' Spins until the shared update flag is free, then holds it for one update. After
                 ' 1000 passes without getting it, the flag is cleared and the count restarts, so
                 ' the next pass takes it even if the previous holder never released it.
-                Do While vbool
+                Do While vboolWaitingForUpdateFlag
                     Cnt += 1
                     If vboolUpdateStatusCallStationRunning = False Then
                         vboolUpdateStatusCallStationRunning = True
-                        vbool = False
+                        vboolWaitingForUpdateFlag = False
                         vintStep = 18
                         ' The pre-answer duration is derived from the start and end times stored
                         ' for this line above.

@@ -95,12 +95,12 @@ Partial Public Class frmCMS
             ' a time. If the flag stays set, it is cleared after 1000 busy passes, so this loop
             ' ends by the 1001st pass at the latest.
             If m_gvintUpdateAnswerDurationCallStation = 1 Then
-                vbool = True
-                While vbool = True
+                vboolWaitingForUpdateFlag = True
+                While vboolWaitingForUpdateFlag = True
                     wintTimesLoop = wintTimesLoop + 1
                     If (vboolUpdateStatusCallStationRunning = False) Then
                         vboolUpdateStatusCallStationRunning = True
-                        vbool = False
+                        vboolWaitingForUpdateFlag = False
                         wintCaseCallProcessing = 17
                         ' The duration sent to the station statistics runs from ringing start to
                         ' ringing end, not to the moment of rejection.

@@ -460,7 +460,7 @@ Partial Public Class frmCMS
     Dim vboolIdle As Boolean = False
     Dim vboolTalking As Boolean = False
 
-    Dim vbool As Boolean = False
+    Dim vboolWaitingForUpdateFlag As Boolean = False
     Dim sqlString As String = ""
 
     Dim vstrFontSizeSelected As String = ""
