@@ -181,8 +181,6 @@ Partial Friend Class ClassDataControles
                             'a joined field turns up with null
                             MsgBox("Parameter valid " & wstrFieldName & " value " & wobjParameterValue.ToString)
 
-                            mSqlComando.Parameters.Add(New OleDb.OleDbParameter(wstrFieldName, wobjParameterValue))
-
                             Dim ProgrammingType As String = gtype.ToString().Trim().ToLower()
 
                             Select Case ProgrammingType
