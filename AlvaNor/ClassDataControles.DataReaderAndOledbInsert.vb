@@ -377,7 +377,7 @@ Partial Friend Class ClassDataControles
                                     If lLoValue = True Then
                                         lCommand.Parameters.AddWithValue(lstrStringWork, 1)
                                     Else
-                                        lCommand.Parameters.AddWithValue(lstrStringWork, -1)
+                                        lCommand.Parameters.AddWithValue(lstrStringWork, 0)
                                     End If
                                 Case "system.integer", "system.int32", "system.int64"
                                     lCommand.Parameters.AddWithValue(lstrStringWork, lLoValue)

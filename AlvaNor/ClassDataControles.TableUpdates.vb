@@ -195,7 +195,7 @@ Partial Friend Class ClassDataControles
                                     If wobjParameterValue = True Then
                                         mintBooleanAsInteger = 1
                                     Else
-                                        mintBooleanAsInteger = -1
+                                        mintBooleanAsInteger = 0
                                     End If
                                     mSqlComando.Parameters.Add(New OleDb.OleDbParameter(wstrFieldName, gtype))
                                     mSqlComando.Parameters(wstrFieldName).Value = mintBooleanAsInteger
