@@ -442,8 +442,7 @@ Partial Friend Class ClassDataControles
                                  ByVal idtLockRecord As Boolean, ByVal idtSqlConexion As SqlClient.SqlConnection) As String
 
         ' Changes the single column idtNombreCampo in the first row matching the keys. Unlike
-        ' ActualizarMultiplesCampos, the field name is never split on commas, and errors are not
-        ' shown.
+        ' ActualizarMultiplesCampos, the field name is never split on commas.
         Dim varStrNumeroProximo As String = ""
         Dim varIntContador As Integer = 0
         Dim varDCColumna As DataColumn
@@ -588,8 +587,10 @@ Partial Friend Class ClassDataControles
 
 
         Catch ex As Exception
-            ' Errors are absorbed without a message. Closing rolls back a pending transaction, and
-            ' the caller still receives an empty string.
+            ' The error is shown. Closing rolls back a pending transaction, and the caller still
+            ' receives an empty string.
+            MsgBox("2. Error. Funcion (ActualizarCampo de la clase ClassDataControles)  Descripcion :" & _
+                   Err.Description & " SQL " & varStrSQL.Trim())
             idtSqlConexion.Close()
         End Try
 
