@@ -363,11 +363,11 @@ Partial Public Class frmCMS
                 OdbcreaderStatisticValue = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.ExecuteReader
                 If OdbcreaderStatisticValue.HasRows Then
                     While OdbcreaderStatisticValue.Read
-                        ' The result set must carry columns named InctmIni, InctmusrFin and
-                        ' InctmFin, since the reader looks them up by name and throws if one is
-                        ' missing. Rows with an empty start or end time are left out of both the
-                        ' total and the count, so they do not pull the average down.
-                        If Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmIni").ToString) And Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmusrFin").ToString) Then
+                        ' The result set must carry columns named InctmIni and InctmFin, since the
+                        ' reader looks them up by name and throws if one is missing. Rows with an
+                        ' empty start or end time are left out of both the total and the count, so
+                        ' they do not pull the average down.
+                        If Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmIni").ToString) And Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmFin").ToString) Then
                             pdtFinHSop = CDate(OdbcreaderStatisticValue("InctmIni"))
                             pdtfin = CDate(OdbcreaderStatisticValue("InctmFin"))
 
@@ -450,7 +450,7 @@ Partial Public Class frmCMS
                     OdbcreaderStatisticValue = OdbcCmd1.ExecuteReader
                     If OdbcreaderStatisticValue.HasRows Then
                         While OdbcreaderStatisticValue.Read
-                            If Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmIni").ToString) And Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmusrFin").ToString) Then
+                            If Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmIni").ToString) And Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmFin").ToString) Then
                                 pdtFinHSop = CDate(OdbcreaderStatisticValue("InctmIni"))
                                 pdtfin = CDate(OdbcreaderStatisticValue("InctmFin"))
 
@@ -532,7 +532,7 @@ Partial Public Class frmCMS
                 intStatus = 4
                 If OleDbReaderHoldTime.HasRows Then
                     While OleDbReaderHoldTime.Read
-                        If Not String.IsNullOrEmpty(OleDbReaderHoldTime("InctmIni").ToString) And Not String.IsNullOrEmpty(OleDbReaderHoldTime("InctmusrFin").ToString) Then
+                        If Not String.IsNullOrEmpty(OleDbReaderHoldTime("InctmIni").ToString) And Not String.IsNullOrEmpty(OleDbReaderHoldTime("InctmFin").ToString) Then
                             pdtFinHSop = CDate(OleDbReaderHoldTime("InctmIni"))
                             pdtfin = CDate(OleDbReaderHoldTime("InctmFin"))
 

@@ -110,7 +110,7 @@ Partial Public Class frmCMS
                     While vodbcdtast.Read()
                         ' Rows missing either time value are skipped and not counted, so they do
                         ' not lower the average.
-                        If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmusrFin").ToString) = False Then
+                        If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmFin").ToString) = False Then
                             vStrDTini = CDate(vodbcdtast.Item("InctmIni"))
                             vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
                             ' Both values are reduced to time-of-day text before subtracting, so
@@ -213,7 +213,7 @@ Partial Public Class frmCMS
                     vodbcdtast = cmda1.ExecuteReader
                     If vodbcdtast.HasRows Then
                         While vodbcdtast.Read()
-                            If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmusrFin").ToString) = False Then
+                            If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmFin").ToString) = False Then
                                 vStrDTini = CDate(vodbcdtast.Item("InctmIni"))
                                 vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
                                 vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
@@ -314,7 +314,7 @@ Partial Public Class frmCMS
 
                 If voledtast.HasRows Then
                     While voledtast.Read()
-                        If String.IsNullOrEmpty(voledtast("InctmIni").ToString) = False And String.IsNullOrEmpty(voledtast("InctmusrFin").ToString) = False Then
+                        If String.IsNullOrEmpty(voledtast("InctmIni").ToString) = False And String.IsNullOrEmpty(voledtast("InctmFin").ToString) = False Then
                             vStrDTini = CDate(voledtast.Item("InctmIni"))
                             vstrDTFin = CDate(voledtast.Item("InctmFin"))
                             vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))

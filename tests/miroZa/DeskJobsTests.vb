@@ -253,6 +253,21 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub AveragesTheQueueTalkTimeLeavingOutACallStillTalking()
+        ' Two calls taken by the agent: one ended after 120 s, one still talking (no end time yet).
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim day As Date = #1/5/2024#, queue As String = desk.cmbQueueStatistics.Text
+        For Each ending As String In {"13:01:00", ""}
+            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm, InctmIni, InctmFin, InctmusrFin) values ('5559013', 'Talking', ?, 'ACCEPTED', ?, ?, ?, ?, '12:59:10')", queue, day.AddMinutes(779), day.AddMinutes(779), day.AddMinutes(779), ending)
+        Next
+
+        Assert.Equal(120L, desk.FindQueueStatisticPromDurMidSeconds(day, day, False, queue, False))
+        Assert.Equal(120L, desk.FindQueueStatisticPromDurMidSecondsStatus(day, day, "", False, queue, False))
+        Scalar("delete from dtLmCRQu70112 where ph = '5559013'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsTheStationOnLineItsRungOutCallAndOffLineInItsStatusRow()
         Dim desk As miroZa.frmCMS = LogIn()
         Dim host As String = Net.Dns.GetHostName()
