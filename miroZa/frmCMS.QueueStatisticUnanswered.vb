@@ -97,7 +97,7 @@ Partial Public Class frmCMS
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
                     varParam.Value = pDateStart.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    varParam.Value = pDateStart.ToString("HH:mm:ss")
+                    varParam.Value = pdateEnd.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@UseTm", OdbcType.Int)
                     ' 1 when vboolTimeEnable is set, otherwise 0. This tells the procedure whether
                     ' to apply the time bounds.
@@ -503,7 +503,7 @@ Partial Public Class frmCMS
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
                     varParam.Value = pDateStart.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    varParam.Value = pDateStart.ToString("HH:mm:ss")
+                    varParam.Value = pdateEnd.ToString("HH:mm:ss")
                     varParam = objCmdSelectOdbc.Parameters.Add("@UseTm", OdbcType.Int)
                     varParam.Value = vintType
 

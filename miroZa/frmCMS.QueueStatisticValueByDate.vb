@@ -89,7 +89,7 @@ Partial Public Class frmCMS
                     parameter = cmdSimpleSQL.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
                     parameter.Value = pDateStart.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    parameter.Value = pDateStart.ToString("HH:mm:ss")
+                    parameter.Value = pdateEnd.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@UseTm", OdbcType.Int)
                     parameter.Value = iTimeEnable
 
@@ -131,13 +131,13 @@ Partial Public Class frmCMS
                         If vboolTimeEnable Then
                             ' Style 112 of convert renders dt as yyyyMMdd text, so comparing it as
                             ' a string against the same format follows date order.
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= " & pDateStart.ToString("HH") & " and datepart(Hh,tm) <= " & pDateStart.ToString("HH")
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= " & pDateStart.ToString("HH") & " and datepart(Hh,tm) <= " & pdateEnd.ToString("HH")
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable Then
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("HH") & "'"
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
@@ -223,13 +223,13 @@ Partial Public Class frmCMS
                     If vboolTimeEnable Then
                         ' Access reads #...# date literals in month/day/year order, so the dates
                         ' are formatted that way.
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH")
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
                         sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "'"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         ' As in the SQL Server branch, the end day is left out only when
                         ' pExcludeLast is on and no hour filter is used.
@@ -376,7 +376,7 @@ Partial Public Class frmCMS
                     parameter = cmdSimpleSQL.Parameters.Add("@tmIni", OdbcType.NVarChar, 8)
                     parameter.Value = pDateStart.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@tmFin", OdbcType.NVarChar, 8)
-                    parameter.Value = pDateStart.ToString("HH:mm:ss")
+                    parameter.Value = pdateEnd.ToString("HH:mm:ss")
                     parameter = cmdSimpleSQL.Parameters.Add("@UseTm", OdbcType.Int)
                     parameter.Value = iTimeEnable
                 Catch ex As Exception
@@ -406,14 +406,14 @@ Partial Public Class frmCMS
                 If pDateStart <> pdateEnd Then
                     If Not (pExcludeLast) Then
                         If vboolTimeEnable Then
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("HH") & "'"
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
 
                     Else
                         If vboolTimeEnable Then
-                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pDateStart.ToString("HH") & "'"
+                            sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) <= '" & pdateEnd.ToString("yyyyMMdd") & "' and datepart(Hh,tm) >= '" & pDateStart.ToString("HH") & "' and datepart(Hh,tm) <= '" & pdateEnd.ToString("HH") & "'"
                         Else
                             sConditional = sConditional & " convert(nvarchar(8),dt,112) >= '" & pDateStart.ToString("yyyyMMdd") & "'" & " and convert(nvarchar(8),dt,112) < '" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
@@ -511,13 +511,13 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not (pExcludeLast) Then
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH")
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
                         sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "'"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If

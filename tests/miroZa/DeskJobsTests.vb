@@ -229,6 +229,26 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub CountsAndAveragesTheCallsOfAnHourRangeWithinOneDay()
+        ' The hours from 10:00 to 15:00 of one day, with the hour filter on: calls at 12:00 fall within them.
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim day As Date = #1/3/2024#, queue As String = desk.cmbQueueStatistics.Text
+        Dim fromTen As Date = day.AddHours(10), toThree As Date = day.AddHours(15)
+        For Each status As String In {"ACCEPTED", "DISCONNECTED"}
+            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm, InctmIni, InctmFin, InctmusrFin, svcslvl, svcslvlcfg) values ('5559011', 'Noon', ?, ?, ?, ?, ?, '12:02:00', '12:00:10', 10, 20)", queue, status, day.AddHours(12), day.AddHours(12), day.AddHours(12))
+        Next
+        Scalar("insert into dtLmCRcd70110 (ph, dt, tm, tmIni, tmFin, usrAcc) values ('5559011', ?, '12:00:00', '12:00:00', '12:02:00', 'HANG UP')", day.ToString("yyyyMMdd"))
+
+        Assert.Equal(2L, desk.FindQueueStatisticValueDate(fromTen, toThree, "", False, queue, True))
+        Assert.Equal(1L, desk.FindQueueStatisticValueDate3Status(fromTen, toThree, "ACCEPTED", "", "", False, queue, True))
+        Assert.Equal(1L, desk.FindQueueStatisticValueDateUnAnswered(fromTen, toThree, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", False, queue, True))
+        Assert.Equal(1L, desk.FindQueueStatisticValueUnansweredServicesLevel(fromTen, toThree, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", False, queue, True))
+        Scalar("delete from dtLmCRQu70112 where ph = '5559011'")
+        Scalar("delete from dtLmCRcd70110 where ph = '5559011'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AveragesTheTalkTimeOfACallFromBeforeOneToAfterIt()
         ' A call from 12:59:00 to 13:01:00, its times written as the code writes them (24-hour
         ' text): 120 s, which 12-hour text made -43080 s (11:58:00 on the screen).
