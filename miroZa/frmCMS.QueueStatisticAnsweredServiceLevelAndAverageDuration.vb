@@ -79,7 +79,7 @@ Partial Public Class frmCMS
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmIni", Odbc.OdbcType.NVarChar, 8)
                     vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmFin", Odbc.OdbcType.NVarChar, 8)
-                    vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
+                    vSqlParam.Value = pdateEnd.ToString("HH:mm:ss")
                     ' @UseTm is 1 only when vboolTimeEnable is set, otherwise 0.
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@UseTm", Odbc.OdbcType.Int)
                     vSqlParam.Value = vintConHora
@@ -200,7 +200,7 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not pExcludeLast Then
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH") & " and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & " and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
@@ -210,7 +210,7 @@ Partial Public Class frmCMS
                     ' With the hour filter on, both pExcludeLast branches build the same
                     ' condition, so the flag changes nothing in that case.
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
                         ' With pExcludeLast set, the end day itself is left out: a start on day D
@@ -349,7 +349,7 @@ Partial Public Class frmCMS
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmIni", Odbc.OdbcType.NVarChar, 8)
                     vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@tmFin", Odbc.OdbcType.NVarChar, 8)
-                    vSqlParam.Value = pDateStart.ToString("HH:mm:ss")
+                    vSqlParam.Value = pdateEnd.ToString("HH:mm:ss")
                     vSqlParam = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.Parameters.Add("@UseTm", Odbc.OdbcType.Int)
                     vSqlParam.Value = vintConHora
                 Catch ex As Exception
@@ -481,7 +481,7 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not pExcludeLast Then
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH")
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
@@ -489,7 +489,7 @@ Partial Public Class frmCMS
                     End If
                 Else
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pDateStart.ToString("HH") & "'"
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                         vstrWhere = vstrSQLQuery
                     Else
                         vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
