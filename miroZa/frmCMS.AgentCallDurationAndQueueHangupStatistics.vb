@@ -93,7 +93,7 @@ Partial Public Class frmCMS
                         prmTemp.Value = pDateStart.ToString("HH:mm:ss")
 
                         prmTemp = pcmdTransaction.Parameters.Add("@tmFin", Data.Odbc.OdbcType.NVarChar, 8)
-                        prmTemp.Value = pDateStart.ToString("HH:mm:ss")
+                        prmTemp.Value = pdateEnd.ToString("HH:mm:ss")
 
 
                         prmTemp = pcmdTransaction.Parameters.Add("@UseTm", Data.Odbc.OdbcType.Int)
@@ -230,13 +230,13 @@ Partial Public Class frmCMS
                         If vboolTimeEnable = True Then
                             ' Access reads #...# date literals in month/day/year order, which is
                             ' why this path uses MM/dd/yyyy rather than yyyyMMdd.
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH") & ""
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & ""
                         Else
                             strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                         End If
                     Else
                         If vboolTimeEnable = True Then
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pDateStart.ToString("HH") & "'"
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                         Else
                             strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                         End If
@@ -385,7 +385,7 @@ final:
                     prmTemp.Value = pDateStart.ToString("HH:mm:ss")
 
                     prmTemp = pcmdTransaction.Parameters.Add("@tmFin", Data.Odbc.OdbcType.NVarChar, 8)
-                    prmTemp.Value = pDateStart.ToString("HH:mm:ss")
+                    prmTemp.Value = pdateEnd.ToString("HH:mm:ss")
 
 
                     prmTemp = pcmdTransaction.Parameters.Add("@UseTm", Data.Odbc.OdbcType.Int)
@@ -427,13 +427,13 @@ final:
                 If pDateStart <> pdateEnd Then
                     If pExcludeLast = False Then
                         If vboolTimeEnable = True Then
-                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & pDateStart.ToString("HH") & " and " & "datepart(Hh,tm) <= " & pDateStart.ToString("HH") & ""
+                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & pDateStart.ToString("HH") & " and " & "datepart(Hh,tm) <= " & pdateEnd.ToString("HH") & ""
                         Else
                             strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
                     Else
                         If vboolTimeEnable = True Then
-                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pDateStart.ToString("HH") & "'"
+                            strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) <= " & "'" & pdateEnd.ToString("yyyyMMdd") & "'" & " and " & "datepart(Hh,tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and " & "datepart(Hh,tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                         Else
                             strFrom += " convert(nvarchar(8),dt,112) >= " & "'" & pDateStart.ToString("yyyyMMdd") & "'" & " and " & "convert(nvarchar(8),dt,112) < " & "'" & pdateEnd.ToString("yyyyMMdd") & "'"
                         End If
@@ -498,13 +498,13 @@ final:
             If pDateStart <> pdateEnd Then
                 If pExcludeLast = False Then
                     If vboolTimeEnable = True Then
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pDateStart.ToString("HH") & ""
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & ""
                     Else
                         strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If
                 Else
                     If vboolTimeEnable = True Then
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pDateStart.ToString("HH") & "'"
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                     Else
                         strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
                     End If

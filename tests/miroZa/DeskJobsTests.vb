@@ -245,6 +245,8 @@ Public Class DeskJobsTests
         Assert.Equal(1L, desk.FindQueueStatisticValueUnansweredServicesLevel(fromTen, toThree, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", False, queue, True))
         Assert.Equal(1L, desk.FindQueueStatisticValueAnsweredServicesLevel(fromTen, toThree, "ACCEPTED", False, queue, True))
         Assert.Equal(120L, desk.FindQueueStatisticPromDurMidSeconds(fromTen, toThree, False, queue, True))
+        Assert.Equal(120L, desk.FindAgentStatisticCallDurSecondsStatus(fromTen, toThree, "", False, queue, True))
+        Assert.Equal(1L, desk.FindQueueStatisticCallHangupDate(fromTen, toThree, "HANG UP", False, queue, True))
         Scalar("delete from dtLmCRQu70112 where ph = '5559011'")
         Scalar("delete from dtLmCRcd70110 where ph = '5559011'")
         CloseDesk(desk)
