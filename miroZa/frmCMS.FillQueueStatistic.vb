@@ -736,7 +736,7 @@ Partial Class frmCMS
                         String.Format(Str(Int(Int(vAvgTaklTimeQueue / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                         String.Format(Str(Int(vAvgTaklTimeQueue Mod 60)), "00").Trim.PadLeft(2, "0")
                     vLogColDestinyIndex = 127
-                    vAvgTalkTimeRow = vAvgTalkTimeRow + vAVGLogonTimeQueue
+                    vAvgTalkTimeRow = vAvgTalkTimeRow + vAvgTaklTimeQueue
                     vLogColDestinyIndex = 127
                     vSumAVGTotalTalkTimeQueue = vSumAVGTotalTalkTimeQueue & ";" & vAvgTalkTimeQueue
                     ' Multi-day cells show raw seconds with " s". Same-day Hours cells show
@@ -763,7 +763,7 @@ Partial Class frmCMS
                             String.Format(Str(Int(Int(vAvgTaklTimeQueue / 60) Mod 60)), "00").Trim.PadLeft(2, "0") & ":" & _
                             String.Format(Str(Int(vAvgTaklTimeQueue Mod 60)), "00").Trim.PadLeft(2, "0")
                         vLogColDestinyIndex = 126
-                        vAvgTalkTimeRow = vAvgTalkTimeRow + vAVGLogonTimeQueue
+                        vAvgTalkTimeRow = vAvgTalkTimeRow + vAvgTaklTimeQueue
                         vLogColDestinyIndex = 127
                         vSumAVGTotalTalkTimeQueue = vSumAVGTotalTalkTimeQueue & ";" & vAvgTalkTimeQueue
                         vListViewItemAvg.SubItems.Add(vAvgTalkTimeQueue.Trim)
@@ -788,9 +788,9 @@ Partial Class frmCMS
             End If
             vLogColDestinyIndex = 132
             ' The Total cell uses the same hours-modulo-24 split, applied to vAvgTalkTimeRow.
-            vAvgTalkTimeQueue = Format$(Str(Int(Int(vAvgTalkTimeRow / 3600) Mod 24)), "00") & ":" & _
-                Format$(Str(Int(Int(vAvgTalkTimeRow / 60) Mod 60)), "00") & ":" & _
-                Format$(Str(Int(vAvgTalkTimeRow Mod 60)), "00")
+            vAvgTalkTimeQueue = Format$(Int(Int(vAvgTalkTimeRow / 3600) Mod 24), "00") & ":" & _
+                Format$(Int(Int(vAvgTalkTimeRow / 60) Mod 60), "00") & ":" & _
+                Format$(Int(vAvgTalkTimeRow Mod 60), "00")
             vSumAVGTotalTalkTimeQueue = vSumAVGTotalTalkTimeQueue & ";" & vAvgTalkTimeQueue
             vListViewItemAvg.SubItems.Add(vAvgTalkTimeQueue.Trim)
             vLogColDestinyIndex = 16

@@ -292,6 +292,25 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub TotalsTheTalkAverageOfADayRange()
+        ' A call of 120 s on the first of two days: the first day's cell and the Total show it.
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim day As Date = #1/4/2024#
+        Scalar("insert into dtLmCRcd70110 (ph, dt, tm, tmIni, tmFin) values ('5559014', ?, '12:00:00', '12:00:00', '12:02:00')", day.ToString("yyyyMMdd"))
+        desk.TabControl2.SelectedTab = desk.TabPage4
+        desk.cmbQueueRangeBy.SelectedItem = "Days"
+        desk.dtpInitDateQS.Value = day
+        desk.dtpEndDateQS.Value = day.AddDays(1)
+
+        desk.btnShowQStatistics.PerformClick()
+        Dim talk = desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "TALK AVG.").SubItems
+        Assert.Equal("120 s", talk(1).Text)
+        Assert.Equal("00:02:00", talk(talk.Count - 1).Text)
+        Scalar("delete from dtLmCRcd70110 where ph = '5559014'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub ShowsTheStationOnLineItsRungOutCallAndOffLineInItsStatusRow()
         Dim desk As miroZa.frmCMS = LogIn()
         Dim host As String = Net.Dns.GetHostName()
