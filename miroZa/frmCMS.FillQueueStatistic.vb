@@ -154,9 +154,9 @@ Partial Class frmCMS
                     Select Case pDateRangeType.Trim
                         Case "Hours"
                             vDateTmpHour = DateAdd("h" & "", vCounter - 1, DateStart)
-                            ' "hh:mm" is 12-hour without a marker. Example: a 09:00 start gives
-                            ' 09:00, 10:00, 11:00, 12:00, 01:00, 02:00, 03:00.
-                            vDateRangeDate = vDateTmpHour.ToString("hh:mm")
+                            ' "HH:mm" is the 24-hour clock. Example: a 09:00 start gives 09:00,
+                            ' 10:00, 11:00, 12:00, 13:00, 14:00, 15:00.
+                            vDateRangeDate = vDateTmpHour.ToString("HH:mm")
                             vDateRangeDate1 = ""
                         Case "Days"
                             vDateTmpHour = DateAdd("d" & "", vCounter - 1, DateStart)
@@ -201,7 +201,7 @@ Partial Class frmCMS
                     DateStart = vStringHourDate
                     For vCounter = 1 To vWDateRange  'Columns
                         vDateTmpHour = DateAdd("h" & "", vCounter - 1, DateStart)
-                        vDateRangeDate = vDateTmpHour.ToString("hh:mm")
+                        vDateRangeDate = vDateTmpHour.ToString("HH:mm")
                         vDateRangeDate1 = ""
                         If vDateRangeDate1.Trim <> "" Then
                             vStatus = vDateRangeDate & " " & vDateRangeDate1

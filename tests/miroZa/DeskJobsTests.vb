@@ -224,6 +224,7 @@ Public Class DeskJobsTests
         desk.btnShowQStatistics.PerformClick()
         Dim accepted = desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "ACCEPTED").SubItems
         Assert.Equal("1", accepted(1).Text)
+        Assert.Equal("21:00", desk.ListView2.Columns(1).Text)
         Scalar("delete from dtLmCRQu70112 where ph = '5559008'")
         CloseDesk(desk)
     End Sub
