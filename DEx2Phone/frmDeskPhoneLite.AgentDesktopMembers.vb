@@ -977,10 +977,10 @@ Partial Public Class frmDeskPhoneLite
 
             If LCase(Trim(varCallTypeRecordingCallNow(srcdLineNo))) = "inbound" Then
 
-                ' The textbox phone is taken only when the inbound phone is empty, or when the
-                ' outbound phone is "NOPHONE", and the textbox holds text. A phone already held is
-                ' kept; with none, "NOPHONE" is stored.
-                If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE") And txtPhoneClient.Text.Trim <> "" Then
+                ' The textbox phone is taken only when the inbound phone is empty or "NOPHONE",
+                ' and the textbox holds text. A phone already held is kept; with none, "NOPHONE"
+                ' is stored.
+                If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE") And txtPhoneClient.Text.Trim <> "" Then
                     varPDPhoneClientCallingInboundNow(srcdLineNo) = txtPhoneClient.Text.Trim
                 ElseIf varPDPhoneClientCallingInboundNow(srcdLineNo).Trim = "" Then
                     varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE"

@@ -77,9 +77,9 @@ Partial Public Class frmDeskPhoneLite
         End If
 
         If varCallTypeRecordingCallNow(srcdLineNo).Trim.ToLower = "inbound" Then
-            If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE") And Not txtPhoneClient.Text.Trim = "" Then
+            If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE") And Not txtPhoneClient.Text.Trim = "" Then
                 varPDPhoneClientCallingInboundNow(srcdLineNo) = txtPhoneClient.Text.Trim
-            Else
+            ElseIf varPDPhoneClientCallingInboundNow(srcdLineNo).Trim = "" Then
                 varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE"
             End If
             m_strPhoneClient = varPDPhoneClientCallingInboundNow(srcdLineNo).Trim

@@ -78,11 +78,12 @@ Partial Public Class frmCMS
 
         'This is where we populate the main phone variable to save.
         If varCallTypeRecordingCallNow(srcdLineNo).Trim().ToLower() = "inbound" Then
-            ' The typed phone is used only when this test passes. Otherwise the inbound entry is
-            ' set to "NOPHONE", which the final fallback further down may still replace.
-            If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE") And Me.txtPhoneClient.Text.Trim() <> "" Then
+            ' The typed phone is used only when the inbound entry is empty or "NOPHONE". An empty
+            ' entry with no typed phone is set to "NOPHONE", which the final fallback further down
+            ' may still replace; a number already held is kept.
+            If (varPDPhoneClientCallingInboundNow(srcdLineNo) = "" Or varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE") And Me.txtPhoneClient.Text.Trim() <> "" Then
                 varPDPhoneClientCallingInboundNow(srcdLineNo) = Me.txtPhoneClient.Text.Trim()
-            Else
+            ElseIf varPDPhoneClientCallingInboundNow(srcdLineNo).Trim() = "" Then
                 varPDPhoneClientCallingInboundNow(srcdLineNo) = "NOPHONE"
             End If
             vstrRecStudyPhoneNumberToSaveCallRecord = (varPDPhoneClientCallingInboundNow(srcdLineNo)).Trim()

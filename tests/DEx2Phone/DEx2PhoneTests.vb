@@ -284,6 +284,22 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub RecordsAnAnsweredCallWithItsCallersNumberWhenThePhoneBoxIsEmptied()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Dim callId As String = Ring("known")
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() phone.vsuao.IsLineBusy(0))
+        WaitFor(Function() False, 2)
+
+        ' The agent empties the card's phone box and clears the dial box before hanging up.
+        phone.txtPhoneClient.Text = ""
+        phone.Cancel.PerformClick()
+        phone.cmdHangupCall.PerformClick()
+        Assert.Equal("ACEPTED", RecordedStatus(callId))
+        Assert.Equal("5550123", DbValue("select ph from dtLmCRcd70110 where cllid = ?", callId))
+    End Sub
+
+    <Fact>
     Public Sub RecordsAnIncomingCallAfterAnOutboundOneAsInbound()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         DialAndConnect(phone)

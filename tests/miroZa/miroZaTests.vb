@@ -246,6 +246,25 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub RecordsAnAnsweredCallWithItsCallersNumberWhenThePhoneBoxIsEmptied()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Dim callId As String = "known-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
+        Dim phone As String = NewPhone()
+        Dim before As Integer = Recorded(-1)
+        SendSip("INVITE", callId, phone)
+        IncomingCallPopup().OK_Button.PerformClick()
+        WaitFor(Function() desk.vsuao.IsLineBusy(0) And desk.lblDisplayInfo.Text.Contains("Success to connect"))
+
+        ' The agent empties the card's phone box and clears the dial box before hanging up.
+        desk.txtPhoneClient.Text = ""
+        desk.Cancel.PerformClick()
+        desk.cmdHangupCall.PerformClick()
+        WaitFor(Function() Recorded(before, "-", callId).ToString() <> "")
+        Assert.Equal("ACEPTED", Recorded(before, phone, "-"))
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub RejectsAnIncomingCallFromThePopup()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         Dim callId As String = "reject-" & Guid.NewGuid().ToString("N") & "@127.0.0.1"
