@@ -23,6 +23,7 @@ Partial Public Class frmDeskPhoneLite
         Dim vmySQLcmd01, vmySQLcmd02 As String, vmyODBCCmd01, vmyODBCCmd02 As Odbc.OdbcCommand, vmyODBCrdr01 As Odbc.OdbcDataReader, vmyODBCPrm01 As Odbc.OdbcParameter, vmyOLEDBCmd01, vmyOLEDBCmd02 As OleDb.OleDbCommand
         Dim vlstInsertValues As New List(Of Object), vlstUpdateValues As New List(Of Object)
         vcfgstr = "" : vmySQLcmd01 = "" : vmySQLcmd02 = ""
+        vlongCallDuration = getElapsedTimeInSeconds(udcTimeStart, udcTimeEnd)
         vcntPredictiveDialerTotalDurationCallConnected = vcntPredictiveDialerTotalDurationCallConnected + vlongCallDuration
         ' The "/" operator divides as Double, and the result is rounded when stored in a Long. For
         ' example, 125 seconds over 2 calls gives 62.5, which is stored as 62.

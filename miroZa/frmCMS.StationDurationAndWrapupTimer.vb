@@ -33,6 +33,7 @@ Partial Public Class frmCMS
         varSQLstat = ""
         varSQLstatOdbc = ""
         varSQLstatOdbcDml = ""
+        vslongParamTimeWaitingCall = getElapsedTimeInSeconds(udcTimeStart, udcTimeEnd)
         vcntPredictiveDialerTotalDurationCallConnected = vcntPredictiveDialerTotalDurationCallConnected + vslongParamTimeWaitingCall
         ' Average call length in whole units, rounded by the Long conversion: 125 total over 4
         ' calls gives 31.25, stored as 31. With no connected calls the division yields infinity or

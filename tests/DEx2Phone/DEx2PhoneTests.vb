@@ -300,6 +300,25 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub AddsEachPredictiveCallsDurationToTheStationsTotal()
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Dim host As String = DEx2Phone.CCDExVariables.varStrStationHostNameMonitoring
+        DbValue("delete from dtDlSHst94020 where HostName = ?", host)
+        ' A call taken (without the popup) while a predictive campaign runs, three seconds long.
+        DEx2Phone.CCDExVariables.vgBoolPredictiveDialerCampaignStarted = True
+        Try
+            Dim callId As String = Ring("predictive")
+            WaitFor(Function() phone.vsuao.IsLineBusy(0))
+            WaitFor(Function() False, 3)
+            SendSip("BYE", callId)
+            WaitFor(Function() DbValue("select ttDur from dtDlSHst94020 where HostName = ?", host) <> "")
+            Assert.InRange(CInt(DbValue("select ttDur from dtDlSHst94020 where HostName = ?", host)), 3, 8)
+        Finally
+            DEx2Phone.CCDExVariables.vgBoolPredictiveDialerCampaignStarted = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RecordsAnIncomingCallAfterAnOutboundOneAsInbound()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         DialAndConnect(phone)
