@@ -70,11 +70,9 @@ Partial Public Class frmCMS
                                     End If
                                     vintPos = 17
 
-                                    ' Clearing Enabled and setting AlreadyRunning before logging
+                                    ' Setting AlreadyRunning (Enabled stays set) before logging
                                     ' out means the next tick takes the running branch (time left)
                                     ' instead of starting the break again.
-                                    m_vdteDialerUserRunBrakTimeEnabled = False
-
                                     m_vboolUnInitilizingForBreakTime = True
                                     m_vboolDialerUserBrakTimeAlreadyRunning = True
 

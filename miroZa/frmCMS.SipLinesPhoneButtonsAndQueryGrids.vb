@@ -301,7 +301,6 @@ Partial Public Class frmCMS
                     CalculateLoginTimeDuration()
                     varLoginDialerStartTime = Now
                 End If
-                m_vdteDialerUserRunBrakTimeEnabled = False
                 m_vboolUnInitilizingForBreakTime = True
                 m_vboolDialerUserBrakTimeAlreadyRunning = True
                 If CCDExVariables.m_gvboolAsteriskQueueEnabled = True Then
@@ -312,6 +311,7 @@ Partial Public Class frmCMS
                 UpdateStatusCallStationMon2("Break")
                 btnRestarBreakTime.Text = "Restart"
             ElseIf btnRestarBreakTime.Text = "Restart" Then
+                m_vdteDialerUserRunBrakTimeEnabled = False
                 m_vboolAgentBreakTimeQueueTimeOn = False
                 m_vboolUnInitilizingForBreakTime = False
                 tlpBreakTime.Visible = False

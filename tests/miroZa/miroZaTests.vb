@@ -538,9 +538,35 @@ Public Class miroZaTests
         desk.btnRestarBreakTime.PerformClick()
         Assert.Equal("Go On", desk.cmdOnOffLine.Text)
         Assert.Equal("Restart", desk.btnRestarBreakTime.Text)
+        WaitFor(Function() desk.lblBreakTimeTimer.Text.StartsWith("Agent on break time"))
+        Assert.StartsWith("Agent on break time. Time left : 00:2", desk.lblBreakTimeTimer.Text)
         desk.btnRestarBreakTime.PerformClick()
         WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off")
         Assert.Equal("Go Off", desk.cmdOnOffLine.Text)
+        Assert.False(desk.tlpBreakTime.Visible)
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
+    Public Sub GoesOnAnAutomaticBreakWhenTheLinesAreIdleCountsItDownAndRestarts()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        ' The same break, started by the campaign itself once no line is busy.
+        SetSetting(desk, "varBoolEnabledLoggoffDialer", True)
+        SetSetting(desk, "m_vboolDialerUserBrakTimeAlreadyStarted", True)
+        SetSetting(desk, "m_vdteDialerUserRunBrakTimeEnabled", True)
+        SetSetting(desk, "m_vboolAgentAutoBreakTimeEnabledCampaign", True)
+        SetSetting(desk, "m_vdteDialerUserRunBrakTimeIni", Now.AddMinutes(-1))
+        SetSetting(desk, "m_vdteDialerUserRunBrakTimeFin", Now.AddMinutes(30))
+        miroZa.CCDExVariables.varLogoffDialerOnBrakTime = True
+        miroZa.CCDExVariables.varTimeTotalForLogoffTimer = 3600
+
+        WaitFor(Function() desk.lblBreakTimeTimer.Text.StartsWith("Agent on break time"))
+        Assert.Equal("Go On", desk.cmdOnOffLine.Text)
+        Assert.StartsWith("Agent on break time. Time left : 00:2", desk.lblBreakTimeTimer.Text)
+        Assert.Equal("Restart", desk.btnRestarBreakTime.Text)
+        desk.btnRestarBreakTime.PerformClick()
+        WaitFor(Function() desk.cmdOnOffLine.Text = "Go Off")
+        WaitFor(Function() False, 2)
         Assert.False(desk.tlpBreakTime.Visible)
         CloseDesk(desk)
     End Sub
