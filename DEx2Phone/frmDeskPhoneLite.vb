@@ -1070,7 +1070,7 @@ As Integer
     ''' window blocks the calling thread with it.
     ''' </summary>
     <DllImport("user32.dll")>
-    Private Shared Function SendMessageW(<[In]()> ByVal hWnd As IntPtr, ByRef Msg As Integer, ByRef wParam As IntPtr, ByRef lParam As IntPtr) As IntPtr
+    Private Shared Function SendMessageW(<[In]()> ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     End Function
 
     ' WINMM.DLL API FUNCTION DECLARATIONS

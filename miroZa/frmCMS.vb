@@ -463,7 +463,7 @@ Partial Public Class frmCMS
     ''' hung target therefore blocks the calling UI thread as well.
     ''' </summary>
     <System.Runtime.InteropServices.DllImport("user32.dll")> _
-    Private Shared Function SendMessageW(<System.Runtime.InteropServices.In()> ByVal hWnd As IntPtr, ByRef Msg As Integer, ByRef wParam As IntPtr, ByRef lParam As IntPtr) As IntPtr
+    Private Shared Function SendMessageW(<System.Runtime.InteropServices.In()> ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     End Function
 
     ''' <summary>
