@@ -1151,7 +1151,7 @@ As Integer
 
     Private Const STATE_TALKING_TO_ANSWERINGMACHINE As Integer = 6
 
-    Private Const STATE_TALKING_TO_HUMAN As Integer = 6
+    Private Const STATE_TALKING_TO_HUMAN As Integer = 7
 
     ''' <summary>
     ''' NCBRESET initialises a LAN adapter number and is issued before other commands on it, such as

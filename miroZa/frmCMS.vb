@@ -344,7 +344,7 @@ Partial Public Class frmCMS
     Private Const STATE_WAITING_FOR_BEEP As Integer = 4
     Private Const STATE_GOT_BEEP As Integer = 5
     Private Const STATE_TALKING_TO_ANSWERINGMACHINE As Integer = 6
-    Private Const STATE_TALKING_TO_HUMAN As Integer = 6
+    Private Const STATE_TALKING_TO_HUMAN As Integer = 7
     ''' <summary>
     ''' These are NetBIOS command codes for the Netbios function. NCBRESET (&amp;H32) resets a LAN
     ''' adapter and comes before other commands on that adapter. NCBASTAT (&amp;H33) requests
