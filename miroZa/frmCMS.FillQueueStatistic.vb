@@ -479,7 +479,7 @@ Partial Class frmCMS
                             vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
                     End Select
                     lngQueueValue = FindQueueStatisticValueDateUnAnswered(vDateTmp, vDateTmp1, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
-                    vTotalCallSL = FindQueueStatisticValueDate(vDateTmp, vDateTmp, "", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
+                    vTotalCallSL = FindQueueStatisticValueDate(vDateTmp, vDateTmp1, "", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
                     ' A period with no calls divides by 1 instead of 0. Example: 3 unanswered out
                     ' of 40 calls shows 7.5%.
                     If vTotalCallSL = 0 Then

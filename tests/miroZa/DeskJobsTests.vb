@@ -254,6 +254,26 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub ShowsTheUnansweredShareOfAWeekOverAllItsCalls()
+        ' One unanswered and one accepted call three days before the start: the first week (the
+        ' seven days up to the start) has half its calls unanswered.
+        Dim desk As miroZa.frmCMS = LogIn()
+        Dim day As Date = #2/10/2024#
+        For Each status As String In {"ACCEPTED", "DISCONNECTED"}
+            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559012', 'Week', ?, ?, ?, ?)", desk.cmbQueueStatistics.Text, status, day.AddDays(-3), day.AddDays(-3))
+        Next
+        desk.TabControl2.SelectedTab = desk.TabPage4
+        desk.cmbQueueRangeBy.SelectedItem = "Weekly"
+        desk.dtpInitDateQS.Value = day
+        desk.dtpEndDateQS.Value = day.AddDays(28)
+
+        desk.btnShowQStatistics.PerformClick()
+        Assert.Equal("50%", desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "UNANSWERED").SubItems(1).Text)
+        Scalar("delete from dtLmCRQu70112 where ph = '5559012'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AveragesTheTalkTimeOfACallFromBeforeOneToAfterIt()
         ' A call from 12:59:00 to 13:01:00, its times written as the code writes them (24-hour
         ' text): 120 s, which 12-hour text made -43080 s (11:58:00 on the screen).
