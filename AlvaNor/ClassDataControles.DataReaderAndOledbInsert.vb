@@ -2,8 +2,9 @@ Partial Friend Class ClassDataControles
     ''' <summary>
     ''' Reads the procedure's parameter list from the database, binds each parameter from the
     ''' matching name in idtArrayFields (or a per-type default), and runs the procedure. It returns
-    ''' an open reader, or Nothing when there are no placeholders, no parameter found a value, or
-    ''' the call failed. The caller must close the reader, which also closes the module connection.
+    ''' an open reader, or Nothing when there are no placeholders, no parameter found a value, a
+    ''' value could not be bound, or the call failed. The caller must close the reader, which also
+    ''' closes the module connection.
     ''' </summary>
     Public Function GetDatareaderDataTableSp(ByVal idtArrayFields() As String, _
                            ByVal idtArrayValue() As Object, _
@@ -68,9 +69,9 @@ Partial Friend Class ClassDataControles
             End Try
 
             Try
-                ' idtSqlConexion is opened and closed only within this block; any failure here
-                ' closes it and is swallowed, so parameters added before the failure stay on
-                ' lCommand.
+                ' idtSqlConexion is opened and closed only within this block; any failure here,
+                ' such as a value that does not convert to its parameter's type, closes it, is
+                ' shown, and keeps the procedure from running.
                 idtSqlConexion.Open()
                 lParamsReader = lParamsCommand.ExecuteReader()
                 lintStep = 4
@@ -236,6 +237,8 @@ Partial Friend Class ClassDataControles
                 idtSqlConexion.Close()
             Catch ex2 As Exception
                 idtSqlConexion.Close()
+                MessageBox.Show(ex2.Message)
+                lblnParamsFound = False
             End Try
 
         Catch ex3 As Exception

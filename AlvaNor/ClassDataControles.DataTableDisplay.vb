@@ -590,9 +590,12 @@ Partial Friend Class ClassDataControles
                     End If
                     sqlConncnConCCDExStatus.Close()
                 Catch errExec As Exception
-                    ' Errors while reading the parameter list are dropped after closing the
-                    ' connection. With no parameters set, the result is False.
+                    ' Errors while reading the parameter list or converting a value are shown
+                    ' after closing the connection, and the procedure is not run: the result is
+                    ' False.
                     sqlConncnConCCDExStatus.Close()
+                    MessageBox.Show(errExec.Message)
+                    lBlnParamsSet = False
                 End Try
 
 
@@ -661,7 +664,8 @@ Partial Friend Class ClassDataControles
                     idtSqlConexion.Close()
                     Return lBlnProcessed
                 Else
-                    ' The procedure was not run because no control supplied a parameter value.
+                    ' The procedure was not run because no control supplied a parameter value,
+                    ' or building the parameters failed.
                     lBlnProcessed = False
                     Return lBlnProcessed
                 End If
