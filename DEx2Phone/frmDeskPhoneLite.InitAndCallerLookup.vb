@@ -472,10 +472,10 @@ Partial Public Class frmDeskPhoneLite
                     olderParamter1.Value = pdate
 
                     vstrStrTimeToInsert = ptime.ToString("HH:mm:ss")
-                    ' Both @tm and @InctmIni receive pdate rather than ptime, so on this path the
-                    ' time of day stored is the one carried inside pdate.
+                    ' @tm receives ptime and @InctmIni receives pdate, so on this path the queue
+                    ' start keeps the time of day carried inside pdate.
                     olderParamter1 = ODdbCmd1.Parameters.Add("@tm", Odbc.OdbcType.DateTime)
-                    olderParamter1.Value = pdate
+                    olderParamter1.Value = ptime
 
                     vstrStrTimeToInsert = ptime.ToString("HH:mm:ss")
                     olderParamter1 = ODdbCmd1.Parameters.Add("@InctmIni", Odbc.OdbcType.DateTime)

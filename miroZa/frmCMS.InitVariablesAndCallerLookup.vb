@@ -451,7 +451,7 @@ Partial Public Class frmCMS
                     param.Value = pdate
                     fstrCustName = ptime.ToString("HH:mm:ss")
                     param = cmdStored.Parameters.Add("@tm", Odbc.OdbcType.DateTime)
-                    param.Value = pdate
+                    param.Value = ptime
                     fstrCustName = ptime.ToString("HH:mm:ss")
                     param = cmdStored.Parameters.Add("@InctmIni", Odbc.OdbcType.DateTime)
                     param.Value = pdate

@@ -274,6 +274,15 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub RecordsAnAfternoonQueueCallWithItsTimeOfDay()
+        Dim desk As miroZa.frmCMS = LogIn()
+        desk.InsertRecordedCallQueue("5559019", "Afternoon", Today, Today.AddHours(15.75), "x-5559019", "5559019", 0, 0)
+        Assert.Equal("15:45:00", Scalar("select date_format(tm, '%H:%i:%s') from dtLmCRQu70112 where cllid = 'x-5559019'"))
+        Scalar("delete from dtLmCRQu70112 where ph = '5559019'")
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AveragesTheTalkTimeOfACallFromBeforeOneToAfterIt()
         ' A call from 12:59:00 to 13:01:00, its times written as the code writes them (24-hour
         ' text): 120 s, which 12-hour text made -43080 s (11:58:00 on the screen).
