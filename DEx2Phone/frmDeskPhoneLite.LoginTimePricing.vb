@@ -175,7 +175,7 @@ Partial Public Class frmDeskPhoneLite
                     If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
                         errorID = 443
                         strSqlHollydayDurationCommandText = "{call spGetSQLAgentdStfftCmStff85125 }"
-                        Dim command As New Odbc.OdbcCommand(strSqlHollydayDurationCommandText, sqlConncnConCCDEx)
+                        Dim command As New Odbc.OdbcCommand(strSqlHollydayDurationCommandText, sqlConncnConCallCenterDEx)
 
                         command.CommandType = CommandType.StoredProcedure
                         Try
@@ -185,10 +185,11 @@ Partial Public Class frmDeskPhoneLite
                         End Try
 
                         Try
-                            ' sqlConncnConCCDEx is a shared class-level connection. It is opened
-                            ' here and closed on both the success and the failure path, so it is
-                            ' left closed for the next caller.
-                            sqlConncnConCCDEx.Open()
+                            ' sqlConncnConCallCenterDEx is a shared class-level connection (the
+                            ' lookups in the loop open sqlConncnConCCDEx). It is opened here and
+                            ' closed on both the success and the failure path, so it is left closed
+                            ' for the next caller.
+                            sqlConncnConCallCenterDEx.Open()
                             Dim sqlReader As Odbc.OdbcDataReader = command.ExecuteReader
                             errorID = 4
                             If sqlReader.HasRows Then
@@ -351,7 +352,7 @@ Partial Public Class frmDeskPhoneLite
                                             ' DateTime default on the first row), and the cut is
                                             ' made there.
                                             If Not String.IsNullOrEmpty(sqlReader("ntmfin").ToString) Then
-                                                varShiftLimitTime = sqlReader("ntmfin")
+                                                varShiftLimitTime = varLoginDialerStartTime.Date.Add(CDate(sqlReader("ntmfin")).TimeOfDay)
                                             End If
                                             If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                 varSalesmanHourPrice = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
@@ -449,7 +450,7 @@ Partial Public Class frmDeskPhoneLite
                                                 ' When ntmIni is empty, varShiftLimitTime keeps its
                                                 ' earlier value, as with ntmfin above.
                                                 If Not String.IsNullOrEmpty(sqlReader("ntmIni").ToString) Then
-                                                    varShiftLimitTime = sqlReader("ntmIni")
+                                                    varShiftLimitTime = varLoginDialerEndTime.Date.Add(CDate(sqlReader("ntmIni")).TimeOfDay)
                                                 End If
                                                 If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                     varSalesmanHourPrice = FindSalesmanPrices(varSalesmanId.Trim, "hPrc")
@@ -593,10 +594,10 @@ Partial Public Class frmDeskPhoneLite
                                 Loop
                             End If
 
-                            sqlConncnConCCDEx.Close()
+                            sqlConncnConCallCenterDEx.Close()
 
                         Catch ex As Exception
-                            sqlConncnConCCDEx.Close()
+                            sqlConncnConCallCenterDEx.Close()
                         End Try
 
                         errorID = 450
@@ -749,7 +750,7 @@ Partial Public Class frmDeskPhoneLite
                                         ' hePrc.
                                         If (uIniHour = 1) And (uFinishHour = 2 Or uFinishHour = 3) Then
                                             If Not String.IsNullOrEmpty(sqlReader("ntmfin").ToString) Then
-                                                varShiftLimitTime = sqlReader("ntmfin")
+                                                varShiftLimitTime = varLoginDialerStartTime.Date.Add(CDate(sqlReader("ntmfin")).TimeOfDay)
                                             End If
                                             If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                 varSalesmanHourPrice = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
@@ -834,7 +835,7 @@ Partial Public Class frmDeskPhoneLite
                                             ' at hePrc.
                                             If uFinishHour = 1 And (uIniHour = 2 Or uIniHour = 3) Then
                                                 If Not String.IsNullOrEmpty(sqlReader("ntmIni").ToString) Then
-                                                    varShiftLimitTime = sqlReader("ntmIni")
+                                                    varShiftLimitTime = varLoginDialerEndTime.Date.Add(CDate(sqlReader("ntmIni")).TimeOfDay)
                                                 End If
                                                 If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                     varSalesmanHourPrice = FindSalesmanPrices(varSalesmanId.Trim, "hPrc")

@@ -159,14 +159,14 @@ Partial Public Class frmCMS
                         intStep = 443
                         strSqlAuxStatement = "{call spGetSQLAgentdStfftCmStff85125 }"
                         Dim Cmd1 As OdbcCommand
-                        Cmd1 = New OdbcCommand(strSqlAuxStatement, sqlConncnConCCDEx)
+                        Cmd1 = New OdbcCommand(strSqlAuxStatement, sqlConncnConCallCenterDEx)
                         Cmd1.CommandType = CommandType.StoredProcedure
                         Try
                         Catch ExC11 As Exception
                             Cmd1.Dispose()
                         End Try
                         Try
-                            sqlConncnConCCDEx.Open()
+                            sqlConncnConCallCenterDEx.Open()
                             OdbcsqlRdr = Cmd1.ExecuteReader()
                             intStep = 4
                             ' When the table returns no rows, nothing is priced. Both part strings
@@ -294,7 +294,7 @@ Partial Public Class frmCMS
                                         ' When ntmfin is empty, lstHoursDur keeps the value it
                                         ' already had from an earlier row, or its default.
                                         If Not String.IsNullOrEmpty(OdbcsqlRdr("ntmfin").ToString()) Then
-                                            lstHoursDur = OdbcsqlRdr("ntmfin")
+                                            lstHoursDur = varLoginDialerStartTime.Date.Add(CDate(OdbcsqlRdr("ntmfin")).TimeOfDay)
                                         End If
                                         If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                             hlstHour = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
@@ -364,7 +364,7 @@ Partial Public Class frmCMS
                                         ' When ntmIni is empty, lstHoursDur keeps the value it
                                         ' already had from an earlier row, or its default.
                                         If Not String.IsNullOrEmpty(OdbcsqlRdr("ntmIni").ToString()) Then
-                                            lstHoursDur = OdbcsqlRdr("ntmIni")
+                                            lstHoursDur = varLoginDialerEndTime.Date.Add(CDate(OdbcsqlRdr("ntmIni")).TimeOfDay)
                                         End If
                                         If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                             hlstHour = FindSalesmanPrices(varSalesmanId.Trim(), "hPrc")
@@ -477,9 +477,9 @@ Partial Public Class frmCMS
                                     End If
                                 Loop
                             End If
-                            sqlConncnConCCDEx.Close()
+                            sqlConncnConCallCenterDEx.Close()
                         Catch ExC As Exception
-                            sqlConncnConCCDEx.Close()
+                            sqlConncnConCallCenterDEx.Close()
                         End Try
                         intStep = 450
                         ' Jumps past the OLE DB path so the bands are not applied a second time.
@@ -598,7 +598,7 @@ Partial Public Class frmCMS
                                     End If
                                 ElseIf rFDR = 1 And (rTDR = 2 Or rTDR = 3) Then
                                     If Not String.IsNullOrEmpty(sqlRdr("ntmfin").ToString()) Then
-                                        lstHoursDur = sqlRdr("ntmfin")
+                                        lstHoursDur = varLoginDialerStartTime.Date.Add(CDate(sqlRdr("ntmfin")).TimeOfDay)
                                     End If
                                     If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                         hlstHour = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
@@ -662,7 +662,7 @@ Partial Public Class frmCMS
                                     varTotal = varmlstmto + varminlstemtoperHour
                                 ElseIf rTDR = 1 And (rFDR = 2 Or rFDR = 3) Then
                                     If Not String.IsNullOrEmpty(sqlRdr("ntmIni").ToString()) Then
-                                        lstHoursDur = sqlRdr("ntmIni")
+                                        lstHoursDur = varLoginDialerEndTime.Date.Add(CDate(sqlRdr("ntmIni")).TimeOfDay)
                                     End If
                                     If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                         hlstHour = FindSalesmanPrices(varSalesmanId.Trim(), "hPrc")

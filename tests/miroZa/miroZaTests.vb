@@ -572,6 +572,20 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub PricesALoginPeriodInsideTheStaffBandAndAfterIt()
+        ' The seed's band runs from 08:00 to 17:00 at 10 an hour, and at 15 outside it.
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        desk.varLoginDialerStartTime = Today.AddHours(9)
+        desk.varLoginDialerEndTime = Today.AddHours(18)
+        desk.CalculateLoginTimeDuration()
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Assert.Equal("08:00:00 80 01:00:00 15 95", New OdbcCommand("select concat_ws(' ', tmDur, hmto, tmeDur, hemto, ttMto) from dtLmLgTm70125 order by id desc limit 1", connection).ExecuteScalar())
+        End Using
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AnswersByMachinePlaysTheGreetingAndRecordsTheMessage()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         ' The SIP account's auto answering mode (AnsMshOn), as the desk loads it; the shared
