@@ -266,6 +266,7 @@ Partial Public Class frmDeskPhoneLite
         Try
             If btnRestarBreakTime.Text = "Go break " Then
                 If m_vdteDialerUserRunBrakTimePayable = False Then
+                    varLoginDialerEndTime = Now
                     CalculateLoginTimeDuration()
                     varLoginDialerStartTime = Now
                 End If

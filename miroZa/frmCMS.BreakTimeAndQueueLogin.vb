@@ -65,6 +65,7 @@ Partial Public Class frmCMS
                                     If m_vdteDialerUserRunBrakTimePayable = False Then
 
                                         vintPos = 16
+                                        varLoginDialerEndTime = Now
                                         CalculateLoginTimeDuration()
                                         varLoginDialerStartTime = Now
                                     End If

@@ -298,6 +298,7 @@ Partial Public Class frmCMS
         Try
             If btnRestarBreakTime.Text = "Go break " Then
                 If m_vdteDialerUserRunBrakTimePayable = False Then
+                    varLoginDialerEndTime = Now
                     CalculateLoginTimeDuration()
                     varLoginDialerStartTime = Now
                 End If

@@ -535,7 +535,13 @@ Public Class miroZaTests
 
         WaitFor(Function() desk.btnRestarBreakTime.Text = "Go break ")
         Assert.True(desk.tlpBreakTime.Visible)
+        ' Logged in three hours ago: the break closes the login period, which ends now.
+        desk.varLoginDialerStartTime = Now.AddHours(-3)
         desk.btnRestarBreakTime.PerformClick()
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Assert.Equal("03:00:00", New OdbcCommand("select tmtDur from dtLmLgTm70125 order by id desc limit 1", connection).ExecuteScalar())
+        End Using
         Assert.Equal("Go On", desk.cmdOnOffLine.Text)
         Assert.Equal("Restart", desk.btnRestarBreakTime.Text)
         WaitFor(Function() desk.lblBreakTimeTimer.Text.StartsWith("Agent on break time"))
