@@ -991,11 +991,11 @@ Partial Public Class frmDeskPhoneLite
 
             Else
 
-                ' The combo text is used only when no outbound phone is held yet. Any other case
-                ' stores "NOPHONE".
+                ' The combo text is used only when no outbound phone is held yet. A phone already
+                ' held is kept; with none, "NOPHONE" is stored.
                 If varPDPhoneClientCallingNow(srcdLineNo) = "" And cmbNumberToDial.Text.Trim <> "" Then
                     varPDPhoneClientCallingNow(srcdLineNo) = cmbNumberToDial.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingNow(srcdLineNo).Trim = "" Then
                     varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE"
                 End If
 

@@ -86,14 +86,14 @@ Partial Public Class frmDeskPhoneLite
 
         Else
 
-            ' Both branches give the same result. The dial box text wins whenever it is non-empty,
-            ' and otherwise the phone becomes "NOPHONE", even if a number was stored earlier.
+            ' Both branches give the same result. The dial box text wins whenever it is non-empty;
+            ' otherwise a number stored earlier is kept, and with none the phone becomes "NOPHONE".
             If varPDPhoneClientCallingNow(srcdLineNo) = "" And Not cmbNumberToDial.Text.Trim = "" Then
                 varPDPhoneClientCallingNow(srcdLineNo) = cmbNumberToDial.Text.Trim
             Else            'agrego xq tengo problemas cuando se transfiere y pues nunca guarda el numero a llamar --11/26/2013
                 If cmbNumberToDial.Text.Trim <> "" Then
                     varPDPhoneClientCallingNow(srcdLineNo) = cmbNumberToDial.Text.Trim
-                Else
+                ElseIf varPDPhoneClientCallingNow(srcdLineNo).Trim = "" Then
                     varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE"
                 End If
             End If

@@ -89,12 +89,12 @@ Partial Public Class frmCMS
             vstrRecStudyPhoneNumberToSaveCallRecord = (varPDPhoneClientCallingInboundNow(srcdLineNo)).Trim()
         Else
             ' Any non-empty dial combo text wins, whether or not the outbound entry already held a
-            ' number. Only an empty combo leads to "NOPHONE".
+            ' number. With an empty combo a number already held is kept; with none, "NOPHONE".
             If varPDPhoneClientCallingNow(srcdLineNo) = "" And Me.cmbNumberToDial.Text.Trim() <> "" Then
                 varPDPhoneClientCallingNow(srcdLineNo) = Me.cmbNumberToDial.Text.Trim()
             ElseIf Me.cmbNumberToDial.Text.Trim() <> "" Then
                 varPDPhoneClientCallingNow(srcdLineNo) = Me.cmbNumberToDial.Text.Trim()
-            Else
+            ElseIf varPDPhoneClientCallingNow(srcdLineNo).Trim() = "" Then
                 varPDPhoneClientCallingNow(srcdLineNo) = "NOPHONE"
             End If
 

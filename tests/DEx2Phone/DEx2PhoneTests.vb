@@ -344,12 +344,15 @@ Public Class DEx2PhoneTests
         Assert.Equal("CUSTOMER HANGUP", RecordedStatus(callId))
         Dim before As String = DbValue("select coalesce(max(id), 0) from dtLmCRcd70110")
 
-        ' The call the agent dials next and ends is stored as one with no hang-up before it.
+        ' The call the agent dials next and ends is stored as one with no hang-up before it,
+        ' with the number dialled though the dial box was cleared before the hang-up.
         DialAndConnect(phone)
         WaitFor(Function() phone.pictImgLine1.Visible)
+        phone.Cancel.PerformClick()
         phone.cmdHangupCall.PerformClick()
         WaitFor(Function() DbValue("select count(*) from dtLmCRcd70110 where id > ?", before) <> "0")
         Assert.Equal("", DbValue("select sttus from dtLmCRcd70110 where id > ?", before))
+        Assert.Equal("5550123", DbValue("select ph from dtLmCRcd70110 where id > ?", before))
     End Sub
 
     <Fact>

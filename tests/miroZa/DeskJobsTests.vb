@@ -83,6 +83,8 @@ Public Class DeskJobsTests
         Raise(desk.lstCallDisposition, "OnDoubleClick", EventArgs.Empty)
         Assert.False(desk.tlpCallDispositions.Visible)
         Assert.Equal("CALL BACK", Scalar("select sttus from dtCtMstr10101 where ph = '5550123'"))
+        ' The agent clears the dial box before hanging up; the row keeps the number dialled.
+        desk.Cancel.PerformClick()
         desk.cmdHangupCall.PerformClick()
         WaitFor(Function() Scalar("select count(*) from dtLmCRcd70110 where id > ? and ph = '5550123'", before) > 0)
         Assert.Equal("CALL BACK", Scalar("select sttus from dtLmCRcd70110 where id > ? and ph = '5550123' order by id desc", before))
