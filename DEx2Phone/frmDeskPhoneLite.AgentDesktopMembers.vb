@@ -1356,8 +1356,8 @@ Partial Public Class frmDeskPhoneLite
             Try
 
                 ' The duration for the line selected in cboLineSel is refreshed as a side effect.
-                ' If SelectedIndex is -1, the exception lands in the catch below. That also resets
-                ' the duration computed from the parameters to "00:00:00".
+                ' If SelectedIndex is -1, the exception lands in the catch below, which leaves the
+                ' lines alone and resets the duration computed from the parameters to "00:00:00".
                 m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex) = ElapsedTimeMS(m_vdteIncomingCallAgentStartTime(cboLineSel.SelectedIndex), m_vdteIncomingCallAgentEndTime(cboLineSel.SelectedIndex))
                 m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex) = m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex).Substring(0, 8)
                 ' This value, from the parameters, is the one stored in InctmDur.
@@ -1365,7 +1365,7 @@ Partial Public Class frmDeskPhoneLite
                 strRecordingPreIncomingCallDuration = strRecordingPreIncomingCallDuration.Substring(0, 8)
 
             Catch ex As Exception
-                m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex) = "00:00:00"
+                If cboLineSel.SelectedIndex >= 0 Then m_vstrRecordingPreIncomingCallDuration(cboLineSel.SelectedIndex) = "00:00:00"
                 strRecordingPreIncomingCallDuration = "00:00:00"
             End Try
 
