@@ -434,15 +434,15 @@ Partial Friend Class ClassDataControles
             Next
 
             For Each rowTemp In idrdsDataSet.Tables(idrTabla).Rows
-                If rowTemp.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(rowTemp.Item(idrNombre2doCampo.Trim)) AndAlso Trim(rowTemp.Item(idrNombre2doCampo.Trim)) = idrArgumentoBusqueda2.Trim Then
+                If rowTemp.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(rowTemp.Item(idrNombre2doCampo.Trim)) AndAlso Trim(rowTemp.Item(idrNombre2doCampo.Trim)) = idrArgumentoBusqueda2.Trim _
+                    AndAlso Not IsDBNull(rowTemp.Item(idrNombreCampo.Trim)) AndAlso Trim(rowTemp.Item(idrNombreCampo.Trim)) = idrArgumentoBusqueda.Trim Then
                     varBooleanTemp2Campo = True
                     Exit For
                 End If
             Next
 
-            ' The two fields are searched independently, so True does not mean one row holds both
-            ' values. "A" in row 0 and "B" in row 3 is enough. Deleted rows and null cells are
-            ' skipped.
+            ' The second search takes only a row that holds both values, so "A" in row 0 and "B" in
+            ' row 3 is not enough. Deleted rows and null cells are skipped.
             If varBooleanTemp1Campo And varBooleanTemp2Campo Then
                 varBooleanTemp = True
             End If

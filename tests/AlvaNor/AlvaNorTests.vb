@@ -74,4 +74,18 @@ Public Class AlvaNorTests
         screen.Close()
     End Sub
 
+    ''' <summary>The data controls' search of a dataset by two fields finds a row that holds both values.</summary>
+    <Fact>
+    Public Sub FindsARecordByTwoFieldsOnlyWhereOneRowHoldsBoth()
+        Dim data As New DataSet()
+        Dim table As DataTable = data.Tables.Add("dtCtMstr10101")
+        table.Columns.Add("ph")
+        table.Columns.Add("nm")
+        table.Rows.Add("5550123", "Ann")
+        table.Rows.Add("5550124", "Bob")
+        Dim controls As New AlvaNor.ClassDataControles()
+        Assert.False(controls.BuscarRegistroDataSet2Campos("ph", "nm", "5550123", "Bob", "dtCtMstr10101", data))
+        Assert.True(controls.BuscarRegistroDataSet2Campos("ph", "nm", "5550124", "Bob", "dtCtMstr10101", data))
+    End Sub
+
 End Class
