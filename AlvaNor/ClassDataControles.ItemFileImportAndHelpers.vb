@@ -235,7 +235,7 @@ ReIntentoArchivos:
                                 ActualizarCampo("itm", Trim(m_Itm), "UoM", m_UoM, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
                                 ActualizarCampo("itm", Trim(m_Itm), "CantCaja", m_CantCaja, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
                                 ActualizarCampo("itm", Trim(m_Itm), "SupPrim", m_SupPrim, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
-                                ActualizarCampo("itm", Trim(m_Itm), "CodSup", m_SupPrim, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
+                                ActualizarCampo("itm", Trim(m_Itm), "CodSup", m_CodSup, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
                                 ActualizarCampo("itm", Trim(m_Itm), "VpartNo", m_VpartNo, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
                                 ActualizarCampo("itm", Trim(m_Itm), "SencMercado", m_SencMercado, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
                                 ActualizarCampo("itm", Trim(m_Itm), "PsoEnv", m_PsoEnv, "", "dtgprdmstr44101", dsdtgprdmstr44101, False, sqlConnOpen)
@@ -283,7 +283,7 @@ ReIntentoArchivos:
                             mvarRowx("UoM") = m_UoM
                             mvarRowx("CantCaja") = m_CantCaja
                             mvarRowx("SupPrim") = m_SupPrim
-                            mvarRowx("CodSup") = m_SupPrim
+                            mvarRowx("CodSup") = m_CodSup
                             mvarRowx("VpartNo") = m_VpartNo
                             mvarRowx("SencMercado") = m_SencMercado
                             mvarRowx("PsoEnv") = m_PsoEnv
@@ -329,7 +329,7 @@ ReIntentoArchivos:
                             varCampos(25) = "NomDeptoInv" : varDatos(25) = m_NomDeptoInv
                             varCampos(26) = "PrcCtd" : varDatos(26) = m_PrcCtd
                             varCampos(27) = "SencMercado" : varDatos(27) = m_SencMercado
-                            varCampos(28) = "CodSup" : varDatos(28) = m_SupPrim
+                            varCampos(28) = "CodSup" : varDatos(28) = m_CodSup
                             InsertarDataSetDirect(varCampos, varDatos, "dtgprdmstr44101", dsdtgprdmstr44101)
                         End If
 
