@@ -207,7 +207,7 @@ Module SipAccounts
                                         cmdSQLExistFieldFile1.ExecuteNonQuery()
                                         sqlConncnConCCDEx7.Close()
                                     Catch CurrExcept1 As Exception
-                                        sqlConncnConCallCenterDEx.Close()
+                                        sqlConncnConCCDEx7.Close()
                                     End Try
 
                                     Thread.Sleep(10)
