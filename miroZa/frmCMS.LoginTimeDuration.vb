@@ -949,8 +949,8 @@ ExCalc:
                                   Mid(varElapsedETime, 4, 2) & "','" & _
                                   Strings.Right(varElapsedETime, 2) & "','" & varTotalDurnTime & "','" & Strings.Left(varTotalDurnTime, 2) & "','" & _
                                   Mid(varTotalDurnTime, 4, 2) & "','" & _
-                                  Strings.Right(varTotalDurnTime, 2) & "'," & Math.Round(hlstHour, 2) & "," & Math.Round(hlstePrc, 2) & "," & _
-                                  Math.Round(varmlstmto, 2) & "," & Math.Round(varminlstemtoperHour, 2) & "," & Math.Round(varTotal, 2) & ")"
+                                  Strings.Right(varTotalDurnTime, 2) & "'," & Str(Math.Round(hlstHour, 2)) & "," & Str(Math.Round(hlstePrc, 2)) & "," & _
+                                  Str(Math.Round(varmlstmto, 2)) & "," & Str(Math.Round(varminlstemtoperHour, 2)) & "," & Str(Math.Round(varTotal, 2)) & ")"
 
                 Dim Cmd2 As OleDbCommand
                 Try
