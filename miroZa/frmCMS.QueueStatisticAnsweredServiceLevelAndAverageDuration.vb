@@ -90,27 +90,32 @@ Partial Public Class frmCMS
                     Exit Function
                 End Try
                 ' The shared connection must be closed on entry, because opening an already open
-                ' connection throws. Open and ExecuteReader here sit outside any Try, so their
-                ' errors reach the caller.
-                ModuloConexion.sqlConnCCDExOdbcUpdate.Open()
+                ' connection throws. An error in Open or ExecuteReader is shown in the status bar
+                ' and closes the connection.
+                Try
+                    ModuloConexion.sqlConnCCDExOdbcUpdate.Open()
 
-                intStatus = 4
-                OdbcreaderStatisticValue = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.ExecuteReader
-                ' The first column of each row overwrites the last value read. A count query
-                ' returns exactly one row, so the result is that count; a null reads as an empty
-                ' string and becomes 0.
-                If OdbcreaderStatisticValue.HasRows Then
-                    While OdbcreaderStatisticValue.Read
-                        If Not String.IsNullOrEmpty(OdbcreaderStatisticValue(0).ToString) Then
-                            vlngCNT6 = OdbcreaderStatisticValue(0)
-                        Else
-                            vlngCNT6 = 0
-                        End If
-                    End While
-                End If
-                intStatus = 40
-                OdbcreaderStatisticValue.Close()
-                ModuloConexion.sqlConnCCDExOdbcUpdate.Close()
+                    intStatus = 4
+                    OdbcreaderStatisticValue = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.ExecuteReader
+                    ' The first column of each row overwrites the last value read. A count query
+                    ' returns exactly one row, so the result is that count; a null reads as an empty
+                    ' string and becomes 0.
+                    If OdbcreaderStatisticValue.HasRows Then
+                        While OdbcreaderStatisticValue.Read
+                            If Not String.IsNullOrEmpty(OdbcreaderStatisticValue(0).ToString) Then
+                                vlngCNT6 = OdbcreaderStatisticValue(0)
+                            Else
+                                vlngCNT6 = 0
+                            End If
+                        End While
+                    End If
+                    intStatus = 40
+                    OdbcreaderStatisticValue.Close()
+                    ModuloConexion.sqlConnCCDExOdbcUpdate.Close()
+                Catch exp As Exception
+                    stbStatus.Text = "Error 19002, Trying to read orders to send. Please Contact your system manager." & exp.Message & intStatus
+                    ModuloConexion.sqlConnCCDExOdbcUpdate.Close()
+                End Try
             Else
                 If pDateStart <> pdateEnd Then
                     If Not pExcludeLast Then
@@ -357,42 +362,47 @@ Partial Public Class frmCMS
                     ' Leaving here returns 0, since nothing has been added yet.
                     Exit Function
                 End Try
-                ModuloConexion.sqlConnCCDExOdbcUpdate.Open()
+                Try
+                    ModuloConexion.sqlConnCCDExOdbcUpdate.Open()
 
-                intStatus = 4
-                OdbcreaderStatisticValue = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.ExecuteReader
-                If OdbcreaderStatisticValue.HasRows Then
-                    While OdbcreaderStatisticValue.Read
-                        ' The result set must carry columns named InctmIni and InctmFin, since the
-                        ' reader looks them up by name and throws if one is missing. Rows with an
-                        ' empty start or end time are left out of both the total and the count, so
-                        ' they do not pull the average down.
-                        If Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmIni").ToString) And Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmFin").ToString) Then
-                            pdtFinHSop = CDate(OdbcreaderStatisticValue("InctmIni"))
-                            pdtfin = CDate(OdbcreaderStatisticValue("InctmFin"))
+                    intStatus = 4
+                    OdbcreaderStatisticValue = SQLcmdCommandStoreProcedureGetSQLCallRecordedAnsvrFrom.ExecuteReader
+                    If OdbcreaderStatisticValue.HasRows Then
+                        While OdbcreaderStatisticValue.Read
+                            ' The result set must carry columns named InctmIni and InctmFin, since the
+                            ' reader looks them up by name and throws if one is missing. Rows with an
+                            ' empty start or end time are left out of both the total and the count, so
+                            ' they do not pull the average down.
+                            If Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmIni").ToString) And Not String.IsNullOrEmpty(OdbcreaderStatisticValue("InctmFin").ToString) Then
+                                pdtFinHSop = CDate(OdbcreaderStatisticValue("InctmIni"))
+                                pdtfin = CDate(OdbcreaderStatisticValue("InctmFin"))
 
-                            ' Both values are passed as time-of-day only, so the date part of each
-                            ' column plays no part in the elapsed seconds.
-                            pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("HH:mm:ss")), CDate(pdtfin.ToString("HH:mm:ss")))
+                                ' Both values are passed as time-of-day only, so the date part of each
+                                ' column plays no part in the elapsed seconds.
+                                pSecondsAnswered = getElapsedTimeInSeconds(CDate(pdtFinHSop.ToString("HH:mm:ss")), CDate(pdtfin.ToString("HH:mm:ss")))
 
-                            intStatus = 7
+                                intStatus = 7
 
-                            intStatus = 8
-                            ' STimeIniCall starts at 0 as a Long and sums the seconds of every
-                            ' timed row; vlngCounter counts the same rows.
-                            STimeIniCall = STimeIniCall + pSecondsAnswered
-                            intStatus = 9
-                            vlngCounter = vlngCounter + 1
-                        Else
-                            vlngCNT6 = 0
-                        End If
+                                intStatus = 8
+                                ' STimeIniCall starts at 0 as a Long and sums the seconds of every
+                                ' timed row; vlngCounter counts the same rows.
+                                STimeIniCall = STimeIniCall + pSecondsAnswered
+                                intStatus = 9
+                                vlngCounter = vlngCounter + 1
+                            Else
+                                vlngCNT6 = 0
+                            End If
 
 
-                    End While
-                End If
-                intStatus = 40
-                OdbcreaderStatisticValue.Close()
-                ModuloConexion.sqlConnCCDExOdbcUpdate.Close()
+                        End While
+                    End If
+                    intStatus = 40
+                    OdbcreaderStatisticValue.Close()
+                    ModuloConexion.sqlConnCCDExOdbcUpdate.Close()
+                Catch exp As Exception
+                    stbStatus.Text = "Error 21002, Trying to read orders to send. Please Contact your system manager." & exp.Message & intStatus
+                    ModuloConexion.sqlConnCCDExOdbcUpdate.Close()
+                End Try
             Else
                 If pDateStart <> pdateEnd Then
                     If Not pExcludeLast Then

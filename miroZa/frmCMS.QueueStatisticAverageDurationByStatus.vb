@@ -102,39 +102,44 @@ Partial Public Class frmCMS
                     cmda1.Dispose()
                     Exit Function
                 End Try
-                sqlConnEvviTixOdbcUpdate.Open()
-                vintStep = 4
-                vodbcdtast = cmda1.ExecuteReader()
+                Try
+                    sqlConnEvviTixOdbcUpdate.Open()
+                    vintStep = 4
+                    vodbcdtast = cmda1.ExecuteReader()
 
-                If vodbcdtast.HasRows Then
-                    While vodbcdtast.Read()
-                        ' Rows missing either time value are skipped and not counted, so they do
-                        ' not lower the average.
-                        If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmFin").ToString) = False Then
-                            vStrDTini = CDate(vodbcdtast.Item("InctmIni"))
-                            vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
-                            ' Both values are reduced to time-of-day text before subtracting, so
-                            ' the date parts of the two columns play no role.
-                            vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
-                            vintStep = 7
+                    If vodbcdtast.HasRows Then
+                        While vodbcdtast.Read()
+                            ' Rows missing either time value are skipped and not counted, so they do
+                            ' not lower the average.
+                            If String.IsNullOrEmpty(vodbcdtast("InctmIni").ToString) = False And String.IsNullOrEmpty(vodbcdtast("InctmFin").ToString) = False Then
+                                vStrDTini = CDate(vodbcdtast.Item("InctmIni"))
+                                vstrDTFin = CDate(vodbcdtast.Item("InctmFin"))
+                                ' Both values are reduced to time-of-day text before subtracting, so
+                                ' the date parts of the two columns play no role.
+                                vtm1 = getElapsedTimeInSeconds(CDate(vStrDTini.ToString("HH:mm:ss")), CDate(vstrDTFin.ToString("HH:mm:ss")))
+                                vintStep = 7
 
-                            vintStep = 8
+                                vintStep = 8
 
 
-                            vuinttmSum1 = vuinttmSum1 + vtm1
+                                vuinttmSum1 = vuinttmSum1 + vtm1
 
-                            vintStep = 9
-                            vintCountrows = vintCountrows + 1
+                                vintStep = 9
+                                vintCountrows = vintCountrows + 1
 
-                        Else
-                            vintrows = 0
-                        End If
+                            Else
+                                vintrows = 0
+                            End If
 
-                    End While
-                End If
-                vintStep = 40
-                vodbcdtast.Close()
-                sqlConnEvviTixOdbcUpdate.Close()
+                        End While
+                    End If
+                    vintStep = 40
+                    vodbcdtast.Close()
+                    sqlConnEvviTixOdbcUpdate.Close()
+                Catch exp As Exception
+                    stbStatus.Text = "Error 22002, Trying to read orders to send. Please Contact your system manager." & exp.Message & vintStep
+                    sqlConnEvviTixOdbcUpdate.Close()
+                End Try
             Else
                 ' When the dates differ, the filter covers a range. pExcludeLast without a time
                 ' window makes the end date exclusive. When the dates are equal, the filter

@@ -113,42 +113,47 @@ Partial Public Class frmCMS
                     Exit Function
                 End Try
 
-                sqlConnCCDExOdbcUpdate.Open()
-                lngIntOperative = 4 ' control 
-                Dim vdatTimestart As DateTime
-                Dim vdatTimeEnd As DateTime
-                dtrQueue = m_cmdGetOdbcStoreConf.ExecuteReader()
-                ' Durations are summed and rows counted across all matching rows. The division
-                ' happens once, after every branch has finished.
-                If dtrQueue.HasRows Then
-                    Do While dtrQueue.Read
-                        ' Rows missing either time are skipped and left out of the row count, so
-                        ' they do not pull the average down.
-                        If Not String.IsNullOrEmpty(dtrQueue.Item("InctmIni").ToString) And Not String.IsNullOrEmpty(dtrQueue.Item("InctmFin").ToString) Then
-                            vdatTimestart = dtrQueue.Item("InctmIni")
-                            vdatTimeEnd = dtrQueue.Item("InctmFin")
-                            strElapsedTime = getElapsedTime(vdatTimestart.ToString("HH:mm:ss"), vdatTimeEnd.ToString("HH:mm:ss"))
-                            timeElapsed = Trim(strElapsedTime)
-                            lngIntOperative = 7
-                            ' Only the hour, minute and second of the elapsed value are read. Any
-                            ' date part is ignored. Example: an elapsed value of 00:02:05 gives
-                            ' 2*60 + 5 = 125 seconds.
-                            intElapsedSeconds = (Hour(timeElapsed) * 3600) + (Minute(timeElapsed) * 60) + (Second(timeElapsed))
+                Try
+                    sqlConnCCDExOdbcUpdate.Open()
+                    lngIntOperative = 4 ' control 
+                    Dim vdatTimestart As DateTime
+                    Dim vdatTimeEnd As DateTime
+                    dtrQueue = m_cmdGetOdbcStoreConf.ExecuteReader()
+                    ' Durations are summed and rows counted across all matching rows. The division
+                    ' happens once, after every branch has finished.
+                    If dtrQueue.HasRows Then
+                        Do While dtrQueue.Read
+                            ' Rows missing either time are skipped and left out of the row count, so
+                            ' they do not pull the average down.
+                            If Not String.IsNullOrEmpty(dtrQueue.Item("InctmIni").ToString) And Not String.IsNullOrEmpty(dtrQueue.Item("InctmFin").ToString) Then
+                                vdatTimestart = dtrQueue.Item("InctmIni")
+                                vdatTimeEnd = dtrQueue.Item("InctmFin")
+                                strElapsedTime = getElapsedTime(vdatTimestart.ToString("HH:mm:ss"), vdatTimeEnd.ToString("HH:mm:ss"))
+                                timeElapsed = Trim(strElapsedTime)
+                                lngIntOperative = 7
+                                ' Only the hour, minute and second of the elapsed value are read. Any
+                                ' date part is ignored. Example: an elapsed value of 00:02:05 gives
+                                ' 2*60 + 5 = 125 seconds.
+                                intElapsedSeconds = (Hour(timeElapsed) * 3600) + (Minute(timeElapsed) * 60) + (Second(timeElapsed))
 
-                            lngIntOperative = 8
-                            intElapsedSumSeconds = intElapsedSumSeconds + intElapsedSeconds
-                            lngIntOperative = 9
-                            lngrowsInQueue = lngrowsInQueue + 1
-                        Else
-                            plngIntCall = 0
-                        End If
-                    Loop
-                Else
+                                lngIntOperative = 8
+                                intElapsedSumSeconds = intElapsedSumSeconds + intElapsedSeconds
+                                lngIntOperative = 9
+                                lngrowsInQueue = lngrowsInQueue + 1
+                            Else
+                                plngIntCall = 0
+                            End If
+                        Loop
+                    Else
 
-                End If
-                lngIntOperative = 40
-                dtrQueue.Close()
-                sqlConnCCDExOdbcUpdate.Close()
+                    End If
+                    lngIntOperative = 40
+                    dtrQueue.Close()
+                    sqlConnCCDExOdbcUpdate.Close()
+                Catch exp As Exception
+                    Me.stbStatus.Text = "Error 23002, Trying to read orders to send. Please Contact your system manager." & exp.Message & lngIntOperative
+                    sqlConnCCDExOdbcUpdate.Close()
+                End Try
             Else
                 ' Equal start and end dates filter on that single day. With time enabled, only the
                 ' start hour is used in that case.

@@ -113,39 +113,44 @@ Partial Public Class frmCMS
 
                 End Try
 
-                ' The shared connection is opened and closed within this call. Open and
-                ' ExecuteReader sit outside any Try, so their exceptions reach the caller.
-                sqlConnEvviTixOdbcUpdate.Open()
-                vintSQLMode = 4
+                ' The shared connection is opened and closed within this call, also when Open or
+                ' ExecuteReader fails.
+                Try
+                    sqlConnEvviTixOdbcUpdate.Open()
+                    vintSQLMode = 4
 
 
-                rdrQuery = objCmdSelectOdbc.ExecuteReader()
+                    rdrQuery = objCmdSelectOdbc.ExecuteReader()
 
-                ' count(*) yields a single row. If several rows came back, the last one read would
-                ' win, and a null value becomes 0.
-                If rdrQuery.HasRows Then
-                    While rdrQuery.Read
+                    ' count(*) yields a single row. If several rows came back, the last one read would
+                    ' win, and a null value becomes 0.
+                    If rdrQuery.HasRows Then
+                        While rdrQuery.Read
 
-                        If Not String.IsNullOrEmpty(rdrQuery(0).ToString) Then
+                            If Not String.IsNullOrEmpty(rdrQuery(0).ToString) Then
 
-                            intResult = CLng(rdrQuery(0))
+                                intResult = CLng(rdrQuery(0))
 
-                        Else
+                            Else
 
-                            intResult = 0
-                        End If
+                                intResult = 0
+                            End If
 
-                    End While
-                Else
+                        End While
+                    Else
 
-                End If
+                    End If
 
-                vintSQLMode = 40
+                    vintSQLMode = 40
 
-                rdrQuery.Close()
+                    rdrQuery.Close()
 
-                sqlConnEvviTixOdbcUpdate.Close()
+                    sqlConnEvviTixOdbcUpdate.Close()
 
+                Catch exp As Exception
+                    stbStatus.Text = "Error 15002, Trying to read orders to send." & " Please Contact your system manager." & exp.Message & vintSQLMode
+                    sqlConnEvviTixOdbcUpdate.Close()
+                End Try
             Else
 
                 ' This compares the full Date values including the time of day. Two instants on
@@ -515,35 +520,40 @@ Partial Public Class frmCMS
 
                 End Try
 
-                sqlConnEvviTixOdbcUpdate.Open()
-                vintSQLMode = 4
+                Try
+                    sqlConnEvviTixOdbcUpdate.Open()
+                    vintSQLMode = 4
 
 
-                rdrQuery = objCmdSelectOdbc.ExecuteReader()
+                    rdrQuery = objCmdSelectOdbc.ExecuteReader()
 
-                If rdrQuery.HasRows Then
-                    While rdrQuery.Read
+                    If rdrQuery.HasRows Then
+                        While rdrQuery.Read
 
-                        If Not String.IsNullOrEmpty(rdrQuery(0).ToString) Then
+                            If Not String.IsNullOrEmpty(rdrQuery(0).ToString) Then
 
-                            intResult = CLng(rdrQuery(0))
+                                intResult = CLng(rdrQuery(0))
 
-                        Else
+                            Else
 
-                            intResult = 0
-                        End If
+                                intResult = 0
+                            End If
 
-                    End While
-                Else
+                        End While
+                    Else
 
-                End If
+                    End If
 
-                vintSQLMode = 40
+                    vintSQLMode = 40
 
-                rdrQuery.Close()
+                    rdrQuery.Close()
 
-                sqlConnEvviTixOdbcUpdate.Close()
+                    sqlConnEvviTixOdbcUpdate.Close()
 
+                Catch exp As Exception
+                    stbStatus.Text = "Error 16002, Trying to read orders to send." & " Please Contact your system manager." & exp.Message & vintSQLMode
+                    sqlConnEvviTixOdbcUpdate.Close()
+                End Try
             Else
 
                 If pDateStart <> pdateEnd Then

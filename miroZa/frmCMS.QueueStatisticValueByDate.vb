@@ -99,27 +99,32 @@ Partial Public Class frmCMS
                     cmdSimpleSQL.Dispose()
                     Exit Function
                 End Try
-                ' Errors from Open or ExecuteReader in this branch are not caught here and reach
-                ' the caller.
-                sqlConnCCDExOdbcUpdate.Open()
-                Linea = 4
-                OdbcReaderSQL = cmdSimpleSQL.ExecuteReader
-                ' count(*) gives a single row. The loop keeps the first column of the last row
-                ' read.
-                If OdbcReaderSQL.HasRows Then
-                    Do While OdbcReaderSQL.Read
-                        ' A DBNull value converts to an empty string, so a null result becomes 0
-                        ' instead of failing the conversion to Long.
-                        If Not String.IsNullOrEmpty(OdbcReaderSQL.Item(0).ToString()) Then
-                            dbLongSQL = OdbcReaderSQL.Item(0)
-                        Else
-                            dbLongSQL = 0
-                        End If
-                    Loop
-                End If
-                Linea = 40
-                OdbcReaderSQL.Close()
-                sqlConnCCDExOdbcUpdate.Close()
+                ' An error from Open or ExecuteReader in this branch is shown in the status bar
+                ' and closes the connection.
+                Try
+                    sqlConnCCDExOdbcUpdate.Open()
+                    Linea = 4
+                    OdbcReaderSQL = cmdSimpleSQL.ExecuteReader
+                    ' count(*) gives a single row. The loop keeps the first column of the last row
+                    ' read.
+                    If OdbcReaderSQL.HasRows Then
+                        Do While OdbcReaderSQL.Read
+                            ' A DBNull value converts to an empty string, so a null result becomes 0
+                            ' instead of failing the conversion to Long.
+                            If Not String.IsNullOrEmpty(OdbcReaderSQL.Item(0).ToString()) Then
+                                dbLongSQL = OdbcReaderSQL.Item(0)
+                            Else
+                                dbLongSQL = 0
+                            End If
+                        Loop
+                    End If
+                    Linea = 40
+                    OdbcReaderSQL.Close()
+                    sqlConnCCDExOdbcUpdate.Close()
+                Catch exp As Exception
+                    stbStatus.Text = "Error 12002, Trying to read orders to send. Please Contact your system manager." & exp.Message & Linea
+                    sqlConnCCDExOdbcUpdate.Close()
+                End Try
             Else
                 '*****************************************************************************************
                 'SQL Server text query section
@@ -384,21 +389,26 @@ Partial Public Class frmCMS
                     cmdSimpleSQL.Dispose()
                     Exit Function
                 End Try
-                sqlConnCCDExOdbcUpdate.Open()
-                Linea = 4
-                OdbcReaderSQL = cmdSimpleSQL.ExecuteReader
-                If OdbcReaderSQL.HasRows Then
-                    Do While OdbcReaderSQL.Read
-                        If Not String.IsNullOrEmpty(OdbcReaderSQL.Item(0).ToString()) Then
-                            dbLongSQL = OdbcReaderSQL.Item(0)
-                        Else
-                            dbLongSQL = 0
-                        End If
-                    Loop
-                End If
-                Linea = 40
-                OdbcReaderSQL.Close()
-                sqlConnCCDExOdbcUpdate.Close()
+                Try
+                    sqlConnCCDExOdbcUpdate.Open()
+                    Linea = 4
+                    OdbcReaderSQL = cmdSimpleSQL.ExecuteReader
+                    If OdbcReaderSQL.HasRows Then
+                        Do While OdbcReaderSQL.Read
+                            If Not String.IsNullOrEmpty(OdbcReaderSQL.Item(0).ToString()) Then
+                                dbLongSQL = OdbcReaderSQL.Item(0)
+                            Else
+                                dbLongSQL = 0
+                            End If
+                        Loop
+                    End If
+                    Linea = 40
+                    OdbcReaderSQL.Close()
+                    sqlConnCCDExOdbcUpdate.Close()
+                Catch exp As Exception
+                    stbStatus.Text = "Error 13002, Trying to read orders to send. Please Contact your system manager." & exp.Message & Linea
+                    sqlConnCCDExOdbcUpdate.Close()
+                End Try
             Else
                 '*****************************************************************************************
                 'SQL Server text query section

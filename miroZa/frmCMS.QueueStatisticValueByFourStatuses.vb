@@ -13,8 +13,8 @@ Partial Public Class frmCMS
 
     ''' <summary>
     ''' Returns the number of rows in dtLmCRQu70112 that match the date range, the optional hour
-    ''' range, up to four statuses and a queue. It returns 0 when no row is read or when building
-    ''' the parameters fails.
+    ''' range, up to four statuses and a queue. It returns 0 when no row is read, when building
+    ''' the parameters fails, or when the stored procedure call fails.
     ''' </summary>
     Public Function FindQueueStatisticValueDate4Status(ByVal pDateStart As Date, ByVal pdateEnd As Date, ByVal pstatus1 As String, ByVal pstatus2 As String, ByVal pstatus3 As String, ByVal pstatus4 As String, ByVal pExcludeLast As Boolean, ByVal pQueueSelected As String, ByVal vboolTimeEnable As Boolean) As Long
 
@@ -107,24 +107,29 @@ Partial Public Class frmCMS
                 End Try
 
                 ' The connection is opened only after every parameter is bound, and it is closed
-                ' again after the reader.
-                ModuloConexion.sqlConnEvviTixOdbcUpdate.Open()
-                intPart = 4
-                objRdrOdbc = objCommand.ExecuteReader()
-                ' Only the last row read is kept. An empty or null first column gives 0, and any
-                ' other value is converted implicitly to Long.
-                If objRdrOdbc.HasRows Then
-                    While objRdrOdbc.Read()
-                        If Not (String.IsNullOrEmpty(objRdrOdbc.Item(0).ToString)) Then
-                            KeyToFind = objRdrOdbc.Item(0)
-                        Else
-                            KeyToFind = 0
-                        End If
-                    End While
-                End If
-                intPart = 40
-                objRdrOdbc.Close()
-                ModuloConexion.sqlConnEvviTixOdbcUpdate.Close()
+                ' again after the reader, or when the call fails.
+                Try
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate.Open()
+                    intPart = 4
+                    objRdrOdbc = objCommand.ExecuteReader()
+                    ' Only the last row read is kept. An empty or null first column gives 0, and
+                    ' any other value is converted implicitly to Long.
+                    If objRdrOdbc.HasRows Then
+                        While objRdrOdbc.Read()
+                            If Not (String.IsNullOrEmpty(objRdrOdbc.Item(0).ToString)) Then
+                                KeyToFind = objRdrOdbc.Item(0)
+                            Else
+                                KeyToFind = 0
+                            End If
+                        End While
+                    End If
+                    intPart = 40
+                    objRdrOdbc.Close()
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate.Close()
+                Catch exp As Exception
+                    stbStatus.Text = "Error 14002, Trying to read orders to send. Please Contact your system manager." & exp.Message & intPart
+                    ModuloConexion.sqlConnEvviTixOdbcUpdate.Close()
+                End Try
             Else
                 If Not (pDateStart = pdateEnd) Then
                     If pExcludeLast = False Then
