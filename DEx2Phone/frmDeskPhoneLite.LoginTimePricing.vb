@@ -33,6 +33,7 @@ Partial Public Class frmDeskPhoneLite
             Dim varNotHollyDaysStartTime As DateTime
             Dim varNotHollyDaysEndTime As DateTime
             Dim varShiftLimitTime As DateTime
+            Dim varShiftEndTime As DateTime
             Dim varHollydayValue As Double
             ' Seconds are kept in Int64. The two midnight pieces together stay below 172,800.
             Dim varLoginDialerTotalSecondsElapsed As Int64
@@ -110,11 +111,10 @@ Partial Public Class frmDeskPhoneLite
                 errorID = 6
                 varLoginStartTimeText = varLoginDialerStartTime
                 varLoginEndTimeText = varLoginDialerEndTime
-                ' When the first two characters of the start text sort after those of the end
-                ' text, the span is treated as crossing midnight. It is then measured in two
+                ' The start and the end are compared as dates. Both carry their day, so a span over
+                ' midnight is measured whole; only a start later than its end is measured in two
                 ' pieces, login to 23:59:59 and a second piece ending at varLoginDialerEndTime.
-                ' The test compares strings, not numbers.
-                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                     errorID = 7
                     varLoginDialerTotalSecondsElapsed = 0
                     varLoginDialerTotalSecondsElapsedInitalHour = 0
@@ -256,7 +256,7 @@ Partial Public Class frmDeskPhoneLite
                                             varHollydayValue = 0
                                             varLoginStartTimeText = varLoginDialerStartTime
                                             varLoginEndTimeText = varLoginDialerEndTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -307,7 +307,7 @@ Partial Public Class frmDeskPhoneLite
                                             varSalesmanHourPrice = 0
                                             varLoginStartTimeText = varLoginDialerStartTime
                                             varLoginEndTimeText = varLoginDialerEndTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -376,7 +376,7 @@ Partial Public Class frmDeskPhoneLite
                                             ' Each piece of a cut span gets its own midnight test,
                                             ' because either piece can cross midnight on its own.
                                             varLoginEndTimeText = varShiftLimitTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -410,7 +410,7 @@ Partial Public Class frmDeskPhoneLite
                                             ' at hePrc.
                                             varLoginStartTimeText = varShiftLimitTime
                                             varLoginEndTimeText = varLoginDialerEndTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -472,7 +472,7 @@ Partial Public Class frmDeskPhoneLite
                                                 ' in-shift part priced at hPrc.
                                                 varLoginStartTimeText = varShiftLimitTime
                                                 varLoginEndTimeText = varLoginDialerEndTime
-                                                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                     varLoginDialerTotalSecondsElapsed = 0
                                                     varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                     varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -503,7 +503,7 @@ Partial Public Class frmDeskPhoneLite
                                                 ' out-of-shift part priced at hePrc.
                                                 varLoginStartTimeText = varLoginDialerStartTime
                                                 varLoginEndTimeText = varShiftLimitTime
-                                                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                     varLoginDialerTotalSecondsElapsed = 0
                                                     varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                     varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -530,12 +530,39 @@ Partial Public Class frmDeskPhoneLite
                                                 End If
 
                                                 varTotalAount = varHollydayAmuont + varNotHollydayAmount
+                                            ElseIf uIniHour = 2 And uFinishHour = 3 Then
+                                                ' Login before the shift and logout after it: the
+                                                ' shift itself goes to varHollydayDuration at hPrc,
+                                                ' and the time before and after it to
+                                                ' varNotHollyDayDuration at hePrc.
+                                                varShiftLimitTime = varLoginDialerStartTime.Date.Add(CDate(sqlReader("ntmIni")).TimeOfDay)
+                                                varShiftEndTime = varLoginDialerStartTime.Date.Add(CDate(sqlReader("ntmfin")).TimeOfDay)
+                                                If FindIdFieldValueVariant("PymHrSls", 0) = True Then
+                                                    varSalesmanHourPrice = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
+                                                    varHollydayValue = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
+                                                Else
+                                                    If Not String.IsNullOrEmpty(sqlReader("hPrc").ToString()) Then
+                                                        varSalesmanHourPrice = sqlReader("hPrc")
+                                                    Else
+                                                        varSalesmanHourPrice = 0
+                                                    End If
+                                                    If Not String.IsNullOrEmpty(sqlReader("hePrc").ToString()) Then
+                                                        varHollydayValue = sqlReader("hePrc")
+                                                    Else
+                                                        varHollydayValue = 0
+                                                    End If
+                                                End If
+                                                varHollydayDuration = ElapsedTimeMS(varShiftLimitTime, varShiftEndTime)
+                                                varHollydayAmuont = ElapsedTimeInSecondsAmount(varShiftLimitTime, varShiftEndTime, varSalesmanHourPrice)
+                                                ' The time outside the shift is the whole span less
+                                                ' the shift's length.
+                                                varNotHollyDayDuration = ElapsedTimeMS(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(varShiftEndTime - varShiftLimitTime))
+                                                varNotHollydayAmount = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(varShiftEndTime - varShiftLimitTime), varHollydayValue)
+                                                varTotalAount = varHollydayAmuont + varNotHollydayAmount
                                             Else
-                                                ' Remaining case: one end is before the shift and
-                                                ' the other after it. The whole span is priced at
-                                                ' hePrc and hPrc is stored as 0. No in-shift part is
-                                                ' cut out, even when the span covers the whole
-                                                ' shift.
+                                                ' Remaining case: login after the shift and logout
+                                                ' before it, over midnight. The whole span is priced
+                                                ' at hePrc and hPrc is stored as 0.
                                                 varSalesmanHourPrice = 0
                                                 If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                     varHollydayValue = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
@@ -552,11 +579,11 @@ Partial Public Class frmDeskPhoneLite
                                                 varNotHollydayAmount = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime, varHollydayValue)
 
                                                 ' The midnight test below sets the final values.
-                                                ' When the span crosses midnight, the split result
-                                                ' replaces the values just assigned.
+                                                ' When the start is later than the end, the split
+                                                ' result replaces the values just assigned.
                                                 varLoginStartTimeText = varLoginDialerStartTime
                                                 varLoginEndTimeText = varLoginDialerEndTime
-                                                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                     varLoginDialerTotalSecondsElapsed = 0
                                                     varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                     varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -666,7 +693,7 @@ Partial Public Class frmDeskPhoneLite
                                             varHollydayValue = 0
                                             varLoginStartTimeText = varLoginDialerStartTime
                                             varLoginEndTimeText = varLoginDialerEndTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -711,7 +738,7 @@ Partial Public Class frmDeskPhoneLite
                                             varSalesmanHourPrice = 0
                                             varLoginStartTimeText = varLoginDialerStartTime
                                             varLoginEndTimeText = varLoginDialerEndTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -770,7 +797,7 @@ Partial Public Class frmDeskPhoneLite
                                             End If
                                             varLoginStartTimeText = varLoginDialerStartTime
                                             varLoginEndTimeText = varShiftLimitTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -800,7 +827,7 @@ Partial Public Class frmDeskPhoneLite
 
                                             varLoginStartTimeText = varShiftLimitTime
                                             varLoginEndTimeText = varLoginDialerEndTime
-                                            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                 varLoginDialerTotalSecondsElapsed = 0
                                                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                 varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -855,7 +882,7 @@ Partial Public Class frmDeskPhoneLite
                                                 End If
                                                 varLoginStartTimeText = varShiftLimitTime
                                                 varLoginEndTimeText = varLoginDialerEndTime
-                                                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                     varLoginDialerTotalSecondsElapsed = 0
                                                     varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                     varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -884,7 +911,7 @@ Partial Public Class frmDeskPhoneLite
 
                                                 varLoginStartTimeText = varLoginDialerStartTime
                                                 varLoginEndTimeText = varShiftLimitTime
-                                                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                     varLoginDialerTotalSecondsElapsed = 0
                                                     varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                     varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -911,9 +938,39 @@ Partial Public Class frmDeskPhoneLite
                                                 End If
 
                                                 varTotalAount = varHollydayAmuont + varNotHollydayAmount
+                                            ElseIf uIniHour = 2 And uFinishHour = 3 Then
+                                                ' Login before the shift and logout after it: the
+                                                ' shift itself goes to varHollydayDuration at hPrc,
+                                                ' and the time before and after it to
+                                                ' varNotHollyDayDuration at hePrc.
+                                                varShiftLimitTime = varLoginDialerStartTime.Date.Add(CDate(sqlReader("ntmIni")).TimeOfDay)
+                                                varShiftEndTime = varLoginDialerStartTime.Date.Add(CDate(sqlReader("ntmfin")).TimeOfDay)
+                                                If FindIdFieldValueVariant("PymHrSls", 0) = True Then
+                                                    varSalesmanHourPrice = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
+                                                    varHollydayValue = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
+                                                Else
+                                                    If Not String.IsNullOrEmpty(sqlReader("hPrc").ToString()) Then
+                                                        varSalesmanHourPrice = sqlReader("hPrc")
+                                                    Else
+                                                        varSalesmanHourPrice = 0
+                                                    End If
+                                                    If Not String.IsNullOrEmpty(sqlReader("hePrc").ToString()) Then
+                                                        varHollydayValue = sqlReader("hePrc")
+                                                    Else
+                                                        varHollydayValue = 0
+                                                    End If
+                                                End If
+                                                varHollydayDuration = ElapsedTimeMS(varShiftLimitTime, varShiftEndTime)
+                                                varHollydayAmuont = ElapsedTimeInSecondsAmount(varShiftLimitTime, varShiftEndTime, varSalesmanHourPrice)
+                                                ' The time outside the shift is the whole span less
+                                                ' the shift's length.
+                                                varNotHollyDayDuration = ElapsedTimeMS(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(varShiftEndTime - varShiftLimitTime))
+                                                varNotHollydayAmount = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(varShiftEndTime - varShiftLimitTime), varHollydayValue)
+                                                varTotalAount = varHollydayAmuont + varNotHollydayAmount
                                             Else
-                                                ' One end before and one after the shift: the whole
-                                                ' span is priced at hePrc, and hPrc is stored as 0.
+                                                ' Login after the shift and logout before it, over
+                                                ' midnight: the whole span is priced at hePrc, and hPrc
+                                                ' is stored as 0.
                                                 varSalesmanHourPrice = 0
                                                 If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                     varHollydayValue = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
@@ -931,7 +988,7 @@ Partial Public Class frmDeskPhoneLite
 
                                                 varLoginStartTimeText = varLoginDialerStartTime
                                                 varLoginEndTimeText = varLoginDialerEndTime
-                                                If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+                                                If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                                                     varLoginDialerTotalSecondsElapsed = 0
                                                     varLoginDialerTotalSecondsElapsedInitalHour = 0
                                                     varLoginDialerTotalSecondsElapsedEndHour = 0
@@ -991,7 +1048,7 @@ Partial Public Class frmDeskPhoneLite
             varLoginStartTimeText = varLoginDialerStartTime
             varLoginEndTimeText = varLoginDialerEndTime
             errorID = 93
-            If Strings.Left(varLoginStartTimeText.Trim, 2) > Strings.Left(varLoginEndTimeText.Trim, 2) Then
+            If CDate(varLoginStartTimeText) > CDate(varLoginEndTimeText) Then
                 varLoginDialerTotalSecondsElapsed = 0
                 varLoginDialerTotalSecondsElapsedInitalHour = 0
                 varLoginDialerTotalSecondsElapsedEndHour = 0

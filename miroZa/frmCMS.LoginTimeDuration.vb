@@ -25,6 +25,7 @@ Partial Public Class frmCMS
             Dim HrsNight As Long
             Dim rDuration As Long
             Dim lstHoursDur As Date
+            Dim lstHoursEndDur As Date
             Dim varstSqlStatement As String
             Dim startdurationSlsTime As Date
             Dim EnddurationSlsTime As Date
@@ -101,11 +102,10 @@ Partial Public Class frmCMS
                 intStep = 6
                 varDurnTime = varLoginDialerStartTime
                 varDurnEndTime = varLoginDialerEndTime
-                ' The first two characters of the start and the end are compared as text. A start
-                ' greater than the end is taken as a span that crosses midnight, and that span is
-                ' measured in two pieces around the day boundary. The same test is repeated for
-                ' every piece below.
-                If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                ' The start and the end are compared as dates. Both carry their day, so a span over
+                ' midnight is measured whole; only a start later than its end is measured in two
+                ' pieces around the day boundary. The same test is repeated for every piece below.
+                If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                     intStep = 7
                     rDuration = 0
                     HrsDay = 0
@@ -220,7 +220,7 @@ Partial Public Class frmCMS
                                             hlstePrc = 0
                                             varDurnTime = varLoginDialerStartTime
                                             varDurnEndTime = varLoginDialerEndTime
-                                            If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                            If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                                 rDuration = 0
                                                 HrsDay = 0
                                                 HrsNight = 0
@@ -264,7 +264,7 @@ Partial Public Class frmCMS
                                             hlstHour = 0
                                             varDurnTime = varLoginDialerStartTime
                                             varDurnEndTime = varLoginDialerEndTime
-                                            If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                            If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                                 rDuration = 0
                                                 HrsDay = 0
                                                 HrsNight = 0
@@ -315,7 +315,7 @@ Partial Public Class frmCMS
                                         ' The first piece runs from login to the band end and is
                                         ' priced at hlstHour.
                                         varDurnEndTime = lstHoursDur
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -339,7 +339,7 @@ Partial Public Class frmCMS
                                         ' priced at hlstePrc.
                                         varDurnTime = lstHoursDur
                                         varDurnEndTime = varLoginDialerEndTime
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -385,7 +385,7 @@ Partial Public Class frmCMS
                                         ' is priced at hlstHour.
                                         varDurnTime = lstHoursDur
                                         varDurnEndTime = varLoginDialerEndTime
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -409,7 +409,7 @@ Partial Public Class frmCMS
                                         ' is priced at hlstePrc.
                                         varDurnTime = varLoginDialerStartTime
                                         varDurnEndTime = lstHoursDur
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -430,6 +430,34 @@ Partial Public Class frmCMS
                                             varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, lstHoursDur, hlstePrc)
                                         End If
                                         varTotal = varmlstmto + varminlstemtoperHour
+                                    ElseIf rFDR = 2 And rTDR = 3 Then
+                                        ' Login before the band and logout after it: the band
+                                        ' itself is priced at hlstHour, and the time before and
+                                        ' after it at hlstePrc.
+                                        lstHoursDur = varLoginDialerStartTime.Date.Add(CDate(OdbcsqlRdr("ntmIni")).TimeOfDay)
+                                        lstHoursEndDur = varLoginDialerStartTime.Date.Add(CDate(OdbcsqlRdr("ntmfin")).TimeOfDay)
+                                        If FindIdFieldValueVariant("PymHrSls", 0) = True Then
+                                            hlstHour = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
+                                            hlstePrc = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
+                                        Else
+                                            If Not String.IsNullOrEmpty(OdbcsqlRdr("hPrc").ToString()) Then
+                                                hlstHour = OdbcsqlRdr("hPrc")
+                                            Else
+                                                hlstHour = 0
+                                            End If
+                                            If Not String.IsNullOrEmpty(OdbcsqlRdr("hePrc").ToString()) Then
+                                                hlstePrc = OdbcsqlRdr("hePrc")
+                                            Else
+                                                hlstePrc = 0
+                                            End If
+                                        End If
+                                        varElapsedTime = ElapsedTimeMS(lstHoursDur, lstHoursEndDur)
+                                        varmlstmto = ElapsedTimeInSecondsAmount(lstHoursDur, lstHoursEndDur, hlstHour)
+                                        ' The time outside the band is the whole span less the
+                                        ' band's length.
+                                        varElapsedETime = ElapsedTimeMS(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(lstHoursEndDur - lstHoursDur))
+                                        varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(lstHoursEndDur - lstHoursDur), hlstePrc)
+                                        varTotal = varmlstmto + varminlstemtoperHour
                                     Else
                                         hlstHour = 0
                                         If FindIdFieldValueVariant("PymHrSls", 0) = True Then
@@ -449,7 +477,7 @@ Partial Public Class frmCMS
                                         varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime, hlstePrc)
                                         varDurnTime = varLoginDialerStartTime
                                         varDurnEndTime = varLoginDialerEndTime
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -532,7 +560,7 @@ Partial Public Class frmCMS
                                         hlstePrc = 0
                                         varDurnTime = varLoginDialerStartTime
                                         varDurnEndTime = varLoginDialerEndTime
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -570,7 +598,7 @@ Partial Public Class frmCMS
                                         hlstHour = 0
                                         varDurnTime = varLoginDialerStartTime
                                         varDurnEndTime = varLoginDialerEndTime
-                                        If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                        If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                             rDuration = 0
                                             HrsDay = 0
                                             HrsNight = 0
@@ -617,7 +645,7 @@ Partial Public Class frmCMS
                                     End If
                                     varDurnTime = varLoginDialerStartTime
                                     varDurnEndTime = lstHoursDur
-                                    If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                    If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                         rDuration = 0
                                         HrsDay = 0
                                         HrsNight = 0
@@ -639,7 +667,7 @@ Partial Public Class frmCMS
                                     End If
                                     varDurnTime = lstHoursDur
                                     varDurnEndTime = varLoginDialerEndTime
-                                    If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                    If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                         rDuration = 0
                                         HrsDay = 0
                                         HrsNight = 0
@@ -681,7 +709,7 @@ Partial Public Class frmCMS
                                     End If
                                     varDurnTime = lstHoursDur
                                     varDurnEndTime = varLoginDialerEndTime
-                                    If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                    If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                         rDuration = 0
                                         HrsDay = 0
                                         HrsNight = 0
@@ -703,7 +731,7 @@ Partial Public Class frmCMS
                                     End If
                                     varDurnTime = varLoginDialerStartTime
                                     varDurnEndTime = lstHoursDur
-                                    If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                    If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                         rDuration = 0
                                         HrsDay = 0
                                         HrsNight = 0
@@ -724,6 +752,34 @@ Partial Public Class frmCMS
                                         varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, lstHoursDur, hlstePrc)
                                     End If
                                     varTotal = varmlstmto + varminlstemtoperHour
+                                ElseIf rFDR = 2 And rTDR = 3 Then
+                                    ' Login before the band and logout after it: the band
+                                    ' itself is priced at hlstHour, and the time before and
+                                    ' after it at hlstePrc.
+                                    lstHoursDur = varLoginDialerStartTime.Date.Add(CDate(sqlRdr("ntmIni")).TimeOfDay)
+                                    lstHoursEndDur = varLoginDialerStartTime.Date.Add(CDate(sqlRdr("ntmfin")).TimeOfDay)
+                                    If FindIdFieldValueVariant("PymHrSls", 0) = True Then
+                                        hlstHour = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
+                                        hlstePrc = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
+                                    Else
+                                        If Not String.IsNullOrEmpty(sqlRdr("hPrc").ToString()) Then
+                                            hlstHour = sqlRdr("hPrc")
+                                        Else
+                                            hlstHour = 0
+                                        End If
+                                        If Not String.IsNullOrEmpty(sqlRdr("hePrc").ToString()) Then
+                                            hlstePrc = sqlRdr("hePrc")
+                                        Else
+                                            hlstePrc = 0
+                                        End If
+                                    End If
+                                    varElapsedTime = ElapsedTimeMS(lstHoursDur, lstHoursEndDur)
+                                    varmlstmto = ElapsedTimeInSecondsAmount(lstHoursDur, lstHoursEndDur, hlstHour)
+                                    ' The time outside the band is the whole span less the
+                                    ' band's length.
+                                    varElapsedETime = ElapsedTimeMS(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(lstHoursEndDur - lstHoursDur))
+                                    varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime.Subtract(lstHoursEndDur - lstHoursDur), hlstePrc)
+                                    varTotal = varmlstmto + varminlstemtoperHour
                                 Else
                                     hlstHour = 0
                                     If FindIdFieldValueVariant("PymHrSls", 0) = True Then
@@ -741,7 +797,7 @@ Partial Public Class frmCMS
                                     varminlstemtoperHour = ElapsedTimeInSecondsAmount(varLoginDialerStartTime, varLoginDialerEndTime, hlstePrc)
                                     varDurnTime = varLoginDialerStartTime
                                     varDurnEndTime = varLoginDialerEndTime
-                                    If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+                                    If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                                         rDuration = 0
                                         HrsDay = 0
                                         HrsNight = 0
@@ -790,7 +846,7 @@ ExCalc:
             intStep = 93
             ' The total span is measured the same way as the parts but without regard to bands. It
             ' therefore covers the whole logged-in time even when one part string is empty.
-            If Strings.Left(varDurnTime.Trim, 2) > Strings.Left(varDurnEndTime.Trim, 2) Then
+            If CDate(varDurnTime) > CDate(varDurnEndTime) Then
                 rDuration = 0
                 HrsDay = 0
                 HrsNight = 0

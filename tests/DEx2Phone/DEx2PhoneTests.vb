@@ -319,6 +319,22 @@ Public Class DEx2PhoneTests
     End Sub
 
     <Fact>
+    Public Sub PricesALoginPeriodAroundTheWholeShiftAndOneOverTheYearEnd()
+        ' The seed's shift runs from 08:00 to 17:00 at 10 an hour, and at 15 outside it.
+        Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
+        Dim priced As Func(Of Date, Date, String) =
+            Function(login As Date, logout As Date)
+                For Each field As String In {"varLoginDialerStartTime", "varLoginDialerEndTime"}
+                    GetType(DEx2Phone.frmDeskPhoneLite).GetField(field, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(phone, If(field.EndsWith("StartTime"), login, logout))
+                Next
+                phone.CalculateLoginTimeDuration()
+                Return DbValue("select concat_ws(' ', tmDur, hmto, tmeDur, hemto, ttMto) from dtLmLgTm70125 order by id desc limit 1")
+            End Function
+        Assert.Equal("09:00:00 90 02:00:00 30 120", priced(Today.AddHours(7), Today.AddHours(18)))
+        Assert.Equal(" 0 03:00:00 45 45", priced(New Date(2026, 12, 31, 22, 0, 0), New Date(2027, 1, 1, 1, 0, 0)))
+    End Sub
+
+    <Fact>
     Public Sub RecordsAnIncomingCallAfterAnOutboundOneAsInbound()
         Dim phone As DEx2Phone.frmDeskPhoneLite = StartedPhone()
         DialAndConnect(phone)

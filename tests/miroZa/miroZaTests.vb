@@ -592,6 +592,27 @@ Public Class miroZaTests
     End Sub
 
     <Fact>
+    Public Sub PricesALoginPeriodAroundTheWholeStaffBandAndOneOverTheYearEnd()
+        Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
+        Using connection As New OdbcConnection("DSN=CCDEx;UID=ccdex;PWD=ccdex;")
+            connection.Open()
+            Dim priced As Func(Of Date, Date, Object) =
+                Function(login As Date, logout As Date)
+                    desk.varLoginDialerStartTime = login
+                    desk.varLoginDialerEndTime = logout
+                    desk.CalculateLoginTimeDuration()
+                    Return New OdbcCommand("select concat_ws(' ', tmDur, hmto, tmeDur, hemto, ttMto) from dtLmLgTm70125 order by id desc limit 1", connection).ExecuteScalar()
+                End Function
+            ' From 07:00 to 18:00 the band's nine hours take its own rate, and the two outside it
+            ' the extra rate.
+            Assert.Equal("09:00:00 90 02:00:00 30 120", priced(Today.AddHours(7), Today.AddHours(18)))
+            ' Three hours over midnight at the year's end, all outside the band.
+            Assert.Equal(" 0 03:00:00 45 45", priced(New Date(2026, 12, 31, 22, 0, 0), New Date(2027, 1, 1, 1, 0, 0)))
+        End Using
+        CloseDesk(desk)
+    End Sub
+
+    <Fact>
     Public Sub AnswersByMachinePlaysTheGreetingAndRecordsTheMessage()
         Dim desk As miroZa.frmCMS = LogIn(0, "ADMIN")
         ' The SIP account's auto answering mode (AnsMshOn), as the desk loads it; the shared
