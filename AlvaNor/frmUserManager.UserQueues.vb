@@ -170,6 +170,12 @@ Partial Public Class frmUserManager
         lintCounter = 0
         lstrStoreProcedure = ""
         lstrGroupID = ""
+        ' A group without a row, or a failed lookup, leaves the four fields empty instead of
+        ' holding the previous group's values.
+        vstrAgentQueueDs = ""
+        vstrGroupExtension = ""
+        vstrLogonQueue = ""
+        vstrLogoffQueue = ""
         Try
             If m_gvintWorkingStoreProc_SQLServer_Enabled = 1 And m_gvintWorkingDatabaseType_SQLServer_Access = 1 Then
 
@@ -194,8 +200,6 @@ Partial Public Class frmUserManager
                         ' Each row overwrites the same fields, so when several rows match, the
                         ' last row read wins.
                         Do While dtrGropupID.Read
-                            ' These fields are assigned only inside the loop. With no matching
-                            ' row, or on an error, they keep the values from the previous call.
                             If Not String.IsNullOrEmpty(dtrGropupID("lqueuDs").ToString) Then
                                 vstrAgentQueueDs = dtrGropupID("lqueuDs").ToString.Trim
                             Else

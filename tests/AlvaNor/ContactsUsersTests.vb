@@ -166,6 +166,10 @@ Public Class ContactsUsersTests
         um.btnDelQueue1.PerformClick()
         Assert.Equal("SALES", um.grdDisplayAgentGroups(0, 0).Value)
         Assert.Equal(1L, CLng(Scalar("select count(*) from dtAgQuLs25101 where SlsmId = ?", "T14Q")))
+        ' A group typed in that has no group row keeps none of SALES's extension and queues.
+        um.cmbUserGroup.Text = "T47NEW"
+        um.btnNewQueue1.PerformClick()
+        Assert.Equal("", Scalar("select concat_ws('', GrpExt, lqueuDs, lqueuOn, lqueuOff) from dtAgQuLs25101 where SlsmId = ? and GrpNm = 'T47NEW'", "T14Q"))
         um.tstbCancel.PerformClick()
         um.Close()
         Scalar("delete from dtAgScty25100 where SlsmId = ?", "T14Q")
