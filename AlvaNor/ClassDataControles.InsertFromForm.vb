@@ -8,7 +8,7 @@ Partial Friend Class ClassDataControles
     ''' <summary>
     ''' Inserts one row into idtTabla from the form's controls. Columns come from the DataSet table,
     ''' and values come from ModuloControl.AsignarDatosControles. No exception leaves this method:
-    ''' errors go to a message box or the console, or are dropped.
+    ''' errors are shown in a message box.
     ''' </summary>
     Public Sub InsertDataToTablesFromForm(ByVal idtFormulario As System.Windows.Forms.Form, ByVal idtTabla As String, ByVal idtdsDataSet As System.Data.DataSet, ByVal idtSqlConexion As SqlClient.SqlConnection)
         Dim idtdcColumnas As System.Data.DataColumn
@@ -107,7 +107,7 @@ Partial Friend Class ClassDataControles
             '-----------------------------
             Try
                 ' The single insert and the commit run under one ReadCommitted transaction. Any
-                ' failure rolls it back, and the result is only written to the console.
+                ' failure rolls it back and is shown.
                 idtintFilasTAfectadas = idtCmdSQLServerCommand.ExecuteNonQuery
                 idtSqlTransaction.Commit()
             Catch ex2 As Exception
@@ -124,10 +124,13 @@ Partial Friend Class ClassDataControles
                 Console.WriteLine(("An exception of type " & ex2.GetType.ToString &
                                                     "was encountered while inserting the data."))
                 Console.WriteLine("Neither record was written to database.")
+                MessageBox.Show(ex2.Message)
             End Try
             '-----------------------------
             idtSqlConexion.Close()
         Catch exc As Exception
+            idtSqlConexion.Close()
+            MessageBox.Show(exc.Message)
         End Try
     End Sub
 
@@ -322,10 +325,13 @@ Partial Friend Class ClassDataControles
                 Console.WriteLine(("An exception of type " & ex2.GetType.ToString &
                                                     "was encountered while inserting the data."))
                 Console.WriteLine("Neither record was written to database.")
+                MessageBox.Show(ex2.Message)
             End Try
             '-----------------------------
             idtSqlConexion.Close()
         Catch exc As Exception
+            idtSqlConexion.Close()
+            MessageBox.Show(exc.Message)
         End Try
     End Sub
 
