@@ -412,8 +412,7 @@ Partial Friend Class ClassDataControles
 
                                                         ' A value that cannot be converted, such as "abc"
                                                         ' for an int parameter, throws inside this Select.
-                                                        ' The parameter is then left off and not counted,
-                                                        ' but idtHayCampos is still set below.
+                                                        ' The error is then shown and nothing is saved.
                                                         Select Case idtstrTipoCampoLocal.ToLower.Trim
 
                                                             Case "nvarchar"
@@ -470,7 +469,9 @@ Partial Friend Class ClassDataControles
                                                         idtCountParameters = idtCountParameters + 1
 
                                                     Catch ex As Exception
-
+                                                        idtSqlConexion.Close()
+                                                        MessageBox.Show(ex.Message)
+                                                        Exit Sub
                                                     End Try
 
                                                     idtHayCampos = True
