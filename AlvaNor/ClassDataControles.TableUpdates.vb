@@ -251,8 +251,8 @@ Partial Friend Class ClassDataControles
     End Sub
 
     ''' <summary>
-    ''' Same statement build as UpdateDataTableOledb3, with no message boxes. Screen values are
-    ''' passed as untyped parameters.
+    ''' Same statement build as UpdateDataTableOledb3, with no message boxes but for a failed
+    ''' update. Screen values are passed as untyped parameters.
     ''' </summary>
     Public Sub UpdateDataTableOledbThird(ByVal idtFormulario As Form, ByVal idtTabla As String, ByVal idtKeyTabla As String, ByVal idtdsDataSet As DataSet, ByVal idtSqlConexion As OleDb.OleDbConnection)
         Dim mobjCommand As OleDb.OleDbCommand
@@ -419,13 +419,13 @@ Partial Friend Class ClassDataControles
             Next
 
             ' wintRecord receives the affected row count. On failure the catch closes the
-            ' connection and shows nothing.
+            ' connection and shows the error.
             idtSqlConexion.Open()
             wintRecord = mobjCommand.ExecuteNonQuery()
             idtSqlConexion.Close()
         Catch ex As Exception
             idtSqlConexion.Close()
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
