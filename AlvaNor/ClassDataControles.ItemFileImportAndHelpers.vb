@@ -370,14 +370,16 @@ ReIntentoArchivos:
                 MsgBox("2. Error. Funcion (ActualizarCampo de la clase ClassDataControles)  Descripcion :" & Err.Description & " SQL ")
                 MessageBox.Show(ex.Message + " Errores ")
                 ccdSqlConexion.Close()
+                fns_flag1 = True
             End Try
         End If
 
 
         System.Threading.Thread.Sleep(500)
-        ' The file is deleted whatever happened to the updates above, including a failed save to
-        ' head office. If the delete itself fails, the exception reaches the caller.
-        Kill(varstrFilePath)
+        ' The file is deleted once the updates above are done; after a failed save to head office
+        ' it is left in place and -1 is returned. If the delete itself fails, the exception reaches
+        ' the caller.
+        If fns_flag1 = False Then Kill(varstrFilePath)
 
 
         If fns_flag1 = True Then
