@@ -1,4 +1,4 @@
-Imports miroZa.Modgrl
+﻿Imports miroZa.Modgrl
 Imports miroZa.ConnModule
 Imports miroZa.ModuloVariables
 Imports NAudio
@@ -578,9 +578,8 @@ Partial Public Class frmCMS
 
         cmbUserFilterQ.SelectedIndex = BuscarIndiceCombo(cmbUserFilterQ, "ALL")
 
-        ' This throws if no queue rows were loaded, and it sits outside any Try, so an empty queue
-        ' table stops the form from loading.
-        cmbQueueStatistics.SelectedIndex = 0
+        ' The first queue is selected when queue rows were loaded; with none the combo stays empty.
+        If cmbQueueStatistics.Items.Count > 0 Then cmbQueueStatistics.SelectedIndex = 0
 
         ' The name is "logsip" followed by the eight-digit year, month and day, so a new file
         ' starts each day.

@@ -193,6 +193,21 @@ Public Class DeskJobsTests
     End Sub
 
     <Fact>
+    Public Sub StartsAndGoesOnLineWithNoQueueSetUp()
+        Scalar("create table menus49 as select * from dtAcaMnu55101")
+        Scalar("delete from dtAcaMnu55101")
+        Try
+            Dim desk As miroZa.frmCMS = LogIn()
+            Assert.Equal("Go Off", desk.cmdOnOffLine.Text)
+            Assert.Equal(0, desk.cmbQueueStatistics.Items.Count)
+            CloseDesk(desk)
+        Finally
+            Scalar("insert into dtAcaMnu55101 select * from menus49")
+            Scalar("drop table menus49")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ShowsTheQueueStatisticsByDayAndExportsThem()
         Dim desk As miroZa.frmCMS = LogIn()
         Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559002', 'Statistics', ?, 'ACCEPTED', now(), now())", desk.cmbQueueStatistics.Text)
