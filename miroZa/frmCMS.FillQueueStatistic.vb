@@ -137,9 +137,9 @@ Partial Class frmCMS
                 If pDateRangeType.Trim = "Hours" Then
                     Try
                         ' This joins the date of pDateStartQ with the time of day of pTimeStartQ,
-                        ' and converts the text back to Date by the current culture's rules. "HH"
-                        ' is the 24-hour clock.
-                        vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                        ' and converts the text back to Date. The year-first date reads the same in
+                        ' every culture. "HH" is the 24-hour clock.
+                        vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                         ' If the conversion throws, the empty Catch leaves DateStart at the value
                         ' it already had. Header building then continues from that value.
                         DateStart = vStringHourDate
@@ -197,7 +197,7 @@ Partial Class frmCMS
             Else
                 vWDateRange = vNDateRange
                 If pDateRangeType.Trim = "Hours" Then
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                     For vCounter = 1 To vWDateRange  'Columns
                         vDateTmpHour = DateAdd("h" & "", vCounter - 1, DateStart)
@@ -247,7 +247,7 @@ Partial Class frmCMS
             If pDateStartQ <> pDateEndQ Then
                 vWDateRange = vNDateRange
                 If pDateRangeType.Trim = "Hours" Then
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                 Else
                     DateStart = pDateStartQ
@@ -291,7 +291,7 @@ Partial Class frmCMS
             Else
                 If pDateRangeType.Trim = "Hours" Then
                     vWDateRange = vNDateRange
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                     vDateTmp = DateStart
                     For vLngDocCounter = 0 To vWDateRange - 1
@@ -357,7 +357,7 @@ Partial Class frmCMS
                     vLogColDestinyIndex = 20
                     vWDateRange = vNDateRange
                     If pDateRangeType.Trim = "Hours" Then
-                        vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                        vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                         DateStart = vStringHourDate
                     Else
                         DateStart = pDateStartQ
@@ -393,7 +393,7 @@ Partial Class frmCMS
                 Else
                     If pDateRangeType.Trim = "Hours" Then
                         vWDateRange = vNDateRange
-                        vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                        vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                         DateStart = vStringHourDate
                         vDateTmp = DateStart
                         For vLngDocCounter = 0 To vWDateRange - 1
@@ -453,7 +453,7 @@ Partial Class frmCMS
             If pDateStartQ <> pDateEndQ Then
                 vWDateRange = vNDateRange
                 If pDateRangeType.Trim = "Hours" Then
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                 Else
                     DateStart = pDateStartQ
@@ -498,7 +498,7 @@ Partial Class frmCMS
             Else
                 If pDateRangeType.Trim = "Hours" Then
                     vWDateRange = vNDateRange
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                     vDateTmp = DateStart
                     For vLngDocCounter = 0 To vWDateRange - 1
@@ -562,7 +562,7 @@ Partial Class frmCMS
             If pDateStartQ <> pDateEndQ Then
                 vWDateRange = vNDateRange
                 If pDateRangeType.Trim = "Hours" Then
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                 Else
                     DateStart = pDateStartQ
@@ -617,7 +617,7 @@ Partial Class frmCMS
 
                 If pDateRangeType.Trim = "Hours" Then
                     vWDateRange = vNDateRange
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                     vDateTmp = DateStart
                     For vLngDocCounter = 0 To vWDateRange - 1
@@ -699,7 +699,7 @@ Partial Class frmCMS
                 vLogColDestinyIndex = 122
                 vWDateRange = vNDateRange
                 If pDateRangeType.Trim = "Hours" Then
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                 Else
                     DateStart = pDateStartQ
@@ -749,7 +749,7 @@ Partial Class frmCMS
                 vLogColDestinyIndex = 129
                 If pDateRangeType.Trim = "Hours" Then
                     vWDateRange = vNDateRange
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                     vDateTmp = DateStart
                     For vLngDocCounter = 0 To vWDateRange - 1
@@ -805,7 +805,7 @@ Partial Class frmCMS
             If pDateStartQ <> pDateEndQ Then
                 vWDateRange = vNDateRange
                 If pDateRangeType.Trim = "Hours" Then
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                 Else
                     DateStart = pDateStartQ
@@ -843,7 +843,7 @@ Partial Class frmCMS
             Else
                 If pDateRangeType.Trim = "Hours" Then
                     vWDateRange = vNDateRange
-                    vStringHourDate = pDateStartQ.ToString("MM/dd/yyyy") & " " & pTimeStartQ.ToString("HH:mm:ss")
+                    vStringHourDate = pDateStartQ.ToString("yyyy-MM-dd") & " " & pTimeStartQ.ToString("HH:mm:ss")
                     DateStart = vStringHourDate
                     vDateTmp = DateStart
                     For vLngDocCounter = 0 To vWDateRange - 1

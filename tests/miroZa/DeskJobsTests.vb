@@ -242,6 +242,17 @@ Public Class DeskJobsTests
         Dim accepted = desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "ACCEPTED").SubItems
         Assert.Equal("1", accepted(1).Text)
         Assert.Equal("21:00", desk.ListView2.Columns(1).Text)
+
+        ' The same hours on a desk whose culture writes the day first (de-DE); a message is closed.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim closer As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList().ForEach(Sub(f) f.Close())
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        desk.btnShowQStatistics.PerformClick()
+        Threading.Thread.CurrentThread.CurrentCulture = culture
+        closer.Dispose()
+        Assert.Equal("21:00", desk.ListView2.Columns(1).Text)
+        Assert.Equal("1", desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "ACCEPTED").SubItems(1).Text)
         Scalar("delete from dtLmCRQu70112 where ph = '5559008'")
         CloseDesk(desk)
     End Sub
