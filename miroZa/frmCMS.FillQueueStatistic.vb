@@ -264,21 +264,21 @@ Partial Class frmCMS
                             vDateTmp = DateAdd("d" & "", vLngDocCounter, DateStart)
                             vDateTmp1 = vDateTmp
                         Case "Weekly"
-                            ' Weekly query windows for start day D run D-7..D, D+1..D+8,
-                            ' D+9..D+16, D+17..D+24. DateStart moves one day per pass and the week
-                            ' offset runs from -1.
-                            vDateTmp = DateAdd("ww", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("ww", vLngDocCounter, DateStart)
+                            ' Weekly query windows for start day D run D..D+7, D+8..D+15,
+                            ' D+16..D+23, D+24..D+31, as the headers read. DateStart moves one day
+                            ' per pass.
+                            vDateTmp = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("ww", vLngDocCounter + 1, DateStart)
                             DateStart = DateStart.AddDays(1)
                         Case "Monthly"
-                            ' Monthly and Yearly windows run from one unit before the moving
-                            ' offset to the offset itself. The first window therefore ends at the
-                            ' start date rather than beginning there.
-                            vDateTmp = DateAdd("m", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("m", vLngDocCounter, DateStart)
+                            ' Monthly and Yearly windows run from the offset to one unit after it,
+                            ' as the headers read. The first window therefore begins at the start
+                            ' date.
+                            vDateTmp = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("m", vLngDocCounter + 1, DateStart)
                         Case "Yearly"
-                            vDateTmp = DateAdd("yyyy", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter + 1, DateStart)
                     End Select
                     ' For Hours and Days both ends of the window are the same instant. vUseHour
                     ' then decides whether the lookup matches by hour or by day.
@@ -374,15 +374,15 @@ Partial Class frmCMS
                                 vDateTmp = DateAdd("d" & "", vLngDocCounter, DateStart)
                                 vDateTmp1 = vDateTmp
                             Case "Weekly"
-                                vDateTmp = DateAdd("ww", vLngDocCounter - 1, DateStart)
-                                vDateTmp1 = DateAdd("ww", vLngDocCounter, DateStart)
+                                vDateTmp = DateAdd("ww", vLngDocCounter, DateStart)
+                                vDateTmp1 = DateAdd("ww", vLngDocCounter + 1, DateStart)
                                 DateStart = DateStart.AddDays(1)
                             Case "Monthly"
-                                vDateTmp = DateAdd("m", vLngDocCounter - 1, DateStart)
-                                vDateTmp1 = DateAdd("m", vLngDocCounter, DateStart)
+                                vDateTmp = DateAdd("m", vLngDocCounter, DateStart)
+                                vDateTmp1 = DateAdd("m", vLngDocCounter + 1, DateStart)
                             Case "Yearly"
-                                vDateTmp = DateAdd("yyyy", vLngDocCounter - 1, DateStart)
-                                vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
+                                vDateTmp = DateAdd("yyyy", vLngDocCounter, DateStart)
+                                vDateTmp1 = DateAdd("yyyy", vLngDocCounter + 1, DateStart)
                         End Select
                         lngQueueValue = FindQueueStatisticValueDate4Status(vDateTmp, vDateTmp1, vStatusStringResult, vStatusTransferInProgress, vStatusOfferedReceived, vStatusDisconnect, vFlgDateRangeHourly, stringQueueOpt.Trim, vUseHour)
                         lngTotalQueueValueRow = lngTotalQueueValueRow + lngQueueValue
@@ -468,15 +468,15 @@ Partial Class frmCMS
                             vDateTmp = DateAdd("d" & "", vLngDocCounter, DateStart)
                             vDateTmp1 = vDateTmp
                         Case "Weekly"
-                            vDateTmp = DateAdd("ww", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("ww", vLngDocCounter + 1, DateStart)
                             DateStart = DateStart.AddDays(1)
                         Case "Monthly"
-                            vDateTmp = DateAdd("m", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("m", vLngDocCounter + 1, DateStart)
                         Case "Yearly"
-                            vDateTmp = DateAdd("yyyy", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter + 1, DateStart)
                     End Select
                     lngQueueValue = FindQueueStatisticValueDateUnAnswered(vDateTmp, vDateTmp1, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
                     vTotalCallSL = FindQueueStatisticValueDate(vDateTmp, vDateTmp1, "", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
@@ -578,15 +578,15 @@ Partial Class frmCMS
                             vDateTmp = DateAdd("d" & "", vLngDocCounter, DateStart)
                             vDateTmp1 = vDateTmp
                         Case "Weekly"
-                            vDateTmp = DateAdd("ww", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("ww", vLngDocCounter + 1, DateStart)
                             DateStart = DateStart.AddDays(1)
                         Case "Monthly"
-                            vDateTmp = DateAdd("m", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("m", vLngDocCounter + 1, DateStart)
                         Case "Yearly"
-                            vDateTmp = DateAdd("yyyy", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter + 1, DateStart)
                     End Select
                     vUnAnsweredSL = FindQueueStatisticValueDateUnAnswered(vDateTmp, vDateTmp1, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
                     vUnAnsweredSL2 = FindQueueStatisticValueUnansweredServicesLevel(vDateTmp, vDateTmp1, "DISCONNECTED", "ADBANDONED", "TRANSFERED", "OFFERED", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
@@ -717,15 +717,15 @@ Partial Class frmCMS
                             vDateTmp = DateAdd("d" & "", vLngDocCounter, DateStart)
                             vDateTmp1 = vDateTmp
                         Case "Weekly"
-                            vDateTmp = DateAdd("ww", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("ww", vLngDocCounter + 1, DateStart)
                             DateStart = DateStart.AddDays(1)
                         Case "Monthly"
-                            vDateTmp = DateAdd("m", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("m", vLngDocCounter + 1, DateStart)
                         Case "Yearly"
-                            vDateTmp = DateAdd("yyyy", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter + 1, DateStart)
                     End Select
                     vLogColDestinyIndex = 1325
                     vAvgTaklTimeQueue = FindAgentStatisticCallDurSecondsStatus(vDateTmp, vDateTmp1, "", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
@@ -820,15 +820,15 @@ Partial Class frmCMS
                             vDateTmp = DateAdd("d" & "", vLngDocCounter, DateStart)
                             vDateTmp1 = vDateTmp
                         Case "Weekly"
-                            vDateTmp = DateAdd("ww", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("ww", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("ww", vLngDocCounter + 1, DateStart)
                             DateStart = DateStart.AddDays(1)
                         Case "Monthly"
-                            vDateTmp = DateAdd("m", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("m", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("m", vLngDocCounter + 1, DateStart)
                         Case "Yearly"
-                            vDateTmp = DateAdd("yyyy", vLngDocCounter - 1, DateStart)
-                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp = DateAdd("yyyy", vLngDocCounter, DateStart)
+                            vDateTmp1 = DateAdd("yyyy", vLngDocCounter + 1, DateStart)
                     End Select
                     lngQueueValue = FindQueueStatisticCallHangupDate(vDateTmp, vDateTmp1, "HANGUP", vFlgDateRangeHourly, stringQueueOpt.Trim(), vUseHour)
                     If vTotalCallSL = 0 Then

@@ -283,20 +283,22 @@ Public Class DeskJobsTests
 
     <Fact>
     Public Sub ShowsTheUnansweredShareOfAWeekOverAllItsCalls()
-        ' One unanswered and one accepted call three days before the start: the first week (the
-        ' seven days up to the start) has half its calls unanswered.
+        ' One unanswered and one accepted call three days after the start: the first week, month
+        ' and year (the first column, from the start) have half their calls unanswered.
         Dim desk As miroZa.frmCMS = LogIn()
         Dim day As Date = #2/10/2024#
         For Each status As String In {"ACCEPTED", "DISCONNECTED"}
-            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559012', 'Week', ?, ?, ?, ?)", desk.cmbQueueStatistics.Text, status, day.AddDays(-3), day.AddDays(-3))
+            Scalar("insert into dtLmCRQu70112 (ph, Nm, Grp, sttus, dt, tm) values ('5559012', 'Week', ?, ?, ?, ?)", desk.cmbQueueStatistics.Text, status, day.AddDays(3), day.AddDays(3))
         Next
         desk.TabControl2.SelectedTab = desk.TabPage4
-        desk.cmbQueueRangeBy.SelectedItem = "Weekly"
         desk.dtpInitDateQS.Value = day
         desk.dtpEndDateQS.Value = day.AddDays(28)
 
-        desk.btnShowQStatistics.PerformClick()
-        Assert.Equal("50%", desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "UNANSWERED").SubItems(1).Text)
+        For Each range As String In {"Weekly", "Monthly", "Yearly"}
+            desk.cmbQueueRangeBy.SelectedItem = range
+            desk.btnShowQStatistics.PerformClick()
+            Assert.Equal("50%", desk.ListView2.Items.Cast(Of ListViewItem).First(Function(row) row.Text = "UNANSWERED").SubItems(1).Text)
+        Next
         Scalar("delete from dtLmCRQu70112 where ph = '5559012'")
         CloseDesk(desk)
     End Sub
