@@ -410,6 +410,9 @@ Module SipAccounts
                                 sqlConncnConCCDEx8.Close()
                             Catch CurrExcept1 As Exception
                                 sqlConncnConCCDEx8.Close()
+                                ' An entry that was not saved is marked NO, so the function returns False.
+                                tmpcol2(Rc) = "NO"
+                                MsgBox("The Dial Plan : ( " & tmpcol(Rc).Trim & ")  was not saved. " & CurrExcept1.Message, MsgBoxStyle.Critical)
                             End Try
                         End If
                     Else
@@ -427,7 +430,7 @@ Exit0:
             ' check opens again.
             sqlConncnConCCDEx6.Close()
 
-            ' The result is False when an entry is marked NO: its syntax error was shown.
+            ' The result is False when an entry is marked NO: its syntax error or failed save was shown.
             ProcessDialPlanb = True
             For Rc As Integer = 0 To UBound(tmpcol2)
                 If tmpcol2(Rc) = "NO" Then
