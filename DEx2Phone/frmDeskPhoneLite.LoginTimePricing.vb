@@ -244,7 +244,7 @@ Partial Public Class frmDeskPhoneLite
                                             If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                 varSalesmanHourPrice = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
                                             Else
-                                                If Not String.IsNullOrEmpty(sqlReader("hPrc")) Then
+                                                If Not String.IsNullOrEmpty(sqlReader("hPrc").ToString) Then
                                                     varSalesmanHourPrice = sqlReader("hPrc")
                                                 Else
                                                     varSalesmanHourPrice = 0
@@ -298,7 +298,7 @@ Partial Public Class frmDeskPhoneLite
                                             If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                 varHollydayValue = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
                                             Else
-                                                If Not String.IsNullOrEmpty(sqlReader("hePrc")) Then
+                                                If Not String.IsNullOrEmpty(sqlReader("hePrc").ToString) Then
                                                     varHollydayValue = sqlReader("hePrc")
                                                 Else
                                                     varHollydayValue = 0
@@ -683,7 +683,7 @@ Partial Public Class frmDeskPhoneLite
                                             If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                 varSalesmanHourPrice = FindSalesmanPrices(Trim(varSalesmanId), "hPrc")
                                             Else
-                                                If Not String.IsNullOrEmpty(sqlReader("hPrc")) Then
+                                                If Not String.IsNullOrEmpty(sqlReader("hPrc").ToString) Then
                                                     varSalesmanHourPrice = sqlReader("hPrc")
                                                 Else
                                                     varSalesmanHourPrice = 0
@@ -729,7 +729,7 @@ Partial Public Class frmDeskPhoneLite
                                             If FindIdFieldValueVariant("PymHrSls", 0) = True Then
                                                 varHollydayValue = FindSalesmanPrices(Trim(varSalesmanId), "hePrc")
                                             Else
-                                                If Not String.IsNullOrEmpty(sqlReader("hePrc")) Then
+                                                If Not String.IsNullOrEmpty(sqlReader("hePrc").ToString) Then
                                                     varHollydayValue = sqlReader("hePrc")
                                                 Else
                                                     varHollydayValue = 0
