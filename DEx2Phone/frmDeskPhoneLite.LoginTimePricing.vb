@@ -1160,14 +1160,16 @@ Partial Public Class frmDeskPhoneLite
                     End Try
 
                     Try
-                        ' An execution failure is swallowed after closing the connection. The
-                        ' method still logs the update as done and updates the monitor.
+                        ' An execution failure is logged after closing the connection, and the
+                        ' method leaves without logging the update as done or updating the monitor.
                         sqlConncnConCallCenterDEx.Open()
                         command.ExecuteNonQuery()
                         sqlConncnConCallCenterDEx.Close()
 
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        UpdateLog("Error 92118 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+                        Exit Sub
                     End Try
 
                     errorID = 450
@@ -1222,6 +1224,8 @@ Partial Public Class frmDeskPhoneLite
                         OledbConnCCDEx3.Close()
                     Catch ex As Exception
                         OledbConnCCDEx3.Close()
+                        UpdateLog("Error 92118 " & ex.Message, CurDir.Trim & "\Logfile.txt")
+                        Exit Sub
                     End Try
                 End If
 
@@ -1235,8 +1239,7 @@ Partial Public Class frmDeskPhoneLite
             errorID = 101
             WriteLogFilesCallCenter("Login Time allready updated")
             errorID = 39
-            ' Runs whether or not the insert succeeded; only the early Exit Sub paths above skip
-            ' it.
+            ' Runs once the insert succeeded; the Exit Sub paths above skip it.
             UpdateLoginDurationCallStationMon(varLoginDurationTime, varLoginDialerStartTime, varLoginDialerEndTime)
 
 

@@ -983,6 +983,8 @@ ExCalc:
                         sqlConncnConCallCenterDEx.Close()
                     Catch ExC As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        UpdateLog("Error 92118 " & ExC.Message, (CurDir.Trim() & "\Logfile.txt"))
+                        Exit Sub
                     End Try
                     intStep = 450
                     ' Jumps past the OLE DB insert so the row is written only once.
@@ -1029,6 +1031,8 @@ ExCalc:
                     OledbConnCCDEx3.Close()
                 Catch ExC As Exception
                     OledbConnCCDEx3.Close()
+                    UpdateLog("Error 92118 " & ExC.Message, (CurDir.Trim() & "\Logfile.txt"))
+                    Exit Sub
                 End Try
             Catch ExC As Exception
             End Try
@@ -1041,8 +1045,8 @@ ExForm:
             intStep = 101
             WriteLogFilesCallCenter("Login Time allready updated")
             intStep = 39
-            ' Sends the total span and the login bounds to the station monitor. This runs after
-            ' the insert whether or not the insert succeeded.
+            ' Sends the total span and the login bounds to the station monitor. This runs only
+            ' after the insert succeeded; a failed insert is logged and leaves above.
             UpdateLoginDurationCallStationMon(varTotalDurnTime, varLoginDialerStartTime, varLoginDialerEndTime)
         Catch Exc As Exception
             ' Any error not caught further in ends here and is added to Logfile.txt in the current
