@@ -245,12 +245,13 @@ Partial Public Class frmDeskPhoneLite
 
                     Try
                         ' Open throws on an already open connection. The Catch then closes it, and
-                        ' this call's insert is lost without a log entry.
+                        ' this call's insert is lost; the error is logged.
                         sqlConncnConCallCenterDEx.Open()
                         CmdInsertRecords.ExecuteNonQuery()
                         sqlConncnConCallCenterDEx.Close()
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        UpdateLog("Error 220001 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                     End Try
 
                     rc = 450
@@ -408,6 +409,7 @@ Partial Public Class frmDeskPhoneLite
                     OledbConnCCDEx3.Close()
                 Catch ex As Exception
                     OledbConnCCDEx3.Close()
+                    UpdateLog("Error 220001 " & ex.Message, CurDir().Trim & "\Logfile.txt")
                 End Try
 
             Catch ex As Exception

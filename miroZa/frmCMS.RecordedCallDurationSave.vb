@@ -280,6 +280,7 @@ Partial Public Class frmCMS
 
                     Catch ex As Exception
                         sqlConncnConCallCenterDEx.Close()
+                        UpdateLog("Error 220001 " & ex.Message, CurDir.Trim() & "\" & "Logfile.txt")
                     End Try
 
                     intPositionReturned = 450
@@ -464,6 +465,7 @@ Partial Public Class frmCMS
                 Catch ex As Exception
 
                     OledbConnEvviTix3.Close()
+                    UpdateLog("Error 220001 " & ex.Message, CurDir.Trim() & "\" & "Logfile.txt")
 
                 End Try
 
