@@ -318,11 +318,11 @@ ByVal rcvStrConexion As OdbcConnection)
                 End If
 
                 ' Jet/Access date literals are wrapped in # and read month first, so day 5 of
-                ' month 3 is written #03/05/yyyy#. The "/" in the format string is replaced by the
-                ' current culture's date separator.
+                ' month 3 is written #03/05/yyyy#. The invariant culture keeps the "/" whatever
+                ' the machine's date separator is.
                 If rcvUseDate Then
                     rvcDescripcion = rvcDescripcion & " and " & rcvDateLastOrderField.Trim & " " & _
-                    rcvDateCompare.Trim & " #" & rcvDateLastOrderValue.ToString("MM/dd/yyyy") & "#"
+                    rcvDateCompare.Trim & " #" & rcvDateLastOrderValue.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
 
                 ' The key list without its trailing comma becomes the sort order, so "a,b," orders
@@ -339,12 +339,12 @@ ByVal rcvStrConexion As OdbcConnection)
                         rvcDescripcion = "SELECT " & rvcStrCamposTablaSelect & " FROM " & rvcStrTabla & _
                         " where " & rvcStrIndiceArgumentoTabla & " >= ? and " & _
                         rcvDateLastOrderField.Trim & " " & rcvDateCompare.Trim & " #" & _
-                        rcvDateLastOrderValue.ToString("MM/dd/yyyy") & "# order by " & rvcStrIndiceArgumentoTabla
+                        rcvDateLastOrderValue.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# order by " & rvcStrIndiceArgumentoTabla
                         rvcValoresParametros.Add(rvcStrArgumentoBusquedaTabla.Trim)
                     Else
                         rvcDescripcion = "SELECT " & rvcStrCamposTablaSelect & " FROM " & rvcStrTabla & _
                         " where " & rcvDateLastOrderField.Trim & " " & rcvDateCompare.Trim & " #" & _
-                        rcvDateLastOrderValue.ToString("MM/dd/yyyy") & "# order by " & rvcStrIndiceArgumentoTabla
+                        rcvDateLastOrderValue.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# order by " & rvcStrIndiceArgumentoTabla
                     End If
                 Else
                     rvcDescripcion = "SELECT " & rvcStrCamposTablaSelect & " FROM " & rvcStrTabla & _

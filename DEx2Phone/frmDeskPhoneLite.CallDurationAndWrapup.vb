@@ -467,9 +467,9 @@ Partial Public Class frmDeskPhoneLite
             xvcallingstate = varPDStateClientCallingNow(cboLineSel.SelectedIndex)
             xvcallingStatusClient = varPDStatusClientCallingNow(cboLineSel.SelectedIndex)
             xvcallingGroupClient = varPDGroupClientCallingNow(cboLineSel.SelectedIndex)
-            ' In a custom format, "/" becomes the current culture's date separator, so the stored
-            ' text follows the machine's settings.
-            SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now.ToString("MM/dd/yyyy"))
+            ' The invariant culture keeps the "/" of the format, so the stored text is the same
+            ' on every machine.
+            SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture))
             ' This is cleared only after the date stamp succeeds. If SetClientDataField throws,
             ' the value is kept and the error is logged.
             varStrStatusUserAccionFromDialerAuto = ""

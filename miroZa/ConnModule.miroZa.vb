@@ -221,7 +221,7 @@ Partial Module ConnModule
                         Trim(CCDExVariables.varStrStationHostNameMonitoring), _
                         CCDExVariables.varSalesmanId.Trim, _
                         Trim(sshAgentName), _
-                        Now.ToString("MM/dd/yyyy"), _
+                        Now.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture), _
                         Now.ToString("HH:mm:ss"), _
                         Trim(CCDExVariables.vstrLocalIpAddressHostName), _
                         CCDExVariables.m_gintInitListenerPort.ToString.Trim, _

@@ -230,23 +230,23 @@ Partial Public Class frmCMS
                         If vboolTimeEnable = True Then
                             ' Access reads #...# date literals in month/day/year order, which is
                             ' why this path uses MM/dd/yyyy rather than yyyyMMdd.
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & ""
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & ""
                         Else
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                         End If
                     Else
                         If vboolTimeEnable = True Then
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                         Else
-                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                            strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                         End If
                     End If
 
                 Else
                     If vboolTimeEnable = True Then
-                        strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                        strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                     Else
-                        strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                        strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 End If
                 vintStep = 3
@@ -498,23 +498,23 @@ final:
             If pDateStart <> pdateEnd Then
                 If pExcludeLast = False Then
                     If vboolTimeEnable = True Then
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & ""
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & ""
                     Else
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 Else
                     If vboolTimeEnable = True Then
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & "'" & pDateStart.ToString("HH") & "'" & " and hour(tm) <= " & "'" & pdateEnd.ToString("HH") & "'"
                     Else
-                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        strFrom += " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 End If
 
             Else
                 If vboolTimeEnable = True Then
-                    strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                    strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
-                    strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    strFrom += " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
             ' The same hang-up condition is added in the Access path, so both databases count the

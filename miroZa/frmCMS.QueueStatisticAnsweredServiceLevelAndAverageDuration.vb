@@ -205,22 +205,22 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not pExcludeLast Then
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & " and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & " and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     End If
                 Else
                     ' With the hour filter on, both pExcludeLast branches build the same
                     ' condition, so the flag changes nothing in that case.
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     Else
                         ' With pExcludeLast set, the end day itself is left out: a start on day D
                         ' and an end on day D+2 covers D and D+1 only.
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and svcslvl < svcslvlcfg "
                         vstrWhere = vstrSQLQuery
                     End If
 
@@ -230,10 +230,10 @@ Partial Public Class frmCMS
                 ' included, so a start and an end on the same day at different hours take the
                 ' range branch.
                 If vboolTimeEnable Then
-                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
+                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                     vstrWhere = vstrSQLQuery
                 Else
-                    vstrWhere = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
+                    vstrWhere = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and svcslvl < svcslvlcfg "
                 End If
             End If
             If pstatus1.Trim <> "" Then
@@ -491,28 +491,28 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not pExcludeLast Then
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                         vstrWhere = vstrSQLQuery
                     Else
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                         vstrWhere = vstrSQLQuery
                     End If
                 Else
                     If vboolTimeEnable Then
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                         vstrWhere = vstrSQLQuery
                     Else
-                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        vstrSQLQuery = vstrWhere & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                         vstrWhere = vstrSQLQuery
                     End If
 
                 End If
             Else
                 If vboolTimeEnable Then
-                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                    vstrSQLQuery = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                     vstrWhere = vstrSQLQuery
                 Else
-                    vstrWhere = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    vstrWhere = vstrWhere & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
             If Not pQueueSelected.Trim = "" Then

@@ -255,22 +255,22 @@ Partial Public Class frmCMS
                 If pExcludeLast = False Then
                     If vboolTimeEnable Then
                         vstrQuery1 = vstrQuery1 & " dt >= #" & _
-                            pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
+                            pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
-                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 Else
                     If vboolTimeEnable = True Then
-                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
+                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
-                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        vstrQuery1 = vstrQuery1 & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable = True Then
-                    vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                    vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
-                    vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    vstrQuery1 = vstrQuery1 & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
             If pstatus1.Trim <> "" Then

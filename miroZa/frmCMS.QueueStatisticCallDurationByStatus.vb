@@ -258,23 +258,23 @@ Partial Public Class frmCMS
                     If vboolTimeEnable Then
                         ' Access date literals are written between # signs in month/day/year
                         ' order, hence MM/dd/yyyy rather than yyyyMMdd.
-                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(a.tm) >= " & pDateStart.ToString("HH") & " and hour(a.tm) <= " & pdateEnd.ToString("HH")
+                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(a.tm) >= " & pDateStart.ToString("HH") & " and hour(a.tm) <= " & pdateEnd.ToString("HH")
                     Else
-                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(a.tm) >= '" & pDateStart.ToString("HH") & "' and hour(a.tm) <= '" & pdateEnd.ToString("HH") & "'"
+                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and a.dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(a.tm) >= '" & pDateStart.ToString("HH") & "' and hour(a.tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         ' With pExcludeLast set, rows dated on pdateEnd itself are left out.
-                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and a.dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        strWhere = strWhere & " a.dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and a.dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable Then
-                    strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(a.tm) = '" & pDateStart.ToString("HH") & "'"
+                    strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(a.tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
-                    strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    strWhere = strWhere & " a.dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
 

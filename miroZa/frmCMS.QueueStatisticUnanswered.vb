@@ -304,25 +304,25 @@ Partial Public Class frmCMS
                     If vboolTimeEnable = True Then
                         ' Access reads #...# literals in month/day/year order, so this text must
                         ' stay in MM/dd/yyyy form.
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 Else
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
 
                 End If
             Else
 
                 If vboolTimeEnable = True Then
-                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
-                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
 
@@ -694,27 +694,27 @@ Partial Public Class frmCMS
                 If Not pExcludeLast Then
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & " and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH") & " and svcslvl < svcslvlcfg "
                     Else
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and svcslvl < svcslvlcfg "
                     End If
                 Else
 
                     If vboolTimeEnable = True Then
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "' and svcslvl < svcslvlcfg "
                     Else
                         ' Here the end day is excluded by the strict < on the Access date literal,
                         ' matching the SQL Server text branch.
-                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy") & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
+                        vstrFilter = vstrFilter & " dt >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and dt < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and svcslvl < svcslvlcfg "
                     End If
 
                 End If
             Else
 
                 If vboolTimeEnable = True Then
-                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
+                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "' and svcslvl < svcslvlcfg "
                 Else
-                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy") & "# and svcslvl < svcslvlcfg "
+                    vstrFilter = vstrFilter & " dt = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and svcslvl < svcslvlcfg "
                 End If
             End If
 

@@ -228,24 +228,24 @@ Partial Public Class frmCMS
                     If vboolTimeEnable Then
                         ' Access reads #...# date literals in month/day/year order, so the dates
                         ' are formatted that way.
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
                         ' As in the SQL Server branch, the end day is left out only when
                         ' pExcludeLast is on and no hour filter is used.
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable Then
-                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
-                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
 
@@ -521,22 +521,22 @@ Partial Public Class frmCMS
             If pDateStart <> pdateEnd Then
                 If Not (pExcludeLast) Then
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= " & pDateStart.ToString("HH") & " and hour(tm) <= " & pdateEnd.ToString("HH")
                     Else
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 Else
                     If vboolTimeEnable Then
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy") & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " <= #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and hour(tm) >= '" & pDateStart.ToString("HH") & "' and hour(tm) <= '" & pdateEnd.ToString("HH") & "'"
                     Else
-                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and dt" & " < #" & pdateEnd.ToString("MM/dd/yyyy") & "#"
+                        sConditional = sConditional & " dt" & " >= #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and dt" & " < #" & pdateEnd.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                     End If
                 End If
             Else
                 If vboolTimeEnable Then
-                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#" & " and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
+                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#" & " and Hour(tm) = '" & pDateStart.ToString("HH") & "'"
                 Else
-                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy") & "#"
+                    sConditional = sConditional & " dt" & " = #" & pDateStart.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             End If
 

@@ -543,9 +543,9 @@ Partial Public Class frmCMS
             xvcallingstate = varPDStateClientCallingNow(cboLineSel.SelectedIndex)
             xvcallingStatusClient = varPDStatusClientCallingNow(cboLineSel.SelectedIndex)
             xvcallingGroupClient = varPDGroupClientCallingNow(cboLineSel.SelectedIndex)
-            ' In a custom format "/" is replaced by the current culture's date separator, so the
-            ' stored text varies with the machine's culture.
-            Me.SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now.ToString("MM/dd/yyyy"))
+            ' The invariant culture keeps the "/" of the format, so the stored text is the same
+            ' on every machine.
+            Me.SetClientDataField(xvcallingNumber.Trim, "ph", "lstdtcll", Now.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture))
             'Update Call Center/CRM database for field lastdatecall
             CCDExVariables.varStrStatusUserAccionFromDialerAuto = ""
         Catch ex As Exception
