@@ -109,10 +109,10 @@ Partial Friend Class ClassDataControles
         Dim vri As Integer
         vri = 0
 
-        ' Only indexes 0 through UBound(ldsDataSets) - 1 are processed, so the last DataSet is
-        ' never filled. With ldsDataSets(0 To 3), entries 0, 1 and 2 are filled. ldsTabla,
-        ' ldsSelectQuery and ldsTipoRelleno need at least that many entries.
-        For vri = 0 To UBound(ldsDataSets) - 1
+        ' Every index 0 through UBound(ldsDataSets) is processed. With ldsDataSets(0 To 3), entries
+        ' 0 to 3 are filled. ldsTabla, ldsSelectQuery and ldsTipoRelleno need at least that many
+        ' entries.
+        For vri = 0 To UBound(ldsDataSets)
             If ldsSelectQuery(vri) <> "" Then
                 vrStrConsulta(vri) = ldsSelectQuery(vri)
             Else
@@ -123,7 +123,7 @@ Partial Friend Class ClassDataControles
 
         Try
             ldsSqlConexion.Open()
-            For vri = 0 To UBound(ldsDataSets) - 1
+            For vri = 0 To UBound(ldsDataSets)
                 ' A nonzero value loads every row. Zero loads only the first row: start at record
                 ' 0, read at most 1.
                 If ldsTipoRelleno(vri) Then
