@@ -473,10 +473,9 @@ ReIntentoArchivos:
             If chrcarac = ChrW(171) Then
                 chrcarac = ChrW(44)
             End If
-            ' Trimming the output before each append drops interior spaces, so the round trip is
-            ' not exact. "a,b c" goes through RemoverComaDatosCampos and comes back here as
-            ' "a,bc".
-            strSalida = Trim(strSalida) + chrcarac
+            ' The output keeps its interior spaces, so "a,b c" goes through RemoverComaDatosCampos
+            ' and comes back here as "a,b c".
+            strSalida = strSalida + chrcarac
         Next
         Return (strSalida)
     End Function

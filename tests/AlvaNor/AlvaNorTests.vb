@@ -88,4 +88,11 @@ Public Class AlvaNorTests
         Assert.True(controls.BuscarRegistroDataSet2Campos("ph", "nm", "5550124", "Bob", "dtCtMstr10101", data))
     End Sub
 
+    ''' <summary>A value whose commas went in as « comes back with its commas and its spaces.</summary>
+    <Fact>
+    Public Sub RestoresTheCommasOfAValueKeepingItsSpaces()
+        Dim controls As New AlvaNor.ClassDataControles()
+        Assert.Equal("12 Main St, Akron", controls.RetornarComaDatosCampos(controls.RemoverComaDatosCampos("12 Main St, Akron")))
+    End Sub
+
 End Class
