@@ -1,4 +1,4 @@
-﻿Imports miroZa.Modgrl
+Imports miroZa.Modgrl
 Imports miroZa.ConnModule
 Imports miroZa.ModuloVariables
 Imports NAudio
